@@ -1,0 +1,77 @@
+Partial Class Form1
+
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents sst As System.Windows.Forms.StatusStrip
+    Friend WithEvents TTs As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents BookA As C1.C1Excel.C1XLBook
+    Friend WithEvents C1PdfDocument1 As C1.C1Pdf.C1PdfDocument
+    Friend WithEvents TabA As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents Zurück As System.Windows.Forms.Button
+    Friend WithEvents UpdateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HilfeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImpressumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NutzungsbestimmungenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents MonthCalendar1 As System.Windows.Forms.MonthCalendar
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Startdatum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents TagW As C1.Win.C1Input.C1TextBox
+    Friend WithEvents combo10 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Ergebnisdatum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents grid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents JahrK As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Combo4 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Ffg As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Combo5 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents fgE As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PDF_Export As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents JahreskalenderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FeiertageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SteuertermineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpezielleJahrestageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Steuertermine As System.Windows.Forms.Button
+    Friend WithEvents ToolStripExcel As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents JahreskalenderToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FeiertageToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermineSteuernUndSozialversicherungToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpezielleJahrestageToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents p As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents JahreskalenderToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FeiertageToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermineSteuernUndSozialabgabenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpezielleJahrestageToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents fg As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+
+End Class

@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButtonNeu As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonSpeichern As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Berechnen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents p As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NeuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SpeichernUnterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpeichernUnterToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BearbeitenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RückgängigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AusschneidenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EinfügenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents sst As System.Windows.Forms.StatusStrip
+    Friend WithEvents TTs As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents combo1 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Rate As C1.Win.C1Input.C1TextBox
+    Friend WithEvents zins As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents zve As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Gewerbesteuer As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Gewmeßbetrag As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Progeinkommen As C1.Win.C1Input.C1TextBox
+    Friend WithEvents SonstigeEinkünfte As C1.Win.C1Input.C1TextBox
+    Friend WithEvents selbstArbeitLuF As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Gewko As C1.Win.C1Input.C1TextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents fg As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents EG As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Combo2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents combo5 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents combo4 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+
+End Class

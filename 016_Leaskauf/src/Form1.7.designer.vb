@@ -1,0 +1,57 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Combo7 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents Combo8 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Miete As C1.Win.C1Input.C1TextBox
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Laufzeit_LKredit As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Kredit_L_Zi As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents LLaufzeit As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents Combo10 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxSteuersätze As System.Windows.Forms.GroupBox
+    Friend WithEvents fgSteuSatz As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents EG As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Notiz As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Combo13 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Combo9 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Combo12 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Tilg_Restkredit As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Combo14 As System.Windows.Forms.ComboBox
+    Friend WithEvents Button22 As System.Windows.Forms.Button
+    Friend WithEvents rb4b As System.Windows.Forms.RadioButton
+    Friend WithEvents Combo17 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Groupbox30 As System.Windows.Forms.GroupBox
+    Friend WithEvents combo16 As System.Windows.Forms.ComboBox
+    Friend WithEvents combo6 As System.Windows.Forms.ComboBox
+    Friend WithEvents InvZuschuss As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Kreditbedarf As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Eigenkapital As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents AK_Datum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents AK As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents InvZulDat As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents fgKKost As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents fgRKredit As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents InvZulage As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Co2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Zinsdatum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Tilgungsdatum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Zahlungsdatum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Kreditdatum As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Co4 As System.Windows.Forms.ComboBox
+    Friend WithEvents Co3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents RSchuld As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Rate As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+    Friend WithEvents Tzins As C1.Win.C1Input.C1TextBox
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Zinsbindung As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class Prämie_Leibrente
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Minsparrate As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Maxsparrate As C1.Win.C1Input.C1TextBox
+    Friend WithEvents DynAnz As C1.Win.C1Input.C1TextBox
+    Friend WithEvents check5 As System.Windows.Forms.CheckBox
+    Friend WithEvents check6 As System.Windows.Forms.CheckBox
+    Friend WithEvents check7 As System.Windows.Forms.CheckBox
+    Friend WithEvents W1 As System.Windows.Forms.Label
+    Friend WithEvents Delta2 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Delta As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Anzahl As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents check4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Betrag As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents combo2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Datum1 As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents check1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents combo6b As System.Windows.Forms.ComboBox
+    Friend WithEvents Anpassung2 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents combo6 As System.Windows.Forms.ComboBox
+    Friend WithEvents Anpassung As C1.Win.C1Input.C1TextBox
+    Friend WithEvents combo3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Namen2 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Gebdatum2 As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Namen As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Gebdatum1 As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents combo1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Ergbox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Matrix As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Ergbox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents fgG As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents L_Barwert As System.Windows.Forms.TextBox
+    Friend WithEvents W4 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+End Class
