@@ -54,10 +54,10 @@ Module ExcelExport1
 
         C1XLbook1.Save(Speicherort & ".xls")
 
-        System.Diagnostics.Process.Start(Speicherort & ".xls")
-
         ' The grid always leaves with exactly one fixed row, whatever it had before.
         fg.Rows.Fixed = 1
+
+        System.Diagnostics.Process.Start(Speicherort & ".xls")
 
     End Sub
 

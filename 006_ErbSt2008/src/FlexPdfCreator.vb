@@ -82,14 +82,11 @@ Public Class FlexPdfCreator
             Next
 
 
-            ' A failure in Process.Start also counts as not saved, so the PDF is written again
-            ' under the next numbered name.
             Do
                 Try
                     ' output file
                     notsaved = False
                     pdf.Save(Speicherort & ".pdf")
-                    System.Diagnostics.Process.Start(Speicherort & ".pdf")
 
                 Catch ex As Exception
                     notsaved = True
@@ -97,6 +94,7 @@ Public Class FlexPdfCreator
                     Speicherort = Excel_Speicherort & "_" & Dateizähler
                 End Try
             Loop While notsaved
+            System.Diagnostics.Process.Start(Speicherort & ".pdf")
 
         Catch ex As Exception
             MsgBox("Es ist bereits eine Datei mit gleichem Namen geöffnet !")

@@ -1,0 +1,92 @@
+Imports System.IO
+Imports C1.Win.C1FlexGrid
+Imports VerbindlicheAuskunft
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class Form1Tests
+
+    Private Shared Function Start() As Form1
+        Ui.Reset()
+        Return Ui.Show(Of Form1)()
+    End Function
+
+    <Fact>
+    Public Sub Fee_for_750000_from_2013_uses_the_extended_table()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Combo1.SelectedIndex = 0
+                   f.Wert.Text = "750000"
+                   ' GKG table from 01.08.2013: 3.536 € at 500.000, +180 € per 50.000 above
+                   Assert.Equal("4.436,00 €", f.Label3.Text)
+                   Assert.True(f.GroupBox3.Visible)
+                   Assert.Equal("Werte über 500.000 werden rechnerisch ermittelt.", f.TSL.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Fee_rules_threshold_minimum_and_cap()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Combo1.SelectedIndex = 1
+                   f.Wert.Text = "9000"
+                   Assert.Equal("0,00 €", f.Label3.Text)
+                   f.Combo1.SelectedIndex = 2
+                   f.Wert.Text = "1000"
+                   Assert.Equal("Der Mindest-Gegenstandswert beträgt 5.000 € nach § 89 AO.", f.TSL.Text)
+                   Assert.Equal(f.fg(12, 2), CInt(f.fg(f.fg.Row, 2)))
+                   f.Wert.Text = "40000000"
+                   Assert.Equal("Der maximale Gegenstandswert beträgt € 30 Mio.", f.TSL.Text)
+                   f.Wert.Text = "abc"
+                   Assert.False(f.GroupBox3.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Print_shows_the_preview_of_the_table()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Wert.Text = "100000"
+                   f.P.PerformClick()
+                   Assert.Equal({"Gebührenrechnung - Verbindliche Auskunft"}, Ui.Dialogs.ToArray())
+                   Assert.True(Ui.PreviewPages(0) >= 1)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Excel_export_writes_the_table_rows()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = ErbSt2008Path(".xls")
+                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   f.ToolStripExcel.PerformClick()
+                   ' Mono hands no document to the desktop's opener (README): the export's own message
+                   Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
+                   Assert.Equal(1, f.fg.Rows.Fixed)
+                   Dim back As New C1FlexGrid()
+                   back.LoadExcel(file)
+                   Assert.Equal(f.fg.Rows.Count, back.Rows.Count)
+                   Assert.Equal("Gebühr  €", back(0, 2))
+                   Dim last = f.fg.Rows.Count - 1
+                   Assert.Equal(CDbl(f.fg(last, 2)), back(last, 2))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Pdf_export_writes_a_pdf()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = ErbSt2008Path(".pdf")
+                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   f.Export.PerformClick()
+                   Assert.Equal({"Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(file).Substring(0, 4))
+               End Sub)
+    End Sub
+
+    Private Shared Function ErbSt2008Path(ext As String) As String
+        ' the export helpers are 006's and write to its Excel_Speicherort
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
+    End Function
+End Class

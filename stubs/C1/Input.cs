@@ -1,0 +1,299 @@
+// Stand-in for the ComponentOne input controls (C1.Win.C1Input), written from the parts' callers:
+// C1TextBox is a TextBox whose Value follows its DataType and formats; C1DateEdit edits a date.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Globalization;
+using System.Windows.Forms;
+
+namespace C1.Win.C1Input
+{
+    public enum FormatTypeEnum
+    {
+        DefaultFormat = 0, UseEditFormat = 1, CustomFormat = 2, GeneralNumber = 3, Currency = 4, FixedPoint = 5, StandardNumber = 6,
+        Percent = 7, PercentNoSign = 8, Scientific = 9, Integer = 10, Hexadecimal = 11, YesNo = 12, TrueFalse = 13, OnOff = 14,
+        GeneralDate = 15, LongDate = 16, MediumDate = 17, ShortDate = 18, LongTime = 19, MediumTime = 20, ShortTime = 21,
+        DateTime = 22, NumericCustom = 23, UseInteger = 24, SingleNumber = 25, FloatingPoint = 26, NumericInt32 = 27
+    }
+
+    [Flags]
+    public enum FormatInfoInheritFlags
+    {
+        None = 0, FormatType = 1, CalendarType = 2, CustomFormat = 4, NullText = 8, EmptyAsNull = 16, ParseEmptyAsNull = 32,
+        TrimStart = 64, TrimEnd = 128, DecimalPlaces = 256, ThousandsSeparator = 512, PadChar = 1024, PadWithZero = 2048,
+        MaxIntegerDigits = 4096, All = 8191
+    }
+
+    [Flags]
+    public enum NumericInputKeyFlags { None = 0, F9 = 8, Minus = 32, Plus = 64, X = 128, Decimal = 256, Numerals = 512, Delete = 1024, Backspace = 2048, Fractional = 4096, Standard = 232, All = 8191 }
+
+    public enum ErrorActionEnum { ResetValue, SetValueOnError, ThrowException, None }
+
+    public class FormatInfo
+    {
+        public FormatTypeEnum FormatType { get; set; } = FormatTypeEnum.DefaultFormat;
+        public string CustomFormat { get; set; } = "";
+        public FormatInfoInheritFlags Inherit { get; set; } = FormatInfoInheritFlags.All;
+        public string NullText { get; set; } = "";
+        public bool EmptyAsNull { get; set; }
+        public bool TrimStart { get; set; }
+        public bool TrimEnd { get; set; }
+        public int DecimalPlaces { get; set; } = -1;
+        public string ThousandsSeparator { get; set; }
+        public CultureInfo Culture { get; set; }
+    }
+
+    public class ErrorInfo
+    {
+        public bool ShowErrorMessage { get; set; } = true;
+        public bool BeepOnError { get; set; }
+        public bool CanLoseFocus { get; set; } = true;
+        public string ErrorMessage { get; set; } = "";
+        public string ErrorMessageCaption { get; set; } = "";
+        public ErrorActionEnum ErrorAction { get; set; }
+        public object ValueOnError { get; set; }
+    }
+
+    public class ParseInfo
+    {
+        public bool EmptyAsNull { get; set; }
+        public string NullText { get; set; } = "";
+        public bool TrimStart { get; set; }
+        public bool TrimEnd { get; set; }
+        public FormatInfoInheritFlags Inherit { get; set; }
+        public string CustomFormat { get; set; } = "";
+    }
+
+    public class PostValidation { public bool AllowDbNull { get; set; } }
+    public class PreValidation { }
+
+    public class ValueChangedEventArgs : EventArgs { }
+
+    [ToolboxItem(true)]
+    public class C1TextBox : TextBox, ISupportInitialize
+    {
+        private Type _dataType = typeof(string);
+        private FormatTypeEnum _formatType = FormatTypeEnum.DefaultFormat;
+        private bool _formatting;
+
+        public C1TextBox()
+        {
+            DisplayFormat = new FormatInfo();
+            EditFormat = new FormatInfo();
+            ErrorInfo = new ErrorInfo();
+            ParseInfo = new ParseInfo();
+            PostValidation = new PostValidation();
+            PreValidation = new PreValidation();
+        }
+
+        public Type DataType { get => _dataType; set => _dataType = value ?? typeof(string); }
+        public FormatTypeEnum FormatType { get => _formatType; set => _formatType = value; }
+        public string CustomFormat { get; set; } = "";
+        public FormatInfo DisplayFormat { get; }
+        public FormatInfo EditFormat { get; }
+        public ErrorInfo ErrorInfo { get; }
+        public ParseInfo ParseInfo { get; }
+        public PostValidation PostValidation { get; }
+        public PreValidation PreValidation { get; }
+        public bool EmptyAsNull { get; set; }
+        public string NullText { get; set; } = "";
+        public bool NumericInput { get; set; } = true;
+        public NumericInputKeyFlags NumericInputKeys { get; set; } = NumericInputKeyFlags.Standard;
+        public bool DisableOnNoData { get; set; }
+        public bool DisplayFormatTrimStart { get; set; }
+        public CultureInfo Culture { get; set; }
+        public string EditMask { get; set; } = "";
+        public Label Label { get; set; }
+        public object VisualStyle { get; set; }
+        public object VisualStyleBaseStyle { get; set; }
+        public bool ShowFocusRectangle { get; set; }
+        public bool VerticalAlign { get; set; }
+        public bool AcceptsEscape { get; set; }
+        public Color DisabledForeColor { get; set; }
+        public int GapHeight { get; set; }
+        public object Calculator { get; set; }
+        public object DataSource { get; set; }
+        public string DataField { get; set; }
+        public bool InitialSelection { get; set; }
+        public int InitialSelectionMode { get; set; }
+
+        public event EventHandler ValueChanged;
+        public event EventHandler ValueChangedMinor;
+
+        public bool ValueIsDbNull
+        {
+            get => Value == DBNull.Value || Value == null;
+            set { if (value) Text = ""; }
+        }
+
+        private FormatInfo ActiveFormat => Focused ? EditFormat : DisplayFormat;
+
+        private FormatTypeEnum EffectiveFormatType(FormatInfo f)
+        {
+            if (f.FormatType == FormatTypeEnum.UseEditFormat) f = EditFormat;
+            return f.FormatType != FormatTypeEnum.DefaultFormat ? f.FormatType : _formatType;
+        }
+
+        public object Value
+        {
+            get
+            {
+                string t = Text.Trim();
+                if (t.Length == 0 || (NullText.Length > 0 && t == NullText)) return DBNull.Value;
+                return Parse(t, _dataType);
+            }
+            set
+            {
+                if (value == null || value is DBNull) { SetText(""); return; }
+                object v = value;
+                if (v is string s && _dataType != typeof(string))
+                {
+                    var p = s.Trim().Length == 0 ? null : Parse(s, _dataType);
+                    if (p is string) { SetText(s); return; }
+                    v = p;
+                }
+                SetText(Format(v, ActiveFormat));
+            }
+        }
+
+        private void SetText(string t)
+        {
+            _formatting = true;
+            try { Text = t; } finally { _formatting = false; }
+        }
+
+        internal static object Parse(string t, Type type)
+        {
+            var cul = CultureInfo.CurrentCulture;
+            try
+            {
+                if (type == typeof(DateTime)) return DateTime.Parse(t, cul);
+                if (type == typeof(string) || type == null) return t;
+                if (type == typeof(bool)) return bool.Parse(t);
+                string clean = t.Replace(cul.NumberFormat.CurrencySymbol, "").Replace("%", "").Trim();
+                decimal d = decimal.Parse(clean, NumberStyles.Any, cul);
+                if (type == typeof(short) || type == typeof(int) || type == typeof(long) || type == typeof(byte)) d = Math.Round(d, MidpointRounding.AwayFromZero);
+                return Convert.ChangeType(d, type, cul);
+            }
+            catch (Exception) { return t; }
+        }
+
+        private string Format(object v, FormatInfo f)
+        {
+            var ft = EffectiveFormatType(f);
+            string custom = !string.IsNullOrEmpty(f.CustomFormat) ? f.CustomFormat : CustomFormat;
+            string fmt = null;
+            switch (ft)
+            {
+                case FormatTypeEnum.StandardNumber: fmt = "N2"; break;
+                case FormatTypeEnum.Currency: fmt = "C"; break;
+                case FormatTypeEnum.FixedPoint: fmt = "F2"; break;
+                case FormatTypeEnum.Percent: fmt = "P"; break;
+                case FormatTypeEnum.Integer: case FormatTypeEnum.UseInteger: case FormatTypeEnum.NumericInt32: fmt = "0"; break;
+                case FormatTypeEnum.Scientific: fmt = "E"; break;
+                case FormatTypeEnum.ShortDate: fmt = "d"; break;
+                case FormatTypeEnum.LongDate: fmt = "D"; break;
+                case FormatTypeEnum.MediumDate: fmt = "dd. MMM yyyy"; break;
+                case FormatTypeEnum.GeneralDate: case FormatTypeEnum.DateTime: fmt = "g"; break;
+                case FormatTypeEnum.ShortTime: fmt = "t"; break;
+                case FormatTypeEnum.LongTime: fmt = "T"; break;
+                case FormatTypeEnum.CustomFormat: case FormatTypeEnum.NumericCustom: fmt = custom; break;
+            }
+            if (v is DateTime dt && string.IsNullOrEmpty(fmt)) fmt = "d";
+            if (!string.IsNullOrEmpty(fmt) && v is IFormattable fo) { try { return fo.ToString(fmt, CultureInfo.CurrentCulture); } catch (FormatException) { } }
+            return Convert.ToString(v, CultureInfo.CurrentCulture);
+        }
+
+        protected override void OnTextChanged(EventArgs e)
+        {
+            base.OnTextChanged(e);
+            ValueChanged?.Invoke(this, e);
+        }
+
+        protected override void OnLeave(EventArgs e)
+        {
+            // as the real control, the value is shown in its display format once the box loses focus
+            var v = Value;
+            if (!(v is DBNull) && !(v is string) && _dataType != typeof(string) && DisplayFormat.FormatType != FormatTypeEnum.DefaultFormat)
+            {
+                string s = Format(v, DisplayFormat);
+                if (s != Text) SetText(s);
+            }
+            base.OnLeave(e);
+        }
+
+        public void UpdateValueWithCurrentText() { }
+        public bool ParseContent(out object value) { value = Value; return !(value is string) || _dataType == typeof(string); }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+
+    public class C1DropDownControl : C1TextBox
+    {
+        public bool DropDownFormAlign { get; set; }
+        public bool ShowDropDownButton { get; set; } = true;
+        public bool ShowUpDownButtons { get; set; }
+        public int ButtonCursor { get; set; }
+        public object DropDownForm { get; set; }
+        public bool DroppedDown { get; set; }
+        public event EventHandler DropDownClosed;
+        public event EventHandler DropDownOpened;
+        public void OpenDropDown() { DropDownOpened?.Invoke(this, EventArgs.Empty); }
+        public void CloseDropDown() { DropDownClosed?.Invoke(this, EventArgs.Empty); }
+    }
+
+    public class DateEditCalendar
+    {
+        public int CalendarDimensions { get; set; }
+        public Font Font { get; set; }
+        public DayOfWeek FirstDayOfWeek { get; set; } = DayOfWeek.Monday;
+        public DateTime MinDate { get; set; } = DateTime.MinValue;
+        public DateTime MaxDate { get; set; } = DateTime.MaxValue;
+        public bool ShowClearButton { get; set; }
+        public bool ShowTodayButton { get; set; } = true;
+        public bool ShowWeekNumbers { get; set; }
+        public string ClearText { get; set; } = "";
+        public string TodayText { get; set; } = "";
+        public DateTime[] BoldedDates { get; set; }
+        public DateTime[] AnnuallyBoldedDates { get; set; }
+        public DateTime[] MonthlyBoldedDates { get; set; }
+        public Color TitleBackColor { get; set; }
+        public Color TitleForeColor { get; set; }
+        public Color TrailingForeColor { get; set; }
+        public object VisualStyle { get; set; }
+    }
+
+    public class C1DateEdit : C1DropDownControl
+    {
+        public C1DateEdit()
+        {
+            DataType = typeof(DateTime);
+            FormatType = FormatTypeEnum.ShortDate;
+            Calendar = new DateEditCalendar();
+        }
+        public DateEditCalendar Calendar { get; }
+        public DateTime MinDate { get; set; } = DateTime.MinValue;
+        public DateTime MaxDate { get; set; } = DateTime.MaxValue;
+        public bool AllowSpinLoop { get; set; }
+        public int CalendarType { get; set; }
+        public object DateTimeInput { get; set; }
+        public bool VisibleButtons { get; set; }
+    }
+
+    public class C1NumericEdit : C1DropDownControl
+    {
+        public C1NumericEdit() { DataType = typeof(decimal); }
+        public decimal Increment { get; set; } = 1;
+        public object Calculator { get; set; }
+    }
+
+    public class C1Label : Label, ISupportInitialize
+    {
+        public object Value { get => Text; set => Text = Convert.ToString(value); }
+        public Type DataType { get; set; }
+        public FormatTypeEnum FormatType { get; set; }
+        public string CustomFormat { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}

@@ -1,0 +1,169 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one STA thread that keeps a message loop, as the program's own UI thread
+''' does, and closes the modal dialogs a path shows: message boxes (answered as the test says),
+''' file dialogs (given the file name the test says), print previews and print dialogs.
+''' </summary>
+Public NotInheritable Class Ui
+    Private Shared _thread As Thread
+    Private Shared _ctx As SynchronizationContext
+    Private Shared ReadOnly _ready As New ManualResetEvent(False)
+
+    ''' <summary>Texts of the message boxes closed since the last Reset, in order.</summary>
+    Public Shared ReadOnly Messages As New List(Of String)
+    ''' <summary>Titles of the other dialogs closed (previews, file and print dialogs).</summary>
+    Public Shared ReadOnly Dialogs As New List(Of String)
+    ''' <summary>Pages each print preview produced, in order.</summary>
+    Public Shared ReadOnly PreviewPages As New List(Of Integer)
+    ''' <summary>Answers for the next message boxes, in order; after them, Answer.</summary>
+    Public Shared ReadOnly Answers As New Queue(Of DialogResult)
+    Public Shared Answer As DialogResult = DialogResult.OK
+    ''' <summary>File names for the next file dialogs, in order (Nothing cancels).</summary>
+    Public Shared ReadOnly Files As New Queue(Of String)
+
+    Private Shared WithEvents _timer As System.Windows.Forms.Timer
+
+    Private Shared Sub Start()
+        If _thread IsNot Nothing Then Return
+        _thread = New Thread(AddressOf Loop_)
+        _thread.SetApartmentState(ApartmentState.STA)
+        _thread.IsBackground = True
+        _thread.Start()
+        _ready.WaitOne()
+    End Sub
+
+    Private Shared Sub Loop_()
+        Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("de-DE")
+        Application.EnableVisualStyles()
+        Dim host As New Form With {.ShowInTaskbar = False, .Opacity = 0}
+        AddHandler host.Load, Sub()
+                                  _ctx = SynchronizationContext.Current
+                                  _timer = New System.Windows.Forms.Timer With {.Interval = 150}
+                                  _timer.Start()
+                                  _ready.Set()
+                              End Sub
+        Application.Run(host)
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread and waits; an exception is thrown again here.</summary>
+    Public Shared Sub Run(action As Action)
+        Start()
+        Dim err As Exception = Nothing
+        Dim done As New ManualResetEvent(False)
+        _ctx.Post(Sub()
+                      Try
+                          action()
+                      Catch ex As Exception
+                          err = ex
+                      Finally
+                          done.Set()
+                      End Try
+                  End Sub, Nothing)
+        If Not done.WaitOne(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("UI action did not end")
+        If err IsNot Nothing Then Throw New Exception("UI action failed: " & err.Message, err)
+    End Sub
+
+    Public Shared Function Run(Of T)(f As Func(Of T)) As T
+        Dim r As T
+        Run(Sub() r = f())
+        Return r
+    End Function
+
+    ''' <summary>Forgets what was closed and queued before.</summary>
+    Public Shared Sub Reset()
+        Messages.Clear() : Dialogs.Clear() : PreviewPages.Clear() : Answers.Clear() : Files.Clear()
+        Answer = DialogResult.OK
+    End Sub
+
+    ''' <summary>Lets the UI thread handle what is queued (Load events, timers).</summary>
+    Public Shared Sub Pump()
+        For i = 1 To 5
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The program's default instance of a form (My.Forms), created as the program creates it, shown
+    ''' and its Load run. Call inside Run.
+    ''' </summary>
+    Public Shared Function Show(Of T As Form)() As T
+        Dim f = DefaultInstance(Of T)()
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    Public Shared Function DefaultInstance(Of T As Form)() As T
+        Dim asm = GetType(T).Assembly
+        Dim myProject = asm.GetTypes().First(Function(x) x.Name = "MyProject" AndAlso x.Namespace IsNot Nothing AndAlso x.Namespace.EndsWith("My"))
+        Dim forms = myProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
+    Private Shared Sub _timer_Tick(sender As Object, e As EventArgs) Handles _timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Not f.Modal Then Continue For
+            Dim name = f.GetType().FullName
+            If name.Contains("MessageBox") Then
+                Messages.Add(TextOf(f))
+                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), Answer)
+            ElseIf TypeOf f Is PrintPreviewDialog Then
+                Dim doc = CType(f, PrintPreviewDialog).Document
+                Dialogs.Add(f.Text)
+                PreviewPages.Add(CountPages(doc))
+                f.Close()
+            ElseIf name.Contains("FileDialog") Then
+                Dialogs.Add(f.Text)
+                AnswerFileDialog(f)
+            ElseIf name.Contains("PrintDialog") OrElse name.Contains("PageSetupDialog") Then
+                Dialogs.Add(f.Text)
+                f.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    Private Shared Function TextOf(f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        If field IsNot Nothing Then Return CStr(field.GetValue(f))
+        Return String.Join(" ", AllControls(f).OfType(Of Label)().Select(Function(l) l.Text))
+    End Function
+
+    Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
+        For Each x As Control In c.Controls
+            Yield x
+            For Each y In AllControls(x)
+                Yield y
+            Next
+        Next
+    End Function
+
+    Private Shared Sub AnswerFileDialog(f As Form)
+        Dim file = If(Files.Count > 0, Files.Dequeue(), Nothing)
+        If file Is Nothing Then
+            f.DialogResult = DialogResult.Cancel
+            Return
+        End If
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.Name <> "dirComboBox" AndAlso c.Parent Is f OrElse c.GetType().Name = "ComboBox" AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+        Dim ok = AllControls(f).OfType(Of Button)().First(Function(b) {"Open", "Save", "Öffnen", "Speichern"}.Contains(b.Text.Replace("&", "")))
+        box.Text = file
+        ok.PerformClick()
+    End Sub
+
+    ''' <summary>Pages a document gives, through a preview controller.</summary>
+    Public Shared Function CountPages(doc As PrintDocument) As Integer
+        If doc Is Nothing Then Return 0
+        Dim old = doc.PrintController
+        Dim pc As New PreviewPrintController()
+        doc.PrintController = pc
+        Try
+            doc.Print()
+            Return pc.GetPreviewPageInfo().Length
+        Finally
+            doc.PrintController = old
+        End Try
+    End Function
+End Class
