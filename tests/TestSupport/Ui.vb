@@ -21,6 +21,8 @@ Public NotInheritable Class Ui
     ''' <summary>Answers for the next message boxes, in order; after them, Answer.</summary>
     Public Shared ReadOnly Answers As New Queue(Of DialogResult)
     Public Shared Answer As DialogResult = DialogResult.OK
+    ''' <summary>How print and page setup dialogs are closed (OK prints on the default printer).</summary>
+    Public Shared PrintAnswer As DialogResult = DialogResult.Cancel
     ''' <summary>File names for the next file dialogs, in order (Nothing cancels).</summary>
     Public Shared ReadOnly Files As New Queue(Of String)
 
@@ -76,7 +78,7 @@ Public NotInheritable Class Ui
     ''' <summary>Forgets what was closed and queued before.</summary>
     Public Shared Sub Reset()
         Messages.Clear() : Dialogs.Clear() : PreviewPages.Clear() : Answers.Clear() : Files.Clear()
-        Answer = DialogResult.OK
+        Answer = DialogResult.OK : PrintAnswer = DialogResult.Cancel
     End Sub
 
     ''' <summary>Lets the UI thread handle what is queued (Load events, timers).</summary>
@@ -110,18 +112,22 @@ Public NotInheritable Class Ui
             Dim name = f.GetType().FullName
             If name.Contains("MessageBox") Then
                 Messages.Add(TextOf(f))
-                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), Answer)
+                Dim wanted = If(Answers.Count > 0, Answers.Dequeue(), Answer)
+                Dim buttons = AllControls(f).OfType(Of Button)().Select(Function(b) b.Text.Replace("&", "")).ToList()
+                If wanted = DialogResult.OK AndAlso Not buttons.Contains("OK") AndAlso (buttons.Contains("Yes") OrElse buttons.Contains("Ja")) Then wanted = DialogResult.Yes
+                f.DialogResult = wanted
             ElseIf TypeOf f Is PrintPreviewDialog Then
                 Dim doc = CType(f, PrintPreviewDialog).Document
                 Dialogs.Add(f.Text)
                 PreviewPages.Add(CountPages(doc))
                 f.Close()
-            ElseIf name.Contains("FileDialog") Then
+            ElseIf AllControls(f).Any(Function(c) c.GetType().Name = "MWFFileView") Then
                 Dialogs.Add(f.Text)
                 AnswerFileDialog(f)
-            ElseIf name.Contains("PrintDialog") OrElse name.Contains("PageSetupDialog") Then
+            ElseIf name.Contains("DialogForm") Then
+                ' print, page setup and other common dialogs
                 Dialogs.Add(f.Text)
-                f.DialogResult = DialogResult.Cancel
+                f.DialogResult = PrintAnswer
             End If
         Next
     End Sub
@@ -147,7 +153,7 @@ Public NotInheritable Class Ui
             f.DialogResult = DialogResult.Cancel
             Return
         End If
-        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.Name <> "dirComboBox" AndAlso c.Parent Is f OrElse c.GetType().Name = "ComboBox" AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+        Dim box = AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
         Dim ok = AllControls(f).OfType(Of Button)().First(Function(b) {"Open", "Save", "Öffnen", "Speichern"}.Contains(b.Text.Replace("&", "")))
         box.Text = file
         ok.PerformClick()
