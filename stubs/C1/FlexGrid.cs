@@ -19,7 +19,7 @@ namespace C1.Win.C1FlexGrid
     public enum FileFormatEnum { TextComma = 0, TextTab = 1, Excel = 2, TextCustom = 3, Binary = 4, CustomBinary = 5, Xml = 6 }
 
     [Flags]
-    public enum FileFlags { None = 0, IncludeFixedCells = 1, VisibleOnly = 2, SelectedRowsOnly = 4, AsDisplayed = 8, SaveMergedRanges = 16, LoadMergedRanges = 32, ExportTemplate = 64, NoFreezing = 128 }
+    public enum FileFlags { None = 0, IncludeFixedCells = 1, VisibleOnly = 2, SelectedRowsOnly = 4, AsDisplayed = 8, SaveMergedRanges = 16, LoadMergedRanges = 32, ExportTemplate = 64, NoFreezing = 128, IncludeMergedRanges = 48, VisualStyles = 256 }
 
     [Flags]
     public enum PrintGridFlags { None = 0, ActualSize = 0, FitToPageWidth = 1, FitToPage = 2, ShowPageSetupDialog = 4, ShowPrintDialog = 8, ShowPreviewDialog = 16, ExtendLastCol = 32 }
@@ -715,6 +715,7 @@ namespace C1.Win.C1FlexGrid
         public string EditMask { get; set; } = "";
         public object Tree { get; set; }
         public Control Editor => _editor;
+        public ComboBox ComboBoxEditor => _editor as ComboBox;
         public int SubtotalPosition { get; set; }
 
         public string ColumnInfo { get => BuildColumnInfo(); set => ParseColumnInfo(value); }
@@ -1422,6 +1423,7 @@ namespace C1.Win.C1FlexGrid
         // ---- files
         public void SaveGrid(string fileName, FileFormatEnum format) => SaveGrid(fileName, format, FileFlags.None, Encoding.Default);
         public void SaveGrid(string fileName, FileFormatEnum format, FileFlags flags) => SaveGrid(fileName, format, flags, Encoding.Default);
+        public void SaveGrid(string fileName, int format, int flags) => SaveGrid(fileName, (FileFormatEnum)format, (FileFlags)flags, Encoding.Default);
         public void SaveGrid(string fileName, FileFormatEnum format, bool includeFixed) => SaveGrid(fileName, format, includeFixed ? FileFlags.IncludeFixedCells : FileFlags.None, Encoding.Default);
         public void SaveGrid(string fileName, FileFormatEnum format, FileFlags flags, Encoding encoding)
         {
@@ -1436,6 +1438,7 @@ namespace C1.Win.C1FlexGrid
         }
         public void LoadGrid(string fileName, FileFormatEnum format) => LoadGrid(fileName, format, FileFlags.None, Encoding.Default);
         public void LoadGrid(string fileName, FileFormatEnum format, FileFlags flags) => LoadGrid(fileName, format, flags, Encoding.Default);
+        public void LoadGrid(string fileName, int format, int flags) => LoadGrid(fileName, (FileFormatEnum)format, (FileFlags)flags, Encoding.Default);
         public void LoadGrid(string fileName, FileFormatEnum format, bool includeFixed) => LoadGrid(fileName, format, includeFixed ? FileFlags.IncludeFixedCells : FileFlags.None, Encoding.Default);
         public void LoadGrid(string fileName, FileFormatEnum format, FileFlags flags, Encoding encoding)
         {
@@ -1458,6 +1461,7 @@ namespace C1.Win.C1FlexGrid
         public void LoadExcel(string fileName, string sheetName) => GridFiles.LoadExcel(this, fileName, sheetName, FileFlags.None);
         public void LoadExcel(string fileName, string sheetName, FileFlags flags) => GridFiles.LoadExcel(this, fileName, sheetName, flags);
         public string[] LoadExcelSheetNames(string fileName) => GridFiles.SheetNames(fileName);
+        public void WriteXml(string fileName) { FinishEditing(); GridFiles.SaveXml(this, fileName); }
 
         // ---- printing
         public bool PrintGrid(string docName) => PrintGrid(docName, PrintGridFlags.None, "", "");

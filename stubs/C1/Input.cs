@@ -261,6 +261,33 @@ namespace C1.Win.C1Input
         public Color TitleForeColor { get; set; }
         public Color TrailingForeColor { get; set; }
         public object VisualStyle { get; set; }
+        public string AccessibleName { get; set; }
+        public CalendarUIStrings UIStrings { get; }
+        public DateEditCalendar() { UIStrings = new CalendarUIStrings(this); }
+    }
+
+    /// <summary>The calendar's button captions, set by the designers as "&amp;Clear:&amp;Leer" (key:text) pairs.</summary>
+    public class CalendarUIStrings
+    {
+        private readonly DateEditCalendar _cal;
+        private string[] _content = new string[0];
+        public CalendarUIStrings(DateEditCalendar cal) { _cal = cal; }
+        public string[] Content
+        {
+            get => _content;
+            set
+            {
+                _content = value ?? new string[0];
+                foreach (var pair in _content)
+                {
+                    int i = pair.IndexOf(':');
+                    if (i < 0) continue;
+                    string key = pair.Substring(0, i).Replace("&", ""), text = pair.Substring(i + 1);
+                    if (key == "Clear") _cal.ClearText = text;
+                    else if (key == "Today") _cal.TodayText = text;
+                }
+            }
+        }
     }
 
     public class C1DateEdit : C1DropDownControl
