@@ -60,10 +60,10 @@ Module ExcelExport1
 
         ' speichern und Öffnen
         book1.Save(Speicherort & ".xls")
+        ' This restores the fixed header row once the file is written.
+        fg.Rows.Fixed = 1
         'Excel öffnen
         Process.Start(Speicherort & ".xls")
-        ' This restores the fixed header row only if every step above succeeded.
-        fg.Rows.Fixed = 1
 
     End Sub
 End Module

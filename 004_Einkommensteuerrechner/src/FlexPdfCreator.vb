@@ -67,8 +67,8 @@ Public Class FlexPdfCreator
     Public Sub Save(ByVal art As Integer)
         Dim ex As Exception, filenotopen As Boolean
         Dim Zähler As Integer = 0
-        ' The PDF is saved under Excel_Speicherort plus ".pdf". A failed save or open retries with
-        ' _1, _2 and so on.
+        ' The PDF is saved under Excel_Speicherort plus ".pdf". A failed save retries with _1, _2
+        ' and so on; the saved file is then opened.
         Dim SpeicherortEx As String = Excel_Speicherort
         Try
             Dim pdf As New C1PdfDocument()
@@ -87,7 +87,6 @@ Public Class FlexPdfCreator
                 Try
                     filenotopen = False
                     pdf.Save(SpeicherortEx & ".pdf")
-                    Process.Start(SpeicherortEx & ".pdf")
 
                 Catch ex
                     filenotopen = True
@@ -95,9 +94,10 @@ Public Class FlexPdfCreator
                     SpeicherortEx = Excel_Speicherort & "_" & Zähler
                 End Try
             Loop Until filenotopen = False
+            Process.Start(SpeicherortEx & ".pdf")
         Catch
             ' This message appears for any error outside the retry loop, such as a failure while
-            ' drawing.
+            ' drawing or opening the saved file.
             MsgBox("Es ist bereits eine Datei mit gleichem Namen geöffnet !")
         End Try
     End Sub

@@ -105,6 +105,9 @@ Partial Public Class Form1
             ElseIf Veranlagungsjahr >= 2016 Then
                 p1 = combo3.Text * 2304 * 2 + combo4.Text * 1320 * 2
             End If
+            ' The allowances above are in euro (up to 2001 the DM amounts converted); DM input takes
+            ' them in DM.
+            If ComboW.SelectedIndex = 0 Then p1 = p1 * 1.95583
             zve2 = zve.Value - p1
             If Veranlagungsjahr >= 2001 Then
                 EstModul(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, estKinder, Solizuschlag, Gewko.Value, Gewmeßbetrag.Value, selbstArbeitLuF.Value, SonstigeEinkünfte.Value, Gewerbesteuer.Value)

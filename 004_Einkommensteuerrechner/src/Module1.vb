@@ -7,6 +7,7 @@ Module Module1
 
     'Allgemeine Conststanten
     Public appdatapath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Einkommensteuer_Rechner")
+    Public syvibex As Boolean = True
     Public geba As Boolean = True    'nur dummy 27.04.2011 Querverweise lösen
     Public fehlertext As String = "Fehler: Prüfen Sie bitte Ihre Eingaben."
     ''' <summary>

@@ -3,6 +3,318 @@ namespace Kfz_Eigenverbrauch
     [global::Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class Form1 : global::System.Windows.Forms.Form
     {
+        private System.ComponentModel.IContainer components;
+
+        [System.Diagnostics.DebuggerNonUserCode()]
+        protected override void Dispose(bool disposing)
+        {
+            try
+            {
+                if (disposing && components != null)
+                {
+                    components.Dispose();
+                }
+            }
+            finally
+            {
+                base.Dispose(disposing);
+            }
+        }
+
+        // Controls the code uses that have no wiring property.
+        internal C1.Win.C1FlexGrid.C1FlexGrid EG;
+        internal ToolStripStatusLabel TTs;
+        internal SaveFileDialog SaveFileDialog1;
+        internal OpenFileDialog OpenFileDialog1;
+        internal C1.Win.C1Input.C1TextBox Afa, Entfernung, Geskost, Kosten_mVSt, Kosten_oVSt, USt_Proz;
+        internal ComboBox combo2, combo3;
+        internal GroupBox GroupBox2;
+        internal TabControl TabControl1;
+        internal Label Label6, Label13, Label14, Label19, Label23, Label25, Label27, Label33;
+        internal MenuStrip MenuStrip1;
+        internal ToolStrip ToolStrip1;
+        internal StatusStrip StatusStrip1;
+        internal ToolStripMenuItem DateiToolStripMenuItem, NeuToolStripMenuItem, ÖffnenToolStripMenuItem, SpeichernUnterToolStripMenuItem, SpeichernUnterToolStripMenuItem1, BeendenToolStripMenuItem;
+        internal ToolStripButton ToolStripButtonSpeichern;
+
+        private ToolStripMenuItem _EingabedatenToolStripMenuItem;
+        private ToolStripSplitButton _ToolStripExcel;
+        private ToolStripMenuItem _ErgebnistableauToolStripMenuItem1;
+        private ToolStripMenuItem _EingabedatenToolStripMenuItem1;
+        private ToolStripSplitButton _p;
+        private ToolStripMenuItem _ErgebnistableauToolStripMenuItem2;
+        private ToolStripMenuItem _EingabedatenToolStripMenuItem2;
+        private Label _Label54;
+        private C1.Win.C1Input.C1TextBox _USt_pauschal;
+        private Label _Label53;
+        private Label _Label55;
+        private ComboBox _Combo11;
+        private C1.Win.C1Input.C1TextBox _N_Tage;
+        private Label _Label10;
+        private Label _Label9;
+        private Label _Label8;
+        private ComboBox _combo1;
+        private Label _Label5;
+        private C1.Win.C1Input.C1TextBox _BLP;
+        private Label _Label4;
+        private TabPage _TabPage2;
+        private GroupBox _GroupBox4;
+        private Label _Label38;
+        private ComboBox _combo5;
+        private Label _Label36;
+        private C1.Win.C1Input.C1TextBox _Umsatzsteuersatz;
+        private Label _Label37;
+        private C1.Win.C1FlexGrid.C1FlexGrid _fgVW;
+        private TabPage _TabPage3;
+        private GroupBox _GroupBox5;
+        private Label _Label42;
+        private C1.Win.C1Input.C1TextBox _ND;
+        private Label _Label41;
+        private Label _Label3;
+        private C1.Win.C1Input.C1TextBox _AK;
+        private Label _Label40;
+        private Label _Label39;
+        private C1.Win.C1Input.C1DateEdit _AK_Datum;
+        private GroupBox _Groupbox3;
+        private Label _Label18;
+        private Label _Label32;
+        private Label _Label31;
+        private Label _Label20;
+        private C1.Win.C1Input.C1TextBox _Proz4;
+        private C1.Win.C1Input.C1TextBox _Proz3;
+        private C1.Win.C1Input.C1TextBox _Proz2;
+        private C1.Win.C1Input.C1TextBox _Proz1;
+        private Label _Label2;
+        private Label _Label1;
+        private C1.Win.C1Input.C1TextBox _km_Summe;
+        private Label _Label30;
+        private Label _Label29;
+        private C1.Win.C1Input.C1TextBox _km_Wohnung;
+        private C1.Win.C1Input.C1TextBox _km_Privat;
+        private Label _Label21;
+        private Label _Label22;
+        private Label _Label24;
+        private C1.Win.C1Input.C1TextBox _km_Betrieb;
+        private Label _Label28;
+        private GroupBox _ErgBox;
+        private C1.Win.C1FlexGrid.C1FlexGrid _fgR;
+        private Label _Label43;
+        private Label _Label44;
+        private Label _Label35;
+        private ComboBox _combo4;
+        private Label _Label45;
+        private ComboBox _combo6;
+        private CheckBox _CheckBox1;
+        private Label _Label46;
+        private C1.Win.C1Input.C1TextBox _Vorst_AK;
+        private Label _Label47;
+        private Label _larrr;
+        private Label _Label48;
+        private C1.Win.C1Input.C1TextBox _EP;
+        private Label _Label49;
+        private ComboBox _Combo7;
+        private ComboBox _combo8;
+        private Label _Label50;
+        private ToolTip _ToolTip1;
+        private Label _Label52;
+        private ComboBox _Combo10;
+        private Label _Label51;
+        private ComboBox _Combo9;
+        private C1.Win.C1FlexGrid.C1FlexGrid _fgG;
+        private ToolStripSplitButton _PDF_Export;
+        private ToolStripMenuItem _ErgebnistableauToolStripMenuItem;
+
+
+        /// <summary>
+        /// The plainest layout of the inputs (tab Eingabe), the settings kept in fgVW (tab
+        /// Einstellungen) and the result tableau fgR; EG, fgG and fgVW hold data and stay hidden.
+        /// </summary>
+        private void InitializeComponent()
+        {
+            components = new System.ComponentModel.Container();
+            ToolTip1 = new ToolTip(components);
+            MenuStrip1 = new MenuStrip();
+            ToolStrip1 = new ToolStrip();
+            StatusStrip1 = new StatusStrip();
+            TTs = new ToolStripStatusLabel { Spring = true, TextAlign = ContentAlignment.MiddleLeft };
+            SaveFileDialog1 = new SaveFileDialog();
+            OpenFileDialog1 = new OpenFileDialog();
+
+            NeuToolStripMenuItem = new ToolStripMenuItem("Neu");
+            ÖffnenToolStripMenuItem = new ToolStripMenuItem("Öffnen ...");
+            SpeichernUnterToolStripMenuItem = new ToolStripMenuItem("Speichern");
+            SpeichernUnterToolStripMenuItem1 = new ToolStripMenuItem("Speichern unter ...");
+            BeendenToolStripMenuItem = new ToolStripMenuItem("Beenden");
+            DateiToolStripMenuItem = new ToolStripMenuItem("Datei", null, NeuToolStripMenuItem, ÖffnenToolStripMenuItem, SpeichernUnterToolStripMenuItem, SpeichernUnterToolStripMenuItem1, BeendenToolStripMenuItem);
+            MenuStrip1.Items.Add(DateiToolStripMenuItem);
+            NeuToolStripMenuItem.Click += NeuToolStripMenuItem_Click;
+            ÖffnenToolStripMenuItem.Click += ÖffnenToolStripMenuItem_Click;
+            SpeichernUnterToolStripMenuItem.Click += SpeichernUnterToolStripMenuItem_Click;
+            SpeichernUnterToolStripMenuItem1.Click += SpeichernUnterToolStripMenuItem1_Click;
+            BeendenToolStripMenuItem.Click += BeendenToolStripMenuItem_Click;
+
+            ToolStripButtonSpeichern = new ToolStripButton("Speichern");
+            ToolStripButtonSpeichern.Click += ToolStripButtonSpeichern_Click;
+            EingabedatenToolStripMenuItem = new ToolStripMenuItem("Eingabedaten");
+            ErgebnistableauToolStripMenuItem = new ToolStripMenuItem("Ergebnistableau");
+            EingabedatenToolStripMenuItem1 = new ToolStripMenuItem("Eingabedaten");
+            ErgebnistableauToolStripMenuItem1 = new ToolStripMenuItem("Ergebnistableau");
+            EingabedatenToolStripMenuItem2 = new ToolStripMenuItem("Eingabedaten");
+            ErgebnistableauToolStripMenuItem2 = new ToolStripMenuItem("Ergebnistableau");
+            p = new ToolStripSplitButton("Drucken");
+            p.DropDownItems.AddRange(new ToolStripItem[] { EingabedatenToolStripMenuItem, ErgebnistableauToolStripMenuItem });
+            ToolStripExcel = new ToolStripSplitButton("Excel");
+            ToolStripExcel.DropDownItems.AddRange(new ToolStripItem[] { EingabedatenToolStripMenuItem1, ErgebnistableauToolStripMenuItem1 });
+            PDF_Export = new ToolStripSplitButton("PDF");
+            PDF_Export.DropDownItems.AddRange(new ToolStripItem[] { EingabedatenToolStripMenuItem2, ErgebnistableauToolStripMenuItem2 });
+            ToolStrip1.Items.AddRange(new ToolStripItem[] { ToolStripButtonSpeichern, p, ToolStripExcel, PDF_Export });
+            StatusStrip1.Items.Add(TTs);
+
+            // Label to the left, input at x, one row per 26 pixels.
+            void Zeile(Control parent, Label label, string text, Control input, int y, int x = 270, int w = 120)
+            {
+                label.Text = text;
+                label.SetBounds(8, y + 3, x - 12, 20);
+                input.SetBounds(x, y, w, 22);
+                parent.Controls.Add(label);
+                parent.Controls.Add(input);
+            }
+            C1.Win.C1Input.C1TextBox Zahl(C1.Win.C1Input.FormatTypeEnum format = C1.Win.C1Input.FormatTypeEnum.DefaultFormat)
+            {
+                return new C1.Win.C1Input.C1TextBox { DataType = typeof(double), FormatType = format, TextAlign = HorizontalAlignment.Right };
+            }
+            ComboBox Auswahl(params string[] items)
+            {
+                var c = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList };
+                c.Items.AddRange(items);
+                return c;
+            }
+            var euro = C1.Win.C1Input.FormatTypeEnum.StandardNumber;
+            string[] monate = { "01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12" };
+
+            TabControl1 = new TabControl();
+            TabPage2 = new TabPage("Eingabe");
+            TabPage3 = new TabPage("Einstellungen");
+            TabControl1.TabPages.AddRange(new[] { TabPage2, TabPage3 });
+            TabControl1.SetBounds(8, 56, 580, 640);
+
+            combo4 = Auswahl("1 %-Regelung", "1 %-Regelung mit Kostendeckelung", "Fahrtenbuchmethode");
+            Zeile(TabPage2, Label35 = new Label(), "Berechnungsmethode", combo4, 8, 200, 250);
+            combo6 = Auswahl();
+            for (int jahr = 2010; jahr <= 2030; jahr++) combo6.Items.Add(jahr.ToString());
+            Zeile(TabPage2, Label45 = new Label(), "Jahr", combo6, 34);
+            Zeile(TabPage2, Label4 = new Label(), "Bruttolistenpreis einschließlich Sonderausstattung (€)", BLP = Zahl(euro), 60);
+            combo1 = Auswahl("1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12");
+            Zeile(TabPage2, Label8 = new Label(), "Monate der Nutzung", combo1, 86);
+            Zeile(TabPage2, Label13 = new Label(), "Entfernung Wohnung – Betriebsstätte (km)", Entfernung = Zahl(), 112);
+            Zeile(TabPage2, Label10 = new Label(), "Fahrtage Wohnung – Betriebsstätte", N_Tage = Zahl(), 138);
+            combo2 = Auswahl("0,03 % je km und Monat", "0,002 % je km und Fahrtag (Einzelbewertung)");
+            Zeile(TabPage2, Label14 = new Label(), "Fahrten Wohnung – Betriebsstätte", combo2, 164, 270, 290);
+            Zeile(TabPage2, Label53 = new Label(), "USt-Bemessungsgrundlage bei 1 %-Regelung (% des Werts)", USt_pauschal = Zahl(), 190);
+
+            GroupBox2 = new GroupBox { Text = "Kosten" };
+            GroupBox2.SetBounds(8, 220, 556, 236);
+            CheckBox1 = new CheckBox { Text = "AfA aus den Anschaffungskosten berechnen" };
+            CheckBox1.SetBounds(8, 18, 400, 22);
+            GroupBox2.Controls.Add(CheckBox1);
+            Combo9 = Auswahl(monate);
+            Zeile(GroupBox2, Label51 = new Label(), "Kosten von Monat", Combo9, 44, 270, 60);
+            Combo10 = Auswahl(monate);
+            Label52 = new Label { Text = "bis Monat" };
+            Label52.SetBounds(340, 47, 70, 20);
+            Combo10.SetBounds(410, 44, 60, 22);
+            GroupBox2.Controls.Add(Label52);
+            GroupBox2.Controls.Add(Combo10);
+            Zeile(GroupBox2, Label27 = new Label(), "Kosten mit Vorsteuerabzug (€)", Kosten_mVSt = Zahl(euro), 70);
+            combo3 = Auswahl("netto", "brutto");
+            Zeile(GroupBox2, Label19 = new Label(), "Kosten mit Vorsteuerabzug eingegeben", combo3, 96);
+            Zeile(GroupBox2, Label33 = new Label(), "Umsatzsteuersatz dieser Kosten (%)", USt_Proz = Zahl(), 122);
+            Zeile(GroupBox2, Label25 = new Label(), "Kosten ohne Vorsteuerabzug (€)", Kosten_oVSt = Zahl(euro), 148);
+            Zeile(GroupBox2, Label23 = new Label(), "AfA (€)", Afa = Zahl(euro), 174);
+            Zeile(GroupBox2, Label6 = new Label(), "Gesamtkosten (€)", Geskost = Zahl(euro), 200);
+            Geskost.ReadOnly = true;
+            TabPage2.Controls.Add(GroupBox2);
+
+            Groupbox3 = new GroupBox { Text = "Kilometer (Fahrtenbuch)" };
+            Groupbox3.SetBounds(8, 462, 272, 140);
+            void Km(Label label, string text, C1.Win.C1Input.C1TextBox km, C1.Win.C1Input.C1TextBox proz, int y)
+            {
+                Zeile(Groupbox3, label, text, km, y, 120, 80);
+                proz.SetBounds(206, y, 58, 22);
+                proz.ReadOnly = true;
+                Groupbox3.Controls.Add(proz);
+            }
+            Km(Label28 = new Label(), "Betriebsfahrten", km_Betrieb = Zahl(), Proz1 = Zahl(), 20);
+            Km(Label22 = new Label(), "Privatfahrten", km_Privat = Zahl(), Proz2 = Zahl(), 46);
+            Km(Label21 = new Label(), "Wohnung – Betrieb", km_Wohnung = Zahl(), Proz3 = Zahl(), 72);
+            Km(Label2 = new Label(), "Gesamtkilometer", km_Summe = Zahl(), Proz4 = Zahl(), 98);
+            km_Wohnung.ReadOnly = true;
+            km_Summe.ReadOnly = true;
+            TabPage2.Controls.Add(Groupbox3);
+
+            GroupBox5 = new GroupBox { Text = "Anschaffung" };
+            GroupBox5.SetBounds(288, 462, 276, 140);
+            Zeile(GroupBox5, Label39 = new Label(), "Anschaffungsdatum", AK_Datum = new C1.Win.C1Input.C1DateEdit(), 20, 160, 100);
+            Zeile(GroupBox5, Label40 = new Label(), "Anschaffungskosten (€)", AK = Zahl(euro), 46, 160, 100);
+            Zeile(GroupBox5, Label47 = new Label(), "Vorsteuer daraus (€)", Vorst_AK = Zahl(euro), 72, 160, 100);
+            Zeile(GroupBox5, Label41 = new Label(), "Nutzungsdauer (Monate)", ND = Zahl(), 98, 160, 100);
+            TabPage2.Controls.Add(GroupBox5);
+
+            GroupBox4 = new GroupBox { Text = "Einstellungen" };
+            GroupBox4.SetBounds(8, 8, 556, 190);
+            Zeile(GroupBox4, Label36 = new Label(), "Umsatzsteuersatz (%)", Umsatzsteuersatz = Zahl(), 20, 330);
+            combo5 = Auswahl("ja", "nein");
+            Zeile(GroupBox4, Label38 = new Label(), "Bruttolistenpreis auf volle 100 € abrunden", combo5, 46, 330);
+            Zeile(GroupBox4, Label48 = new Label(), "Entfernungspauschale bis 20 km (€ je km)", EP = Zahl(euro), 72, 330);
+            combo8 = Auswahl("0,30", "0,35", "0,38");
+            Zeile(GroupBox4, larrr = new Label(), "Entfernungspauschale ab dem 21. km (€ je km)", combo8, 98, 330);
+            Combo7 = Auswahl("Hochformat", "Querformat");
+            Zeile(GroupBox4, Label50 = new Label(), "Ausdruck und PDF", Combo7, 124, 330);
+            Combo11 = Auswahl("mit Dateiname", "ohne Dateiname");
+            Zeile(GroupBox4, Label55 = new Label(), "Kopfzeile", Combo11, 150, 330);
+            TabPage3.Controls.Add(GroupBox4);
+
+            ErgBox = new GroupBox { Text = "Ergebnis" };
+            ErgBox.SetBounds(596, 56, 500, 640);
+            fgR = new C1.Win.C1FlexGrid.C1FlexGrid { Dock = DockStyle.Fill, AllowEditing = false };
+            fgR.Rows.Count = 1;
+            fgR.Cols.Count = 3;
+            fgR.Cols.Fixed = 0;
+            fgR.Cols[0].Width = 0;
+            fgR.Cols[1].Width = 300;
+            fgR.Cols[2].Width = 110;
+            fgR.Cols[2].Format = "#,##0.00";
+            fgR.Cols[2].TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.RightCenter;
+            ErgBox.Controls.Add(fgR);
+
+            EG = new C1.Win.C1FlexGrid.C1FlexGrid { Visible = false };
+            EG.Rows.Count = 24;
+            EG.Cols.Count = 3;
+            fgVW = new C1.Win.C1FlexGrid.C1FlexGrid { Visible = false };
+            fgVW.Rows.Count = 7;
+            fgVW.Cols.Count = 3;
+            fgG = new C1.Win.C1FlexGrid.C1FlexGrid { Visible = false };
+
+            foreach (var box in new[] { BLP, Entfernung, Kosten_mVSt, Kosten_oVSt, Afa, USt_Proz })
+            {
+                box.GotFocus += TextBox_gotfocus;
+                box.LostFocus += TextBox_lostfocus_Zahl;
+                box.Leave += TextBox_Leave_Zahl;
+            }
+            Entfernung.LostFocus += Wohnung_AS_Kilomerter_Berechnen;
+            foreach (var c in new[] { combo2, combo3 })
+            {
+                c.GotFocus += combo_gotfocus;
+                c.Leave += combo_leave;
+            }
+            FormClosing += Form1_formclosing;
+
+            ClientSize = new Size(1104, 726);
+            Controls.AddRange(new Control[] { TabControl1, ErgBox, EG, fgVW, fgG, ToolStrip1, MenuStrip1, StatusStrip1 });
+            MainMenuStrip = MenuStrip1;
+            Text = "Kfz-Rechner " + Module1.Programmname;
+        }
+
         internal virtual global::C1.Win.C1Input.C1TextBox N_Tage
         {
             get

@@ -693,5 +693,490 @@ namespace Kfz_Eigenverbrauch
             EG.Focus();
             speichern();
         }
+
+        private string Dateiname = "";
+        private bool datenänderung;
+        private bool abbruch;
+        private int i;
+        // What a box or combo held when it got the focus, to see on leaving whether it changed.
+        private string wertalt = "";
+        private int comboindexalt;
+
+        public Form1()
+        {
+            InitializeComponent();
+
+            // Settings (fgVW): the values of the last save, else these.
+            Umsatzsteuersatz.Value = 19;
+            combo5.SelectedIndex = 0;
+            EP.Value = 0.3;
+            Combo7.SelectedIndex = 0;
+            combo8.SelectedIndex = 2;
+            Combo11.SelectedIndex = 0;
+            try
+            {
+                if (System.IO.File.Exists(Module1.dateiVerwaltung))
+                {
+                    fgVW.LoadGrid(Module1.dateiVerwaltung, C1.Win.C1FlexGrid.FileFormatEnum.Binary, C1.Win.C1FlexGrid.FileFlags.AsDisplayed);
+                    Umsatzsteuersatz.Value = fgVW[1, 2];
+                    combo5.SelectedIndex = Conversions.ToByte(fgVW[2, 2]);
+                    EP.Value = fgVW[3, 2];
+                    Combo7.SelectedIndex = Conversions.ToByte(fgVW[4, 2]);
+                    combo8.SelectedIndex = Conversions.ToByte(fgVW[5, 2]);
+                    Combo11.SelectedIndex = Conversions.ToByte(fgVW[6, 2]);
+                }
+            }
+            catch (Exception ex)
+            {
+                TTs.Text = "Fehler: " + ex.Message;
+            }
+
+            Vorgaben();
+        }
+
+        /// <summary>The inputs of a new calculation.</summary>
+        private void Vorgaben()
+        {
+            combo4.SelectedIndex = 0;
+            combo6.SelectedIndex = combo6.Items.IndexOf(DateTime.Today.Year.ToString());
+            BLP.Value = 0;
+            combo1.SelectedIndex = 11;
+            Entfernung.Value = 0;
+            N_Tage.Value = 0;
+            combo2.SelectedIndex = 0;
+            USt_pauschal.Value = 80;
+            CheckBox1.Checked = false;
+            Combo9.SelectedIndex = 0;
+            Combo10.SelectedIndex = 11;
+            Kosten_mVSt.Value = 0;
+            combo3.SelectedIndex = 0;
+            USt_Proz.Value = 19;
+            Kosten_oVSt.Value = 0;
+            Afa.Value = 0;
+            km_Betrieb.Value = 0;
+            km_Privat.Value = 0;
+            AK_Datum.Value = null;
+            AK.Value = 0;
+            Vorst_AK.Value = 0;
+            ND.Value = 72;
+
+            Dateiname = "";
+            this.Text = "Kfz-Rechner " + Module1.Programmname;
+            TTs.Text = "";
+            Km_Wohnung_AS();
+            Gesamtkilometer_Berechnen();
+            GesKost_Rechnen();
+            datenänderung = false;
+        }
+
+        private void NeuToolStripMenuItem_Click(object sender, EventArgs e)
+        {
+            EG.Focus();
+            abbruch = false;
+            if (datenänderung == true && Interaction.MsgBox("Möchten Sie Ihre Eingaben vorher speichern ?", MsgBoxStyle.YesNo, "Speichern") == MsgBoxResult.Yes)
+            {
+                speichern();
+            }
+
+            if (abbruch == false)
+            {
+                Vorgaben();
+            }
+        }
+
+        private void ÖffnenToolStripMenuItem_Click(object sender, EventArgs e)
+        {
+            öffnen();
+        }
+
+        private void BeendenToolStripMenuItem_Click(object sender, EventArgs e)
+        {
+            Close();
+        }
+
+        private void TextBox_gotfocus(object sender, EventArgs e)
+        {
+            wertalt = ((TextBox)sender).Text;
+        }
+
+        /// <summary>An empty box becomes 0; a changed value marks the data as changed.</summary>
+        private void TextBox_Leave_Zahl(object sender, EventArgs e)
+        {
+            TextBox tb = (TextBox)sender;
+            if (tb.Text == "")
+            {
+                tb.Text = "0";
+            }
+
+            if (tb.Text != wertalt)
+            {
+                datenänderung = true;
+            }
+        }
+
+        /// <summary>The result follows each number as soon as its box loses the focus.</summary>
+        private void TextBox_lostfocus_Zahl(object sender, EventArgs e)
+        {
+            TextBox tb = (TextBox)sender;
+            if (tb.Text == "")
+            {
+                tb.Text = "0";
+            }
+
+            GesKost_Rechnen();
+        }
+
+        private void TextBox_Leave_Datum(object sender, EventArgs e)
+        {
+            if (((TextBox)sender).Modified)
+            {
+                datenänderung = true;
+            }
+        }
+
+        private void TextBox_lostfocus_Datum(object sender, EventArgs e)
+        {
+            GesKost_Rechnen();
+        }
+
+        /// <summary>A changed purchase price proposes its input tax at the VAT rate of the settings.</summary>
+        private void AK_lostfocus(object sender, EventArgs e)
+        {
+            if (AK.Text != wertalt)
+            {
+                Vorst_AK.Value = Math.Round(Wert(AK) * Wert(Umsatzsteuersatz) / 100, 2, MidpointRounding.AwayFromZero);
+            }
+        }
+
+        private void combo_gotfocus(object sender, EventArgs e)
+        {
+            comboindexalt = ((ComboBox)sender).SelectedIndex;
+        }
+
+        private void combo_leave(object sender, EventArgs e)
+        {
+            if (((ComboBox)sender).SelectedIndex != comboindexalt)
+            {
+                datenänderung = true;
+                GesKost_Rechnen();
+            }
+        }
+
+        private void combo1_SelectedIndexChanged(object sender, EventArgs e)
+        {
+            GesKost_Rechnen();
+        }
+
+        /// <summary>
+        /// The costs count for the cost cap and the logbook, the kilometres only for the logbook.
+        /// </summary>
+        private void combo4_SelectedIndexChanged(object sender, EventArgs e)
+        {
+            GroupBox2.Enabled = combo4.SelectedIndex >= 1;
+            Groupbox3.Enabled = combo4.SelectedIndex == 2;
+            CheckBox1_CheckedChanged(sender, e);
+        }
+
+        /// <summary>
+        /// With the box ticked the AfA is computed from the purchase data; the logbook needs
+        /// those data also for the VAT on the purchase price.
+        /// </summary>
+        private void CheckBox1_CheckedChanged(object sender, EventArgs e)
+        {
+            GroupBox5.Enabled = GroupBox2.Enabled & (combo4.SelectedIndex == 2 | CheckBox1.Checked);
+            Afa.ReadOnly = CheckBox1.Checked;
+            GesKost_Rechnen();
+        }
+
+        private void Gesamt_Kilomerter(object sender, EventArgs e)
+        {
+            Gesamtkilometer_Berechnen();
+            GesKost_Rechnen();
+        }
+
+        private void Wohnung_AS_Kilomerter_Berechnen(object sender, EventArgs e)
+        {
+            Km_Wohnung_AS();
+            Gesamtkilometer_Berechnen();
+            GesKost_Rechnen();
+        }
+
+        /// <summary>Each day (or trip) between home and work runs the distance there and back.</summary>
+        private void Km_Wohnung_AS()
+        {
+            km_Wohnung.Value = 2 * Wert(Entfernung) * Wert(N_Tage);
+        }
+
+        private void Gesamtkilometer_Berechnen()
+        {
+            double summe = Wert(km_Betrieb) + Wert(km_Privat) + Wert(km_Wohnung);
+            km_Summe.Value = summe;
+            Proz1.Value = Anteil(Wert(km_Betrieb), summe);
+            Proz2.Value = Anteil(Wert(km_Privat), summe);
+            Proz3.Value = Anteil(Wert(km_Wohnung), summe);
+            Proz4.Value = Anteil(summe, summe);
+        }
+
+        private static double Anteil(double km, double summe)
+        {
+            return summe == 0 ? 0 : Math.Round(km / summe * 100, 2, MidpointRounding.AwayFromZero);
+        }
+
+        /// <summary>
+        /// Total costs: the costs with input tax (net), those without, and the AfA; ticked,
+        /// the AfA is the purchase price spread evenly over the useful life in months
+        /// (§ 7 Abs. 1 EStG, from the month of purchase on). Then the result follows.
+        /// </summary>
+        private void GesKost_Rechnen()
+        {
+            try
+            {
+                if (CheckBox1.Checked)
+                {
+                    Afa.Value = Wert(ND) > 0 ? Math.Round(Wert(AK) / Wert(ND) * Monate(Wert(ND)), 2, MidpointRounding.AwayFromZero) : 0;
+                }
+
+                Geskost.Value = Math.Round(KostenMitVStNetto() + Wert(Kosten_oVSt) + Wert(Afa), 2, MidpointRounding.AwayFromZero);
+                Ergebnis_Berechnen();
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                TTs.Text = "Fehler: " + ex.Message;
+                ProjectData.ClearProjectError();
+            }
+        }
+
+        private double KostenMitVStNetto()
+        {
+            return combo3.SelectedIndex == 1 ? Wert(Kosten_mVSt) / (1 + Wert(USt_Proz) / 100) : Wert(Kosten_mVSt);
+        }
+
+        /// <summary>
+        /// Months of the cost period (Combo9 to Combo10 of the year combo6) that lie within
+        /// "dauer" months from the month of purchase; without a purchase date every month counts.
+        /// </summary>
+        private int Monate(double dauer)
+        {
+            int anzahl = 0;
+            int jahr = Conversions.ToInteger(combo6.Text);
+            for (int monat = Combo9.SelectedIndex + 1; monat <= Combo10.SelectedIndex + 1; monat++)
+            {
+                DateTime m = new DateTime(jahr, monat, 1);
+                if (!(AK_Datum.Value is DateTime kauf))
+                {
+                    anzahl++;
+                }
+                else if (m >= new DateTime(kauf.Year, kauf.Month, 1) && m < new DateTime(kauf.Year, kauf.Month, 1).AddMonths((int)dauer))
+                {
+                    anzahl++;
+                }
+            }
+
+            return anzahl;
+        }
+
+        private static double Wert(C1.Win.C1Input.C1TextBox tb)
+        {
+            object v = tb.Value;
+            return v is DBNull || v is string ? 0 : Convert.ToDouble(v);
+        }
+
+        /// <summary>
+        /// The result tableau fgR. 1 % method (§ 6 Abs. 1 Nr. 4 S. 2 EStG): 1 % of the list price
+        /// (rounded down to full 100 €) per month; trips home to work 0,03 % per km and month,
+        /// family trips home 0,002 % per km and trip, less the distance allowance, are
+        /// non-deductible (§ 4 Abs. 5 S. 1 Nr. 6 EStG); with the cost cap neither exceeds the
+        /// total costs. VAT (§ 3 Abs. 9a Nr. 1 UStG) on USt_pauschal % (80 %) of the 1 % value.
+        /// Logbook: total costs × share of the kilometres; VAT on the costs with input tax, the
+        /// purchase price spread over the 60 months of § 15a UStG (§ 10 Abs. 4 S. 1 Nr. 2 UStG).
+        /// </summary>
+        private void Ergebnis_Berechnen()
+        {
+            fgR.Rows.Count = 1;
+            fgR[0, 1] = combo4.Text;
+            fgR[0, 2] = "€";
+
+            double km = Wert(Entfernung);
+            double privat, wohnung, bemessung;
+            if (combo4.SelectedIndex == 2)
+            {
+                double kosten = Ergebniszeile("Gesamtkosten", Wert(Geskost));
+                double summe = Wert(km_Summe);
+                double anteil = summe == 0 ? 0 : Wert(km_Privat) / summe;
+                privat = Ergebniszeile("Privatnutzung: Gesamtkosten × " + Proz2.Text + " % Privatfahrten", kosten * anteil);
+                wohnung = Ergebniszeile("Fahrten Wohnung – Betriebsstätte: Gesamtkosten × " + Proz3.Text + " %", summe == 0 ? 0 : kosten * Wert(km_Wohnung) / summe);
+                double anschaffung = Wert(Vorst_AK) > 0 ? Wert(AK) / 60 * Monate(60) : 0;
+                bemessung = (KostenMitVStNetto() + anschaffung) * anteil;
+            }
+            else
+            {
+                double blp = Wert(BLP);
+                if (combo5.SelectedIndex == 0)
+                {
+                    blp = Math.Floor(blp / 100) * 100;
+                }
+
+                blp = Ergebniszeile("Bruttolistenpreis", blp);
+                double monate = combo1.SelectedIndex + 1;
+                privat = Ergebniszeile("Privatnutzung: 1 % × Listenpreis × " + monate + " Monate", blp * 0.01 * monate);
+                if (combo2.SelectedIndex == 1)
+                {
+                    wohnung = Ergebniszeile("Familienheimfahrten: 0,002 % × Listenpreis × " + km + " km × " + N_Tage.Text + " Fahrten", blp * 0.00002 * km * Wert(N_Tage));
+                }
+                else
+                {
+                    wohnung = Ergebniszeile("Fahrten Wohnung – Betriebsstätte: 0,03 % × Listenpreis × " + km + " km × " + monate + " Monate", blp * 0.0003 * km * monate);
+                }
+
+                if (combo4.SelectedIndex == 1 && privat > Wert(Geskost))
+                {
+                    privat = Ergebniszeile("Privatnutzung höchstens die Gesamtkosten", Wert(Geskost));
+                }
+
+                bemessung = privat * Wert(USt_pauschal) / 100;
+            }
+
+            // Distance allowance (§ 9 Abs. 1 S. 3 Nr. 4 and 5 EStG): per day or trip, EP for the
+            // first 20 km, the rate of combo8 from the 21st km on.
+            double pauschale = Ergebniszeile("abzüglich Entfernungspauschale", Wert(N_Tage) * (Math.Min(km, 20) * Wert(EP) + Math.Max(km - 20, 0) * Conversions.ToDouble(combo8.Text)));
+            double nichtAbziehbar = Math.Max(wohnung - pauschale, 0);
+            if (combo4.SelectedIndex == 1)
+            {
+                nichtAbziehbar = Math.Min(nichtAbziehbar, Wert(Geskost) - privat);
+            }
+
+            Ergebniszeile("Nicht abziehbare Betriebsausgaben (§ 4 Abs. 5 S. 1 Nr. 6 EStG)", nichtAbziehbar);
+            bemessung = Ergebniszeile("Bemessungsgrundlage Umsatzsteuer", bemessung);
+            double ust = Ergebniszeile("Umsatzsteuer " + Umsatzsteuersatz.Text + " %", bemessung * Wert(Umsatzsteuersatz) / 100);
+            Ergebniszeile("Entnahme einschließlich Umsatzsteuer", privat + ust);
+        }
+
+        private double Ergebniszeile(string text, double betrag)
+        {
+            betrag = Math.Round(betrag, 2, MidpointRounding.AwayFromZero);
+            int r = fgR.Rows.Count;
+            fgR.Rows.Count = r + 1;
+            fgR[r, 1] = text;
+            fgR[r, 2] = betrag;
+            return betrag;
+        }
+
+        private string Kopfzeile(string titel)
+        {
+            return "Kfz-Eigenverbrauch – " + titel + (Combo11.SelectedIndex == 0 ? "     " + Dateiname : "");
+        }
+
+        private void Drucken(C1.Win.C1FlexGrid.C1FlexGrid fg, string titel)
+        {
+            try
+            {
+                fg.PrintParameters.PrintDocument.DefaultPageSettings.Landscape = Combo7.SelectedIndex == 1;
+                fg.PrintGrid(titel, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile(titel), "Kfz-Rechner " + Module1.Programmname);
+            }
+            catch (Exception ex)
+            {
+                TTs.Text = "Fehler: " + ex.Message;
+            }
+        }
+
+        /// <summary>The file is written first, then handed to the program that opens .xls.</summary>
+        private void Excel(C1.Win.C1FlexGrid.C1FlexGrid fg, string titel)
+        {
+            string datei = System.IO.Path.Combine(Module1.appdatapath, "Kfz_" + titel + ".xls");
+            try
+            {
+                fg.SaveExcel(datei);
+                System.Diagnostics.Process.Start(datei);
+            }
+            catch (Exception ex)
+            {
+                TTs.Text = "Fehler: " + ex.Message;
+            }
+        }
+
+        /// <summary>Column 1 and 2 of the grid, a row per line, under the heading; then opened.</summary>
+        private void Pdf(C1.Win.C1FlexGrid.C1FlexGrid fg, string titel)
+        {
+            string datei = System.IO.Path.Combine(Module1.appdatapath, "Kfz_" + titel + ".pdf");
+            try
+            {
+                var pdf = new C1.C1Pdf.C1PdfDocument(System.Drawing.Printing.PaperKind.A4, Combo7.SelectedIndex == 1);
+                RectangleF seite = pdf.PageRectangle;
+                seite.Inflate(-50, -50);
+                var schrift = new Font("Arial", 9);
+                var fett = new Font("Arial", 10, FontStyle.Bold);
+                var rechts = new StringFormat { Alignment = StringAlignment.Far };
+                pdf.DrawString(Kopfzeile(titel), fett, Brushes.Black, new RectangleF(seite.X, seite.Y, seite.Width, 20));
+                float y = seite.Y + 30;
+                for (int r = 0; r < fg.Rows.Count; r++)
+                {
+                    if (y + 16 > seite.Bottom)
+                    {
+                        pdf.NewPage();
+                        y = seite.Y;
+                    }
+
+                    pdf.DrawString(Conversions.ToString(fg[r, 1]), r == 0 ? fett : schrift, Brushes.Black, new RectangleF(seite.X, y, seite.Width - 120, 16));
+                    pdf.DrawString(fg.GetDataDisplay(r, 2), schrift, Brushes.Black, new RectangleF(seite.Right - 120, y, 120, 16), rechts);
+                    y += 16;
+                }
+
+                pdf.Save(datei);
+                System.Diagnostics.Process.Start(datei);
+            }
+            catch (Exception ex)
+            {
+                TTs.Text = "Fehler: " + ex.Message;
+            }
+        }
+
+        private void p_ButtonClick(object sender, EventArgs e)
+        {
+            Drucken(fgR, "Ergebnistableau");
+        }
+
+        private void EingabedatenToolStripMenuItem_Click(object sender, EventArgs e)
+        {
+            grunddaten();
+            Drucken(fgG, "Eingabedaten");
+        }
+
+        private void ErgebnistableauToolStripMenuItem_Click(object sender, EventArgs e)
+        {
+            Drucken(fgR, "Ergebnistableau");
+        }
+
+        private void ToolStripExcel_ButtonClick(object sender, EventArgs e)
+        {
+            Excel(fgR, "Ergebnistableau");
+        }
+
+        private void EingabedatenToolStripMenuItem1_Click(object sender, EventArgs e)
+        {
+            grunddaten();
+            Excel(fgG, "Eingabedaten");
+        }
+
+        private void ErgebnistableauToolStripMenuItem1_Click(object sender, EventArgs e)
+        {
+            Excel(fgR, "Ergebnistableau");
+        }
+
+        private void PDF_Export_ButtonClick(object sender, EventArgs e)
+        {
+            Pdf(fgR, "Ergebnistableau");
+        }
+
+        private void EingabedatenToolStripMenuItem2_Click(object sender, EventArgs e)
+        {
+            grunddaten();
+            Pdf(fgG, "Eingabedaten");
+        }
+
+        private void ErgebnistableauToolStripMenuItem2_Click(object sender, EventArgs e)
+        {
+            Pdf(fgR, "Ergebnistableau");
+        }
     }
 }

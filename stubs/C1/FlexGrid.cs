@@ -1109,8 +1109,9 @@ namespace C1.Win.C1FlexGrid
         }
         public HitTestInfo HitTest(Point p) => HitTest(p.X, p.Y);
         public HitTestInfo HitTest() { var p = PointToClient(MousePosition); return HitTest(p.X, p.Y); }
-        public int MouseRow => HitTest().Row;
-        public int MouseCol => HitTest().Column;
+        // the cell under the mouse as of the last mouse message (-1 outside the cells), as MouseHoverCell saw it
+        public int MouseRow => _hoverRow;
+        public int MouseCol => _hoverCol;
 
         private int _hoverRow = -1, _hoverCol = -1;
         protected override void OnMouseMove(MouseEventArgs e)
@@ -1119,6 +1120,7 @@ namespace C1.Win.C1FlexGrid
             var h = HitTest(e.X, e.Y);
             if (h.Row != _hoverRow || h.Column != _hoverCol) { _hoverRow = h.Row; _hoverCol = h.Column; OnMouseHoverCell(EventArgs.Empty); }
         }
+        protected override void OnMouseLeave(EventArgs e) { base.OnMouseLeave(e); _hoverRow = _hoverCol = -1; }
 
         protected override void OnMouseDown(MouseEventArgs e)
         {

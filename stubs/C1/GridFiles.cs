@@ -96,6 +96,7 @@ namespace C1.Win.C1FlexGrid
             foreach (int r in RowsOf(g, f))
             {
                 var xr = sh.CreateRow(ri);
+                if (g.Rows[r].Height == 0) xr.ZeroHeight = true; // a hidden row (height 0) stays hidden
                 int ci = 0;
                 foreach (int c in cols)
                 {
@@ -139,6 +140,7 @@ namespace C1.Win.C1FlexGrid
             {
                 var xr = sh.GetRow(r);
                 if (xr == null) continue;
+                if (xr.ZeroHeight) g.Rows[r].Height = 0; else if (g.Rows[r].Height == 0) g.Rows[r].Height = -1;
                 for (int c = 0; c < xr.LastCellNum; c++)
                 {
                     var cell = xr.GetCell(c);
@@ -180,6 +182,8 @@ namespace C1.Win.C1FlexGrid
                     for (int c = 0; c < g.Cols.Count; c++)
                     {
                         var v = g.GetData(r, c);
+                        // Binary keeps the grid's data as text (read back as strings); CustomBinary keeps the types
+                        if (!custom && v != null && !(v is string)) v = Convert.ToString(v, CultureInfo.CurrentCulture);
                         switch (v)
                         {
                             case null: w.Write((byte)0); break;

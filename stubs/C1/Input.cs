@@ -238,8 +238,28 @@ namespace C1.Win.C1Input
         public bool DroppedDown { get; set; }
         public event EventHandler DropDownClosed;
         public event EventHandler DropDownOpened;
-        public void OpenDropDown() { DropDownOpened?.Invoke(this, EventArgs.Empty); }
-        public void CloseDropDown() { DropDownClosed?.Invoke(this, EventArgs.Empty); }
+        private ToolStripDropDown _drop;
+        internal virtual Control DropDownContent() => null;
+        // shows the control's drop-down part (C1DateEdit: a calendar) below the box; F4 or Alt+Down open it too
+        public void OpenDropDown()
+        {
+            var content = DropDownContent();
+            if (content != null && IsHandleCreated && !DroppedDown)
+            {
+                _drop = new ToolStripDropDown { Padding = Padding.Empty };
+                _drop.Items.Add(new ToolStripControlHost(content) { Margin = Padding.Empty, Padding = Padding.Empty });
+                _drop.Closed += (s, e) => { DroppedDown = false; DropDownClosed?.Invoke(this, EventArgs.Empty); };
+                DroppedDown = true;
+                _drop.Show(this, new Point(0, Height));
+            }
+            DropDownOpened?.Invoke(this, EventArgs.Empty);
+        }
+        public void CloseDropDown() { if (_drop != null && DroppedDown) _drop.Close(); else DropDownClosed?.Invoke(this, EventArgs.Empty); }
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            if (e.KeyCode == Keys.F4 || (e.Alt && e.KeyCode == Keys.Down)) { OpenDropDown(); e.Handled = true; }
+            base.OnKeyDown(e);
+        }
     }
 
     public class DateEditCalendar
@@ -305,6 +325,13 @@ namespace C1.Win.C1Input
         public int CalendarType { get; set; }
         public object DateTimeInput { get; set; }
         public bool VisibleButtons { get; set; }
+        internal override Control DropDownContent()
+        {
+            var cal = new MonthCalendar { MaxSelectionCount = 1, ShowWeekNumbers = Calendar.ShowWeekNumbers };
+            if (Value is DateTime d) cal.SetDate(d);
+            cal.DateSelected += (s, e) => { Value = e.Start; CloseDropDown(); };
+            return cal;
+        }
     }
 
     public class C1NumericEdit : C1DropDownControl

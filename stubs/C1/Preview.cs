@@ -152,7 +152,8 @@ namespace C1.C1Preview
     {
         public RenderText() { }
         public RenderText(string text) { Text = text; }
-        public string Text { get; set; } = "";
+        private string _text = "";
+        public string Text { get => _text; set => _text = value ?? ""; }
         internal override string LayoutText => Text;
     }
 
@@ -174,7 +175,8 @@ namespace C1.C1Preview
     public class TableCell
     {
         internal TableCell(Func<Style> parent) { Style = new Style { Parent = parent }; }
-        public string Text { get; set; } = "";
+        private string _text = "";
+        public string Text { get => _text; set => _text = value ?? ""; }
         public Style Style { get; }
     }
 
@@ -376,8 +378,9 @@ namespace C1.C1Preview
             var ps = PageLayout.PageSettings;
             var size = ps.SizeInPoints;
             PrintDocument.DefaultPageSettings.Landscape = ps.Landscape;
-            var w = (int)Math.Round((ps.Landscape ? size.Height : size.Width) * 100 / 72);
-            var h = (int)Math.Round((ps.Landscape ? size.Width : size.Height) * 100 / 72);
+            // the paper is given upright; Landscape turns it
+            var w = (int)Math.Round(Math.Min(size.Width, size.Height) * 100 / 72);
+            var h = (int)Math.Round(Math.Max(size.Width, size.Height) * 100 / 72);
             PrintDocument.DefaultPageSettings.PaperSize = new PaperSize(ps.PaperKind.ToString(), w, h);
             DocumentChanged?.Invoke(this, EventArgs.Empty);
         }
@@ -589,12 +592,6 @@ namespace C1.C1Preview
     }
 }
 
-namespace C1.C1Preview.Export
-{
-    // The export option forms are named by string in the designers' ExporterOptions; export itself goes to
-    // PDF from the preview's Save button.
-}
-
 namespace C1.Win.C1Preview
 {
     using C1.C1Preview;
@@ -609,6 +606,8 @@ namespace C1.Win.C1Preview
     public enum ShowRulersFlags { None = 0, Horizontal = 1, Vertical = 2, Both = 3 }
     public enum ZoomModeEnum { Custom, ActualSize, PageWidth, WholePage, TwoPages, FourPages }
 
+    // The export formats the designers list; the option forms are named by string only. The preview's
+    // Save button exports to PDF.
     public class ExporterOptions
     {
         public ExporterOptions(string providerName, string optionsFormTypeName, bool showOptions, bool openDocument, bool enabled)
