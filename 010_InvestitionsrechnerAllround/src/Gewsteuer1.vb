@@ -6,7 +6,7 @@ Module Gewsteuer1
     ''' caller. Einko and HSatz are read with Val, which takes "." as the decimal point and stops at
     ''' the first character it cannot read.
     ''' </summary>
-    Sub Gewsteuer(ByVal Veranljahr As Integer, ByVal EURO As Integer, ByVal Einko As String, ByVal HSatz As String, ByVal Gesellschaftsform As Integer, ByRef Gewerbsteuer As Double, ByRef Gewverlustvortrag As Double, ByRef Meßbetrag As Double, ByVal Gewerbeertrag As Double, ByVal Berechnungsmethode As Integer, ByVal EÜR As Integer, ByRef Nutzbarerverlustvortrag As Double, ByVal verbrauchter_FB As Double)
+    Sub Gewsteuer(ByVal Veranljahr As Integer, ByVal EURO As Integer, ByVal Einko As String, ByVal HSatz As String, ByVal Gesellschaftsform As Integer, ByRef Gewerbsteuer As Double, ByRef Gewverlustvortrag As Double, ByRef Meßbetrag As Double, ByVal Gewerbeertrag As Double, ByVal Berechnungsmethode As Integer, ByVal EÜR As Integer, ByRef Nutzbarerverlustvortrag As Double, Optional ByVal verbrauchter_FB As Double = 0)
         'Gewerbsteuer bezahlungsrechnung pro Jahr
         ' Einheit EURO/ DM     -    100 - 1 EURO =1,95583 DM = 2 DM
 

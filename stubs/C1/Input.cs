@@ -139,6 +139,8 @@ namespace C1.Win.C1Input
             get
             {
                 string t = Text.Trim();
+                // an empty text box of type String gives "" unless EmptyAsNull asks for DBNull, as in the real control
+                if (t.Length == 0 && !EmptyAsNull && _dataType == typeof(string)) return "";
                 if (t.Length == 0 || (NullText.Length > 0 && t == NullText)) return DBNull.Value;
                 return Parse(t, _dataType);
             }

@@ -18,8 +18,7 @@ using System.Windows.Forms;
 namespace C1.C1Preview
 {
     public enum AlignHorzEnum { Left = 0, Center = 1, Right = 2, Justify = 3 }
-    public enum AlignVertEnum { Top = 0, Center = 1, Bottom = 2 }
-    public enum UnitTypeEnum { Inch, Cm, Mm, Point, Pica }
+    public enum UnitTypeEnum { Inch, Cm, Mm, Point }
 
     // A length; a bare number counts in the document's default unit (inch), a string carries its own
     // unit ("0.5cm", "25.4mm", "1in", "10pt").
@@ -40,7 +39,6 @@ namespace C1.C1Preview
                     case UnitTypeEnum.Cm: return Value * 72 / 2.54;
                     case UnitTypeEnum.Mm: return Value * 72 / 25.4;
                     case UnitTypeEnum.Point: return Value;
-                    case UnitTypeEnum.Pica: return Value * 12;
                     default: return Value * 72;
                 }
             }
@@ -50,7 +48,7 @@ namespace C1.C1Preview
         {
             s = (s ?? "").Trim().ToLowerInvariant();
             if (s == "" || s == "auto") return Auto;
-            var m = Regex.Match(s, @"^([-+]?[0-9]*[.,]?[0-9]+)\s*(in|cm|mm|pt|pc)?$");
+            var m = Regex.Match(s, @"^([-+]?[0-9]*[.,]?[0-9]+)\s*(in|cm|mm|pt)?$");
             if (!m.Success) throw new FormatException("Unit: " + s);
             double v = double.Parse(m.Groups[1].Value.Replace(',', '.'), CultureInfo.InvariantCulture);
             switch (m.Groups[2].Value)
@@ -58,11 +56,9 @@ namespace C1.C1Preview
                 case "cm": return new Unit(v, UnitTypeEnum.Cm);
                 case "mm": return new Unit(v, UnitTypeEnum.Mm);
                 case "pt": return new Unit(v, UnitTypeEnum.Point);
-                case "pc": return new Unit(v, UnitTypeEnum.Pica);
                 default: return new Unit(v, UnitTypeEnum.Inch);
             }
         }
-        public override string ToString() => IsAuto ? "auto" : Value.ToString(CultureInfo.InvariantCulture) + (Units == UnitTypeEnum.Inch ? "in" : Units == UnitTypeEnum.Cm ? "cm" : Units == UnitTypeEnum.Mm ? "mm" : Units == UnitTypeEnum.Point ? "pt" : "pc");
     }
 
     public class LineDef
@@ -110,13 +106,9 @@ namespace C1.C1Preview
         internal Func<Style> Parent;
         internal Font OwnFont;
         internal AlignHorzEnum? OwnAlignHorz;
-        internal Color? OwnColor;
         public Font Font { get => OwnFont ?? Parent?.Invoke()?.Font ?? DefaultFont; set => OwnFont = value; }
         public AlignHorzEnum TextAlignHorz { get => OwnAlignHorz ?? Parent?.Invoke()?.TextAlignHorz ?? AlignHorzEnum.Left; set => OwnAlignHorz = value; }
-        public AlignVertEnum TextAlignVert { get; set; } = AlignVertEnum.Top;
-        public Color TextColor { get => OwnColor ?? Parent?.Invoke()?.TextColor ?? Color.Black; set => OwnColor = value; }
         public Offsets Spacing { get; } = new Offsets();
-        public Offsets Padding { get; } = new Offsets();
         public Borders Borders { get; } = new Borders();
         public TableLines GridLines { get; } = new TableLines();
     }
@@ -128,7 +120,6 @@ namespace C1.C1Preview
         public RenderObject Parent { get; internal set; }
         public RenderObjectCollection Children { get; }
         public Unit Width { get; set; }
-        public Unit Height { get; set; }
         internal virtual string LayoutText => null;
     }
 
@@ -140,7 +131,6 @@ namespace C1.C1Preview
         public int Count => _items.Count;
         public RenderObject this[int i] => _items[i];
         public int Add(RenderObject ro) { ro.Parent = _owner; _items.Add(ro); return _items.Count - 1; }
-        public void Clear() => _items.Clear();
         public IEnumerator<RenderObject> GetEnumerator() => _items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => _items.GetEnumerator();
     }
@@ -340,7 +330,7 @@ namespace C1.C1Preview
 
     internal class DrawOp
     {
-        public string Text; public Font Font; public Color Color; public RectangleF Rect; public AlignHorzEnum Align;
+        public string Text; public Font Font; public RectangleF Rect; public AlignHorzEnum Align;
         public Pen Line; public PointF P1, P2;
     }
 
@@ -399,8 +389,7 @@ namespace C1.C1Preview
                     continue;
                 }
                 using (var sf = new StringFormat { Alignment = op.Align == AlignHorzEnum.Center ? StringAlignment.Center : op.Align == AlignHorzEnum.Right ? StringAlignment.Far : StringAlignment.Near, Trimming = StringTrimming.None })
-                using (var b = new SolidBrush(op.Color))
-                    g.DrawString(op.Text, op.Font, b, new RectangleF(op.Rect.X * kx, op.Rect.Y * ky, op.Rect.Width * kx, op.Rect.Height * ky + 1), sf);
+                    g.DrawString(op.Text, op.Font, Brushes.Black, new RectangleF(op.Rect.X * kx, op.Rect.Y * ky, op.Rect.Width * kx, op.Rect.Height * ky + 1), sf);
             }
         }
 
@@ -458,7 +447,7 @@ namespace C1.C1Preview
         {
             if (ro == null) return 0;
             var st = ro.Style;
-            float h = (float)(Offsets.P(st.Spacing.Top) + Offsets.P(st.Spacing.Bottom) + Offsets.P(st.Padding.Top) + Offsets.P(st.Padding.Bottom));
+            float h = (float)(Offsets.P(st.Spacing.Top) + Offsets.P(st.Spacing.Bottom));
             if (ro.LayoutText != null) h += TextHeight(Lines(ro.LayoutText), st.Font, _width);
             return h;
         }
@@ -473,17 +462,15 @@ namespace C1.C1Preview
             string text = ro.LayoutText;
             if (text != null)
             {
-                x += (float)Offsets.P(st.Padding.Left); var w = width - (float)(Offsets.P(st.Padding.Left) + Offsets.P(st.Padding.Right));
-                _y += (float)Offsets.P(st.Padding.Top);
+                var w = width;
                 // a text runs on to the next page line by line
                 foreach (var line in Lines(text).Split('\n'))
                 {
                     var h = TextHeight(line.Length == 0 ? " " : line, st.Font, w);
                     if (breakPages && _y + h > _bottom && _y > _top) { NewPage(); top = _y; }
-                    if (line.Length > 0) _page.Ops.Add(new DrawOp { Text = line, Font = st.Font, Color = st.TextColor, Align = st.TextAlignHorz, Rect = new RectangleF(x, _y, w, h) });
+                    if (line.Length > 0) _page.Ops.Add(new DrawOp { Text = line, Font = st.Font, Align = st.TextAlignHorz, Rect = new RectangleF(x, _y, w, h) });
                     _y += h;
                 }
-                _y += (float)Offsets.P(st.Padding.Bottom);
             }
             foreach (var c in ro.Children) Place(c, x, width, breakPages);
             Border(st.Borders, x, top, x + width, _y);
@@ -564,7 +551,7 @@ namespace C1.C1Preview
                 if (!row.Cells.TryGetValue(c, out var cell)) continue;
                 var st = Effective(t, r, c);
                 if (cell.Text.Length > 0)
-                    _page.Ops.Add(new DrawOp { Text = Lines(cell.Text), Font = st.Font, Color = st.TextColor, Align = st.TextAlignHorz, Rect = new RectangleF(xs[c] + CellPad, _y, widths[c] - 2 * CellPad, h) });
+                    _page.Ops.Add(new DrawOp { Text = Lines(cell.Text), Font = st.Font, Align = st.TextAlignHorz, Rect = new RectangleF(xs[c] + CellPad, _y, widths[c] - 2 * CellPad, h) });
                 var gl = cell.Style.GridLines;
                 Line(gl.Left, xs[c], _y, xs[c], _y + h); Line(gl.Right, xs[c + 1], _y, xs[c + 1], _y + h);
                 Line(gl.Top, xs[c], _y, xs[c + 1], _y); Line(gl.Bottom, xs[c], _y + h, xs[c + 1], _y + h);
@@ -586,7 +573,6 @@ namespace C1.C1Preview
             var s = new Style();
             s.OwnFont = chain.Select(x => x.OwnFont).FirstOrDefault(v => v != null) ?? t.Style.Font;
             s.OwnAlignHorz = chain.Select(x => x.OwnAlignHorz).FirstOrDefault(v => v != null) ?? t.Style.TextAlignHorz;
-            s.OwnColor = chain.Select(x => x.OwnColor).FirstOrDefault(v => v != null) ?? t.Style.TextColor;
             return s;
         }
     }
@@ -663,7 +649,6 @@ namespace C1.Win.C1Preview
 
     public class FileToolBar
     {
-        public ToolStripButton Open { get; } = new ToolStripButton("Öffnen");
         public ToolStripButton Save { get; } = new ToolStripButton("Export");
         public ToolStripButton Print { get; } = new ToolStripButton("Drucken");
         public ToolStripButton PageSetup { get; } = new ToolStripButton("Seite einrichten");
@@ -706,8 +691,8 @@ namespace C1.Win.C1Preview
             PreviewPane.Dock = DockStyle.Fill;
             _nav.Controls.Add(PreviewOutlineView); _nav.Controls.Add(PreviewThumbnailView);
             var f = ToolBars.File; var n = ToolBars.Navigation; var z = ToolBars.Zoom;
-            _strip.Items.AddRange(new ToolStripItem[] { f.Open, f.Print, f.PageSetup, f.Save, new ToolStripSeparator(), n.MovePrev, n.PageNo, n.MoveNext, new ToolStripSeparator(), z.ZoomTool, ToolBars.Text.Find, ToolBars.Text.SelectText });
-            f.Open.Visible = false; ToolBars.Text.Find.Visible = false; ToolBars.Text.SelectText.Visible = false;
+            _strip.Items.AddRange(new ToolStripItem[] { f.Print, f.PageSetup, f.Save, new ToolStripSeparator(), n.MovePrev, n.PageNo, n.MoveNext, new ToolStripSeparator(), z.ZoomTool, ToolBars.Text.Find, ToolBars.Text.SelectText });
+            ToolBars.Text.Find.Visible = false; ToolBars.Text.SelectText.Visible = false;
             f.Print.Click += (s, e) => Print();
             f.PageSetup.Click += (s, e) => { using (var d = new PageSetupDialog { Document = PreviewPane.Document?.PrintDocument }) if (d.Document != null) d.ShowDialog(this); };
             f.Save.Click += (s, e) => Export();
@@ -767,8 +752,7 @@ namespace C1.Win.C1Preview
                     {
                         if (op.Line != null) { pdf.DrawLine(op.Line, op.P1.X, op.P1.Y, op.P2.X, op.P2.Y); continue; }
                         using (var sf = new StringFormat { Alignment = op.Align == AlignHorzEnum.Center ? StringAlignment.Center : op.Align == AlignHorzEnum.Right ? StringAlignment.Far : StringAlignment.Near })
-                        using (var b = new SolidBrush(op.Color))
-                            pdf.DrawString(op.Text, op.Font, b, op.Rect, sf);
+                            pdf.DrawString(op.Text, op.Font, Brushes.Black, op.Rect, sf);
                     }
                 }
                 pdf.Save(d.FileName);
