@@ -50,9 +50,9 @@ Module ExcelExport1
         printSettings1.MarginFooter = 0.3
 
         c1Xlbook1.Save(Speicherort & ".xls")
-        Process.Start(Speicherort & ".xls")
 
         fg.Rows.Fixed = 1
+        Process.Start(Speicherort & ".xls")
     End Sub
 
 End Module

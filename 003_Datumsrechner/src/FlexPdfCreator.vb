@@ -103,13 +103,13 @@ Public Class FlexPdfCreator
                     ' When saving fails, the file is retried as Excel_Speicherort plus _1, _2 and
                     ' so on.
                     pdf.Save(DATEI & ".pdf")
-                    Process.Start(DATEI & ".pdf")
                 Catch ex As Exception
                     FehlerBehandlung = True
                     zähler += 1
                     DATEI = Excel_Speicherort & "_" & zähler
                 End Try
             Loop Until FehlerBehandlung = False
+            Process.Start(DATEI & ".pdf")
 
         Catch : MsgBox("Es ist bereits eine Datei mit gleichem Namen geöffnet !") : End Try
     End Sub

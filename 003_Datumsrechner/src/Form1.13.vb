@@ -50,6 +50,7 @@ Partial Public Class Form1
             Fristende = split_Datum1
             If rbc.Checked = True Then
                 ' combo16 is zero-based, and the value passed is one-based.
+                Feiertage(Year(Fristende), FFFG, 0, combo16.SelectedIndex + 1, 0)
                 Arbeitstag_datum(Year(Fristende), Fristende, combo16.SelectedIndex + 1)
             End If
             FEa_Tag.Text = Wochentag(Fristende, 0)

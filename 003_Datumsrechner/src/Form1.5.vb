@@ -160,7 +160,7 @@ Partial Public Class Form1
                 Fußtext = "© www.syvibex-soft.example"
                 ' The icon is read from the appdata copy. If neither this run nor an earlier one
                 ' placed it there, this throws and the outer Catch skips all remaining setup.
-                Dim Symbol2 As New System.Drawing.Icon(appdatapath & "\prideno2.ico")
+                Dim Symbol2 As New System.Drawing.Icon(appdatapath & "\Prideno2.ico")
                 Me.Icon = Symbol2
                 UpdateToolStripMenuItem.Visible = False
             Else

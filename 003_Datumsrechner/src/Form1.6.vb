@@ -4,7 +4,7 @@ Partial Public Class Form1
 
     Private Sub Einstellungen_laden() ' Laden der alten Einstellungen
         Try
-            fGS.LoadGrid(dateiVerwaltung, FileFormatEnum.Binary, FileFlags.AsDisplayed)
+            fGS.LoadGrid(dateiVerwaltung, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
             ' CByte throws on a missing, non-numeric or out-of-range value. Any such failure, or a
             ' missing file, drops into the Catch, which resets every control to its defaults.
             Steuerartenauswahl.Combo1.SelectedIndex = CByte(fGS(1, 2)) 'Männer,Frauen..

@@ -150,10 +150,13 @@ Partial Public Class Form1
             ' Here the third header line is today's short date instead of the year text.
             Kopfzeile = Extra_Headline & vbLf & Modulname & vbLf & h
             Me.Cursor = Cursors.WaitCursor
-            Excel_Export(grid, Excel_Speicherort, True)
+            Try
+                Excel_Export(grid, Excel_Speicherort, True)
+            Finally
+                grid.Rows.Fixed = 1
+                grid.Cols.Fixed = 1
+            End Try
             Me.Cursor = Cursors.Default
-            grid.Rows.Fixed = 1
-            grid.Cols.Fixed = 1
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

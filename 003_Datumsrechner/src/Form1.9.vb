@@ -451,10 +451,10 @@ Partial Public Class Form1
             If fs_vlz > 0 Then
                 ' End of the month reached fs_vlz months after notice; km1 counts the same months
                 ' back from it. Example: 3 months from the 10th ends on the last day of the third
-                ' month on, and the latest notice day is the last day of the notice month, clamped
-                ' to its length.
+                ' month on, and the latest notice day is the last day of the month fs_vlz months
+                ' before it (30.06. and 3 months give 31.03.).
                 Fm1 = DateSerial(Year(km), Month(km) + 1, 0)
-                km1 = DateAdd("m", CDbl(-fs_vlz), Fm1)
+                km1 = DateSerial(Year(Fm1), Month(Fm1) - fs_vlz + 1, 0)
             Else
                 ' Without an extension the statutory or individual result from above is carried on
                 ' unchanged.
