@@ -107,9 +107,9 @@ Public Class Form1
             OpenFileDialog1.Filter = "(*.EKB)|*.EKB"
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EG.LoadGrid(OpenFileDialog1.FileName, CType(0, FileFormatEnum), CType(8, FileFlags))
-                Dateiname = OpenFileDialog1.FileName
                 'Eingabedaten einlesen
                 neu()
+                Dateiname = OpenFileDialog1.FileName
                 Me.Text = "EK-02 - /Körperschaftsteuerguthaben-Bilanzierung " & Programmname & "     " & Dateiname
                 TTs.Text = Dateiname
                 If EG(1, 2) <> "" Then
@@ -387,7 +387,7 @@ Public Class Form1
                 End If
                 ' The first date's derivation goes into the visible grid fg. Later dates use fgP,
                 ' so fg keeps this one.
-                KlassikBarwert(fgZ, zins.Value, mindesttage, Bildat, 1, 1, Barwert, fg)
+                KlassikBarwert_Erweitert(fgZ, zins.Value, mindesttage, Bildat, 1, 1, Barwert, fg)
             Else
                 If Check1.Checked = True Then
                     mindesttage = 365
@@ -424,7 +424,7 @@ Public Class Form1
                 ' Each later balance-sheet date falls exactly one year after the previous one.
                 Bildat = DateAdd("yyyy", 1, Bildat)
                 If Combo1.SelectedIndex = 0 Then
-                    KlassikBarwert(fgZ, zins.Value, mindesttage, Bildat, 1, 1, Barwert, fgP)
+                    KlassikBarwert_Erweitert(fgZ, zins.Value, mindesttage, Bildat, 1, 1, Barwert, fgP)
                 Else
                     BarwertISMABar(fgZ, zins.Value, mindesttage, Bildat, 1, 1, Barwert, fgP)
                 End If
@@ -680,7 +680,7 @@ Public Class Form1
                 ' The row index is SelectedIndex + 1 because row 0 of fgE holds the headers.
                 ' mindesttage and fgZ come from the last rechnen, so the derivation only matches
                 ' the shown results after a calculation.
-                KlassikBarwert(fgZ, zins.Value, mindesttage, fgE(Combo3.SelectedIndex + 1, 1), 1, 1, Barwert, fg)
+                KlassikBarwert_Erweitert(fgZ, zins.Value, mindesttage, fgE(Combo3.SelectedIndex + 1, 1), 1, 1, Barwert, fg)
 
             Else
                 BarwertISMABar(fgZ, zins.Value, mindesttage, fgE(Combo3.SelectedIndex + 1, 1), 1, 1, Barwert, fg)
