@@ -158,7 +158,7 @@ Public Class Ergebnisse
             Druckformatierung()
 
             ' Druckformatierung must run first because it sets docname and Fußzeile used here.
-            Dim exporter As New FlexPdfCreator(fg5, 8, docname, dateiname + vbLf + Fußzeile, False)
+            Dim exporter As New FlexPdfCreator(fg5, 0, 8, docname, dateiname + vbLf + Fußzeile, False)
             exporter.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception

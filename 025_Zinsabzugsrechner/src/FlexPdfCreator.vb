@@ -83,14 +83,13 @@ Public Class FlexPdfCreator
             For i = 0 To _images.Count - 1
                 DrawPageImage(pdf, i)
             Next
-            ' Saving and opening repeat until both succeed. Each failure appends a counter to the
+            ' Saving repeats until it succeeds. Each failure appends a counter to the
             ' shared Excel_Speicherort, so Zinsab becomes Zinsab_1, then Zinsab_1_2, and later
             ' saves start from that name.
             Do
                 Try
                     Fehler = False
                     pdf.Save(Excel_Speicherort & ".pdf")
-                    System.Diagnostics.Process.Start((Excel_Speicherort & ".pdf"))
                 Catch
                     Fehler = True
                     zaehl += 1
@@ -98,6 +97,7 @@ Public Class FlexPdfCreator
 
                 End Try
             Loop While Fehler = True
+            System.Diagnostics.Process.Start((Excel_Speicherort & ".pdf"))
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
