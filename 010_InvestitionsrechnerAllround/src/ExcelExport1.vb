@@ -50,10 +50,10 @@ Module ExcelExport1
             P.MarginHeader = 0.3
             P.MarginFooter = 0.3
             myBook.Save(Speicherort & ".xls")
-            Process.Start(Speicherort & ".xls")
 
 
             .Rows.Fixed = 1
+            Process.Start(Speicherort & ".xls")
         End With
 
 

@@ -906,6 +906,7 @@ Public Class Form1
 
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Änderungscheck()
+        Me.Close()
     End Sub
 
 End Class
