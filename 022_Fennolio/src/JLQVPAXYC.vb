@@ -2,7 +2,7 @@ Imports System.IO
 Imports C1.C1Pdf
 Imports C1.Win.C1Preview
 Imports C1.C1Preview
-Module JLQVPAXYC
+Module BFG1
 #Region " "
     Dim i As Integer
     Dim VersUpdateende As Integer
@@ -23,7 +23,7 @@ Module JLQVPAXYC
     ''' Reads the stored key record, checks it, and sets KZOT. Any failed check switches to trial
     ''' mode. Any exception, such as a nonnumeric field, leaves KZOT False without a message.
     ''' </summary>
-    Public Sub BYMP5T()        '''''Version Updateroutine
+    Public Sub FRK()        '''''Version Updateroutine
 
         Try
             KZOT = True

@@ -89,6 +89,7 @@ Partial Public Class Form1
             ' syvibex selects which branding, icon and footer texts are used. The other branch
             ' also holds the validity check.
             If syvibex = True Then
+                BFG1.FRK()
                 Programmname = " - muster-soft.example"
                 Fußzeile = "© www.muster-soft.example"
                 Fußtext = "© www.muster-soft.example"
@@ -104,7 +105,6 @@ Partial Public Class Form1
                     Me.Text = "Leasen oder Kaufen - Version " & Einzel_Vers
                 End If
 
-                BFG1.FRK()
                 If KZOT = False Then
                     ToolStripStatusLabel1.Text = "Testversion"
                 Else

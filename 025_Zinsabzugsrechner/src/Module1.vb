@@ -11,6 +11,7 @@ Module Module1
     Public Reg(7)
     Public prog As Integer = 0
     Public CheckDateiPfad As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "FennoLio")
+    Public GHJKL As String = CheckDateiPfad
     Public Programmname As String = " - syvibex-soft.com"
     Public Firmenname As String = "© syvibex-soft"
     Public Fußtext As String = "© Syvibex-Soft GmbH"

@@ -1311,7 +1311,9 @@ namespace C1.Win.C1FlexGrid
 
         protected override void OnResize(EventArgs e) { base.OnResize(e); LayoutChanged(); }
         protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); Invalidate(); }
-        protected override void OnLostFocus(EventArgs e) { base.OnLostFocus(e); Invalidate(); }
+        // Focus passing into the grid's own cell editor is no loss of focus for the grid's handlers
+        // (as in the real control, where typing into a cell raises no LostFocus).
+        protected override void OnLostFocus(EventArgs e) { if (_editor == null) base.OnLostFocus(e); Invalidate(); }
 
         public void BeginInit() { _initializing = true; }
         public void EndInit() { _initializing = false; LayoutChanged(); }
