@@ -157,11 +157,11 @@ Public Class Form1
         EG(5, 2) = combo1.SelectedIndex
     End Sub
 
-    Private Sub Rate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Rate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rate.TextChanged
         fg.Visible = False
     End Sub
 
-    Private Sub zins_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub zins_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles zins.TextChanged
         fg.Visible = False
     End Sub
 

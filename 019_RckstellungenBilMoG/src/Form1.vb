@@ -1,4 +1,4 @@
-Imports C1.C1Excel
+﻿Imports C1.C1Excel
 Imports C1.Win.C1FlexGrid
 Imports C1.C1Pdf
 Imports System.Security.Cryptography
@@ -375,6 +375,288 @@ Partial Public Class Form1
             TTs.Text = "Fehler: " & ex.Message
 
         End Try
+    End Sub
+
+    Private Dateiname As String = ""
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Try
+            IO.Directory.CreateDirectory(appdatapath)
+            For i = 1 To 6
+                fgK(i, 1) = i & ". Jahr"
+            Next
+            fgK(6, 1) = "ab 6. Jahr"
+            Zinssätze_laden()
+            Versionscheck.Vollversionscheck()
+            If Vollversion = False Then
+                ToolStripStatusLabel1.Text = "Testversion"
+            Else
+                ToolStripStatusLabel1.Text = "Registriert für " + Reg(1) + " " + Reg(2)
+            End If
+            leeren()
+        Catch ex As Exception
+            TTs.Text = "Fehler: " & ex.Message
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fills fgT from the tab-separated table beside the program: rows 0 to 8 are headings, from
+    ''' row 9 on column 1 holds the month-end date and column n + 1 the rate for n years.
+    ''' </summary>
+    Private Sub Zinssätze_laden()
+        fgT.LoadGrid(My.Application.Info.DirectoryPath & "\Abzinsungssaetze.txt", FileFormatEnum.TextTab, FileFlags.IncludeFixedCells, System.Text.Encoding.UTF8)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            Zinssätze_laden()
+            TTs.Text = "Zinssätze geladen"
+        Catch ex As Exception
+            TTs.Text = "Fehler: " & ex.Message
+        End Try
+    End Sub
+
+    Private Sub leeren()
+        Dateiname = ""
+        Text = "Rückstellungen nach BilMoG " & Programmname
+        Combo1.SelectedIndex = 2
+        Combo2.SelectedIndex = 0
+        Combo3.SelectedIndex = 0
+        Combo4.SelectedIndex = 0
+        Stichtag_1.Value = CDate("31.12." & (Year(Today) - 1))
+        Fälligkeit_1.Value = Stichtag_1.Value
+        Fälligkeit_2.Value = Stichtag_1.Value
+        Fälligkeit_3.Value = Stichtag_1.Value
+        Fälligkeit_4.Value = Stichtag_1.Value
+        Erfüllungsbetrag_1.Value = 0
+        Erfüllungsbetrag_2.Value = 0
+        Bilanzwert.Value = 0
+        Abzinsbetrag_Alt.Value = 0
+        Zins.Value = 0
+        Bilstichtag.Text = ""
+        Notiz.Text = ""
+        For i = 1 To 6
+            fgK(i, 3) = Nothing
+        Next
+        For i = 1 To fgF.Rows.Count - 1
+            fgF(i, 1) = Nothing
+            fgF(i, 2) = Nothing
+        Next
+        fg.Clear()
+        TTs.BackColor = Color.Empty
+        TTs.Text = ""
+        TabA.SelectedIndex = 0
+    End Sub
+
+    Private Sub Neu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click, NeuToolStripMenuItem.Click
+        leeren()
+    End Sub
+
+    Private Sub Stichtag_1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag_1.ValueChanged
+        Try
+            Stichtag_2.Value = DateAdd(DateInterval.Year, -1, CDate(Stichtag_1.Value))
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Shows the input group of the case Combo1 selects at the place of GroupBox2.</summary>
+    Private Sub Combo1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo1.SelectedIndexChanged
+        Dim gruppen() As GroupBox = {GroupBox2, GroupBox4, GroupBox3}
+        For i = 0 To 2
+            If i = Combo1.SelectedIndex Then
+                gruppen(i).Location = New Point(5, 211)
+            Else
+                gruppen(i).Location = New Point(10000, 10000)
+            End If
+        Next
+    End Sub
+
+    Private Sub Combo2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo2.SelectedIndexChanged
+        Zins.Visible = (Combo2.SelectedIndex = 0)
+        Label14.Visible = Zins.Visible
+        fgK.Visible = Not Zins.Visible
+    End Sub
+
+    Private Sub Combo3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo3.SelectedIndexChanged
+        Combo4.Visible = (Combo3.SelectedIndex = 1)
+        Label15.Visible = Combo4.Visible
+    End Sub
+
+    ''' <summary>Only the case "in gleichen Raten anzusammeln" (Combo1 index 2) has a calculation.</summary>
+    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
+        If Combo1.SelectedIndex = 2 Then
+            TTs.Text = ""
+            Rechnen_Fall2()
+            TabA.SelectedTab = TabPage6
+        End If
+    End Sub
+
+    Private Sub Zurück_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zurück.Click
+        TabA.SelectedIndex = 0
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        ' There is no splash screen to hide in this part, so the start-up timer only stops.
+        Timer1.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' The hidden grid EG is the save format: column 2 of rows 1 to 17 holds the inputs, rows 21
+    ''' to 26 the cost rates of fgK and rows 30 on columns 2 and 3 the rows of fgF.
+    ''' </summary>
+    Private Sub Eingabedaten()
+        EG.Rows.Count = 150
+        EG(1, 2) = Combo1.SelectedIndex
+        EG(2, 2) = Combo2.SelectedIndex
+        EG(3, 2) = Combo3.SelectedIndex
+        EG(4, 2) = Combo4.SelectedIndex
+        EG(5, 2) = Stichtag_1.Text
+        EG(6, 2) = Stichtag_2.Text
+        EG(7, 2) = Bilanzwert.Text
+        EG(8, 2) = Abzinsbetrag_Alt.Text
+        EG(9, 2) = Zins.Text
+        EG(10, 2) = Fälligkeit_1.Text
+        EG(11, 2) = Erfüllungsbetrag_1.Text
+        EG(12, 2) = Fälligkeit_2.Text
+        EG(13, 2) = Fälligkeit_3.Text
+        EG(14, 2) = Fälligkeit_4.Text
+        EG(15, 2) = Erfüllungsbetrag_2.Text
+        EG(16, 2) = Bilstichtag.Text
+        EG(17, 2) = Notiz.Text
+        For i = 1 To 6
+            EG(20 + i, 2) = fgK(i, 3)
+        Next
+        For i = 1 To 120
+            EG(29 + i, 2) = fgF(i, 1)
+            EG(29 + i, 3) = fgF(i, 2)
+        Next
+    End Sub
+
+    Private Sub speichern()
+        Try
+            If Dateiname <> "" Then
+                Eingabedaten()
+                EG.SaveGrid(Dateiname, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+            Else
+                speichernunter()
+            End If
+        Catch ex As Exception
+            TTs.Text = "Fehler: " + ex.Message
+        End Try
+    End Sub
+
+    Private Sub speichernunter()
+        Try
+            Eingabedaten()
+            SaveFileDialog1.Filter = "(*.RST)|*.RST"
+            If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                Dateiname = SaveFileDialog1.FileName
+                Text = "Rückstellungen nach BilMoG " & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
+            End If
+        Catch ex As Exception
+            TTs.Text = "Fehler: " + ex.Message
+        End Try
+    End Sub
+
+    Private Sub öffnen()
+        Try
+            OpenFileDialog1.Filter = "(*.RST)|*.RST"
+            If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                Dateiname = OpenFileDialog1.FileName
+                Text = "Rückstellungen nach BilMoG " & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
+                Combo1.SelectedIndex = CInt(EG(1, 2))
+                Combo2.SelectedIndex = CInt(EG(2, 2))
+                Combo3.SelectedIndex = CInt(EG(3, 2))
+                Combo4.SelectedIndex = CInt(EG(4, 2))
+                Stichtag_1.Text = EG(5, 2)
+                Stichtag_2.Text = EG(6, 2)
+                Bilanzwert.Text = EG(7, 2)
+                Abzinsbetrag_Alt.Text = EG(8, 2)
+                Zins.Text = EG(9, 2)
+                Fälligkeit_1.Text = EG(10, 2)
+                Erfüllungsbetrag_1.Text = EG(11, 2)
+                Fälligkeit_2.Text = EG(12, 2)
+                Fälligkeit_3.Text = EG(13, 2)
+                Fälligkeit_4.Text = EG(14, 2)
+                Erfüllungsbetrag_2.Text = EG(15, 2)
+                Bilstichtag.Text = EG(16, 2)
+                Notiz.Text = EG(17, 2)
+                For i = 1 To 6
+                    fgK(i, 3) = EG(20 + i, 2)
+                Next
+                For i = 1 To 120
+                    fgF(i, 1) = EG(29 + i, 2)
+                    fgF(i, 2) = EG(29 + i, 3)
+                Next
+            End If
+        Catch ex As Exception
+            TTs.Text = "Fehler: " + ex.Message
+        End Try
+    End Sub
+
+    Private Sub Speichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click, SpeichernUnterToolStripMenuItem.Click
+        speichern()
+    End Sub
+
+    Private Sub SpeichernUnter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
+        speichernunter()
+    End Sub
+
+    Private Sub Öffnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        öffnen()
+    End Sub
+
+    Private Sub Druckformatierung()
+        docname = "Rückstellung gem. " & Combo3.Text & " per " & Stichtag_1.Text
+        Fußzeile = Fußtext & vbLf & Format(Date.Now, "d")
+    End Sub
+
+    Private Sub Drucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.Click, DruckenToolStripMenuItem.Click
+        Try
+            Druckformatierung()
+            Dim pre As Form = fg.PrintParameters.PrintPreviewDialog
+            pre.Text = docname
+            pre.WindowState = FormWindowState.Maximized
+            fg.PrintParameters.HeaderFont = New Font("Tahoma", 12, FontStyle.Bold)
+            With fg.PrintParameters.PrintDocument.DefaultPageSettings
+                .Margins.Left = 50
+                .Margins.Bottom = 180
+                .Landscape = False
+            End With
+            Kopfzeile = docname
+            fg.PrintGrid(Kopfzeile, CType(16, PrintGridFlags), Kopfzeile, Fußzeile)
+        Catch ex As Exception
+            MsgBox("Fehler: " + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub ToolStripExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.Click
+        Try
+            Druckformatierung()
+            Fußzeile = Fußtext & vbCr & "&D&RSeite: &P/&N"
+            Kopfzeile = docname
+            Call ExcelExport1.Excel_Export(fg, Excel_Speicherort, False)
+        Catch ex As Exception
+            MsgBox("Fehler: " + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub PDF_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PDF_Export.Click
+        Try
+            Druckformatierung()
+            Dim pdf As New FlexPdfCreator(fg, docname, Fußzeile, False)
+            pdf.Save(0)
+        Catch ex As Exception
+            MsgBox("Fehler: " + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
+        Me.Close()
     End Sub
 
 End Class

@@ -855,6 +855,28 @@ Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Prints the monthly table of the last calculation with a preview, in landscape like the
+    ''' derivation view of the results window.
+    ''' </summary>
+    Private Sub DruckenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        Try
+            If ergebnis_existiert Then
+                docname = toolname
+                Fußzeile = Fußtext & vbLf & dateiname & vbLf & Format(Date.Now, "d")
+                Dim frm As Form = fgL.PrintParameters.PrintPreviewDialog
+                frm.Text = toolname
+                fgL.Select(0, 0, 0, 0)
+                fgL.PrintParameters.HeaderFont = New Font("Tahoma", 12, FontStyle.Bold)
+                fgL.PrintParameters.PrintDocument.DefaultPageSettings.Landscape = True
+                Kopfzeile = docname
+                fgL.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            End If
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
+        End Try
+    End Sub
+
     Private Sub KopierenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Send("{home}")
         Send("+({end})")

@@ -504,6 +504,14 @@ Module Module3
 
     End Sub
 
+    ''' <summary>
+    ''' Sets Dat1 to the last day of its month, as Module1.ultimo does. Example: 30.04.2014 stays,
+    ''' 30.05.2014 becomes 31.05.2014.
+    ''' </summary>
+    Public Sub monatsletzter(ByRef Dat1 As Date)
+        ultimo(Dat1)
+    End Sub
+
     Private Sub Formatierung()
 
         fgL.Clear()

@@ -12,9 +12,9 @@ Public Class Form1
     Dim CPath As String = appdatapath + "\eurofxref-hist.csv" 'Ladepfad Datei
     Dim Zielpfad As String = appdatapath + "\eurofxref-hist.zip"
     Dim i As Integer
-    Dim Ladepfad As String = "http://www.ecb.int/stats/eurofxref/eurofxref-hist.zip"
+    Dim Ladepfad As String = System.Configuration.ConfigurationManager.AppSettings("EZB") & "eurofxref-hist.zip"
     Dim ZielpfadB As String = appdatapath + "\eurofxref-hist.xml"
-    Dim LadepfadB As String = "http://www.ecb.int/stats/eurofxref/eurofxref-hist.xml"
+    Dim LadepfadB As String = System.Configuration.ConfigurationManager.AppSettings("EZB") & "eurofxref-hist.xml"
     Dim Datenbank_Datum As Date
     Dim Kurs_1, Kurs_2 As Double
     Dim datok As Boolean = False

@@ -1483,7 +1483,7 @@ namespace C1.Win.C1FlexGrid
             {
                 var dlg = pp.PrintPreviewDialog;
                 dlg.Document = doc;
-                dlg.Text = docName;
+                if (string.IsNullOrEmpty(dlg.Text)) dlg.Text = docName;
                 dlg.ShowDialog(FindForm());
                 return true;
             }

@@ -1,0 +1,143 @@
+Imports System.IO
+Imports Rückstellungen_BilMoG
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Rates from the shipped table (Bundesbank, § 253 Abs. 2 HGB, 7-year average): 15 years at
+' 31.12.2014 = 4,53 %. Days are counted 30/360 as the program does; expected figures by hand.
+Public Class Form1Tests
+
+    Private Const Tabelle As String = "Abzinsungssaetze.txt"
+
+    Private Shared Function Start() As Form1
+        ' the program reads the table from its own folder, under the test host a shadow copy
+        Dim ziel = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), Tabelle)
+        If Not File.Exists(ziel) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Tabelle), ziel)
+        Ui.Reset()
+        Dim f = Ui.Show(Of Form1)()
+        f.TabA.SelectedTab = f.TabPage2
+        Ui.Pump()
+        f.Button1.PerformClick()
+        f.NeuToolStripMenuItem.PerformClick()
+        Ui.Reset()
+        Return f
+    End Function
+
+    Private Shared Sub Fill(f As Form1, stichtag As String, fällig As String, beginn As String, ende As String, betrag As String)
+        f.Stichtag_1.Text = stichtag
+        f.Fälligkeit_4.Text = fällig
+        f.Fälligkeit_2.Text = beginn
+        f.Fälligkeit_3.Text = ende
+        f.Erfüllungsbetrag_2.Text = betrag
+    End Sub
+
+    Private Shared Function Export(ext As String) As String
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "RStG_BilMoG", "modulname" & ext)
+    End Function
+
+    <Fact>
+    Public Sub Provision_accumulated_in_equal_instalments()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' due in 15 years; 20-year obligation from 31.12.2009, 5 years run: 100.000 * 5/20
+                   Fill(f, "31.12.2014", "31.12.2029", "31.12.2009", "31.12.2029", "100000")
+                   f.Bilanzwert.Text = "10000"
+                   f.Berechnen.PerformClick()
+                   Assert.Same(f.TabPage6, f.TabA.SelectedTab)
+                   Assert.Equal(4.53, CDbl(f.fg(14, 2)), 6)
+                   Assert.Equal(1.0, CDbl(f.fg(18, 2)), 9)
+                   Assert.Equal(25000.0, CDbl(f.fg(27, 2)), 6)
+                   Dim barwert = 25000 / 1.0453 ^ 15
+                   Assert.Equal(barwert, CDbl(f.fg(31, 2)), 6)
+                   Assert.Equal("Erhöhung der Rückstellung", f.fg(33, 1))
+                   Assert.Equal(barwert - 10000, CDbl(f.fg(33, 2)), 6)
+                   Assert.Equal("Aufwand an sonstige RStg ", f.fg(33, 4))
+                   Assert.Equal(25000 - barwert, CDbl(f.fg(36, 2)), 6)
+                   Assert.Equal("N2", f.fg.GetCellRange(31, 2).Style.Name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Rate_table_is_shown_and_reloaded()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Assert.Equal("31.12.2009", CStr(f.fgT(9, 1)))
+                   Assert.Equal(5.25, CDbl(f.fgT(9, 16)))
+                   Assert.Equal(1.74, CDbl(f.fgT(23, 16)))
+                   f.fgT(9, 16) = "9,99"
+                   f.TabA.SelectedTab = f.TabPage2
+                   Ui.Pump()
+                   f.Button1.PerformClick()
+                   Assert.Equal(5.25, CDbl(f.fgT(9, 16)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_open_new_print_and_Excel()
+        Dim datei = Path.Combine(Path.GetTempPath(), "rstg_test.RST")
+        File.Delete(datei) : File.Delete(Export(".xls"))
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Fill(f, "31.12.2014", "31.12.2029", "31.12.2009", "31.12.2029", "100000")
+                   f.Combo2.SelectedIndex = 1
+                   f.fgK(2, 3) = 2.5
+                   f.Notiz.Text = "Notiz 1"
+                   Ui.Files.Enqueue(datei)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(File.Exists(datei))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal(0, f.Combo2.SelectedIndex)
+                   Assert.Equal("", f.Notiz.Text)
+                   Ui.Files.Enqueue(datei)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("31.12.2029", f.Fälligkeit_4.Text)
+                   Assert.Equal(100000.0, CDbl(f.Erfüllungsbetrag_2.Value))
+                   Assert.Equal(1, f.Combo2.SelectedIndex)
+                   Assert.Equal(2.5, CDbl(f.fgK(2, 3)))
+                   Assert.Equal("Notiz 1", f.Notiz.Text)
+                   f.Berechnen.PerformClick()
+                   f.p.PerformClick()
+                   Assert.Single(Ui.PreviewPages)
+                   Assert.True(Ui.PreviewPages(0) > 0)
+                   f.ToolStripExcel.PerformClick()
+                   Assert.True(File.Exists(Export(".xls")))
+                   ' the desktop opener is missing here: the program's own message follows the export
+                   Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
+               End Sub)
+        File.Delete(datei)
+    End Sub
+
+    <Fact>
+    Public Sub Rate_is_interpolated_between_whole_years()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' 15 years 270 days: 4,0 + 270/360 * (4,3 - 4,0) = 4,225
+                   f.fgT(14, 16) = "4,0" : f.fgT(14, 17) = "4,3"
+                   Fill(f, "31.12.2014", "30.09.2030", "31.12.2014", "30.09.2030", "1000")
+                   f.Berechnen.PerformClick()
+                   Assert.Equal(15.75, CDbl(f.fg(5, 2)), 9)
+                   Assert.Equal(4.3, CDbl(f.fg(9, 2)), 9)
+                   Assert.Equal(4.0, CDbl(f.fg(10, 2)), 9)
+                   Assert.Equal(4.225, CDbl(f.fg(14, 2)), 9)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Accumulated_share_with_yearly_cost_rates_is_discounted()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' 3 years to go at 2 %; costs +1 %, +2 %, +3 %; 3 of 6 years accumulated
+                   f.fgT(14, 4) = "2,0"
+                   Fill(f, "31.12.2014", "31.12.2017", "31.12.2011", "31.12.2017", "100000")
+                   f.Combo2.SelectedIndex = 1
+                   f.fgK(1, 3) = 1 : f.fgK(2, 3) = 2 : f.fgK(3, 3) = 3
+                   f.Berechnen.PerformClick()
+                   Dim faktor = 1.01 * 1.02 * 1.03
+                   Assert.Equal(faktor, CDbl(f.fg(18, 2)), 9)
+                   Assert.Equal(100000 * faktor / 6, CDbl(f.fg(25, 2)), 6)
+                   Assert.Equal(100000 * faktor / 2, CDbl(f.fg(27, 2)), 6)
+                   Assert.Equal(100000 * faktor / 2 / 1.02 ^ 3, CDbl(f.fg(31, 2)), 6)
+               End Sub)
+    End Sub
+
+End Class
