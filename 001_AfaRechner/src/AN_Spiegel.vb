@@ -280,7 +280,7 @@ Module AN_Spiegel
                         .Cols(ic).UserData = IIf(ic Mod colstep = 0, "*", Nothing)
                     Next
 
-                    Dim c2p As New FlexPdfCreator(fg_Ausgabe)
+                    Dim c2p As New FlexPdfCreator(fg_Ausgabe, "", "", True)
                     c2p.Save(1)
                 End With
 

@@ -12,7 +12,7 @@ Partial Public Class Form1
         Try
             ' If the company file cannot be loaded, the form still builds with no company:
             ' FirmenExistieren is False and deleting is disabled.
-            fg_Firma.LoadGrid(Firma_Speicherort, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            fg_Firma.LoadGrid(Firma_Speicherort, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             ' Column 13 of the company row holds the preselected year used across all menu
             ' options.
             Spjahr = fg_Firma(firmenindex, 13) ' eingestelltes Vorauswahl-Jahr über alle Menüoptionen
@@ -97,7 +97,7 @@ Partial Public Class Form1
         ' Dropdown-Liste"combo6" aktualisieren:
         Try
             combo6.Items.Clear()
-            fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             For i = 1 To fgSachKo.Rows.Count - 1
                 combo6.Items.Add(fgSachKo(i, 2) & "    " & fgSachKo(i, 3))
             Next
@@ -116,9 +116,9 @@ Partial Public Class Form1
                 ' AllDialogs shows the system copy dialogs; if the user cancels, nothing is copied
                 ' and the load below may fail into the empty Catch.
                 My.Computer.FileSystem.CopyFile(KontenBasisdatei_Speicherort, Konten_Speicherort & firmenindex, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
-                fgSachKo.LoadGrid(KontenBasisdatei_Speicherort, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgSachKo.LoadGrid(KontenBasisdatei_Speicherort, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 combo6.Items.Clear()
-                fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 For i = 1 To fgSachKo.Rows.Count - 1
                     combo6.Items.Add(fgSachKo(i, 2) & "    " & fgSachKo(i, 3))
                 Next
@@ -138,8 +138,8 @@ Partial Public Class Form1
         End Try
 
         Try
-            fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)            ' einlesen der Kontendatei der jeweiligen Firma
-            fgBilanz.LoadGrid(Bilanz_Speicherort & firmenindex, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)            ' einlesen der Kontendatei der jeweiligen Firma
+            fgBilanz.LoadGrid(Bilanz_Speicherort & firmenindex, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
         Catch
         End Try
 

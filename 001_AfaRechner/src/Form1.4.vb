@@ -11,7 +11,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Prüft Eingabe in Spalte 3 auf Zulässigkeit in % - und zulässigen Zahlenwert - nicht größer als 100% akzeptiert
     ''' </summary>
-    Private Sub fgBewA_cellchanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fgBewA_cellchanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgBew.CellChanged
         If e.Col = 1 Then
             Try
                 If fgBew(e.Row, 1) = "Vollabgang" Then

@@ -463,7 +463,7 @@ Partial Public Class Form1
         rbB()
     End Sub
 
-    Private Sub rb8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb1.CheckedChanged
+    Private Sub rb8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb8.CheckedChanged
         rbB()
     End Sub
 

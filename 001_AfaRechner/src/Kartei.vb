@@ -193,7 +193,7 @@ Module Kartei
                     .Margins.Right = 15
                 End With
 
-                fgfirma.LoadGrid(Firma_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgfirma.LoadGrid(Firma_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 Kopfzeile = fgfirma(firmenindex, 1)
 
                 ' {0} and {1} are filled with page number and page count in the footer.
@@ -260,7 +260,7 @@ Module Kartei
                     fg.Cols(col).UserData = IIf(col Mod ColPerPage = 0, "*", Nothing)
                 Next
 
-                Dim pdf As FlexPdfCreator = New FlexPdfCreator(fg)
+                Dim pdf As FlexPdfCreator = New FlexPdfCreator(fg, "", "", True)
                 pdf.Save(1)
 
             End If

@@ -11,7 +11,7 @@ Partial Module Rechenmodule1
     ''' <summary>
     ''' Berechnung Abschreibung ab 2011
     ''' </summary>
-    Private Sub aAfa(ByVal zeile As Integer, ByRef Afa_Datum As Date, ByVal Afa_Art As String, ByVal degr_AfaSatz As Double, ByVal Last_SafaJahr As Integer, ByVal fg As C1FlexGrid.C1FlexGrid)
+    Private Sub aAfa(ByVal zeile As Integer, ByRef Afa_Datum As Date, ByVal Afa_Art As String, ByVal degr_AfaSatz As Double, ByVal Last_SafaJahr As Integer, ByVal fg As C1FlexGrid)
         ' Reads row zeile - 1 throughout, so zeile must be at least 1. An exception only shows a
         ' message box and leaves this row partly written.
         Try

@@ -23,7 +23,7 @@ Module anlagenverzeichnisZ
                     .Margins.Left = 50
                     .Margins.Right = 50
                 End With
-                fg.LoadGrid(Firma_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fg.LoadGrid(Firma_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 ' The company name comes from column 1 of row firmenindex in the loaded
                 ' company file, and the year comes from Berechnen_Index3.
                 Kopfzeile = fg(firmenindex, 1) + vbTab + "Anlagenverzeichnis 31.12." + CType(Berechnen_Index3, String)
@@ -66,7 +66,7 @@ Module anlagenverzeichnisZ
                     ' there are no fixed columns.
                     fg_Sp.Cols(colIdx).UserData = IIf(colIdx Mod colHidden = 0, "*", Nothing)
                 Next
-                Dim fgpdf As New FlexPdfCreator(fg_Sp)
+                Dim fgpdf As New FlexPdfCreator(fg_Sp, "", "", True)
                 fgpdf.Save(1)
 
             ElseIf Berechnen_Index1 = 3 Then
