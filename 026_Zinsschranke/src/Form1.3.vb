@@ -246,7 +246,7 @@ Partial Public Class Form1
     ''' This recalculates on every keystroke in these four fields. Zinsvortrag and EBITDA_Vortrag do
     ''' not trigger a recalculation from here.
     ''' </summary>
-    Private Sub Text_change(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Gewinn.TextChanged, ZE.TextChanged, ZA.TextChanged, AFA.TextChanged
+    Private Sub Text_change(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Gewinn.TextChanged, ZE.TextChanged, ZA.TextChanged, AFA.TextChanged, Combo4.SelectedIndexChanged
         rechnen()
     End Sub
 

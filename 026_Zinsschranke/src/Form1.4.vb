@@ -117,7 +117,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click
+    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click, SpeichernUnterToolStripMenuItem.Click
         ' Moving focus away from the field being edited fires its Leave and LostFocus handlers.
         ' That turns an empty field into 0 and updates datenänderung before the save.
         EG.Focus()
@@ -161,7 +161,7 @@ Partial Public Class Form1
         Catch
         End Try
     End Sub
-    Private Sub speichernunter()
+    Private Sub speichernunter() Handles SpeichernUnterToolStripMenuItem1.Click
         Try
             Eingabedaten()
             SaveFileDialog1.Filter = "(*.ZSR)|*.ZSR"
@@ -195,7 +195,7 @@ Partial Public Class Form1
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
+    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click, NeuToolStripMenuItem.Click
 
         neu()
 
