@@ -1,4 +1,4 @@
-Partial Module TabelleA
+Public Partial Module TabelleA
 
 	''' <summary>
 	''' Gebühr is set before it is read. Rows 1 to 49, columns 1 and 2 of the grid are overwritten

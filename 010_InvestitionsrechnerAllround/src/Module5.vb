@@ -38,7 +38,7 @@ Module Module5
                     Amortdat = Amortdat - (AmortEnde * 30)
 
                     AmortDatum = DateAdd(DateInterval.Month, AmortEnde, CDate(fg(i - 1, 1)))
-                    AmortDatum = DateAdd(DateInterval.Day, Amortdat, AmortDatum)
+                    AmortDatum = DateAdd(DateInterval.Day, Amortdat, CDate(AmortDatum))
 
                     Amort_exist = True
                     Exit For

@@ -113,8 +113,8 @@ Public Class form_Neu
         Try
             ' Index 0 loads the StBVV file and any other value loads the StBGebV file. In Tabellen
             ' and rechnen, index 1 selects the routines without the _Neu suffix.
-            If Gebührenverordnung_index = 0 Then : Ge.LoadGrid(Ge_StBVV_Speicherort, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
-            Else : Ge.LoadGrid(Ge_StBGebV_Speicherort, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            If Gebührenverordnung_index = 0 Then : Ge.LoadGrid(Ge_StBVV_Speicherort, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            Else : Ge.LoadGrid(Ge_StBGebV_Speicherort, FileFormatEnum.Binary, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             End If
             Combo2.Items.Clear()
             Combo3.Items.Clear()
