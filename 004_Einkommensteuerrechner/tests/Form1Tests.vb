@@ -57,7 +57,7 @@ Public Class Form1Tests
     Public Sub Save_and_open_an_ESR_file_gives_back_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(Path.GetTempPath(), "est_test.ESR")
+                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "est_test.ESR")
                    If IO.File.Exists(file) Then IO.File.Delete(file)
                    Eingabe(f, "2005", "60000")
                    f.Combo2.SelectedIndex = 1

@@ -142,7 +142,7 @@ Public Class Form1Tests
     Public Sub Save_as_and_open_restore_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(Path.GetTempPath(), "ek02_test.EKB")
+                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "ek02_test.EKB")
                    If IO.File.Exists(file) Then IO.File.Delete(file)
                    f.r2.Checked = True
                    f.EK02.Text = "250000"

@@ -83,7 +83,7 @@ Public Class Form1Tests
     Public Sub Save_and_open_a_case_file()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(Path.GetTempPath(), "erbst2008_fall.ESS")
+                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "erbst2008_fall.ESS")
                    If IO.File.Exists(file) Then IO.File.Delete(file)
                    f.c1b.SelectedIndex = 12
                    f.Proz.Value = 50

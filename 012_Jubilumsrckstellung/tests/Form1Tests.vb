@@ -103,7 +103,7 @@ Public Class Form1Tests
     Public Sub Save_and_open_restore_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(Path.GetTempPath(), "jubi_test.JRS")
+                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "jubi_test.JRS")
                    If IO.File.Exists(file) Then IO.File.Delete(file)
                    Fill(f, 1, "01.01.2005", "31.12.2020", "25", "5000")
                    Ui.Files.Enqueue(file)
@@ -120,7 +120,7 @@ Public Class Form1Tests
                    Assert.Equal(25.0, CDbl(f.J_Jahre.Value))
                    Assert.Equal(5000.0, CDbl(f.Betrag.Value))
                    ' only the .JRS ending is taken
-                   Dim other = Path.Combine(Path.GetTempPath(), "jubi_test.txt")
+                   Dim other = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "jubi_test.txt")
                    IO.File.Copy(file, other, True)
                    Ui.Files.Enqueue(other)
                    f.ÖffnenToolStripMenuItem.PerformClick()

@@ -10,7 +10,7 @@ using Xunit;
 
 public class Form1Tests
 {
-    private static readonly string Datei = Path.Combine(Path.GetTempPath(), "kfz_test.Kfz");
+    private static readonly string Datei = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "kfz_test")).FullName, "kfz_test.Kfz");
 
     // Created and shown as Main does, from the default settings.
     private static Form1 Start()
@@ -306,7 +306,9 @@ public class Form1Tests
     {
         Ui.Run(() =>
         {
-            string fremd = Path.Combine(Path.GetTempPath(), "kfz_test.txt");
+            string ordner = Path.Combine(Path.GetTempPath(), "kfz_test");
+            Directory.CreateDirectory(ordner);
+            string fremd = Path.Combine(ordner, "kfz_test.txt");
             File.WriteAllText(fremd, "x");
             var f = Start();
             Ui.Files.Enqueue(fremd);

@@ -448,7 +448,7 @@ Partial Public Class Kfz_Finanzierung
                 Next
 
                 ' Offer B's rows are written directly below the last row copied from offer H.
-                rateanfang2 = fg_H.Rows.Count - 1
+                Dim rateanfang2 As Integer = fg_H.Rows.Count - 1
 
 
                 For i = 1 To fg_B.Rows.Count - 1

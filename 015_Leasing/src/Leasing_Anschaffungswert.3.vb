@@ -1,12 +1,6 @@
 Partial Public Class Leasing_Anschaffungswert
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' datenänderung is set by the leave handlers and cleared after save, load or discard.
-    ''' </summary>
-    Dim abbruch As Boolean
-    Dim datok As Boolean
-    Dim Dateiname As String
 
 
     'Prüfen

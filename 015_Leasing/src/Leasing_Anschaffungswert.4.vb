@@ -3,8 +3,6 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class Leasing_Anschaffungswert
     Inherits System.Windows.Forms.Form
 
-    Dim inhalt As String
-    Dim z As Integer
 
 #Region "Allgemein-öffnen/neu/speichern/drucken"
     ''' <summary>

@@ -5,7 +5,6 @@ Imports C1.Win.C1Input
 Partial Public Class Leasing_Anschaffungswert
     Inherits System.Windows.Forms.Form
 
-    Private i As Integer
 
     ''' <summary>
     ''' Validates all inputs and sets datok to True only when every check passes. It stops at the

@@ -1,7 +1,6 @@
 Partial Public Class Leasing_Sonderzahlung
     Inherits System.Windows.Forms.Form
 
-    Dim fehler As Boolean
 
 
     ''' <summary>

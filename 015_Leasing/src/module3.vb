@@ -1022,4 +1022,48 @@ Schleife:
         GoTo Schleife
     End Sub
 
+    ''' <summary>
+    ''' Interest scale over the date-sorted schedule. Per row: column 17 the interest days since the
+    ''' row before (Zinsart 0: ZinstagePANGV days over 360, otherwise actual days over 365), 18 the
+    ''' interest of that period on the balance (credit rate of column 9 on a positive balance, debit
+    ''' rate of column 12 on a negative one, from the latest condition row, column 5 = 0), 19 the
+    ''' interest accrued and not yet added, 20 the payment of column 4 and 21 the balance, to which
+    ''' the accrued interest is added on interest rows (column 5 = 2) and on the last row.
+    ''' </summary>
+    Sub zinsstaffelrechnen(ByRef fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal Zinsart As Byte)
+        Dim gutzins, kredzins, saldo, aufgelaufen, zinsen, jahrtage As Double
+        Dim tage As Object = 0
+        Dim kennung As Integer
+        jahrtage = 360
+        For r As Integer = 1 To fg.Rows.Count - 1
+            kennung = Val(fg(r, 5))
+            tage = 0
+            If r > 1 Then
+                If Zinsart = 0 Then
+                    ZinstagePANGV(fg(r - 1, 1), fg(r, 1), tage)
+                    jahrtage = 360
+                Else
+                    tage = DateDiff(DateInterval.Day, CDate(fg(r - 1, 1)), CDate(fg(r, 1)))
+                    jahrtage = 365
+                End If
+            End If
+            zinsen = saldo * IIf(saldo >= 0, gutzins, kredzins) / 100 * tage / jahrtage
+            aufgelaufen = aufgelaufen + zinsen
+            saldo = saldo + Val(fg(r, 4))
+            If kennung = 2 Or r = fg.Rows.Count - 1 Then
+                saldo = saldo + aufgelaufen
+                aufgelaufen = 0
+            End If
+            If kennung = 0 Then
+                gutzins = Val(fg(r, 9))
+                kredzins = Val(fg(r, 12))
+            End If
+            fg(r, 17) = tage
+            fg(r, 18) = zinsen
+            fg(r, 19) = aufgelaufen
+            fg(r, 20) = Val(fg(r, 4))
+            fg(r, 21) = saldo
+        Next
+    End Sub
+
 End Module

@@ -99,7 +99,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Save_as_new_open_and_save_round_trip_the_inputs()
-        Dim file = Path.Combine(Path.GetTempPath(), "psv_test.PSV")
+        Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "psv_test.PSV")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Ui.Run(Sub()
                    Dim f = Start("250", "30.06.")

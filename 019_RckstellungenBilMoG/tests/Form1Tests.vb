@@ -74,7 +74,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Save_open_new_print_and_Excel()
-        Dim datei = Path.Combine(Path.GetTempPath(), "rstg_test.RST")
+        Dim datei = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "rstg_test.RST")
         File.Delete(datei) : File.Delete(Export(".xls"))
         Ui.Run(Sub()
                    Dim f = Start()

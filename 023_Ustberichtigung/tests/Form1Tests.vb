@@ -124,7 +124,7 @@ Public Class Form1Tests
     Public Sub Job3_save_new_and_open_a_USK_case()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(Path.GetTempPath(), "ust023.USK")
+                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "ust023.USK")
                    If IO.File.Exists(file) Then IO.File.Delete(file)
                    f.Vorst_Gesamt.Value = 5000
                    f.Vorst_abgezogen.Value = 4000

@@ -179,7 +179,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub Save_as_save_open_and_new()
         Ui.Run(Sub()
-                   Dim datei = Path.Combine(Path.GetTempPath(), "zar_test.ZAR")
+                   Dim datei = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "zar_test.ZAR")
                    If File.Exists(datei) Then File.Delete(datei)
                    Dim f = Start()
                    Beispiel(f)

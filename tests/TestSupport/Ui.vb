@@ -122,7 +122,7 @@ Public NotInheritable Class Ui
                 PreviewPages.Add(CountPages(doc))
                 f.Close()
             ElseIf AllControls(f).Any(Function(c) c.GetType().Name = "MWFFileView") Then
-                If f IsNot _fileDialog Then Dialogs.Add(f.Text)
+                Dialogs.Add(f.Text)
                 AnswerFileDialog(f)
             ElseIf name.Contains("DialogForm") Then
                 ' print, page setup and other common dialogs
@@ -147,16 +147,8 @@ Public NotInheritable Class Ui
         Next
     End Function
 
-    Private Shared _fileDialog As Form
-    Private Shared _fileAnswer As String
-
     Private Shared Sub AnswerFileDialog(f As Form)
-        ' A dialog still open on a later tick (its folder was still loading) gets the same answer again.
-        If f IsNot _fileDialog Then
-            _fileDialog = f
-            _fileAnswer = If(Files.Count > 0, Files.Dequeue(), Nothing)
-        End If
-        Dim file = _fileAnswer
+        Dim file = If(Files.Count > 0, Files.Dequeue(), Nothing)
         If file Is Nothing Then
             f.DialogResult = DialogResult.Cancel
             Return
