@@ -13,18 +13,6 @@ Module Module1
     Public Reg(7)
 
     ''' <summary>
-    ''' Rounds half up by adding 0.5 and flooring with Int: 12.346 at 2 places gives 12.35.
-    ''' </summary>
-    Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
-        Dim faktor As Single
-        faktor = 10 ^ Kommastellen
-        zahl = zahl * faktor
-        zahl = zahl + 0.5
-        zahl = Int(zahl)
-        zahl = zahl / faktor
-    End Sub
-
-    ''' <summary>
     ''' Monatsende is True when dat1 is the last day of its month, e.g. 31.12.2006.
     ''' </summary>
     Public Sub monatsletzter(ByVal dat1 As Date, ByRef Monatsende As Boolean)
