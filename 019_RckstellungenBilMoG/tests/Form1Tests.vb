@@ -108,6 +108,24 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Pdf_export_writes_the_result_grid()
+        File.Delete(Export(".pdf")) : File.Delete(Export("_1.pdf"))
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Fill(f, "31.12.2014", "31.12.2029", "31.12.2009", "31.12.2029", "100000")
+                   f.Berechnen.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   ' saved once under its name, then the missing desktop opener gives the program's message
+                   Assert.Equal({"Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+               End Sub)
+        Dim pdf = File.ReadAllText(Export(".pdf"), Text.Encoding.ASCII)
+        Assert.StartsWith("%PDF", pdf)
+        Assert.Contains("/Type/Pages/Count 1", pdf)
+        Assert.Contains("/Subtype/Image", pdf)
+        Assert.False(File.Exists(Export("_1.pdf")))
+    End Sub
+
+    <Fact>
     Public Sub Rate_is_interpolated_between_whole_years()
         Ui.Run(Sub()
                    Dim f = Start()
