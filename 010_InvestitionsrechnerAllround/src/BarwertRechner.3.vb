@@ -154,7 +154,7 @@ Partial Public Class BarwertRechner
         Try
             combo1.Items.Clear()
             fgH.Clear()
-            fgH.LoadGrid(STO_Speicherort, FileFormatEnum.Binary, FileFlags.IncludeFixedCells, System.Text.Encoding.Default)
+            fgH.LoadGrid(STO_Speicherort, FileFormatEnum.TextComma, FileFlags.IncludeFixedCells, System.Text.Encoding.Default)
             For i = 1 To fgH.Rows.Count - 1
                 ' Only rows with a name in column 1 become choices. Row 0 is the fixed header.
                 If fgH(i, 1) <> "" Then
@@ -178,7 +178,7 @@ Partial Public Class BarwertRechner
             ' entry or type free text.
             merker = "|"
             ' The file name is the storage path followed by the selected table name.
-            fgQ.LoadGrid(fgC_Speicherort & combo1.Text, FileFormatEnum.Binary, FileFlags.IncludeFixedCells, System.Text.Encoding.Default)
+            fgQ.LoadGrid(fgC_Speicherort & combo1.Text, FileFormatEnum.TextComma, FileFlags.IncludeFixedCells, System.Text.Encoding.Default)
 
             For i = 1 To fgQ.Rows.Count - 1
                 If fgQ(i, 1) <> "" Then

@@ -316,9 +316,9 @@ Partial Public Class BarwertRechner
                 Dateiname_1 = IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
 
                 Feldname_dateinpfad_GewSt = Datei_Dir & "\InVR_GewStF_" & Dateiname_1
-                Feldname_dateinpfad_EST = Datei_Dir & "\InVR_EstF_" & Dateiname_1
-                Feldname_dateinpfad_KöSt = Datei_Dir & "\InVR_KöstF_" & Dateiname_1
-                Feldname_dateinpfad_GuV = Datei_Dir & "\InVR_EG_" & Dateiname_1
+                Feldname_dateinpfad_EST = Datei_Dir & "\InvR_EstF_" & Dateiname_1
+                Feldname_dateinpfad_KöSt = Datei_Dir & "\InvR_KöstF_" & Dateiname_1
+                Feldname_dateinpfad_GuV = Datei_Dir & "\InvR_EG_" & Dateiname_1
 
                 ' If any of these loads throws, the outer handler ends öffnen. At that point fgB,
                 ' Dateiname and the title already refer to the new file, while the remaining

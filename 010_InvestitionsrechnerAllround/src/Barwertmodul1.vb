@@ -59,11 +59,15 @@ Module Barwertmodul1
         fg2.Rows.Count = zahl + 1
     End Sub
 
-    ' Effective yield (PAngV: compounded yearly, actual days / 365) of the cash column 4 of fg,
-    ' found by halving the interval from -99.99 % to 1000 %. Meldung shows a message when none exists.
+    ' Effective yield (PAngV: compounded yearly, actual days / 365) of the cash column 4 of fg: the
+    ' first rate from -50 % upwards (1 % steps, up to 1000 %) at which the present value changes
+    ' sign, refined by halving. Meldung shows a message when none exists.
     Sub effzinsglobal(ByVal fg As C1FlexGrid, ByVal effzart As Byte, ByRef fg2 As C1FlexGrid, ByRef effzins1 As Double, ByRef existiert As Boolean, ByVal Meldung As Boolean)
-        Dim u As Double = -99.99, o As Double = 1000, m As Double
-        existiert = Math.Sign(Kapitalwert(fg, u)) <> Math.Sign(Kapitalwert(fg, o))
+        Dim u As Double = -50, o As Double = -49, m As Double
+        Do Until o > 1000 OrElse Math.Sign(Kapitalwert(fg, u)) <> Math.Sign(Kapitalwert(fg, o))
+            u = o : o += 1
+        Loop
+        existiert = o <= 1000
         If Not existiert Then
             If Meldung Then MsgBox("Es konnte kein eindeutiger Effektivzinssatz ermittelt werden", , "Zahlungsreihe")
             Exit Sub

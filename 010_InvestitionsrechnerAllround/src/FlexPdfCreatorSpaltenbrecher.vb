@@ -66,13 +66,13 @@ Public Class FlexPdfCreatorSpaltenbrecher
                 Try
                     myError = False
                     pdf.Save(dateiname & ".pdf")
-                    Process.Start(dateiname + ".pdf")
                 Catch ex As System.Exception
                     myError = True
                     i = i + 1
                     dateiname = Excel_Speicherort + "_" & i
                 End Try
             Loop While myError = True
+            Process.Start(dateiname + ".pdf")
 
 
         Catch
