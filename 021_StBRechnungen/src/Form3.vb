@@ -246,6 +246,7 @@ Public Class form3
             End If
 
             If syvibex Then
+                FRK()
                 Try
                     Dim dateiname, dateiname2 As String
                     dateiname = My.Application.Info.DirectoryPath & "\Prideno2.ico"
@@ -265,7 +266,6 @@ Public Class form3
                     prog = 2
                     Me.Text = Modulname & Programmname & Einzel_Vers
                 End If
-                FRK()
                 If KZOT = False Then
                     Me.ToolStripStatusLabel1.Text = "Testversion"
                 Else

@@ -125,6 +125,7 @@ Public Class form_Neu
                 Else
                     Combo2.Items.Add(Ge.Item(z, 1).PadRight(14) & " " & Ge.Item(z, 2))
                     Combo3.Items.Add(Ge.Item(z, 1))
+                    If Ge.Item(z, 1) = "§ 35 Nr 1a" Then Abschlussarbeiten_index = z - 1
                 End If
             Loop
             GroupBox3.Visible = False
