@@ -158,7 +158,8 @@ Public Class BarwertRechnerTests
                    Assert.Equal("12.06.2022", f.Amort_Dat.Text)
                    ' -2.386 on 31.12.2022 (719 days: 1,12 × (1 + 359 × 0,12/360)) and 31.12.2023
                    Assert.Equal("-81,08", f.ErgnSt_.Text)
-                   Assert.Equal("11,18018 %", f.ErgEffnSt_.Text)
+                   ' yield by the 30,41667-day month rule: 719 days = 1 year 11 months 29 days → (365 + 11 × 30,41667 + 29)/365
+                   Assert.Equal("11,17573 %", f.ErgEffnSt_.Text)
                    Assert.Equal("Nein", f.Amort_DatnSt.Text)
                    Assert.True(f.GroupBox3.Visible)
                    Assert.Equal("Mehr-Steuern", f.fgEff(f.fgEff.Rows.Count - 1, 2))

@@ -745,9 +745,10 @@ Module Barwertmodul1
     ''' <summary>
     ''' Finds the rate at which the chosen convention values the series at zero. effzart 0 uses the
     ''' future value, 1 ZinstagePANGV days over 360, 2 calendar days over 365, and 3 the
-    ''' 30.4166666-day month rule. effzins1 returns the rate in percent.
+    ''' 30.4166666-day month rule. effzins1 returns the rate in percent; Meldung False keeps its
+    ''' two messages back.
     ''' </summary>
-    Sub effzinsglobal(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal effzart As Byte, ByRef fg2 As C1.Win.C1FlexGrid.C1FlexGrid, ByRef effzins1 As Double, ByRef Existiert As Boolean)
+    Sub effzinsglobal(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal effzart As Byte, ByRef fg2 As C1.Win.C1FlexGrid.C1FlexGrid, ByRef effzins1 As Double, ByRef Existiert As Boolean, Optional ByVal Meldung As Boolean = True)
         Dim i, Jahre, Abzins360, q2, sucher, sucher2, xx As Integer
         Dim Faktor, FVAbgez1, rechnen1, minzins, maxzins, minFVAbgez, maxFVAbgez As Double
         Dim minmaxzins, minmaxmax, maxmaxmin, minmaxmin, FVAbsolut As Double
@@ -772,7 +773,7 @@ Module Barwertmodul1
             Next
             If sucher2 < 1 Then
                 text = "Es gibt nur Ein- bzw. nur Auszahlungen. Ein Effektivzinssatz existiert nicht !"
-                erg = (MsgBox(text, MsgBoxStyle.OkOnly, "Zahlungsreihe"))
+                If Meldung Then erg = (MsgBox(text, MsgBoxStyle.OkOnly, "Zahlungsreihe"))
                 effzins1 = 0
                 Existiert = False
                 Exit Sub
@@ -909,7 +910,7 @@ Module Barwertmodul1
             If Math.Abs(maxFVAbgez) > 1 Then
                 text = "Es konnte kein eindeutiger Effektivzinssatz ermittelt werden"
                 Existiert = False
-                erg = MsgBox(text, MsgBoxStyle.OkOnly, "Zahlungsreihe")
+                If Meldung Then erg = MsgBox(text, MsgBoxStyle.OkOnly, "Zahlungsreihe")
                 rechnen1 = 0
                 Exit Sub
             End If

@@ -1,6 +1,8 @@
 Imports C1.Win.C1FlexGrid
 
-Module Barwertmodul1
+' The rest of Barwertmodul1 (taken by link from 017): the investment's payment series and its
+' present value with the derivation text.
+Partial Module Barwertmodul1
     ' Writes one row per payment, from DAtum1 every abstand months up to Enddatum, into fg from row
     ' startzeile on: col 1 date, 2 P&L amount, 4 cash, 7 and 8 text. Both amounts rise by
     ' Dynprozent after each full year.
@@ -58,30 +60,4 @@ Module Barwertmodul1
         Next i
         fg2.Rows.Count = zahl + 1
     End Sub
-
-    ' Effective yield (PAngV: compounded yearly, actual days / 365) of the cash column 4 of fg: the
-    ' first rate from -50 % upwards (1 % steps, up to 1000 %) at which the present value changes
-    ' sign, refined by halving. Meldung shows a message when none exists.
-    Sub effzinsglobal(ByVal fg As C1FlexGrid, ByVal effzart As Byte, ByRef fg2 As C1FlexGrid, ByRef effzins1 As Double, ByRef existiert As Boolean, ByVal Meldung As Boolean)
-        Dim u As Double = -50, o As Double = -49, m As Double
-        Do Until o > 1000 OrElse Math.Sign(Kapitalwert(fg, u)) <> Math.Sign(Kapitalwert(fg, o))
-            u = o : o += 1
-        Loop
-        existiert = o <= 1000
-        If Not existiert Then
-            If Meldung Then MsgBox("Es konnte kein eindeutiger Effektivzinssatz ermittelt werden", , "Zahlungsreihe")
-            Exit Sub
-        End If
-        For z = 1 To 100
-            m = (u + o) / 2
-            If Math.Sign(Kapitalwert(fg, m)) = Math.Sign(Kapitalwert(fg, u)) Then u = m Else o = m
-        Next
-        effzins1 = m
-    End Sub
-
-    Private Function Kapitalwert(ByVal fg As C1FlexGrid, ByVal Zins As Double) As Double
-        For i = 1 To fg.Rows.Count - 1
-            Kapitalwert += fg(i, 4) / (1 + Zins / 100) ^ (DateDiff(DateInterval.Day, CDate(fg(1, 1)), CDate(fg(i, 1))) / 365)
-        Next
-    End Function
 End Module
