@@ -6,7 +6,7 @@ Imports Datumsrechner
 
 Public Class Form1Tests
 
-    Private Shared ReadOnly AppData As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Datumsrechner_ALLEVIO")
+    Private Shared ReadOnly AppData As String = Ui.AppData("Datumsrechner_ALLEVIO")
     Private Const Expiry As String = "Die Programmversion ist ungültig. Prüfen Sie, ob ein Update existiert"
 
     ''' <summary>
@@ -19,29 +19,16 @@ Public Class Form1Tests
         For Each n In {"Aufbewahrungsfristen.xls", "Prideno2.ico"}
             If Not File.Exists(Path.Combine(AppData, n)) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n))
         Next
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
+        Dim f = Ui.Fresh(Of Form1)()
         Ui.Reset()
         Return f
     End Function
 
-    ''' <summary>Answers the next showing of a program dialog (ÜbSchrift, Steuerartenauswahl).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                act(d)
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Shared Sub Headline(text As String)
-        WhenShown(Of ÜbSchrift)(Sub(d)
-                                    d.Plus_Headline.Text = text
-                                    If text = "" Then d.Cancel_Button.PerformClick() Else d.OK_Button.PerformClick()
-                                End Sub)
+        Ui.WhenShown(Of ÜbSchrift)(Sub(d)
+                                       d.Plus_Headline.Text = text
+                                       If text = "" Then d.Cancel_Button.PerformClick() Else d.OK_Button.PerformClick()
+                                   End Sub)
     End Sub
 
     Private Shared Function Row(g As C1FlexGrid, col As Integer, startsWith As String) As Integer
@@ -324,8 +311,7 @@ Public Class Form1Tests
     Public Sub Year_calendar_with_tax_dates_chosen_and_saved()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim settings = Path.Combine(AppData, "EinstellungenB")
-                   If File.Exists(settings) Then File.Delete(settings)
+                   Dim settings = Ui.Deleted(Path.Combine(AppData, "EinstellungenB"))
                    f.TabA.SelectedIndex = 0
                    f.TabA.SelectedIndex = 1
                    f.JahrK.Value = 2026
@@ -333,14 +319,14 @@ Public Class Form1Tests
                    ' 2026: 261 weekdays, 10 of the holidays (all states) fall on one
                    Assert.Equal("Arbeitstage: 251", f.Label4.Text)
                    Assert.Equal(1, CInt(f.grid(1, 4)))
-                   WhenShown(Of Steuerartenauswahl)(Sub(d)
-                                                        d.Check1.Checked = True : d.Combo1.SelectedIndex = 0 : d.CheckVA.Checked = False
-                                                        d.Check2.Checked = False : d.Combo2.SelectedIndex = 1
-                                                        For Each c In {d.check3, d.check4, d.check5, d.check6, d.check7, d.Check8}
-                                                            c.Checked = False
-                                                        Next
-                                                        d.Button1.PerformClick()
-                                                    End Sub)
+                   Ui.WhenShown(Of Steuerartenauswahl)(Sub(d)
+                                                           d.Check1.Checked = True : d.Combo1.SelectedIndex = 0 : d.CheckVA.Checked = False
+                                                           d.Check2.Checked = False : d.Combo2.SelectedIndex = 1
+                                                           For Each c In {d.check3, d.check4, d.check5, d.check6, d.check7, d.Check8}
+                                                               c.Checked = False
+                                                           Next
+                                                           d.Button1.PerformClick()
+                                                       End Sub)
                    f.Steuertermine.PerformClick()
                    ' VAT return for December due 10.01.2026, a Saturday: Monday 12.01., 3 days' grace to 15.01.
                    Assert.Equal(13, f.fgE.Rows.Count)
@@ -386,8 +372,7 @@ Public Class Form1Tests
                    Dim f = Start()
                    f.TabA.SelectedIndex = 0
                    f.TabA.SelectedIndex = 1
-                   Dim file = Path.Combine(AppData, "Datumsrechner_ALLEVIO.pdf")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(Path.Combine(AppData, "Datumsrechner_ALLEVIO.pdf"))
                    Headline("Mandant Muster")
                    f.JahreskalenderToolStripMenuItem.PerformClick()
                    Assert.StartsWith("Mandant Muster" & vbLf, Module1.Kopfzeile)
@@ -406,14 +391,12 @@ Public Class Form1Tests
                    f.StDat.Value = #3/15/2020#
                    f.EDAt.Value = #1/10/2024#
                    f.Button2.PerformClick()
-                   Dim file = Path.Combine(AppData, "Datumsrechner_ALLEVIO.xls")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(Path.Combine(AppData, "Datumsrechner_ALLEVIO.xls"))
                    Headline("")
                    f.Excelexport_R.PerformClick()
                    Assert.Equal(vbLf & "Anzahl Tage berechnen" & vbLf, Module1.Kopfzeile)
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    Assert.Equal("1396 :", back(4, 2))
                    ' the calendar's export gives the grid back its fixed row and column
                    Ui.Reset()

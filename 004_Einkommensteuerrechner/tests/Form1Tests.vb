@@ -1,5 +1,3 @@
-Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Einkommensteuerrechner
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -7,10 +5,7 @@ Imports Einkommensteuerrechner
 Public Class Form1Tests
 
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.NeuToolStripMenuItem.PerformClick()
-        Return f
+        Return Ui.Fresh(Of Form1)(Sub(f) f.NeuToolStripMenuItem.PerformClick())
     End Function
 
     Private Shared Sub Eingabe(f As Form1, jahr As String, zve As String)
@@ -27,7 +22,7 @@ Public Class Form1Tests
     End Function
 
     Private Shared Function Datei(ext As String) As String
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Einkommensteuer_Rechner", "ExcelExport" & ext)
+        Return Ui.AppData("Einkommensteuer_Rechner", "ExcelExport" & ext)
     End Function
 
     <Fact>
@@ -57,8 +52,7 @@ Public Class Form1Tests
     Public Sub Save_and_open_an_ESR_file_gives_back_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "est_test.ESR")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("est_test.ESR")
                    Eingabe(f, "2005", "60000")
                    f.Combo2.SelectedIndex = 1
                    f.combo3.SelectedIndex = 2
@@ -100,8 +94,7 @@ Public Class Form1Tests
     Public Sub Pdf_export_writes_a_pdf()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Datei(".pdf")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(Datei(".pdf"))
                    Eingabe(f, "2016", "50000")
                    f.Berechnen.PerformClick()
                    f.Export.PerformClick()
@@ -115,15 +108,13 @@ Public Class Form1Tests
     Public Sub Excel_export_writes_inputs_and_results()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Datei(".xls")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(Datei(".xls"))
                    Eingabe(f, "2016", "50000")
                    f.Berechnen.PerformClick()
                    f.ToolStripExcel.PerformClick()
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fg.Rows.Fixed)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    Dim texte = Enumerable.Range(0, back.Rows.Count).Select(Function(r) CStr(back(r, 1))).ToList()
                    Assert.Contains("zu versteuerndes Einkommen", texte)
                    Assert.Equal("12.636,00 €", CStr(back(texte.LastIndexOf("Einkommensteuer"), 2)))

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports EK02
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -9,10 +7,7 @@ Public Class Form1Tests
     Private Const Trial As String = "In der Testversion werden einige Eingabefelder überschrieben:"
 
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.ToolStripButtonNeu.PerformClick()
-        Return f
+        Return Ui.Fresh(Of Form1)(Sub(f) f.ToolStripButtonNeu.PerformClick())
     End Function
 
     ''' <summary>Credit of 100.000 € (§ 37), balance date 31.12., German method, no rounding.</summary>
@@ -142,8 +137,7 @@ Public Class Form1Tests
     Public Sub Save_as_and_open_restore_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "ek02_test.EKB")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("ek02_test.EKB")
                    f.r2.Checked = True
                    f.EK02.Text = "250000"
                    f.Bilstichtag.Text = "30.06."
@@ -186,8 +180,7 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Credit100000()
                    Ui.Reset()
-                   Dim file = ExportPath(".pdf")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(ExportPath(".pdf"))
                    f.Export.PerformButtonClick()
                    ' Mono hands no document to the desktop's opener (README): the export's own message
                    Assert.Equal({"Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
@@ -200,12 +193,10 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Credit100000()
                    Ui.Reset()
-                   Dim file = ExportPath(".xls")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(ExportPath(".xls"))
                    f.ToolStripExcel.PerformButtonClick()
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    Assert.Equal(13, back.Rows.Count)
                    Assert.Equal("Bilanzsansatz", back(0, 2))
                    Assert.Equal(57158.76, CDbl(back(1, 2)), 2)
@@ -214,6 +205,6 @@ Public Class Form1Tests
 
     Private Shared Function ExportPath(ext As String) As String
         ' the export helpers are 006's and write to its Excel_Speicherort
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
+        Return Ui.AppData("Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
     End Function
 End Class

@@ -1,6 +1,4 @@
-Imports System.IO
 Imports System.Reflection
-Imports C1.Win.C1FlexGrid
 Imports ErbSt2008
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -10,10 +8,7 @@ Public Class Form1Tests
     Private Const Trial As String = "In der Testversion werden einige Eingabefelder überschrieben:" & vbCr & "Verhältnis zum Schenker = Nichte" & vbCr & "Vorgang = Schenkung"
 
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.ToolStripButtonNeu.PerformClick()
-        Return f
+        Return Ui.Fresh(Of Form1)(Sub(f) f.ToolStripButtonNeu.PerformClick())
     End Function
 
     ' A gift of 100.000 € in securities, dated under the new law (2012) and under the old law (2008).
@@ -83,8 +78,7 @@ Public Class Form1Tests
     Public Sub Save_and_open_a_case_file()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "erbst2008_fall.ESS")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("erbst2008_fall.ESS")
                    f.c1b.SelectedIndex = 12
                    f.Proz.Value = 50
                    f.Erbdatum.Value = #3/1/2011#
@@ -125,8 +119,7 @@ Public Class Form1Tests
     Public Sub Pdf_export_writes_a_pdf()
         Ui.Run(Sub()
                    Dim f = Computed()
-                   Dim file = DataPath(".pdf")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(DataPath(".pdf"))
                    Ui.Reset()
                    f.Export.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the export's own message
@@ -139,13 +132,11 @@ Public Class Form1Tests
     Public Sub Excel_export_writes_the_result_rows()
         Ui.Run(Sub()
                    Dim f = Computed()
-                   Dim file = DataPath(".xls")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(DataPath(".xls"))
                    Ui.Reset()
                    f.ToolStripExcel.PerformClick()
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    Assert.Equal("zu zahlende Steuer", back(46, 1))
                    Assert.Equal(13750.0, CDbl(back(46, 2)))
                End Sub)
@@ -211,6 +202,6 @@ Public Class Form1Tests
     End Function
 
     Private Shared Function DataPath(ext As String) As String
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
+        Return Ui.AppData("Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
     End Function
 End Class

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Ertragswertverfahren
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -8,10 +7,7 @@ Public Class Form1Tests
 
     ''' <summary>The program's form after its start (trial mode), with a new case: 2014, GmbH, 3 plan years.</summary>
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.NeuToolStripMenuItem.PerformClick()
-        Return f
+        Return Ui.Fresh(Of Form1)(Sub(f) f.NeuToolStripMenuItem.PerformClick())
     End Function
 
     <Fact>
@@ -52,21 +48,18 @@ Public Class Form1Tests
                    Assert.True(Ui.PreviewPages(0) >= 1)
                    Assert.Empty(Ui.Messages)
 
-                   Dim pdf = ExportPath(".pdf")
-                   If File.Exists(pdf) Then File.Delete(pdf)
+                   Dim pdf = Ui.Deleted(ExportPath(".pdf"))
                    f.Export.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the export's own message
                    Assert.Equal({"Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                    Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
 
                    Ui.Reset()
-                   Dim xls = ExportPath(".xls")
-                   If File.Exists(xls) Then File.Delete(xls)
+                   Dim xls = Ui.Deleted(ExportPath(".xls"))
                    f.ToolStripExcel.PerformClick()
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fg2.Rows.Fixed)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
+                   Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Unternehmenswert", back(23, 0))
                    Assert.Equal(CDbl(f.fg2(23, 1)), CDbl(back(23, 1)), 2)
                End Sub)
@@ -180,6 +173,6 @@ Public Class Form1Tests
 
     Private Shared Function ExportPath(ext As String) As String
         ' the export helpers are 006's and write to its Excel_Speicherort
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
+        Return Ui.AppData("Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
     End Function
 End Class

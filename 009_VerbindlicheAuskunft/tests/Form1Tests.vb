@@ -1,5 +1,3 @@
-Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports VerbindlicheAuskunft
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -7,8 +5,7 @@ Imports VerbindlicheAuskunft
 Public Class Form1Tests
 
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Return Ui.Show(Of Form1)()
+        Return Ui.Fresh(Of Form1)()
     End Function
 
     <Fact>
@@ -58,14 +55,12 @@ Public Class Form1Tests
     Public Sub Excel_export_writes_the_table_rows()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = ErbSt2008Path(".xls")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(ErbSt2008Path(".xls"))
                    f.ToolStripExcel.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the export's own message
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fg.Rows.Fixed)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    Assert.Equal(f.fg.Rows.Count, back.Rows.Count)
                    Assert.Equal("Gebühr  €", back(0, 2))
                    Dim last = f.fg.Rows.Count - 1
@@ -77,8 +72,7 @@ Public Class Form1Tests
     Public Sub Pdf_export_writes_a_pdf()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = ErbSt2008Path(".pdf")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(ErbSt2008Path(".pdf"))
                    f.Export.PerformClick()
                    Assert.Equal({"Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                    Assert.StartsWith("%PDF", IO.File.ReadAllText(file).Substring(0, 4))
@@ -87,6 +81,6 @@ Public Class Form1Tests
 
     Private Shared Function ErbSt2008Path(ext As String) As String
         ' the export helpers are 006's and write to its Excel_Speicherort
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
+        Return Ui.AppData("Erbschaftsteuer_Rechner", "Erbschaftsteuerrechner" & ext)
     End Function
 End Class

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Investitionszulagenrechner
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -16,9 +14,7 @@ Public Class Form1Tests
     Private Shared Function Start(Optional rechtsform As Integer = 0, Optional akPlan As Double = 100000,
                                   Optional akIst As Double = 100000, Optional rlSumme As Double = 0,
                                   Optional einkommen As Double = 100000) As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.ToolStripButtonNeu.PerformClick()
+        Dim f = Ui.Fresh(Of Form1)(Sub(x) x.ToolStripButtonNeu.PerformClick())
         f.TabC.SelectedIndex = 0
         f.Combo1.SelectedIndex = rechtsform
         f.Planjahr.Focus()
@@ -43,26 +39,7 @@ Public Class Form1Tests
 
     ''' <summary>Runs the calculation and hands the shown result dialog to act, then closes it.</summary>
     Private Shared Sub Calculate(f As Form1, act As Action(Of Ergebnisse))
-        Dim shown As Boolean, err As Exception = Nothing
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of Ergebnisse)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                shown = True
-                                Try
-                                    act(d)
-                                Catch ex As Exception
-                                    err = ex
-                                Finally
-                                    d.Button1.PerformClick()
-                                End Try
-                            End Sub
-        tm.Start()
-        f.Berechnen.PerformClick()
-        tm.Stop()
-        Assert.True(shown, "Ergebnisse not shown: " & f.TTs.Text)
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        Assert.True(Ui.Shows(AddressOf f.Berechnen.PerformClick, act, Sub(d) d.Button1.PerformClick()), "Ergebnisse not shown: " & f.TTs.Text)
     End Sub
 
     <Fact>
@@ -93,10 +70,7 @@ Public Class Form1Tests
     Public Sub Results_print_and_export_to_excel_and_pdf()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim xls = Exported(".xls"), pdf = Exported(".pdf")
-                   For Each file In {xls, pdf}
-                       If IO.File.Exists(file) Then IO.File.Delete(file)
-                   Next
+                   Dim xls = Ui.Deleted(Exported(".xls")), pdf = Ui.Deleted(Exported(".pdf"))
                    Calculate(f, Sub(d)
                                     Ui.Reset()
                                     d.p.PerformClick()
@@ -110,8 +84,7 @@ Public Class Form1Tests
                                     ' Mono hands no document to the desktop's opener (README): the program's own message
                                     Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                                     Assert.Equal(1, d.fg5.Rows.Fixed)
-                                    Dim back As New C1FlexGrid()
-                                    back.LoadExcel(xls)
+                                    Dim back = Ui.ReadExcel(xls)
                                     Assert.Equal("Investitonsabzugsbetrag § 7g(1)", back(18, 0))
                                     Assert.Equal(-20000.0, back(18, 1))
 
@@ -190,6 +163,6 @@ Public Class Form1Tests
 
     Private Shared Function Exported(ext As String) As String
         ' 006's Module1 names the data folder; Ergebnisse names the file
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Erbschaftsteuer_Rechner", "Investitionsabzugsbetrag" & ext)
+        Return Ui.AppData("Erbschaftsteuer_Rechner", "Investitionsabzugsbetrag" & ext)
     End Function
 End Class

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Jubiläumsrückstellung
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -29,7 +27,7 @@ Public Class Form1Tests
 
     Private Shared Function ExportPath(ext As String) As String
         ' the export helpers are 010's and write to its Excel_Speicherort
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Investitionsrechner", "Investitionsrechner" & ext)
+        Return Ui.AppData("Investitionsrechner", "Investitionsrechner" & ext)
     End Function
 
     <Fact>
@@ -103,8 +101,7 @@ Public Class Form1Tests
     Public Sub Save_and_open_restore_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "jubi_test.JRS")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("jubi_test.JRS")
                    Fill(f, 1, "01.01.2005", "31.12.2020", "25", "5000")
                    Ui.Files.Enqueue(file)
                    f.SpeichernUnterToolStripMenuItem1.PerformClick()
@@ -120,7 +117,7 @@ Public Class Form1Tests
                    Assert.Equal(25.0, CDbl(f.J_Jahre.Value))
                    Assert.Equal(5000.0, CDbl(f.Betrag.Value))
                    ' only the .JRS ending is taken
-                   Dim other = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "jubi_test.txt")
+                   Dim other = Ui.TestFile("jubi_test.txt")
                    IO.File.Copy(file, other, True)
                    Ui.Files.Enqueue(other)
                    f.ÖffnenToolStripMenuItem.PerformClick()
@@ -145,15 +142,13 @@ Public Class Form1Tests
     Public Sub Excel_export_writes_the_calculation()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = ExportPath(".xls")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(ExportPath(".xls"))
                    Fill(f, 0, "01.01.2005", "31.12.2020", "25", "5000")
                    f.ToolStripExcel.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the export's own message
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fgR.Rows.Fixed)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    Assert.Equal("Höhe der Zuwendung", back(4, 1))
                    Assert.Equal(2410.0, back(5, 2))
                End Sub)
@@ -163,8 +158,7 @@ Public Class Form1Tests
     Public Sub Pdf_export_writes_a_pdf()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = ExportPath(".pdf")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.Deleted(ExportPath(".pdf"))
                    Fill(f, 0, "01.01.2005", "31.12.2020", "25", "5000")
                    f.PDF_Export.PerformClick()
                    Assert.Equal({"Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())

@@ -1,7 +1,6 @@
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
-using C1.Win.C1FlexGrid;
 using Kfz_Eigenverbrauch;
 using TestSupport;
 using Xunit;
@@ -10,7 +9,7 @@ using Xunit;
 
 public class Form1Tests
 {
-    private static readonly string Datei = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "kfz_test")).FullName, "kfz_test.Kfz");
+    private static readonly string Datei = Ui.TestFile("kfz_test.Kfz");
 
     // Created and shown as Main does, from the default settings.
     private static Form1 Start()
@@ -189,8 +188,7 @@ public class Form1Tests
             f.ToolStripExcel.PerformButtonClick();
             // Mono hands no document to the desktop's opener (README): the program's own message
             Assert.StartsWith("Fehler: ", f.TTs.Text);
-            var back = new C1FlexGrid();
-            back.LoadExcel(ergebnis);
+            var back = Ui.ReadExcel(ergebnis);
             Assert.Equal(3600.0, back[2, 2]);                            // 1 % × 30.000 × 12
             f.EingabedatenToolStripMenuItem1.PerformClick();
             back.LoadExcel(eingabe);
@@ -306,9 +304,7 @@ public class Form1Tests
     {
         Ui.Run(() =>
         {
-            string ordner = Path.Combine(Path.GetTempPath(), "kfz_test");
-            Directory.CreateDirectory(ordner);
-            string fremd = Path.Combine(ordner, "kfz_test.txt");
+            string fremd = Ui.TestFile("kfz_test.txt");
             File.WriteAllText(fremd, "x");
             var f = Start();
             Ui.Files.Enqueue(fremd);

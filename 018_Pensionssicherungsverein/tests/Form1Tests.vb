@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Drawing
 Imports Pensionssicherungsverein
 
@@ -15,9 +14,7 @@ Public Class Form1Tests
     Private Shared ReadOnly Salmon As Color = Color.FromArgb(255, 160, 122)
 
     Private Shared Function Start(rate As String, stichtag As String) As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.ToolStripButtonNeu.PerformClick()
+        Dim f = Ui.Fresh(Of Form1)(Sub(x) x.ToolStripButtonNeu.PerformClick())
         f.Rate.Text = rate
         f.Bilstichtag.Text = stichtag
         Return f
@@ -99,8 +96,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Save_as_new_open_and_save_round_trip_the_inputs()
-        Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "psv_test.PSV")
-        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim file = Ui.TestFile("psv_test.PSV")
         Ui.Run(Sub()
                    Dim f = Start("250", "30.06.")
                    f.combo1.SelectedIndex = 3
@@ -144,20 +140,12 @@ Public Class Form1Tests
                    Dim f = Start("100", "31.12.")
                    f.Berechnen.PerformClick()
                    Dim pages As New List(Of String)
-                   Dim t As New Timer With {.Interval = 100}
-                   AddHandler t.Tick, Sub()
-                                          Dim d = Application.OpenForms.OfType(Of Druckvorschau)().FirstOrDefault()
-                                          If d Is Nothing OrElse Not d.Visible Then Return
-                                          t.Stop()
-                                          Dim doc = d.Form2.Document
-                                          For i = 0 To doc.Pages.Count - 1
-                                              pages.Add(doc.Pages(i).Text)
-                                          Next
-                                          d.Close()
-                                      End Sub
-                   t.Start()
-                   f.p.PerformClick()
-                   t.Dispose()
+                   Ui.Shows(Of Druckvorschau)(AddressOf f.p.PerformClick, Sub(d)
+                                                                              Dim doc = d.Form2.Document
+                                                                              For i = 0 To doc.Pages.Count - 1
+                                                                                  pages.Add(doc.Pages(i).Text)
+                                                                              Next
+                                                                          End Sub, Sub(d) d.Close())
                    Dim text = pages.Single()
                    Assert.StartsWith("Beiträge zu Pensionssicherungsvereinen", text)
                    Assert.Contains("Ansatz StB 5,5%", text)

@@ -13,8 +13,7 @@ Public Class Form1Tests
         ' the program reads the table from its own folder, under the test host a shadow copy
         Dim ziel = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), Tabelle)
         If Not File.Exists(ziel) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Tabelle), ziel)
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
+        Dim f = Ui.Fresh(Of Form1)()
         f.TabA.SelectedTab = f.TabPage2
         Ui.Pump()
         f.Button1.PerformClick()
@@ -32,7 +31,7 @@ Public Class Form1Tests
     End Sub
 
     Private Shared Function Export(ext As String) As String
-        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "RStG_BilMoG", "modulname" & ext)
+        Return Ui.AppData("RStG_BilMoG", "modulname" & ext)
     End Function
 
     <Fact>
@@ -74,8 +73,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Save_open_new_print_and_Excel()
-        Dim datei = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "rstg_test.RST")
-        File.Delete(datei) : File.Delete(Export(".xls"))
+        Dim datei = Ui.TestFile("rstg_test.RST")
+        File.Delete(Export(".xls"))
         Ui.Run(Sub()
                    Dim f = Start()
                    Fill(f, "31.12.2014", "31.12.2029", "31.12.2009", "31.12.2029", "100000")

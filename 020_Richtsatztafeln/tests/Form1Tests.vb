@@ -6,7 +6,7 @@ Imports Richtsatztafeln
 
 Public Class Form1Tests
 
-    Private Shared ReadOnly AppData As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Richtsatzrechner_ALLEVIO")
+    Private Shared ReadOnly AppData As String = Ui.AppData("Richtsatzrechner_ALLEVIO")
     Private Const OnlyYellow As String = "Eine Eingabe ist nur in den gelben Feldern möglich !"
 
     ''' <summary>
@@ -18,24 +18,17 @@ Public Class Form1Tests
         For Each n In {"RT2014.xls", "Prideno2.ico", "ALLEVIO.ico"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n), True)
         Next
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.ToolStripButtonNeu.PerformClick()
+        Dim f = Ui.Fresh(Of Form1)(Sub(x) x.ToolStripButtonNeu.PerformClick())
         Ui.Reset()
         Return f
     End Function
 
     ''' <summary>Answers the next headline dialog with the given text.</summary>
     Private Shared Sub Headline(text As String)
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of ÜbSchrift)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                d.Plus_Headline.Text = text
-                                d.OK_Button.PerformClick()
-                            End Sub
-        tm.Start()
+        Ui.WhenShown(Of ÜbSchrift)(Sub(d)
+                                       d.Plus_Headline.Text = text
+                                       d.OK_Button.PerformClick()
+                                   End Sub)
     End Sub
 
     ''' <summary>Types the amounts into the yellow cells of the summary and leaves the cell.</summary>
@@ -290,16 +283,13 @@ Public Class Form1Tests
                    Dim f = Start()
                    f.TabC.SelectedIndex = 0
                    f.Mandant.Text = "Muster"
-                   Dim xls = Path.Combine(AppData, "Richtsatzrechner.xls")
-                   Dim pdf = Path.Combine(AppData, "Richtsatzrechner.pdf")
-                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
-                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   Dim xls = Ui.Deleted(Path.Combine(AppData, "Richtsatzrechner.xls"))
+                   Dim pdf = Ui.Deleted(Path.Combine(AppData, "Richtsatzrechner.pdf"))
                    Headline("")
                    f.ToolStripExcel.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the program's own message
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
+                   Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Wirtschaftlicher Umsatz", back(4, 2))
                    Assert.Equal(1, f.fg6.Rows.Fixed)
                    Ui.Reset()

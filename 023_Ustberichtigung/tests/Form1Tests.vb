@@ -1,5 +1,4 @@
 Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Ustberichtigung
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -9,9 +8,7 @@ Public Class Form1Tests
     ''' <summary>Form1 as the program starts it, on a new case: purchase and first use 01.01.2014,
     ''' other asset, useful life 60 months, monthly returns.</summary>
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
-        f.NeuToolStripMenuItem.PerformClick()
+        Dim f = Ui.Fresh(Of Form1)(Sub(x) x.NeuToolStripMenuItem.PerformClick())
         f.Anschaff.Value = CDate("01.01.2014")
         f.AD.Value = CDate("01.01.2014")
         f.Vorst_Gesamt.Value = 12000
@@ -35,26 +32,7 @@ Public Class Form1Tests
 
     ''' <summary>Runs the calculation and hands the shown results window to act, then closes it.</summary>
     Private Shared Sub Calculate(f As Form1, act As Action(Of Ergebnissform1))
-        Dim shown As Boolean, err As Exception = Nothing
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of Ergebnissform1)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                shown = True
-                                Try
-                                    act(d)
-                                Catch ex As Exception
-                                    err = ex
-                                Finally
-                                    d.Button1.PerformClick()
-                                End Try
-                            End Sub
-        tm.Start()
-        f.Berechnen.PerformClick()
-        tm.Stop()
-        Assert.True(shown, "Ergebnissform1 not shown: " & f.TTs.Text & String.Join("|", Ui.Messages))
-        If err IsNot Nothing Then Throw err
+        Assert.True(Ui.Shows(AddressOf f.Berechnen.PerformClick, act, Sub(d) d.Button1.PerformClick()), "Ergebnissform1 not shown: " & f.TTs.Text & String.Join("|", Ui.Messages))
     End Sub
 
     Private Shared Function Reports(d As Ergebnissform1) As String()
@@ -91,10 +69,7 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Start()
                    Change(f, 1, "01.01.2016", 0, "60")
-                   Dim dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Richtsatzrechner_ALLEVIO")
-                   Dim xls = Path.Combine(dir, "Richtsatzrechner.xls"), pdf = Path.Combine(dir, "Richtsatzrechner.pdf")
-                   If File.Exists(xls) Then File.Delete(xls)
-                   If File.Exists(pdf) Then File.Delete(pdf)
+                   Dim xls = Ui.Deleted(Ui.AppData("Richtsatzrechner_ALLEVIO", "Richtsatzrechner.xls")), pdf = Ui.Deleted(Ui.AppData("Richtsatzrechner_ALLEVIO", "Richtsatzrechner.pdf"))
                    Calculate(f, Sub(d)
                                     d.combo1.SelectedIndex = 1
                                     ' derivation view: every month row shows again
@@ -108,8 +83,7 @@ Public Class Form1Tests
                                     ' Mono hands no document to the desktop's opener: the programs' own messages
                                     Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                                 End Sub)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
+                   Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Vorst.-Korrektur", back(0, 9))
                    Assert.Equal(-80.0, CDbl(back(25, 9)))
                    Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
@@ -124,8 +98,7 @@ Public Class Form1Tests
     Public Sub Job3_save_new_and_open_a_USK_case()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "ust023.USK")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("ust023.USK")
                    f.Vorst_Gesamt.Value = 5000
                    f.Vorst_abgezogen.Value = 4000
                    f.Combo1.SelectedIndex = 1

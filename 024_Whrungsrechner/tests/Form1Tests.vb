@@ -1,6 +1,5 @@
 Imports System.Diagnostics
 Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Währungsrechner
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -28,13 +27,12 @@ End Class
 Public Class Form1Tests
     Implements IClassFixture(Of RatesServer)
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "FennoLio")
+    Private Shared ReadOnly Dir As String = Ui.AppData("FennoLio")
     Private Const USD = 1, JPY = 2, GBP = 7
 
     ''' <summary>The program's form as it starts, with the served rates downloaded once.</summary>
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
+        Dim f = Ui.Fresh(Of Form1)()
         If f.LK.Text = "" Then f.Button4.PerformClick()
         Ui.Reset()
         Return f
@@ -181,8 +179,7 @@ Public Class Form1Tests
                    f.ToolStripExcel.PerformClick()
                    f.Export.PerformClick()
                    Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
+                   Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Betrag", back(0, 1))
                    Assert.Equal(CDbl(f.fg(1, 4)), CDbl(back(1, 4)), 8)
                    Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))

@@ -15,10 +15,8 @@ Public Class Form1Tests
 
     ''' <summary>The program after its start (behind the licence check), reset through Neu.</summary>
     Private Shared Function Start(Optional jahr As String = "2010", Optional partner As Integer = 2) As Form1
-        Ui.Reset()
-        If File.Exists(Anzahl) Then File.Delete(Anzahl)
-        Dim f = Ui.Show(Of Form1)()
-        f.ToolStripButtonNeu.PerformClick()
+        Ui.Deleted(Anzahl)
+        Dim f = Ui.Fresh(Of Form1)(Sub(x) x.ToolStripButtonNeu.PerformClick())
         f.combo1.SelectedIndex = partner - 1
         f.Combo2.Text = jahr
         Return f
@@ -179,8 +177,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub Save_as_save_open_and_new()
         Ui.Run(Sub()
-                   Dim datei = Path.Combine(IO.Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests")).FullName, "zar_test.ZAR")
-                   If File.Exists(datei) Then File.Delete(datei)
+                   Dim datei = Ui.TestFile("zar_test.ZAR")
                    Dim f = Start()
                    Beispiel(f)
                    Ui.Files.Enqueue(datei)
@@ -211,9 +208,7 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Start()
                    Beispiel(f)
-                   Dim xls = Module1.Excel_Speicherort & ".xls", pdf = Module1.Excel_Speicherort & ".pdf"
-                   If File.Exists(xls) Then File.Delete(xls)
-                   If File.Exists(pdf) Then File.Delete(pdf)
+                   Dim xls = Ui.Deleted(Module1.Excel_Speicherort & ".xls"), pdf = Ui.Deleted(Module1.Excel_Speicherort & ".pdf")
                    f.p.PerformButtonClick()
                    f.KurzergebnisToolStripMenuItem2.PerformClick()
                    f.ToolStripExcel.PerformButtonClick()

@@ -13,8 +13,7 @@ Public Class Form1Tests
 
     ''' <summary>The program after its start (behind the expiry check), reset through Neu.</summary>
     Private Shared Function Start() As Form1
-        Ui.Reset()
-        Dim f = Ui.Show(Of Form1)()
+        Dim f = Ui.Fresh(Of Form1)()
         If Erststart Is Nothing Then Erststart = Ui.Messages.ToArray()
         Ui.Reset()
         f.TabC.SelectedIndex = 0
@@ -81,10 +80,7 @@ Public Class Form1Tests
     Public Sub New_save_save_as_and_open_a_ZSR_file()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Path.Combine(Path.GetTempPath(), "zs_test")
-                   Directory.CreateDirectory(dir)
-                   Dim a = Path.Combine(dir, "fall.ZSR")
-                   File.Delete(a)
+                   Dim a = Ui.TestFile("fall.ZSR")
                    Schritt1(f, "4000000", "500000", "250000")
                    Ui.Files.Enqueue(a)
                    f.SpeichernUnterToolStripMenuItem1.PerformClick()

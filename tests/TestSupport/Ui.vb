@@ -99,6 +99,78 @@ Public NotInheritable Class Ui
         Return f
     End Function
 
+    ''' <summary>Reset, then Show(Of T) with act (the program's New, say) done on it. Call inside Run.</summary>
+    Public Shared Function Fresh(Of T As Form)(Optional act As Action(Of T) = Nothing) As T
+        Reset()
+        Dim f = Show(Of T)()
+        If act IsNot Nothing Then act(f)
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Hands the next modal dialog of type T that shows to act (a timer watches for it): call before
+    ''' the click that shows it. Returns the timer.
+    ''' </summary>
+    Public Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As System.Windows.Forms.Timer
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                If d Is Nothing Then Return
+                                tm.Stop()
+                                act(d)
+                            End Sub
+        tm.Start()
+        Return tm
+    End Function
+
+    ''' <summary>
+    ''' Runs click; the modal dialog of type T it shows goes to act, then to close. False where none
+    ''' showed; an exception of act is thrown again here.
+    ''' </summary>
+    Public Shared Function Shows(Of T As Form)(click As Action, act As Action(Of T), close As Action(Of T)) As Boolean
+        Dim shown As Boolean, err As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Dim tm = WhenShown(Of T)(Sub(d)
+                                     shown = True
+                                     Try
+                                         act(d)
+                                     Catch ex As Exception
+                                         err = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                     Finally
+                                         close(d)
+                                     End Try
+                                 End Sub)
+        click()
+        tm.Dispose()
+        If err IsNot Nothing Then err.Throw()
+        Return shown
+    End Function
+
+    ''' <summary>A path below the user's application data folder (~/.config), where the programs write.</summary>
+    Public Shared Function AppData(ParamArray names As String()) As String
+        Return IO.Path.Combine({Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)}.Concat(names).ToArray())
+    End Function
+
+    ''' <summary>Deletes the file if it is there and returns its path (for a file a job is to write).</summary>
+    Public Shared Function Deleted(file As String) As String
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' A file, not yet there, in the tests' own small folder (suite-tests in the temp folder): Mono's
+    ''' file dialog is slow on a big one.
+    ''' </summary>
+    Public Shared Function TestFile(name As String) As String
+        Return Deleted(IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "suite-tests")).FullName, name))
+    End Function
+
+    ''' <summary>The grid of an .xls file a job wrote, read back. Call inside Run.</summary>
+    Public Shared Function ReadExcel(file As String) As C1.Win.C1FlexGrid.C1FlexGrid
+        Dim back As New C1.Win.C1FlexGrid.C1FlexGrid()
+        back.LoadExcel(file)
+        Return back
+    End Function
+
     Public Shared Function DefaultInstance(Of T As Form)() As T
         Dim asm = GetType(T).Assembly
         Dim myProject = asm.GetTypes().First(Function(x) x.Name = "MyProject" AndAlso x.Namespace IsNot Nothing AndAlso x.Namespace.EndsWith("My"))
