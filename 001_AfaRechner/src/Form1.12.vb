@@ -256,8 +256,9 @@ SFTest:
         sr.WriteLine(cpfad)
         sr.Close()
         ' The backup folder is named from the date and time. At 18:59:12 on 14.07.2008, with a
-        ' German date format, this gives "S_14.07.2008_18.59.12".
-        cpfad = cpfad & "\" & "S_" & Today & "_" & Hour(TimeString) & "." & Minute(TimeString) & "." & Second(TimeString)
+        ' German date format, this gives "S_14.07.2008_18.59.12"; the time is two-digit, so the
+        ' name always has the 21 characters the restore checks for.
+        cpfad = cpfad & "\" & "S_" & Today & "_" & Format(Now, "HH.mm.ss")
 
         ' SDatei.txt holds the full path of the newest backup. The restore reads it as its start
         ' folder and as proof that a backup exists.

@@ -113,9 +113,9 @@ Partial Public Class Form1
                 ElseIf fg_Firma(firmenindex, 14) = 2 Then
                     KontenBasisdatei_Speicherort = appdatapath & "\Konten_BasisdateiSKR04"
                 End If
-                ' AllDialogs shows the system copy dialogs; if the user cancels, nothing is copied
-                ' and the load below may fail into the empty Catch.
-                My.Computer.FileSystem.CopyFile(KontenBasisdatei_Speicherort, Konten_Speicherort & firmenindex, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                ' Copied without the system copy dialogs (the runtime here fails on them); a failed
+                ' copy lets the load below fail into the empty Catch.
+                My.Computer.FileSystem.CopyFile(KontenBasisdatei_Speicherort, Konten_Speicherort & firmenindex)
                 fgSachKo.LoadGrid(KontenBasisdatei_Speicherort, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 combo6.Items.Clear()
                 fgSachKo.LoadGrid(Konten_Speicherort & firmenindex, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
@@ -126,7 +126,7 @@ Partial Public Class Form1
 
                 ' The balance base file is copied only on this first-time path, together with the
                 ' account file.
-                My.Computer.FileSystem.CopyFile(BilanzBasisdatei_Speicherort, Bilanz_Speicherort & firmenindex, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)       ' kopiert die Bilanzbasisdatei
+                My.Computer.FileSystem.CopyFile(BilanzBasisdatei_Speicherort, Bilanz_Speicherort & firmenindex)       ' kopiert die Bilanzbasisdatei
             Catch
             End Try
         End Try

@@ -58,31 +58,4 @@ Module Module1
     Public fgSachKo As New C1.Win.C1FlexGrid.C1FlexGrid
     Public fgBilanz As New C1.Win.C1FlexGrid.C1FlexGrid
     Public fgZ As New C1.Win.C1FlexGrid.C1FlexGrid
-
-    ''' <summary>Rounds zahl to Kommastellen places, halves up (2,345 gives 2,35).</summary>
-    Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
-        Dim faktor As Double = 10 ^ Kommastellen
-        zahl = Int(zahl * faktor + 0.5) / faktor
-    End Sub
-
-    ''' <summary>
-    ''' Sorts rows 1 to the end by the date in column spalte, earliest first; rows without a date go
-    ''' last. Columns from 1 on move with their row.
-    ''' </summary>
-    Public Sub sortiergrid(ByRef fgsort As C1.Win.C1FlexGrid.C1FlexGrid, ByVal spalte As Integer)
-        Dim zeilen As New List(Of Object())
-        For i = 1 To fgsort.Rows.Count - 1
-            Dim z(fgsort.Cols.Count - 1) As Object
-            For j = 1 To fgsort.Cols.Count - 1
-                z(j) = fgsort(i, j)
-            Next
-            zeilen.Add(z)
-        Next
-        Dim sortiert = zeilen.OrderBy(Function(z) If(IsDate(z(spalte)), CDate(z(spalte)), Date.MaxValue)).ToList()
-        For i = 1 To sortiert.Count
-            For j = 1 To fgsort.Cols.Count - 1
-                fgsort(i, j) = sortiert(i - 1)(j)
-            Next
-        Next
-    End Sub
 End Module

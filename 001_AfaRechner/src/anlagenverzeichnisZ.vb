@@ -70,8 +70,8 @@ Module anlagenverzeichnisZ
                 fgpdf.Save(1)
 
             ElseIf Berechnen_Index1 = 3 Then
-                ' This changes the shared grid and is never reset, so later calls see no fixed
-                ' rows.
+                ' The header row is saved as a plain row; the shared grid gets it back as fixed
+                ' row once the file is written, so the next sort leaves it on top.
                 fg_Sp.Rows.Fixed = 0
                 Dim msgResult As Object
                 ' A failed save, such as when the file is open elsewhere, asks the user to
@@ -92,6 +92,7 @@ Module anlagenverzeichnisZ
 
                     End Try
                 Loop While noErr = True
+                fg_Sp.Rows.Fixed = 1
 
                 ' The saved file is reloaded to set landscape printing, then overwritten and
                 ' opened with its associated program.

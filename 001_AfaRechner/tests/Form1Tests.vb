@@ -5,7 +5,7 @@ Imports Afa_Rechner
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-Public Class Form1Tests
+Partial Public Class Form1Tests
 
     Private Shared ReadOnly Daten As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Afa_Rechner")
 
@@ -104,6 +104,23 @@ Public Class Form1Tests
                    Assert.Equal("Testauto", f.WG_Name.Text)
                    Assert.Equal(2500.0, CDbl(f.AK.Value))
                    Assert.Equal("72", f.ND.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Degressive_rate_is_capped_by_the_year_of_acquisition()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim satz = Function(datum As String) As String
+                                  NeuesAnlagegut(f, "Presse", datum, 120)
+                                  f.degr_AfaSatz.Text = "40"
+                                  f.rb2.Checked = True
+                                  Return f.degr_AfaSatz.Text
+                              End Function
+                   ' § 7 Abs. 2 EStG caps: 25 % for 2009/2010, 30 % for 2006/2007, 20 % for 2001-2005
+                   Assert.Equal(25.0, CDbl(satz("15.03.2009")))
+                   Assert.Equal(30.0, CDbl(satz("15.03.2007")))
+                   Assert.Equal(20.0, CDbl(satz("15.03.2003")))
                End Sub)
     End Sub
 
