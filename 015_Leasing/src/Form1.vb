@@ -50,7 +50,7 @@ Public Class Form1
                 End Try
                 Try
                     from = My.Application.Info.DirectoryPath & "\VerwPKEGewSt"
-                    [to] = appdatapath & "\VerwPKEGewST"
+                    [to] = appdatapath & "\VerwPKEGewSt"
                     My.Computer.FileSystem.CopyFile(from, [to])
                 Catch
                 End Try

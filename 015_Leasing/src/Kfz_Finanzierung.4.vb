@@ -297,7 +297,7 @@ Partial Public Class Kfz_Finanzierung
                 Next
                 Dim r As C1.Win.C1FlexGrid.CellRange = fgH.GetCellRange(fgH.Row, 1, fgH.Row, fgH.Cols.Count - 1)
                 r.Style = fgH.Styles("white")
-                Call Module2.sortiergrid_Zahl(fgH, 1)
+                Call Module6.sortiergrid_Zahl(fgH, 1)
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
@@ -360,7 +360,7 @@ Partial Public Class Kfz_Finanzierung
             inhalt = ""
             ' The table is re-sorted by column 1 whenever the grid loses focus, so the row order
             ' is in place before the gapless check runs.
-            Call Module2.sortiergrid_Zahl(fgH, 1)
+            Call Module6.sortiergrid_Zahl(fgH, 1)
             ' Moving the selection to the fixed top-left cell leaves no data cell selected after
             ' leaving the grid.
             fgH.Select(0, 0, 0, 0)
@@ -384,7 +384,7 @@ Partial Public Class Kfz_Finanzierung
                 Next
                 Dim r As C1.Win.C1FlexGrid.CellRange = fgB.GetCellRange(fgB.Row, 1, fgB.Row, fgB.Cols.Count - 1)
                 r.Style = fgB.Styles("white")
-                Call Module2.sortiergrid_Zahl(fgB, 1)
+                Call Module6.sortiergrid_Zahl(fgB, 1)
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

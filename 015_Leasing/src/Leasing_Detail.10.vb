@@ -33,7 +33,7 @@ Partial Public Class Leasing_Detail
             inhalt = "" 'beim Verlassen löschen
             ' The grid is sorted by column 1 before row 1 is read, so the first row after sorting
             ' sets the tab icon.
-            Call Module2.sortiergrid_Zahl(fgGewSt, 1)
+            Call Module6.sortiergrid_Zahl(fgGewSt, 1)
 
             If Len(fgGewSt.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
@@ -68,7 +68,7 @@ Partial Public Class Leasing_Detail
                 Next
                 fgEst.GetCellRange(fgEst.Row, 1, fgEst.Row, fgEst.Cols.Count - 1).Style = fgGewSt.Styles("white")
 
-                Call Module2.sortiergrid_Zahl(fgEst, 1)
+                Call Module6.sortiergrid_Zahl(fgEst, 1)
                 löschen = False
             End If
         Catch ex As Exception
@@ -151,7 +151,7 @@ Partial Public Class Leasing_Detail
         Try
             Me.KeyPreview = True
             inhalt = "" 'beim Verlassen löschen
-            Call Module2.sortiergrid_Zahl(fgEst, 1)
+            Call Module6.sortiergrid_Zahl(fgEst, 1)
 
             If Len(fgEst.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
@@ -180,7 +180,7 @@ Partial Public Class Leasing_Detail
                 Next
                 fgKöst.GetCellRange(fgKöst.Row, 1, fgKöst.Row, fgKöst.Cols.Count - 1).Style = fgGewSt.Styles("white")
 
-                Call Module2.sortiergrid_Zahl(fgKöst, 1)
+                Call Module6.sortiergrid_Zahl(fgKöst, 1)
                 löschen = False
             End If
         Catch ex As Exception
@@ -249,7 +249,7 @@ Partial Public Class Leasing_Detail
         Try
             Me.KeyPreview = True
             inhalt = "" 'beim Verlassen löschen
-            Call Module2.sortiergrid_Zahl(fgKöst, 1)
+            Call Module6.sortiergrid_Zahl(fgKöst, 1)
 
             If Len(fgKöst.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0

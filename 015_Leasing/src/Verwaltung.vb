@@ -820,7 +820,7 @@ Public Class Verwaltung
     ''' </summary>
     Private Sub zeilencheck_GewsT()
 
-        ' Stays False only if no complete or empty row is reached first.
+        ' Stays False if a partial row is reached before the first empty row.
         datok = False
         Dim füllgradInteger As Int16
         For i = 1 To fgGewSt.Rows.Count - 1
@@ -854,6 +854,7 @@ Public Class Verwaltung
                     TabVerwaltung.SelectedIndex = 4
                     TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     TTs.Text = "Mindestens eine Zeile enthält unvollständige Eingaben"
+                    datok = False
                     Exit Sub
                 End With
             End If
@@ -900,6 +901,7 @@ Public Class Verwaltung
                     TabVerwaltung.SelectedIndex = 4
                     TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     TTs.Text = "Mindestens eine Zeile enthält unvollständige Eingaben"
+                    datok = False
                     Exit Sub
                 End With
             End If
@@ -940,6 +942,7 @@ Public Class Verwaltung
                     TabVerwaltung.SelectedIndex = 4
                     TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     TTs.Text = "Mindestens eine Zeile enthält unvollständige Eingaben"
+                    datok = False
                     Exit Sub
                 End With
             End If

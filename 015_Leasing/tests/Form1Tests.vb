@@ -1,0 +1,140 @@
+Imports System.IO
+Imports C1.Win.C1FlexGrid
+Imports Leasing
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Start, the launcher and the settings dialog (Verwaltung).</summary>
+Public Class Form1Tests
+
+    Friend Shared ReadOnly AppData As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Leasing-Rechner")
+    Private Shared ReadOnly Seeds As String() = {"VerwPAZ", "VerwPKEGewSt", "VerwPKEEst", "VerwPKEKöst"}
+    Friend Const Trial As String = "In der Testversion werden einige Eingabefelder überschrieben:"
+
+    ''' <summary>
+    ''' The launcher behind its start (licence check: trial). Its first run copies the settings
+    ''' seeds from its own folder, which under the test host is the host's, so the test puts the
+    ''' shipped seeds where that copy puts them.
+    ''' </summary>
+    Friend Shared Function Start() As Form1
+        Directory.CreateDirectory(AppData)
+        For Each n In Seeds
+            If Not File.Exists(Path.Combine(AppData, n)) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n))
+        Next
+        Ui.Reset()
+        Dim f = Ui.Show(Of Form1)()
+        Ui.Reset()
+        Return f
+    End Function
+
+    ''' <summary>Runs act on the next showing of a modal dialog T.</summary>
+    Friend Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                If d Is Nothing Then Return
+                                tm.Stop()
+                                act(d)
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Friend Shared Function Opens(Of T As Form)(b As Button) As Boolean
+        Dim seen = False
+        For Each d In Application.OpenForms.OfType(Of T)().ToList()
+            Ui.Answers.Enqueue(DialogResult.No) ' a default instance another test showed, with its inputs
+            d.Close()
+        Next
+        Ui.Answers.Clear()
+        WhenShown(Of T)(Sub(d)
+                            seen = True
+                            Ui.Answers.Enqueue(DialogResult.No) ' inputs left by another test: don't save
+                            d.Close()
+                        End Sub)
+        b.PerformClick()
+        Ui.Answers.Clear()
+        Return seen
+    End Function
+
+    <Fact>
+    Public Sub Start_runs_the_licence_check_into_trial_and_seeds_the_settings()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Assert.Equal("Testversion", f.ToolStripStatusLabel1.Text)
+                   Assert.False(Vollversion)
+                   Assert.True(File.Exists(Path.Combine(AppData, "VerwPKEGewSt")))
+                   Assert.Equal("3", CStr(fgVW(1, 1)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Launcher_buttons_open_their_dialogs()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Assert.True(Opens(Of Verwaltung)(f.ButtonA1))
+                   Assert.True(Opens(Of RAP_Leasing)(f.Button16))
+                   Assert.True(Opens(Of Mindestrabatt)(f.Button22))
+                   Assert.True(Opens(Of Leasing_Kurzform)(f.Button11))
+                   Assert.True(Opens(Of Leasing_Detail)(f.Button12))
+                   Assert.True(Opens(Of Leasing_Rate)(f.Button13))
+                   Assert.True(Opens(Of Leasing_Anschaffungswert)(f.Button14))
+                   Assert.True(Opens(Of Leasing_Sonderzahlung)(f.Button15))
+                   Assert.True(Opens(Of Leasing_Restwert)(f.Button1))
+                   Assert.True(Opens(Of Kfz_Finanzierung)(f.Button21))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_are_saved_and_read_back()
+        Ui.Run(Sub()
+                   Start()
+                   Dim v = Ui.Show(Of Verwaltung)()
+                   Try
+                       ' the shipped tax tables: KöSt 15 % + Soli 5,5 % from 2008 (§ 23 KStG, § 4 SolZG)
+                       Assert.Equal("ab Jahr", v.fgKöst(0, 1))
+                       Assert.Equal(2008, CInt(v.fgKöst(4, 1)))
+                       Assert.Equal(15.0, CDbl(v.fgKöst(4, 2)))
+                       Assert.Equal(5.5, CDbl(v.fgKöst(4, 3)))
+                       v.F1.Value = "Muster GmbH"
+                       v.Check4.Checked = True
+                       v.fgGewSt(2, 1) = "2024" : v.fgGewSt(2, 2) = "450" : v.fgGewSt(2, 3) = "0" : v.fgGewSt(2, 4) = "0"
+                       v.ToolStripButtonSpeichern.PerformClick()
+                       Assert.Equal("", v.TTs.Text)
+                       Assert.Equal("Muster GmbH", fgVW(2, 1))
+                       fgVW.Clear()
+                       Verwaltungladen()
+                       Assert.Equal("Muster GmbH", fgVW(2, 1))
+                       Assert.Equal("1", CStr(fgVW(17, 1)))
+                       Dim back As New C1FlexGrid()
+                       back.LoadGrid(dateiVerwaltung_SteuernGewsT, FileFormatEnum.TextComma, FileFlags.AsDisplayed, Text.Encoding.Default)
+                       Assert.Equal(2024, CInt(back(2, 1)))
+                       Assert.Equal(450.0, CDbl(back(2, 2)))
+                   Finally
+                       v.Close()
+                       For Each n In Seeds
+                           File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n), True)
+                       Next
+                       Verwaltungladen()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_refuse_an_incomplete_tax_row()
+        Ui.Run(Sub()
+                   Start()
+                   Dim v = Ui.Show(Of Verwaltung)()
+                   Try
+                       Dim before = File.ReadAllText(dateiVerwaltung_SteuernKöst)
+                       v.fgKöst(5, 1) = "2030"
+                       v.ToolStripButtonSpeichern.PerformClick()
+                       Assert.Equal("Mindestens eine Zeile enthält unvollständige Eingaben", v.TTs.Text)
+                       Assert.Equal(4, v.TabVerwaltung.SelectedIndex)
+                       Assert.Equal(before, File.ReadAllText(dateiVerwaltung_SteuernKöst))
+                       v.fgKöst(5, 1) = Nothing
+                   Finally
+                       v.Close()
+                   End Try
+               End Sub)
+    End Sub
+End Class

@@ -1,0 +1,211 @@
+Imports System.IO
+Imports C1.Win.C1FlexGrid
+Imports Leasing
+
+''' <summary>RAP_Leasing and Mindestrabatt, opened as the launcher's default instances.</summary>
+Public Class RapMindestrabattTests
+
+    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests-015")).FullName
+
+    Private Shared Function Rap() As RAP_Leasing
+        Form1Tests.Start()
+        Dim f = Ui.Show(Of RAP_Leasing)()
+        f.NeuToolStripMenuItem.PerformClick()
+        Ui.Reset()
+        Return f
+    End Function
+
+    ''' <summary>3.000 € special payment from January 2024, monthly, sum-of-digits release (trial: 24 rates).</summary>
+    Private Shared Sub RapInput(f As RAP_Leasing)
+        f.Combo1.SelectedIndex = 0
+        f.Combo2.SelectedIndex = 0
+        f.Sz.Value = 3000
+        f.Ratenzahl.Value = 36
+        f.Bilstichtag.Text = "01.2024"
+        f.Berechnen.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Rap_releases_by_sum_of_digits_over_the_trial_24_rates()
+        Ui.Run(Sub()
+                   Dim f = Rap()
+                   RapInput(f)
+                   Assert.Equal({Form1Tests.Trial & vbCr & "Ratenzahl = 24"}, Ui.Messages.ToArray())
+                   Assert.Equal(24, CInt(f.Ratenzahl.Value))
+                   ' unit 3000 / (24·25/2) = 10: first 24 units, last 1; 2024 takes 24+…+13 = 222 units
+                   Assert.Equal(#1/31/2024#, CDate(f.fg(1, 2)))
+                   Assert.Equal(240.0, CDbl(f.fg(1, 3)))
+                   Assert.Equal(2220.0, CDbl(f.fg(12, 4)))
+                   Assert.Equal(780.0, CDbl(f.fg(24, 4)))
+                   Assert.Equal(10.0, CDbl(f.fg(24, 3)))
+                   Assert.Equal(0.0, CDbl(f.fg(24, 5)))
+                   Assert.True(f.p.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Rap_equal_parts_and_missing_amount()
+        Ui.Run(Sub()
+                   Dim f = Rap()
+                   f.Combo1.SelectedIndex = 2
+                   Assert.Equal("Disagio", f.Label4.Text)
+                   f.Combo2.SelectedIndex = 1
+                   f.Sz.Value = 1000
+                   f.Bilstichtag.Text = "11.2024"
+                   f.Berechnen.PerformClick()
+                   ' 1000 / 24 = 41,67 each, quarterly from November: 2024 closes at once
+                   Assert.Equal(41.67, CDbl(f.fg(1, 3)))
+                   Assert.Equal(41.67, CDbl(f.fg(1, 4)))
+                   Assert.Equal(#2/28/2025#, CDate(f.fg(2, 2)))
+                   Assert.Equal(41.67 - 0.08, CDbl(f.fg(24, 3)), 2)
+                   Assert.Equal(0.0, CDbl(f.fg(24, 5)), 2)
+                   f.Sz.Value = 0
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("Geben Sie bitte die Höhe der Leasingsonderzahlung bzw. des Disagios ein.", f.TTs.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Rap_saves_and_opens_an_RLS_file_and_refuses_others()
+        Ui.Run(Sub()
+                   Dim f = Rap()
+                   Dim file = Path.Combine(Dir, "rap.RLS")
+                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   f.Combo1.SelectedIndex = 1
+                   f.Combo2.SelectedIndex = 3
+                   f.Sz.Value = 1234.5
+                   f.Bilstichtag.Text = "05.2023"
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal(0.0, CDbl(f.Sz.Value))
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(1234.5, CDbl(f.Sz.Value))
+                   Assert.Equal(1, f.Combo1.SelectedIndex)
+                   Assert.Equal(3, f.Combo2.SelectedIndex)
+                   Assert.Equal("05.2023", f.Bilstichtag.Text)
+                   Dim other = Path.Combine(Dir, "alt.rls")
+                   IO.File.WriteAllText(other, "")
+                   Ui.Files.Enqueue(other)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("Kein zulässiger Dateityp. Nur Dateien mit der Endung .RLS sind zulässig.", f.TTs.Text)
+                   IO.File.Delete(file) : IO.File.Delete(other)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Rap_prints_and_exports_to_Excel_and_pdf()
+        Ui.Run(Sub()
+                   Dim f = Rap()
+                   RapInput(f)
+                   Ui.Reset()
+                   f.p.PerformClick()
+                   Assert.Single(Ui.Dialogs)
+                   Assert.True(Ui.PreviewPages(0) >= 1)
+                   Assert.Empty(Ui.Messages)
+                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
+                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
+                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   f.ToolStripExcel.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   ' Mono hands no document to the desktop's opener (README): the exports' own messages
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim back As New C1FlexGrid()
+                   back.LoadExcel(xls)
+                   Assert.Equal("Auflösung", back(0, 3))
+                   Assert.Equal(240.0, CDbl(back(1, 3)))
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+               End Sub)
+    End Sub
+
+    Private Shared Function Mr() As Mindestrabatt
+        Form1Tests.Start()
+        Dim f = Ui.Show(Of Mindestrabatt)()
+        f.NeuToolStripMenuItem.PerformClick()
+        Ui.Reset()
+        Return f
+    End Function
+
+    ''' <summary>10.000 € at 0 % from the dealer, 12 monthly rates in arrears; the bank lends at 6 % effective.</summary>
+    Private Shared Sub MrInput(f As Mindestrabatt)
+        f.Combo1.SelectedIndex = 1
+        f.AK.Value = 10000
+        f.Anzahlung.Value = 0
+        f.Ratenzahl.Value = 12
+        f.combo3.SelectedIndex = 0
+        f.zins.Value = 0
+        f.BebGeb.Value = 0
+        f.Combo4.SelectedIndex = 0
+        f.Combo7.SelectedIndex = 0
+        f.Combo8.SelectedIndex = 0
+        f.EziB.Value = 6
+        f.Berechnen.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Mindestrabatt_is_the_cash_value_gap_at_the_bank_rate()
+        Ui.Run(Sub()
+                   Dim f = Mr()
+                   MrInput(f)
+                   Assert.Empty(Ui.Messages)
+                   ' 11 × 833,33 + 833,37 discounted monthly at 1,06^(k/12): 9.690,67; 10.000 − 9.690,67
+                   Assert.Equal(309.33, CDbl(f.Erg_Rabatt.Value), 1)
+                   Assert.StartsWith("Sie benötigen mindestens einen Rabatt von", CStr(f.Hinweis.Value))
+                   Assert.Equal(6.0, CDbl(Replace(CStr(f.B_Effzins.Value), " %", "")), 3)
+                   Assert.StartsWith("0,00", CStr(f.H_effzins.Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Mindestrabatt_trial_price_and_down_payment_rule()
+        Ui.Run(Sub()
+                   Dim f = Mr()
+                   f.AK.Focus()
+                   f.AK.Value = 25000
+                   f.Anzahlung.Focus()
+                   Ui.Pump()
+                   Assert.Equal(10000.0, CDbl(f.AK.Value))
+                   Assert.Equal({Form1Tests.Trial & vbCr & "Kaufpreis Autohändler = 10.000 €"}, Ui.Messages.ToArray())
+                   f.Anzahlung.Value = 10000
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("Die Anzahlung muss kleiner sein als die Anschaffungskosten.", f.TTs.Text)
+                   Assert.False(f.p.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Mindestrabatt_saves_opens_prints_and_exports()
+        Ui.Run(Sub()
+                   Dim f = Mr()
+                   MrInput(f)
+                   Dim file = Path.Combine(Dir, "mr.AMB")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(IO.File.Exists(Path.Combine(Dir, "Kredit_HMRBmr")))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(1, f.Combo1.SelectedIndex)
+                   Assert.Equal(12.0, CDbl(f.Ratenzahl.Value))
+                   Assert.Equal(6.0, CDbl(f.EziB.Value))
+                   MrInput(f)
+                   Ui.Reset()
+                   f.Combo5.SelectedIndex = 2
+                   f.p.PerformClick()
+                   Assert.Single(Ui.Dialogs)
+                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
+                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
+                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   f.ToolStripExcel.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim back As New C1FlexGrid()
+                   back.LoadExcel(xls)
+                   Assert.Equal(f.fg_B.Rows.Count, back.Rows.Count)
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+                   IO.File.Delete(file) : IO.File.Delete(Path.Combine(Dir, "Kredit_HMRBmr"))
+               End Sub)
+    End Sub
+End Class
