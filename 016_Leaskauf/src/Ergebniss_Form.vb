@@ -457,7 +457,7 @@ Public Class Ergebniss_Form
                 ' A header "Steuersatz %" in column 15 marks the flat-rate tax layout. That layout
                 ' replaces the detailed column selection below.
                 If fg7_b(0, 15) = "Steuersatz %" Then
-                    PauschalSteuern()
+                    PauschalSteuern(fg7_b)
                     Exit Sub
                 End If
 
@@ -505,7 +505,7 @@ Public Class Ergebniss_Form
                     Exit Sub
                 End If
                 If fg7_b(0, 15) = "Steuersatz %" Then
-                    PauschalSteuern()
+                    PauschalSteuern(fg7_b)
                     Exit Sub
                 End If
 
@@ -553,7 +553,7 @@ Public Class Ergebniss_Form
                     Exit Sub
                 End If
                 If fg7_b(0, 15) = "Steuersatz %" Then
-                    PauschalSteuern()
+                    PauschalSteuern(fg7_b)
                     Exit Sub
                 End If
 
@@ -1050,7 +1050,7 @@ Public Class Ergebniss_Form
                 End If
                 ' The same header test is made on fg19_b, and then PauschalSteuern is called.
                 If fg19_b(0, 15) = "Steuersatz %" Then
-                    PauschalSteuern()
+                    PauschalSteuern(fg19_b)
                     Exit Sub
                 End If
                 fg.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
@@ -1093,7 +1093,7 @@ Public Class Ergebniss_Form
                     Exit Sub
                 End If
                 If fg19_b(0, 15) = "Steuersatz %" Then
-                    PauschalSteuern()
+                    PauschalSteuern(fg19_b)
                     Exit Sub
                 End If
                 fg.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
@@ -1138,7 +1138,7 @@ Public Class Ergebniss_Form
                     Exit Sub
                 End If
                 If fg19_b(0, 15) = "Steuersatz %" Then
-                    PauschalSteuern()
+                    PauschalSteuern(fg19_b)
                     Exit Sub
                 End If
                 fg.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
@@ -1226,22 +1226,22 @@ Public Class Ergebniss_Form
         End If
     End Sub
     ''' <summary>
-    ''' Lays out the flat-rate tax table from fg7_b, whichever entry called it. It does nothing
-    ''' unless fg7_b's column 15 header is "Steuersatz %". It needs at least 29 columns, since it
-    ''' reaches index 28.
+    ''' Lays out the flat-rate tax table from fgQ, the purchase (fg7_b) or leasing (fg19_b) table of
+    ''' the calling entry. It does nothing unless fgQ's column 15 header is "Steuersatz %". It needs
+    ''' at least 29 columns, since it reaches index 28.
     ''' </summary>
-    Private Sub PauschalSteuern()
-        If fg7_b(0, 15) = "Steuersatz %" Then
+    Private Sub PauschalSteuern(ByVal fgQ As C1.Win.C1FlexGrid.C1FlexGrid)
+        If fgQ(0, 15) = "Steuersatz %" Then
             fg.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
-            fg.Rows.Count = fg7_b.Rows.Count
-            fg.Cols.Count = fg7_b.Cols.Count
+            fg.Rows.Count = fgQ.Rows.Count
+            fg.Cols.Count = fgQ.Cols.Count
 
-            For i = 1 To fg7_b.Cols.Count - 1
-                fg.Cols(i).DataType = fg7_b.Cols(i).DataType
+            For i = 1 To fgQ.Cols.Count - 1
+                fg.Cols(i).DataType = fgQ.Cols(i).DataType
             Next
-            For i = 0 To fg7_b.Rows.Count - 1
-                For j = 1 To fg7_b.Cols.Count - 1
-                    fg(i, j) = fg7_b(i, j)
+            For i = 0 To fgQ.Rows.Count - 1
+                For j = 1 To fgQ.Cols.Count - 1
+                    fg(i, j) = fgQ(i, j)
                 Next
             Next
             For i = 2 To fg.Cols.Count - 1

@@ -62,7 +62,7 @@ Partial Public Class Form1
         speichern()
     End Sub
 
-    Private Sub afa()
+    Private Sub afa_berechnen()
         Dim restbuchwert, afa, jahresafa As Double
         Dim m, monate As Integer
 

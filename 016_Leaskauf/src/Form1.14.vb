@@ -62,7 +62,7 @@ Partial Public Class Form1
             ' dLL_Kredite.
             If Co1.SelectedIndex <> 3 Then
                 Dim KLr As New dLL_Kredite.Form1
-                KLr.Datenübernahme_KreditEinfach(fgÜ, fgKE, fgRAP, fgD, fgBW, Combo1.SelectedIndex, CDbl(Darlehensbetrag.Value), CDbl(Disagio.Value), 0, CDbl(zins.Value), True, True, 0, 0, CDbl(Tzins.Value), CDbl(Rate.Value), CDbl(RSchuld.Value), RadioButton1.Checked, RadioButton2.Checked, RadioButton6.Checked, CByte(Co2.SelectedIndex), CByte(Co3.SelectedIndex), CByte(Co4.SelectedIndex), Kreditdatum.Value, Zahlungsdatum.Value, Tilgungsdatum.Value, Tilgungsdatum.Value, CDbl(Zinsbindung.Value), CDbl(zins.Value), True, False, 0, False, True, Nachkomma, 3, abzi_nachSteuern, False, Zinsabgrenz_berechnen, False)
+                KLr.Datenübernahme_KreditEinfach(fgÜ, fgKE, fgRAP, fgD, fgBW, Co1.SelectedIndex, CDbl(Darlehensbetrag.Value), CDbl(Disagio.Value), 0, CDbl(zins.Value), True, True, 0, 0, CDbl(Tzins.Value), CDbl(Rate.Value), CDbl(RSchuld.Value), RadioButton1.Checked, RadioButton2.Checked, RadioButton6.Checked, CByte(Co2.SelectedIndex), CByte(Co3.SelectedIndex), CByte(Co4.SelectedIndex), Kreditdatum.Value, Zahlungsdatum.Value, Tilgungsdatum.Value, Tilgungsdatum.Value, CDbl(Zinsbindung.Value), CDbl(zins.Value), True, False, 0, False, True, Nachkomma, 3, abzi_nachSteuern, False, Zinsabgrenz_berechnen, False)
 
                 ' The import leaves these column settings. Column 2 of fgÜ must be a date because
                 ' Kreditbarwert copies it as the payment date.

@@ -4,9 +4,6 @@ Imports dLL_Kredite
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim Barwert_USt_Leasing As Double
-    Dim AfaBGL As Double
-
     Private Sub PrivatAfa_Leasing()
         Dim ND As Int16
 

@@ -250,10 +250,10 @@ Partial Public Class Form1
             fgV(j, 6) = "Monate"
             j = j + 1
             For z = 1 To fgLRate.Rows.Count - 1
-                If fgLRate(z, 1) = "" Then
+                If CStr(fgLRate(z, 1)) = "" Then
                     Exit For
                 End If
-                fgV(j, 4) = "ab " + fgLRate(z, 1) + " Leasingrate (" + Combo17.Text + ")"
+                fgV(j, 4) = "ab " & CStr(fgLRate(z, 1)) + " Leasingrate (" + Combo17.Text + ")"
                 fgV(j, 5) = fgLRate(z, 2)
                 fgV(j, 6) = "alle " & combo2.Text & " Monate"
                 j = j + 1

@@ -11,8 +11,6 @@ Imports C1.C1Pdf
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sz_Liquidität As Double, Sz_Aufwand As Double
-
     '____________________________________________________________________
     '______für Leasingvertrag ___________________________________________
     '____________________________________________________________________

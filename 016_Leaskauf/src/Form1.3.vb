@@ -190,9 +190,8 @@ Partial Public Class Form1
             SaveFileDialog1.FileName = Dateiname
 
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' EG is written in Excel format under the chosen name, even though the dialog
-                ' filter offers .LKV.
-                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                ' EG is written in the binary format that öffnen reads back.
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
                 Dateiname = SaveFileDialog1.FileName
                 Pfad = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
                 dn = System.IO.Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName)
@@ -234,7 +233,7 @@ Partial Public Class Form1
                 Eingabedaten()
                 Dim Pfad, dn As String
                 SaveFileDialog1.FileName = Dateiname
-                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
                 Pfad = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
                 dn = System.IO.Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName)
                 Dim dgeb, dE, dS, dRate, dK, dGew, dZ As String

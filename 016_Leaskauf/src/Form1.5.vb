@@ -84,16 +84,16 @@ Partial Public Class Form1
                 zins.Value = EG(33, 1)
                 Zinsbindung.Value = EG(34, 1)
 
-                RadioButton1.Checked = EG(34, 1) 'Zinsbindung True= Jahre, False = Monate
+                RadioButton1.Checked = EG(35, 1) 'Zinsbindung True= Jahre, False = Monate
                 RadioButton2.Checked = EG(36, 1) ' 0 = bis Restschuld, 1= auf Laufzeit umschalten'
                 RadioButton6.Checked = EG(37, 1) 'Disgio in % oder Euro
 
                 Tzins.Value = EG(38, 1)
 
                 Rate.Value = EG(39, 1)
-                Co2.SelectedIndex = CByte(EG(40, 2)) 'Kredit Raten
-                Co3.SelectedIndex = CByte(EG(41, 2)) 'Tilgung ND in % / Rate
-                Co4.SelectedIndex = CByte(EG(42, 2)) 'Priologie
+                Co2.SelectedIndex = CByte(EG(40, 1)) 'Kredit Raten
+                Co3.SelectedIndex = CByte(EG(41, 1)) 'Tilgung ND in % / Rate
+                Co4.SelectedIndex = CByte(EG(42, 1)) 'Priologie
 
                 Kreditdatum.Value = EG(43, 1)
                 Zahlungsdatum.Value = EG(44, 1)

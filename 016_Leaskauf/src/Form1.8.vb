@@ -42,6 +42,7 @@ Partial Public Class Form1
             ' Both branches load their icon from the data folder copy, so the copies above must
             ' run first.
             If syvibex = True Then
+                FRK()
                 Programmname = " - syvibex-soft.com"
                 Fußzeile = "© www.syvibex-soft.com"
                 Fußtext = "© www.syvibex-soft.com"
@@ -59,7 +60,6 @@ Partial Public Class Form1
                     Me.Text = "Leasen oder Kaufen - Version " & Einzel_Vers
                 End If
 
-                FRK()
                 ' The status text reads KZOT and Reg only after FRK() has run.
                 If KZOT = False Then
                     ToolStripStatusLabel1.Text = "Testversion"

@@ -61,6 +61,12 @@ Module Module1
 
     Public effzart
     Public Reg(7)
+    Public GHJKL As String = CheckDateiPfad
+    ''' <summary>
+    ''' True picks the prideno2 icon in the results and depreciation-stages windows, False the ALLEVIO one.
+    ''' </summary>
+    Public geba As Boolean = True
+    Public GebAfa_Speicherort As String = appdatapath & "\Gebäudeafadatei"
     Public Extra_vergleichskalk As Boolean
     Public abzi_nachSteuern As Double
 
