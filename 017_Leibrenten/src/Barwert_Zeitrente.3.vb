@@ -53,7 +53,7 @@ Partial Public Class Barwert_Zeitrente
                     TTs.BackColor = Color.Empty
                 End If
 
-                Dim p As FileFormatEnum = FileFormatEnum.Binary
+                Dim p As FileFormatEnum = FileFormatEnum.TextCustom
                 Dim q As FileFlags = FileFlags.AsDisplayed
 
                 ' The file holds the EG grid itself. Each input sits in column 2 at the same row

@@ -120,7 +120,7 @@ Partial Public Class Barwert_Zeitrente
             ' fg2 receives the payment schedule, with the date in column 1 and the amount in
             ' column 4, as read by the loop below. The combo index is zero-based and is passed
             ' one-based.
-            Call Zahlungsreihe(fg2, ratdatum1.Value, Betrag.Value, "Rente", ant, combo1.SelectedIndex + 1, 1, Dynanz_R, Delta2_R, Delta_R, maxsparrate_R, minsparrate_R, Ende_Datum.Value, ultimo, False, startzeile, 1, 1, 0.0)
+            Call Module1.Zahlungsreihe(fg2, ratdatum1.Value, Betrag.Value, "Rente", ant, combo1.SelectedIndex + 1, 1, Dynanz_R, Delta2_R, Delta_R, maxsparrate_R, minsparrate_R, Ende_Datum.Value, ultimo, False, startzeile, 1, 1, 0.0)
             Call Ergebnis_Kurz()
 
             Do

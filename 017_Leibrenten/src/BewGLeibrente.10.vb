@@ -7,7 +7,7 @@ Partial Public Class BewGLeibrente
     ''' Each combo's selected index is kept across the rebuild.
     ''' </summary>
     Private Sub Combo10_SelectedIndexChanged(ByVal sender As Object, ByVal e As _
-System.EventArgs)
+System.EventArgs) Handles Combo10.SelectedIndexChanged, Combo10.LostFocus, Combo10.Click
         'Change Control Text
         Try
             W1.Text = Combo10.Text
@@ -46,7 +46,7 @@ System.EventArgs)
     End Sub
 
 
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Excel_Kurzergebnis()
 
     End Sub
@@ -207,12 +207,12 @@ System.EventArgs)
     End Sub
 
 
-    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
 
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         ' Table_Zoom runs before the export only when Fak_zoom is 1, and always runs after it.
         If Fak_zoom = 1 Then
             Table_Zoom()

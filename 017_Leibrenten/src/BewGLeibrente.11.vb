@@ -138,15 +138,15 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub p_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub p_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles p.ButtonClick
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem1.Click
 
         ' Shrinks only when the grid is at full size. Table_Zoom after printing then toggles back,
         ' so the grid always ends at Fak_zoom = 1 whichever state it started in.
@@ -243,7 +243,7 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem2.Click
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
@@ -253,7 +253,7 @@ Partial Public Class BewGLeibrente
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub Datum1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Datum1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Datum1.LostFocus
         'auslösen der Suche eines Monatsletzten bei Eingabe
         Monatsende_Überprüfen()
     End Sub
@@ -271,7 +271,7 @@ Partial Public Class BewGLeibrente
         End If
     End Sub
 
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Try
             ' datenänderung is only ever set to True in this file, so once any field changes the
             ' save prompt appears.
@@ -294,7 +294,7 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Zahl(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Zahl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Minsparrate.Leave, Maxsparrate.Leave, DynAnz.Leave, Delta2.Leave, Delta.Leave, Anzahl.Leave, Zins.Leave, Betrag.Leave, Anpassung2.Leave, Anpassung.Leave, MinJahre.Leave, zinsb.Leave, ALb.Leave, Anpassung2b.Leave
         Try
             tb = DirectCast(sender, TextBox)
             ' An empty field is set to 0 so CDbl does not fail and the field shows 0. Text that is
@@ -312,7 +312,7 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Zahl(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Zahl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Minsparrate.LostFocus, Maxsparrate.LostFocus, DynAnz.LostFocus, Delta2.LostFocus, Delta.LostFocus, Anzahl.LostFocus, Zins.LostFocus, Betrag.LostFocus, Anpassung2.LostFocus, Anpassung.LostFocus, MinJahre.LostFocus, zinsb.LostFocus, ALb.LostFocus, Anpassungb.LostFocus, Anpassung2b.LostFocus
         Try
             tb = DirectCast(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
@@ -325,12 +325,12 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Zins.GotFocus, Betrag.GotFocus, Maxsparrate.GotFocus, Minsparrate.GotFocus, DynAnz.GotFocus, Delta2.GotFocus, Anzahl.GotFocus, Delta.GotFocus, Anpassung2.GotFocus, Anpassung.GotFocus, Namen2.GotFocus, Namen.GotFocus, MinJahre.GotFocus, Anpassungb.GotFocus, Anpassung2b.GotFocus, zinsb.GotFocus, ALb.GotFocus
         tb = DirectCast(sender, TextBox)
         wertalt = tb.Text
     End Sub
 
-    Private Sub TextBox_Leave_Text(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As Object, ByVal e As System.EventArgs) Handles Namen2.Leave, Namen.Leave
         Try
             tb = DirectCast(sender, TextBox)
             ' Plain string compare: any edit, even whitespace, marks the data as changed.
@@ -343,7 +343,7 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Text(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As Object, ByVal e As System.EventArgs) Handles Namen2.LostFocus, Namen.LostFocus
         'suche Cursorverbleib
         Try
             tb = DirectCast(sender, TextBox)
@@ -356,7 +356,7 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.Leave, Gebdatum2.Leave, Gebdatum1.Leave, Datum1.Leave, Höchstdatum.Leave
         Try
             tb = DirectCast(sender, TextBox)
             If wertalt <> tb.Text Then
@@ -368,7 +368,7 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum2.LostFocus, Gebdatum1.LostFocus, Datum1.LostFocus, Höchstdatum.LostFocus
         Try
             tb = DirectCast(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
@@ -381,12 +381,12 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo1.GotFocus, combo5.GotFocus, combo6b.GotFocus, combo6.GotFocus, combo3.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, combo5b.GotFocus, combo3b.GotFocus, Combo10.GotFocus, combo2.GotFocus
         tk = DirectCast(sender, ComboBox)
         comboindexalt = tk.SelectedIndex
     End Sub
 
-    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo1.Leave, combo5.Leave, combo6b.Leave, combo6.Leave, combo3.Leave, combo6neu.Leave, combo6bneu.Leave, combo5b.Leave, combo3b.Leave, Combo10.Leave, combo2.Leave
         Try
             tk = DirectCast(sender, ComboBox)
             If tk.SelectedIndex <> comboindexalt Then
@@ -398,12 +398,12 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles check3.GotFocus, check4.GotFocus, check5.GotFocus, check1.GotFocus, check6.GotFocus, check2.GotFocus, check1b.GotFocus, check8.GotFocus, check7.GotFocus
         tc = DirectCast(sender, CheckBox)
         checkindexalt = tc.Checked
     End Sub
 
-    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles check3.Leave, check4.Leave, check5.Leave, check1.Leave, check6.Leave, check2.Leave, check1b.Leave, check8.Leave, check7.Leave
         tc = DirectCast(sender, CheckBox)
         If tc.Checked <> checkindexalt Then
             datenänderung = True
@@ -411,7 +411,7 @@ Partial Public Class BewGLeibrente
         End If
     End Sub
 
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
         Try
             Cursor = Cursors.WaitCursor
 

@@ -46,7 +46,7 @@ Partial Public Class BewGLeibrente
 #End Region
 
 #Region "ComboTafel Selected Index Changed"
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         ' GebJahr and Label39 are shown only for the last two fixed tables, at AnzahlFix_Tafeln -
         ' 1 and AnzahlFix_Tafeln - 2. Every other index hides them, including -1 when nothing is
         ' selected. Reordering the fixed tables or changing AnzahlFix_Tafeln moves this rule onto
@@ -134,7 +134,7 @@ Partial Public Class BewGLeibrente
 #End Region
 
 #Region "Combo 11 Selected Index Changed"
-    Private Sub combo11_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo11_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo11.SelectedIndexChanged
         ' combo11 picks only the kind of result and keeps the valuation basis held in allhilfe.
         ' Values 0 and 1 are actuarial and 2 and 3 follow the valuation law. Even values give a
         ' present value and odd values give the annuity a capital buys. Index 0 maps 1 to 0 and 3
@@ -216,12 +216,12 @@ Partial Public Class BewGLeibrente
 
 
 #Region "GotFocus/LostFocus"
-    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
         ' While the control wired to this handler has focus, KeyPreview is off, so the form's key
         ' handlers do not see its keystrokes first. Notiz_lostfocus turns KeyPreview back on.
         Me.KeyPreview = False
     End Sub
-    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
         Me.KeyPreview = True
     End Sub
 

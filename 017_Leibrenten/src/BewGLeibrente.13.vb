@@ -1,7 +1,7 @@
 Partial Public Class BewGLeibrente
     Inherits System.Windows.Forms.Form
 
-    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauERlebensfallversicherungToolStripMenuItem.Click
         Try
             Dim s As Integer = 1
             docname = toolname + "     " + Dateiname
@@ -123,7 +123,7 @@ Partial Public Class BewGLeibrente
             Abfrage.ShowDialog()
         End If
     End Sub
-    Private Sub BarwerttabelleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BarwerttabelleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarwerttabelleToolStripMenuItem.Click
         EG.Focus()
         stichtagszahlung()
         ' Set after the check and before rechnen. The PDF export reads this flag to choose fgT
@@ -132,7 +132,7 @@ Partial Public Class BewGLeibrente
         rechnen()
     End Sub
 
-    Private Sub BarwertZumBewertungsstichtagToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BarwertZumBewertungsstichtagToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarwertZumBewertungsstichtagToolStripMenuItem.Click
         Barwerttabelle_rechnen = False
         ' Unlike the table path, only exactly equal dates lead to the question here.
         If Stichtag.Value = Datum1.Value Then
@@ -141,7 +141,7 @@ Partial Public Class BewGLeibrente
         rechnen()
     End Sub
 
-    Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.ButtonClick
         Barwerttabelle_rechnen = False
         If Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
@@ -150,7 +150,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
-    Private Sub PDF_Export_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PDF_Export_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PDF_Export.ButtonClick
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
@@ -161,12 +161,12 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
-    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem3.Click
         drucken_Kurzergebnis()
     End Sub
 
 
-    Private Sub BerechnungstableauToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem2.Click
         If Fak_zoom = 1 Then
             Table_Zoom()
         End If

@@ -168,19 +168,19 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
 
-    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click
         Me.EG.Focus()
         speichern()
     End Sub
-    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
         Me.EG.Focus()
         speichern()
     End Sub
-    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
         Me.EG.Focus()
         speichernunter()
     End Sub
-    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         öffnen()
 
         ' After opening, results stay hidden until a new calculation shows them.
@@ -189,7 +189,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
-    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
         ' leeren clears datenänderung and Dateiname, so the check for unsaved changes must come
         ' first.
@@ -223,30 +223,30 @@ Partial Public Class BewGLeibrente
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
         ' Undo is emulated by deleting the last character of the focused field.
         SendKeys.Send("{end}")
         SendKeys.Send("{Backspace}")
     End Sub
-    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Cut, copy and paste first select from Home to End, so they act on the whole current
         ' line. Paste replaces it.
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(X)")
     End Sub
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(C)")
     End Sub
-    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EinfügenToolStripMenuItem.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(V)")
     End Sub
 
-    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
         ' F1 is sent synchronously to the focused control to open its help.
         My.Computer.Keyboard.SendKeys("{F1}", True)
     End Sub
@@ -437,7 +437,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
-    Private Sub check_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub check_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged, check4.CheckedChanged
 
         checker()
 
@@ -490,7 +490,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
     ' b-Fall
-    Private Sub check_CheckedChangedB(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub check_CheckedChangedB(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1b.CheckedChanged
 
         checkerb()
 
@@ -523,7 +523,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
-    Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
 
         Änderungscheck()
 

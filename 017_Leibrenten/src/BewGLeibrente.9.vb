@@ -156,7 +156,7 @@ Partial Public Class BewGLeibrente
             nn = 1
             ' Fills fg. Column 4 holds the amount per payment, and combo2's index + 1 is the
             ' payment interval in months.
-            Call Zahlungsreihe(fg, Datum1.Value, Leibrentenbetrag, "Rente", Anzahl, combo2.SelectedIndex + 1, 1, AnzahlDynamisierung, Delta2, Delta, Maxsparrate, Minsparrate, enddatum, aa, 0, nn, 1, 1, 0)
+            Call Module1.Zahlungsreihe(fg, Datum1.Value, Leibrentenbetrag, "Rente", Anzahl, combo2.SelectedIndex + 1, 1, AnzahlDynamisierung, Delta2, Delta, Maxsparrate, Minsparrate, enddatum, aa, 0, nn, 1, 1, 0)
 
             fgB.Clear()
             fgB.Rows.Count = 1391

@@ -188,7 +188,7 @@ Partial Public Class BewGZeitrente
             zz = 1
             ' The payment schedule is built once into fg3. Every valuation date in the loop below
             ' reads from it.
-            Zahlungsreihe(fg3, anfangsdatum, Leibrentenbetrag, "Rente", Anzahl, combo2.SelectedIndex + 1, 1, dyn_endejahr, Delta2, Delta, maxi, mini, Höchstdatum.Value, Nullzahlung, False, zz, 1, 1, 0)
+            Module1.Zahlungsreihe(fg3, anfangsdatum, Leibrentenbetrag, "Rente", Anzahl, combo2.SelectedIndex + 1, 1, dyn_endejahr, Delta2, Delta, maxi, mini, Höchstdatum.Value, Nullzahlung, False, zz, 1, 1, 0)
 
             ' Relevanten Zeitraum für Berechnungen durchgehen:
             '==========================================================================================================================================

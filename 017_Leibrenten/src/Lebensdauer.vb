@@ -21,7 +21,7 @@ Partial Public Class Lebensdauer
     ''' Here each name carries its own type. abbruch is the only field on this line with an
     ''' initializer.
     ''' </summary>
-    Dim toolname As String, datenänderung As Boolean, abbruch As Boolean = False
+    Dim toolname As String, abbruch As Boolean = False
     ''' <summary>
     ''' In VB.NET a trailing As clause covers every name before it on the line, so both abbruchdatum
     ''' and da1 are Date. The same rule applies to the Integer, Double and Date lists further down.

@@ -1,4 +1,4 @@
-Module Module3
+Partial Module Module3
 
     Public Sub sterbetafelBerechnungen(ByVal Stichtag As Date, ByVal GebDatum As Date, ByVal Zahlungsdatum As Date, ByRef Alter1 As Double, ByRef Alter2 As Double, ByRef lx1 As Double, ByRef lx2 As Double, ByRef SuPx As Double, ByVal P As Array)
 

@@ -257,7 +257,7 @@ Partial Public Class Prämie_LV
     ''' declaration onto the next line, where reply and Zwert are likewise Object.
     ''' </summary>
     Dim Quellverzeichnis As String, Zielverzeichnis As String, datnam As String, Druckfehler As Integer, Leibrentenbetrag, L1, L2, Ko1, Ko2 As Object, it As Integer, TName As String, comb5 As Integer, prompt As String,
-    monatsende As Boolean, reply, Zwert As Object, Fak_zoom As Double
+    reply, Zwert As Object
     ''' <summary>
     ''' fgSpeich is Nothing until a grid is assigned to it.
     ''' </summary>

@@ -1,0 +1,100 @@
+Imports System.IO
+Imports Leibrenten
+
+' Anlage 9 BewG for valuation dates from 01.01.2016 (BMF table of the Statistisches Bundesamt's
+' life table 2012/2014): a woman of 70 has the multiplier 11,005. Trial mode: female, 1.000 € a
+' month (12.000 € a year) or a capital of 100.000 €.
+Public Class BewGLeibrenteTests
+
+    Private Shared Function Start(titel As String) As BewGLeibrente
+        Dim f = Open(Of BewGLeibrente)(titel)
+        f.NeuToolStripMenuItem.PerformClick()
+        f.TabC.SelectedIndex = 1   ' Profi-Version
+        f.Stichtag.Value = #1/1/2016#
+        f.Datum1.Value = #1/1/2016#
+        f.Gebdatum1.Value = #1/1/1946#
+        f.combo1.SelectedIndex = 0
+        f.Betrag.Value = 500
+        Ui.Reset()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Life_annuity_by_Anlage_9_and_the_annuity_a_capital_buys()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith(Trial, Ui.Messages.Single())
+                   Assert.Equal(1, f.combo1.SelectedIndex)
+                   Assert.Equal("70", CStr(f.fgB(9, 2)))
+                   Assert.Equal(11.005, CDbl(f.fgB(10, 2)))
+                   ' 11,005 x 12.000
+                   Assert.Equal("132.060,00", f.L_Barwert.Text)
+
+                   f = Start("Leibrente aus vorhandenem Kapital (gem. Bewertungsgesetz)")
+                   f.Berechnen.PerformButtonClick()
+                   ' 100.000 / 11,005 / 12 a month
+                   Assert.Equal("757,23", f.L_Barwert.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Present_value_table_starts_at_the_valuation_date()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.BarwerttabelleToolStripMenuItem.PerformClick()
+                   Assert.Equal(1, Abfragen)
+                   Assert.Equal(#1/1/2016#, CDate(f.fgT(1, 1)))
+                   Assert.Equal(132060.0, CDbl(f.fgT(1, 2)), 2)
+                   Assert.True(CDbl(f.fgT(2, 2)) < CDbl(f.fgT(1, 2)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_and_open_restore_the_inputs()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.Namen.Value = "Erika Muster"
+                   Dim file = Ui.TestFile("fall.L1R")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Ui.Answer = DialogResult.No   ' New: do not save again
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal("", CStr(f.Namen.Value))
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("Erika Muster", CStr(f.Namen.Value))
+                   Assert.Equal(#1/1/1946#, CDate(f.Gebdatum1.Value))
+                   Assert.Equal(#1/1/2016#, CDate(f.Stichtag.Value))
+                   Assert.Equal(500.0, CDbl(f.Betrag.Value))
+                   Assert.Empty(Ui.Messages)
+                   ' another type is refused
+                   Dim other = Ui.TestFile("fall.Z1R")
+                   IO.File.Copy(file, other, True)
+                   Ui.Files.Enqueue(other)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Print_Excel_and_Pdf_of_the_result()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.Berechnen.PerformButtonClick()
+                   Ui.Reset()
+                   ' the short result goes to the print dialog (answered Cancel), the tableau to the preview
+                   f.p.PerformButtonClick()
+                   Assert.Single(Ui.Dialogs)
+                   f.BerechnungstableauToolStripMenuItem1.PerformClick()
+                   Assert.True(Ui.PreviewPages.Single() >= 1)
+                   Dim xls = Export(".xls")
+                   f.ToolStripExcel.PerformButtonClick()
+                   Dim pdf = Export(".pdf")
+                   f.PDF_Export.PerformButtonClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 1)))
+                   Assert.True(New FileInfo(pdf).Length > 1000)
+               End Sub)
+    End Sub
+End Class

@@ -1,0 +1,25 @@
+Imports System.IO
+Imports Leibrenten
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class LauncherTests
+
+    <Fact>
+    Public Sub Launcher_opens_every_form_in_trial_mode()
+        Ui.Run(Sub()
+                   Ui.Reset()
+                   Daten()
+                   Dim a = Ui.Show(Of Auswahl)()
+                   Assert.Equal("Testversion", a.ToolStripStatusLabel1.Text)
+                   For Each b As Button In a.Liste.Controls
+                       Dim before = Application.OpenForms.Count
+                       b.PerformClick()
+                       Ui.Pump()
+                       Dim f = Application.OpenForms.Cast(Of Form)().Last()
+                       Assert.Equal(b.Text.Trim(), f.Text.Replace(Programmname, "").Trim())
+                       Assert.Empty(Ui.Messages)
+                   Next
+               End Sub)
+    End Sub
+End Class
