@@ -209,4 +209,37 @@ Public Class KurzformDetailRateTests
                    Assert.Equal(500.0, CDbl(f.Leas_Rate.Value), 1)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Rate_saves_opens_prints_and_exports()
+        Ui.Run(Sub()
+                   Form1Tests.Start()
+                   Dim f = Ui.Show(Of Leasing_Rate)()
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Reset()
+                   RateInput(f)
+                   f.Berechnen.PerformClick()
+                   Dim file = Ui.TestFile("rate.LRR")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(9.51004, CDbl(f.EffzivorSteu.Value), 5)
+                   f.Berechnen.PerformClick()
+                   Ui.Reset()
+                   f.p.PerformClick()
+                   Assert.Single(Ui.PreviewPages)
+                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
+                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
+                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   f.ToolStripExcel.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Assert.True(IO.File.Exists(xls))
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+                   IO.File.Delete(file)
+               End Sub)
+    End Sub
 End Class

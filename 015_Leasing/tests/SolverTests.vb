@@ -9,71 +9,173 @@ Imports Leasing
 ''' </summary>
 Public Class SolverTests
 
+    Private Shared Function Anschaffungswert() As Leasing_Anschaffungswert
+        Form1Tests.Start()
+        Dim f = Ui.Show(Of Leasing_Anschaffungswert)()
+        f.NeuToolStripMenuItem.PerformClick()
+        Ui.Reset()
+        f.AK_Datum.Value = #1/1/2010#
+        f.Sz.Value = 3000 : f.Sz_Datum.Value = #1/1/2010#
+        f.Leasingrate.Value = 500 : f.Leasing_Datum.Value = #2/1/2010#
+        f.EffzivorSteu.Value = 9.51004
+        f.combo2.SelectedIndex = 0
+        f.Ratenzahl.Value = 48
+        f.check3.Checked = False
+        f.Datum_letzteRate.Value = #1/1/2014# : f.RW_Datum.Value = #1/1/2014#
+        f.restwert.Value = 10000
+        f.Combo1.SelectedIndex = 3
+        Return f
+    End Function
+
     <Fact>
     Public Sub Anschaffungswert_solves_the_asset_value()
         Ui.Run(Sub()
-                   Form1Tests.Start()
-                   Dim f = Ui.Show(Of Leasing_Anschaffungswert)()
-                   f.NeuToolStripMenuItem.PerformClick()
-                   Ui.Reset()
-                   f.AK_Datum.Value = #1/1/2010#
-                   f.Sz.Value = 3000 : f.Sz_Datum.Value = #1/1/2010#
-                   f.Leasingrate.Value = 500 : f.Leasing_Datum.Value = #2/1/2010#
-                   f.EffzivorSteu.Value = 9.51004
-                   f.combo2.SelectedIndex = 0
-                   f.Ratenzahl.Value = 48
-                   f.check3.Checked = False
-                   f.Datum_letzteRate.Value = #1/1/2014# : f.RW_Datum.Value = #1/1/2014#
-                   f.restwert.Value = 10000
-                   f.Combo1.SelectedIndex = 3
+                   Dim f = Anschaffungswert()
                    f.Berechnen.PerformClick()
                    Assert.Empty(Ui.Messages)
                    Assert.Equal(30000.0, CDbl(f.AK_Wert.Value), 0)
                End Sub)
     End Sub
 
+    Private Shared Function Restwert() As Leasing_Restwert
+        Form1Tests.Start()
+        Dim f = Ui.Show(Of Leasing_Restwert)()
+        f.NeuToolStripMenuItem.PerformClick()
+        Ui.Reset()
+        f.AK.Value = 30000 : f.AK_Datum.Value = #1/1/2010#
+        f.Sz.Value = 3000 : f.Sz_Datum.Value = #1/1/2010#
+        f.Leasingrate.Value = 500 : f.Leasing_Datum.Value = #2/1/2010#
+        f.EffzivorSteu.Value = 9.51004
+        f.combo2.SelectedIndex = 0
+        f.Ratenzahl.Value = 48
+        f.check3.Checked = False
+        f.Datum_letzteRate.Value = #1/1/2014# : f.RW_Datum.Value = #1/1/2014#
+        f.Combo1.SelectedIndex = 3
+        Return f
+    End Function
+
     <Fact>
     Public Sub Restwert_solves_the_residual_value()
         Ui.Run(Sub()
-                   Form1Tests.Start()
-                   Dim f = Ui.Show(Of Leasing_Restwert)()
-                   f.NeuToolStripMenuItem.PerformClick()
-                   Ui.Reset()
-                   f.AK.Value = 30000 : f.AK_Datum.Value = #1/1/2010#
-                   f.Sz.Value = 3000 : f.Sz_Datum.Value = #1/1/2010#
-                   f.Leasingrate.Value = 500 : f.Leasing_Datum.Value = #2/1/2010#
-                   f.EffzivorSteu.Value = 9.51004
-                   f.combo2.SelectedIndex = 0
-                   f.Ratenzahl.Value = 48
-                   f.check3.Checked = False
-                   f.Datum_letzteRate.Value = #1/1/2014# : f.RW_Datum.Value = #1/1/2014#
-                   f.Combo1.SelectedIndex = 3
+                   Dim f = Restwert()
                    f.Berechnen.PerformClick()
                    Assert.Empty(Ui.Messages)
                    Assert.Equal(10000.0, CDbl(f.Leas_Restwert.Value), 0)
                End Sub)
     End Sub
 
+    Private Shared Function Sonderzahlung() As Leasing_Sonderzahlung
+        Form1Tests.Start()
+        Dim f = Ui.Show(Of Leasing_Sonderzahlung)()
+        f.NeuToolStripMenuItem.PerformClick()
+        Ui.Reset()
+        f.AK.Value = 30000 : f.AK_Datum.Value = #1/1/2010#
+        f.Sz_Datum.Value = #1/1/2010#
+        f.Leasingrate.Value = 500 : f.Leasing_Datum.Value = #2/1/2010#
+        f.EffzivorSteu.Value = 9.51004
+        f.combo2.SelectedIndex = 0
+        f.Ratenzahl.Value = 48
+        f.check3.Checked = False
+        f.Datum_letzteRate.Value = #1/1/2014# : f.RW_Datum.Value = #1/1/2014#
+        f.Restwert.Value = 10000
+        f.Combo1.SelectedIndex = 3
+        Return f
+    End Function
+
     <Fact>
     Public Sub Sonderzahlung_solves_the_special_payment()
         Ui.Run(Sub()
-                   Form1Tests.Start()
-                   Dim f = Ui.Show(Of Leasing_Sonderzahlung)()
-                   f.NeuToolStripMenuItem.PerformClick()
-                   Ui.Reset()
-                   f.AK.Value = 30000 : f.AK_Datum.Value = #1/1/2010#
-                   f.Sz_Datum.Value = #1/1/2010#
-                   f.Leasingrate.Value = 500 : f.Leasing_Datum.Value = #2/1/2010#
-                   f.EffzivorSteu.Value = 9.51004
-                   f.combo2.SelectedIndex = 0
-                   f.Ratenzahl.Value = 48
-                   f.check3.Checked = False
-                   f.Datum_letzteRate.Value = #1/1/2014# : f.RW_Datum.Value = #1/1/2014#
-                   f.Restwert.Value = 10000
-                   f.Combo1.SelectedIndex = 3
+                   Dim f = Sonderzahlung()
                    f.Berechnen.PerformClick()
                    Assert.Empty(Ui.Messages)
                    Assert.Equal(3000.0, CDbl(f.Leas_Sonderzahlung.Value), 0)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Anschaffungswert_saves_opens_prints_and_exports()
+        Ui.Run(Sub()
+                   Dim f = Anschaffungswert()
+                   f.Berechnen.PerformClick()
+                   Dim file = Ui.TestFile("asw.LRA")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(3000.0, CDbl(f.Sz.Value))
+                   f.Berechnen.PerformClick()
+                   Ui.Reset()
+                   f.p.PerformClick()
+                   Assert.Single(Ui.PreviewPages)
+                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
+                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
+                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   f.ToolStripExcel.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Assert.True(IO.File.Exists(xls))
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+                   IO.File.Delete(file)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Restwert_saves_opens_prints_and_exports()
+        Ui.Run(Sub()
+                   Dim f = Restwert()
+                   f.Berechnen.PerformClick()
+                   Dim file = Ui.TestFile("rw.LRW")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(30000.0, CDbl(f.AK.Value))
+                   f.Berechnen.PerformClick()
+                   Ui.Reset()
+                   f.p.PerformClick()
+                   Assert.Single(Ui.PreviewPages)
+                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
+                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
+                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   f.ToolStripExcel.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Assert.True(IO.File.Exists(xls))
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+                   IO.File.Delete(file)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Sonderzahlung_saves_opens_prints_and_exports()
+        Ui.Run(Sub()
+                   Dim f = Sonderzahlung()
+                   f.Berechnen.PerformClick()
+                   Dim file = Ui.TestFile("sz.LRS")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(30000.0, CDbl(f.AK.Value))
+                   f.Berechnen.PerformClick()
+                   Ui.Reset()
+                   f.p.PerformClick()
+                   Assert.Single(Ui.PreviewPages)
+                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
+                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
+                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+                   f.ToolStripExcel.PerformClick()
+                   f.PDF_Export.PerformClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Assert.True(IO.File.Exists(xls))
+                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+                   IO.File.Delete(file)
                End Sub)
     End Sub
 End Class
