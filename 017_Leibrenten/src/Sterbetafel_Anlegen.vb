@@ -525,15 +525,15 @@ Public Class Sterbetafel_Anlegen
             Kopfzeile = "Sterbetafel : " & Combo1.Text
             Fußzeile = ""
             ' The age column is made non-fixed so the export writes it as data, and it is fixed
-            ' again afterwards.
+            ' again afterwards, also when the written file can't be opened.
             fgSt.Cols.Fixed = 0
             ExcelExport1.Excel_Export(fgSt, Excel_Speicherort, False)
-            fgSt.Cols.Fixed = 1
-            fgSt.Select(0, 0, 0, 0)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
+        fgSt.Cols.Fixed = 1
+        fgSt.Select(0, 0, 0, 0)
 
     End Sub
 

@@ -62,3 +62,35 @@ Public Class BewGZeitrenteTests
     End Sub
 End Class
 
+
+Public Class BewGZeitrenteFileTests
+
+    <Fact>
+    Public Sub Save_and_open_restore_the_inputs()
+        Ui.Run(Sub()
+                   Dim f = Open(Of BewGZeitrente)("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
+                   f.NeuToolStripMenuItem.PerformClick()
+                   f.Stichtag.Value = #1/1/2020#
+                   f.Datum1.Value = #1/1/2020#
+                   f.Höchstdatum.Value = #12/31/2029#
+                   f.Betrag.Value = 500
+                   f.Notiz.Text = "Notiz, mit Komma"
+                   Ui.Reset()
+                   Dim file = Ui.TestFile("fall.Z1R")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal(Today, CDate(f.Stichtag.Value))
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   ' the status bar shows the opened file, or the error that stopped the reading
+                   Assert.Equal(file, f.TTs.Text)
+                   Assert.Equal(#1/1/2020#, CDate(f.Stichtag.Value))
+                   Assert.Equal(#1/1/2020#, CDate(f.Datum1.Value))
+                   Assert.Equal(#12/31/2029#, CDate(f.Höchstdatum.Value))
+                   Assert.Equal(500.0, CDbl(f.Betrag.Value))
+                   Assert.Equal("Notiz, mit Komma", f.Notiz.Text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+End Class

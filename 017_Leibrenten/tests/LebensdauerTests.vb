@@ -33,6 +33,38 @@ Public Class LebensdauerTests
 
 End Class
 
+Public Class LebensdauerFileTests
+
+    <Fact>
+    Public Sub Save_and_open_restore_the_inputs()
+        Ui.Run(Sub()
+                   Dim f = Open(Of Lebensdauer)("Lebenserwartung und Sterbewahrscheinlichkeit")
+                   f.NeuToolStripMenuItem.PerformClick()
+                   f.Gebdatum1.Value = #1/1/1950#
+                   f.Stichtag.Value = #1/1/2020#
+                   f.Höchstdatum.Value = #1/1/2030#
+                   f.combo1.SelectedIndex = 0
+                   f.combo5.SelectedIndex = 3
+                   f.Notiz.Text = "Notiz, mit Komma"
+                   Ui.Reset()
+                   Dim file = Ui.TestFile("fall.L8R")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal(Today, CDate(f.Gebdatum1.Value))
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(#1/1/1950#, CDate(f.Gebdatum1.Value))
+                   Assert.Equal(#1/1/2020#, CDate(f.Stichtag.Value))
+                   Assert.Equal(#1/1/2030#, CDate(f.Höchstdatum.Value))
+                   Assert.Equal(0, f.combo1.SelectedIndex)
+                   Assert.Equal(3, f.combo5.SelectedIndex)
+                   Assert.Equal("Notiz, mit Komma", f.Notiz.Text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+End Class
+
 ' The mortality-table dialog, opened from a calculator's menu "Sterbetafeln".
 Public Class SterbetafelTests
 
@@ -75,6 +107,88 @@ Public Class SterbetafelTests
                    ' the calculator's list: 16 built-in tables, the user table is gone again
                    Assert.Equal(16, f.combo5.Items.Count)
                End Sub)
+    End Sub
+
+    ''' <summary>Opens the mortality-table dialog from the calculator's menu, with no user table yet.</summary>
+    Private Shared Sub Dialog(act As Action(Of Sterbetafel_Anlegen))
+        Dim f = Open(Of Lebensdauer)("Lebenserwartung und Sterbewahrscheinlichkeit")
+        Dim tafel = StTafel_path.Replace("\", "/")
+        If File.Exists(tafel) Then File.Delete(tafel)
+        Assert.True(Ui.Shows(Of Sterbetafel_Anlegen)(Sub() f.AnzeigenUndErstellenToolStripMenuItem.PerformClick(), act, Sub(d) d.Close()))
+        If File.Exists(tafel) Then File.Delete(tafel)
+    End Sub
+
+    <Fact>
+    Public Sub Create_and_edit_a_user_table()
+        Ui.Run(Sub() Dialog(Sub(d)
+                                ' "Neu": a blank slot after the 16 built-in tables, 100.000 alive at age 0
+                                d.ToolStripButtonNeu.PerformClick()
+                                Assert.Equal(16, d.Combo1.SelectedIndex)
+                                Assert.True(d.fgSt.AllowEditing)
+                                Assert.Equal(100000.0, CDbl(d.fgSt(1, 1)))
+                                ' without a name nothing is saved
+                                d.ToolStripButtonSpeichern.PerformClick()
+                                Assert.Equal("Sie müssen einen Namen für die Sterbetafel eingeben.", d.TTs.Text)
+                                d.Combo1.Text = "Eigene Tafel"
+                                d.fgSt(2, 1) = 99000
+                                d.fgSt(2, 2) = 99500
+                                d.ToolStripButtonSpeichern.PerformClick()
+                                Assert.Equal("", d.TTs.Text)
+                                ' shown again from the saved file
+                                d.Combo1.SelectedIndex = 0
+                                d.Combo1.SelectedIndex = 16
+                                Assert.Equal("Eigene Tafel", d.Combo1.Text)
+                                Assert.Equal(99000.0, CDbl(d.fgSt(2, 1)))
+                                Assert.Equal(99500.0, CDbl(d.fgSt(2, 2)))
+                                Assert.Equal(0.0, CDbl(d.fgSt(3, 1)))
+                                Assert.Empty(Ui.Messages)
+                            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Excel_export_and_import_as_a_user_table()
+        Ui.Run(Sub() Dialog(Sub(d)
+                                d.Combo1.SelectedIndex = 0
+                                Dim xls = Export(".xls")
+                                d.ToolStripExcel.PerformClick()
+                                ' Mono hands no document to the desktop's opener (README): the export's own message
+                                Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
+                                Assert.Equal(1, d.fgSt.Cols.Fixed)
+                                ' written whole: age in column A, BRD 1986/88 women l70 = 81.459 in column C
+                                Dim back = Ui.ReadExcel(xls)
+                                Assert.Equal(70.0, CDbl(back(71, 0)))
+                                Assert.Equal(81459.0, CDbl(back(71, 2)))
+                                ' the import (its notice answered OK) fills a new slot, which asks for a name
+                                Ui.Messages.Clear()
+                                Ui.Answer = DialogResult.OK
+                                Ui.Files.Enqueue(xls)
+                                d.ToolStripButton1.PerformClick()
+                                Assert.StartsWith("Es muss eine Excel 97-2003- Arbeitsmappe importiert werden.", Ui.Messages.Single())
+                                Assert.Equal(16, d.Combo1.SelectedIndex)
+                                Assert.Equal(81459.0, CDbl(d.fgSt(71, 2)))
+                                Assert.Equal("Sie müssen einen Namen für die Sterbetafel eingeben.", d.TTs.Text)
+                                d.Combo1.Text = "Import"
+                                d.ToolStripButtonSpeichern.PerformClick()
+                                Assert.Equal("", d.TTs.Text)
+                                d.Combo1.SelectedIndex = 0
+                                d.Combo1.SelectedIndex = 16
+                                Assert.Equal("Import", d.Combo1.Text)
+                                Assert.Equal(81459.0, CDbl(d.fgSt(71, 2)))
+                            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Print_preview_and_Pdf_of_a_table()
+        Ui.Run(Sub() Dialog(Sub(d)
+                                d.Combo1.SelectedIndex = 0
+                                d.p.PerformClick()
+                                ' 116 ages do not fit on one page
+                                Assert.True(Ui.PreviewPages.Single() >= 2)
+                                Assert.Equal("Sterbetafel : " & d.Combo1.Text, Ui.Dialogs.Single())
+                                Dim pdf = Export(".pdf")
+                                d.PDF_Export.PerformClick()
+                                Assert.True(New FileInfo(pdf).Length > 1000)
+                            End Sub))
     End Sub
 
     ''' <summary>Survivors at an age in the shipped G_Tafel_M.xls: row 1 birth years, row age + 2.</summary>
