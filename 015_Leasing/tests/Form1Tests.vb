@@ -56,6 +56,37 @@ Public Class Form1Tests
         Return seen
     End Function
 
+    ''' <summary>Saves under a fresh file name, clears with New and opens the file again; returns its path.</summary>
+    Friend Shared Function SpeichernNeuÖffnen(speichernUnter As ToolStripItem, neu As ToolStripItem, öffnen As ToolStripItem, name As String) As String
+        Dim file = Ui.TestFile(name)
+        Ui.Files.Enqueue(file)
+        speichernUnter.PerformClick()
+        Assert.True(IO.File.Exists(file))
+        neu.PerformClick()
+        Ui.Files.Enqueue(file)
+        öffnen.PerformClick()
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' Print with preview, then the Excel and PDF exports. Mono hands no document to the desktop's
+    ''' opener (README): the exports show their own messages after writing. Returns the .xls path.
+    ''' </summary>
+    Friend Shared Function DruckenExportieren(drucken As ToolStripItem, excel As ToolStripItem, pdf As ToolStripItem) As String
+        Ui.Reset()
+        drucken.PerformClick()
+        Assert.Single(Ui.Dialogs)
+        Dim xls = Excel_Speicherort & ".xls", pdfDatei = Excel_Speicherort & ".pdf"
+        If IO.File.Exists(xls) Then IO.File.Delete(xls)
+        If IO.File.Exists(pdfDatei) Then IO.File.Delete(pdfDatei)
+        excel.PerformClick()
+        pdf.PerformClick()
+        Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+        Assert.True(IO.File.Exists(xls))
+        Assert.StartsWith("%PDF", IO.File.ReadAllText(pdfDatei).Substring(0, 4))
+        Return xls
+    End Function
+
     <Fact>
     Public Sub Start_runs_the_licence_check_into_trial_and_seeds_the_settings()
         Ui.Run(Sub()

@@ -5,8 +5,6 @@ Imports Leasing
 ''' <summary>Kfz_Finanzierung: the dealer's loan against cash with the bank's loan.</summary>
 Public Class KfzTests
 
-    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests-015")).FullName
-
     ''' <summary>Dealer: 10.000 € at 0 %, 12 monthly rates. Bank: 1.000 € cash discount, 12 rates at 0,5 % p.m. flat.</summary>
     Private Shared Function Kfz() As Kfz_Finanzierung
         Form1Tests.Start()
@@ -43,28 +41,11 @@ Public Class KfzTests
         Ui.Run(Sub()
                    Dim f = Kfz()
                    f.Berechnen.PerformClick()
-                   Dim file = Path.Combine(Dir, "kfz.KvB")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
-                   Assert.True(IO.File.Exists(file))
-                   f.NeuToolStripMenuItem.PerformClick()
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Dim file = Form1Tests.SpeichernNeuÖffnen(f.SpeichernUnterToolStripMenuItem1, f.NeuToolStripMenuItem, f.ÖffnenToolStripMenuItem, "kfz.KvB")
                    Assert.Equal(1000.0, CDbl(f.Rabatt.Value))
                    Assert.Equal(0.5, CDbl(f.zins_B.Value))
                    f.Berechnen.PerformClick()
-                   Ui.Reset()
-                   f.p.PerformClick()
-                   Assert.Single(Ui.Dialogs)
-                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
-                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
-                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
-                   f.ToolStripExcel.PerformClick()
-                   f.PDF_Export.PerformClick()
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
-                   Assert.True(IO.File.Exists(xls))
-                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+                   Form1Tests.DruckenExportieren(f.p, f.ToolStripExcel, f.PDF_Export)
                    IO.File.Delete(file)
                End Sub)
     End Sub

@@ -5,8 +5,6 @@ Imports Leasing
 ''' <summary>RAP_Leasing and Mindestrabatt, opened as the launcher's default instances.</summary>
 Public Class RapMindestrabattTests
 
-    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests-015")).FullName
-
     Private Shared Function Rap() As RAP_Leasing
         Form1Tests.Start()
         Dim f = Ui.Show(Of RAP_Leasing)()
@@ -69,8 +67,7 @@ Public Class RapMindestrabattTests
     Public Sub Rap_saves_and_opens_an_RLS_file_and_refuses_others()
         Ui.Run(Sub()
                    Dim f = Rap()
-                   Dim file = Path.Combine(Dir, "rap.RLS")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("rap.RLS")
                    f.Combo1.SelectedIndex = 1
                    f.Combo2.SelectedIndex = 3
                    f.Sz.Value = 1234.5
@@ -86,7 +83,7 @@ Public Class RapMindestrabattTests
                    Assert.Equal(1, f.Combo1.SelectedIndex)
                    Assert.Equal(3, f.Combo2.SelectedIndex)
                    Assert.Equal("05.2023", f.Bilstichtag.Text)
-                   Dim other = Path.Combine(Dir, "alt.rls")
+                   Dim other = Ui.TestFile("alt.rls")
                    IO.File.WriteAllText(other, "")
                    Ui.Files.Enqueue(other)
                    f.ÖffnenToolStripMenuItem.PerformClick()
@@ -180,10 +177,10 @@ Public Class RapMindestrabattTests
         Ui.Run(Sub()
                    Dim f = Mr()
                    MrInput(f)
-                   Dim file = Path.Combine(Dir, "mr.AMB")
+                   Dim file = Ui.TestFile("mr.AMB")
                    Ui.Files.Enqueue(file)
                    f.SpeichernUnterToolStripMenuItem1.PerformClick()
-                   Assert.True(IO.File.Exists(Path.Combine(Dir, "Kredit_HMRBmr")))
+                   Assert.True(IO.File.Exists(Path.Combine(Path.GetDirectoryName(file), "Kredit_HMRBmr")))
                    f.NeuToolStripMenuItem.PerformClick()
                    Ui.Files.Enqueue(file)
                    f.ÖffnenToolStripMenuItem.PerformClick()
@@ -191,21 +188,12 @@ Public Class RapMindestrabattTests
                    Assert.Equal(12.0, CDbl(f.Ratenzahl.Value))
                    Assert.Equal(6.0, CDbl(f.EziB.Value))
                    MrInput(f)
-                   Ui.Reset()
                    f.Combo5.SelectedIndex = 2
-                   f.p.PerformClick()
-                   Assert.Single(Ui.Dialogs)
-                   Dim xls = Excel_Speicherort & ".xls", pdf = Excel_Speicherort & ".pdf"
-                   If IO.File.Exists(xls) Then IO.File.Delete(xls)
-                   If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
-                   f.ToolStripExcel.PerformClick()
-                   f.PDF_Export.PerformClick()
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim xls = Form1Tests.DruckenExportieren(f.p, f.ToolStripExcel, f.PDF_Export)
                    Dim back As New C1FlexGrid()
                    back.LoadExcel(xls)
                    Assert.Equal(f.fg_B.Rows.Count, back.Rows.Count)
-                   Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
-                   IO.File.Delete(file) : IO.File.Delete(Path.Combine(Dir, "Kredit_HMRBmr"))
+                   IO.File.Delete(file) : IO.File.Delete(Path.Combine(Path.GetDirectoryName(file), "Kredit_HMRBmr"))
                End Sub)
     End Sub
 End Class

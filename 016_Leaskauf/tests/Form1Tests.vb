@@ -134,6 +134,7 @@ Public Class Form1Tests
                                  Dim bw = Tabelle(d, 13)
                                  Assert.Equal(36, bw.Rows.Count - 1)
                                  Assert.Equal(#12/1/2022#, CDate(bw(36, 1)))
+                                 Assert.Equal(Barwert(2000 / 1.19, 7, #12/1/2022#), CDbl(bw(36, 7)), 4)
                              End Sub)
                End Sub)
     End Sub
@@ -236,6 +237,26 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Corporation_pays_trade_tax_without_allowance_and_corporate_tax()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   f.rb1.Checked = True : f.Combo10.SelectedIndex = 1
+                   f.fgGewSt(1, 1) = "2020" : f.fgGewSt(1, 2) = "380" : f.fgGewSt(1, 3) = "0" : f.fgGewSt(1, 4) = "100000" : f.fgGewSt(1, 5) = "100000"
+                   f.fgKöst(1, 1) = "2020" : f.fgKöst(1, 2) = "15" : f.fgKöst(1, 3) = "5,5"
+                   Rechne(f, Sub(d)
+                                 ' 100.000 × 3,5 % × 380 %, no § 11 allowance for a corporation
+                                 Assert.Equal(13300.0, CDbl(Tabelle(d, 9)(1, 17)), 2)
+                                 ' 15 % corporate tax plus 5,5 % solidarity surcharge on it
+                                 Dim kst = Tabelle(d, 8)
+                                 Assert.Equal(15825.0, CDbl(kst(1, 23)), 2)
+                                 Assert.Equal((100000 + CDbl(kst(1, 9))) * 0.15825, CDbl(kst(1, 20)), 2)
+                             End Sub)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Checks_stop_the_calculation_with_their_message()
         Ui.Run(Sub()
                    Dim f = Start()
@@ -272,6 +293,7 @@ Public Class Form1Tests
                    f.Co2.SelectedIndex = 1 : f.Co3.SelectedIndex = 2 : f.Co4.SelectedIndex = 3
                    f.RadioButton1.Checked = True
                    f.Notiz.Value = "Angebot A"
+                   f.fgEst(1, 2) = "50000"
                    Dim datei = Ui.TestFile("Vergleich.LKV")
                    Ui.Files.Enqueue(datei)
                    f.SpeichernUnterToolStripMenuItem1.PerformClick()
@@ -283,6 +305,8 @@ Public Class Form1Tests
                    Assert.Equal(0.0, CDbl(f.Vergleichs_ND.Value))
                    Assert.Equal("", CStr(f.fgLRate(1, 2)))
                    Assert.Equal(0, f.Co2.SelectedIndex)
+                   ' the tax tables stay as they were where no settings are saved
+                   f.fgEst(1, 2) = ""
 
                    Ui.Files.Enqueue(datei)
                    f.ÖffnenToolStripMenuItem.PerformClick()
@@ -294,6 +318,7 @@ Public Class Form1Tests
                    Assert.Equal({1, 2, 3}, {f.Co2.SelectedIndex, f.Co3.SelectedIndex, f.Co4.SelectedIndex})
                    Assert.True(f.RadioButton1.Checked)
                    Assert.Equal("Angebot A", CStr(f.Notiz.Value))
+                   Assert.Equal("50000", CStr(f.fgEst(1, 2)))
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
@@ -362,6 +387,80 @@ Public Class Form1Tests
                    Assert.True(shown)
                    Assert.Equal({"Gesamt-AfA <> 100% / (Ist = 92,5%)", "Summe AfA % : 100"}, texte.ToArray())
                    Assert.Equal({5.0, 8.0, 2.5, 6.0, 1.25, 36.0}, {CDbl(Module1.fgGebAfa(1, 1)), CDbl(Module1.fgGebAfa(1, 2)), CDbl(Module1.fgGebAfa(2, 1)), CDbl(Module1.fgGebAfa(2, 2)), CDbl(Module1.fgGebAfa(3, 1)), CDbl(Module1.fgGebAfa(3, 2))})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Purchase_after_the_lease_by_loan_gives_its_loan_and_depreciation()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   ' residual value 11.900 € gross (10.000 € net) bought on 01.01.2023 with an annuity loan at 3 % over 24 months
+                   f.Combo7.SelectedIndex = 0 : f.restwert.Value = 11900
+                   f.Laufzeit_LKredit.Value = 24 : f.Kredit_L_Zi.Value = 3
+                   Rechne(f, Sub(d)
+                                 Dim q = 1.0025
+                                 Dim plan = Tabelle(d, 17)
+                                 Assert.Equal(10000.0, CDbl(plan(1, 6)), 2)
+                                 Assert.Equal(10000 * q ^ 24 * (q - 1) / (q ^ 24 - 1), CDbl(plan(2, 5)), 2)
+                                 Assert.Equal(0.0, CDbl(plan(plan.Rows.Count - 1, 19)), 2)
+                                 ' the net price written off over the 24 months left of the 60
+                                 Dim afa = Tabelle(d, 19)
+                                 Assert.Equal(5000.0, CDbl(afa(1, 3)), 2)
+                                 Assert.Equal(0.0, CDbl(afa(2, 5)), 2)
+                             End Sub)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Building_depreciates_by_the_stages_set_in_the_dialog()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   f.ND.Value = 600
+                   f.TabA.SelectedIndex = 0 : f.rb8.Checked = True : f.rb10.Checked = True
+                   ' stages 4 % × 10 years, 2,5 % × 6, 1,25 % × 36 = 100 %
+                   Assert.True(Ui.Shows(Of DegrAfaForm)(Sub() f.Button22.PerformClick(),
+                                                        Sub(d)
+                                                            d.fgAfaStufen(1, 1) = "4" : d.fgAfaStufen(1, 2) = "10"
+                                                            d.Button1.PerformClick()
+                                                        End Sub, Sub(d) d.Close()))
+                   Rechne(f, Sub(d)
+                                 Dim afa = Tabelle(d, 4)
+                                 ' the full year's rate from the first year, on the net price 84.033,61 €
+                                 Assert.Equal(0.04 * 84033.61, CDbl(afa(1, 3)), 2)
+                                 Assert.Equal(0.04 * 84033.61, CDbl(afa(5, 3)), 2)
+                             End Sub)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Trade_tax_rates_saved_in_the_settings_feed_the_detailed_comparison()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Assert.True(Ui.Shows(Of Verwaltung)(Sub() f.VerwaltungToolStripMenuItem.PerformClick(),
+                                                       Sub(d)
+                                                           d.fgGewSt(1, 1) = "2020" : d.fgGewSt(1, 2) = "380" : d.fgGewSt(1, 3) = "0" : d.fgGewSt(1, 4) = "100000"
+                                                           d.ToolStripButtonSpeichern.PerformClick()
+                                                       End Sub, Sub(d) d.Close()))
+                   ' New takes the settings' tax tables
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.ToolStripButtonNeu.PerformClick()
+                   For Each datei In {Module1.dateiVerwaltung, Module1.dateiVerwaltung_SteuernGewsT, Module1.dateiVerwaltung_SteuernEst, Module1.dateiVerwaltung_SteuernKöst}
+                       Ui.Deleted(datei)
+                   Next
+                   Beispiel(f)
+                   ' trade business, detailed: trade income 100.000 € before the purchase, taxable income 50.000 €
+                   f.rb2.Checked = True : f.Combo10.SelectedIndex = 1
+                   f.fgEst(1, 1) = "2020" : f.fgEst(1, 2) = "50000" : f.fgEst(1, 3) = "0" : f.fgEst(1, 4) = "Grundtarif" : f.fgEst(1, 5) = "0 %"
+                   Rechne(f, Sub(d)
+                                 Dim gew = Tabelle(d, 9)
+                                 ' (100.000 − 24.500 § 11 GewStG) × 3,5 % × 380 %
+                                 Assert.Equal(75500 * 0.035 * 3.8, CDbl(gew(1, 17)), 2)
+                                 ' after the purchase: the year's result added, cut to full 100 €
+                                 Assert.Equal(Math.Floor((75500 + CDbl(gew(1, 9))) / 100) * 100 * 0.035 * 3.8, CDbl(gew(1, 15)), 2)
+                             End Sub)
+                   Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
 

@@ -419,7 +419,7 @@ Module Barwertmodul1
                     fg2(I2, 4) = Jahre
                     fg2(I2, 5) = t1
                     fg2(I2, 6) = Faktor
-                    fg2(I2, 7) = fg(i, 4) * 1 / Faktor
+                    fg2(I2, 7) = fg2(I2, 2) * 1 / Faktor
                     fg2(I2, 8) = Barwert
                 End If
             End If
