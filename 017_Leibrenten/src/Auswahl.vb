@@ -25,6 +25,10 @@ Public Class Auswahl
         Knopf("Barwert einer Leibrente (gem. Bewertungsgesetz)", 2, Function() My.Forms.BewGLeibrente)
         Knopf("Leibrente aus vorhandenem Kapital (gem. Bewertungsgesetz)", 3, Function() My.Forms.BewGLeibrente)
         Knopf("Lebenserwartung und Sterbewahrscheinlichkeit", 0, Function() My.Forms.Lebensdauer)
+        Knopf("Barwert einer Erlebensfallversicherung", 0, Function() My.Forms.Erlebensfall)
+        Knopf("Auszahlungsbetrag einer Erlebensfallversicherung", 1, Function() My.Forms.Erlebensfall)
+        Knopf("Barwert einer Todesfall-/Risikoversicherung", 0, Function() My.Forms.Todesfallversicherung)
+        Knopf("Auszahlungsbetrag einer Todesfall-/Risikoversicherung", 1, Function() My.Forms.Todesfallversicherung)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))

@@ -292,27 +292,27 @@ Partial Public Class Erlebensfall
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click
 
         EG.Focus()
         speichern()
     End Sub
 
-    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
 
         EG.Focus()
         speichern()
 
     End Sub
 
-    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
 
         EG.Focus()
         speichernunter()
 
     End Sub
 
-    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         öffnen()
         ' Results are hidden after every open attempt, even a cancelled one, so no result from
         ' earlier inputs stays visible.
@@ -320,7 +320,7 @@ Partial Public Class Erlebensfall
 
     End Sub
 
-    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
 
         leeren()
@@ -355,13 +355,13 @@ Partial Public Class Erlebensfall
         End Try
     End Sub
 
-    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
         ' Deletes the last character of the focused control's text, not the last edit.
         SendKeys.Send("{end}")
         SendKeys.Send("{Backspace}")
     End Sub
 
-    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Home then Shift+End selects the whole line, so cut, copy and paste always act on the
         ' full text of the focused control.
         SendKeys.Send("{home}")
@@ -370,19 +370,19 @@ Partial Public Class Erlebensfall
 
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(C)")
     End Sub
 
-    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EinfügenToolStripMenuItem.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(V)")
     End Sub
   
-    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
         My.Computer.Keyboard.SendKeys("{F1}", True)
     End Sub
    
@@ -539,7 +539,7 @@ Partial Public Class Erlebensfall
         End Try
     End Sub
 
-    Private Sub check_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1.CheckedChanged, check2.CheckedChanged, check4.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged
         checker()
     End Sub
     ''' <summary>
@@ -587,7 +587,7 @@ Partial Public Class Erlebensfall
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub check_CheckedChangedB(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check_CheckedChangedB(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1b.CheckedChanged, check2b.CheckedChanged
         checkerb()
     End Sub
     ''' <summary>
@@ -615,7 +615,7 @@ Partial Public Class Erlebensfall
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
 
         leeren()

@@ -4,7 +4,7 @@ Partial Public Class Erlebensfall
 
 #Region "Berechnen"
 
-  Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
     Try
 
       ' ab hier Einfacherkennung
@@ -208,7 +208,7 @@ Partial Public Class Erlebensfall
     End Try
   End Sub
 
-  Private Sub combo2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub combo2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo2.SelectedIndexChanged
     Select Case combo2.SelectedIndex
 
       Case Is = 0

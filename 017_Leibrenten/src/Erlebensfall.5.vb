@@ -189,7 +189,7 @@ Partial Public Class Erlebensfall
     ''' The label text from Combo10 is copied to the unit labels and used as a prefix in the combo6
     ''' and combo6b entries.
     ''' </summary>
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged
         Try
             W1.Text = Combo10.Text
             W2.Text = Combo10.Text
@@ -231,7 +231,7 @@ Partial Public Class Erlebensfall
         End Try
     End Sub
 
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Excel_Kurzergebnis()
     End Sub
 #End Region ' Zahlungsreihe Erlebensfall und Kurzergebnis

@@ -79,7 +79,7 @@ Partial Public Class Erlebensfall
     ''' <summary>
     ''' in Excel_Kurzergebnis umleiten
     ''' </summary>
-    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Call Excel_Kurzergebnis()
     End Sub
 
@@ -154,13 +154,13 @@ Partial Public Class Erlebensfall
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub p_ButtonClick(sender As Object, e As EventArgs)
+    Private Sub p_ButtonClick(sender As Object, e As EventArgs) Handles p.ButtonClick
         drucken_Kurzergebnis()
     End Sub
     ''' <summary>
     ''' Kurdruck
     ''' </summary>
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         Call drucken_Kurzergebnis()
     End Sub
 
@@ -263,7 +263,7 @@ Partial Public Class Erlebensfall
     End Sub
 
 #End Region
-    Private Sub Datum1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Datum1_TextChanged(sender As Object, e As EventArgs) Handles Datum1.LostFocus
         'Monatsende Überprüfen
         Call Monatsende_Überprüfen()
     End Sub
@@ -289,7 +289,7 @@ Partial Public Class Erlebensfall
     ''' <summary>
     ''' Speicherabfrage bei Änderung und dann beenden
     ''' </summary>
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Try
             If datenänderung = True Then
                 Dim erg
@@ -322,7 +322,7 @@ Partial Public Class Erlebensfall
     ''' <summary>
     ''' Allgemeine Eingabeüberprüfung Parameterdialog zahlen
     ''' </summary>
-    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.Leave, Anpassung2.Leave, Anpassung.Leave, Anpassung2b.Leave, Anpassungb.Leave, zinsb.Leave, ALb.Leave, Betrag.Leave, Minsparrate.Leave, Maxsparrate.Leave, DynAnz.Leave, Delta2.Leave, Delta.Leave, Anzahl.Leave, GebJahr.Leave, ALa.Leave, Aufschubjahre.Leave, MaxJahre.Leave, Betragb.Leave, MinJahre.Leave, Betrag3.Leave, Betrag3b.Leave
         Try
             tb = sender
             If tb.Text = "" Then
@@ -348,7 +348,7 @@ Partial Public Class Erlebensfall
     ''' Allgemeine Eingabeüberprüfung Parameterdialog zahlen (wobei "lostfocus"
     ''' im Gegensatz zu leave sich auch auf Drucksteuerknöpfe bezieht
     ''' </summary>
-    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.LostFocus, Anpassung2.LostFocus, Anpassung.LostFocus, Anpassung2b.LostFocus, Anpassungb.LostFocus, zinsb.LostFocus, ALb.LostFocus, Betrag.LostFocus, Minsparrate.LostFocus, Maxsparrate.LostFocus, DynAnz.LostFocus, Delta2.LostFocus, Delta.LostFocus, Anzahl.LostFocus, GebJahr.LostFocus, ALa.LostFocus, Aufschubjahre.LostFocus, MaxJahre.LostFocus, Betragb.LostFocus, MinJahre.LostFocus, Betrag3.LostFocus, Betrag3b.LostFocus
         Try
             tb = sender
             If tb.Text = "" Then
@@ -367,7 +367,7 @@ Partial Public Class Erlebensfall
     ''' Text-Feld empfängt Focus und wird dadurch kenntlich gemacht
     ''' Ursprungswert wird für Rückabgleich sichergestellt
     ''' </summary>
-    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.GotFocus, Anpassung2.GotFocus, Anpassung.GotFocus, Anpassung2b.GotFocus, Anpassungb.GotFocus, zinsb.GotFocus, ALb.GotFocus, Betrag.GotFocus, Minsparrate.GotFocus, Maxsparrate.GotFocus, DynAnz.GotFocus, Delta2.GotFocus, Delta.GotFocus, Anzahl.GotFocus, GebJahr.GotFocus, ALa.GotFocus, Aufschubjahre.GotFocus, MaxJahre.GotFocus, Betragb.GotFocus, MinJahre.GotFocus, Betrag3.GotFocus, Betrag3b.GotFocus, Namen.GotFocus, Namen2.GotFocus, Stichtag.GotFocus, Gebdatum1.GotFocus, Gebdatum2.GotFocus, Datum1.GotFocus, Mindestdatum.GotFocus, Höchstdatum.GotFocus, Auszdatum.GotFocus
         tb = sender
         ' wertalt is one field shared by all text boxes. The Leave and LostFocus handlers compare
         ' against it, so GotFocus must have fired for the same box first.
@@ -377,7 +377,7 @@ Partial Public Class Erlebensfall
     ''' <summary>
     ''' bei Textfeldern ohne "lostfocus"
     ''' </summary>
-    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen.Leave, Namen2.Leave
         Try
             tb = sender
             ' This is a text comparison, so any difference, including added spaces, sets
@@ -393,7 +393,7 @@ Partial Public Class Erlebensfall
     ''' <summary>
     ''' bei Textfeldern mit "lostfocus"
     ''' </summary>
-    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen.LostFocus, Namen2.LostFocus
         Try
             tb = sender
             If wertalt <> tb.Text Then

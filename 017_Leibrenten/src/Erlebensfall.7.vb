@@ -17,7 +17,7 @@ Partial Class Erlebensfall
 
     '##### Ab hier eingemoggelt aus Rückkauf ####################################################
 
-    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.Leave, Gebdatum1.Leave, Gebdatum2.Leave, Datum1.Leave, Mindestdatum.Leave, Höchstdatum.Leave, Auszdatum.Leave
 
         Try
 
@@ -33,7 +33,7 @@ Partial Class Erlebensfall
 
     End Sub ' ### ENDE Sub ### TextBox ################################################################################
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum1.LostFocus, Gebdatum2.LostFocus, Datum1.LostFocus, Mindestdatum.LostFocus, Höchstdatum.LostFocus, Auszdatum.LostFocus
 
         Try
 
@@ -57,7 +57,7 @@ Partial Class Erlebensfall
 
     End Sub ' ### ENDE Sub ### TextBox ################################################################################
 
-    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo1.GotFocus, combo3.GotFocus, combo5.GotFocus, combo6.GotFocus, combo6b.GotFocus, combo2.GotFocus, Combo10.GotFocus, combo1b.GotFocus, combo3b.GotFocus, combo5b.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, comboV.GotFocus, combo2b.GotFocus
 
         tk = CType(sender, System.Windows.Forms.ComboBox)
         ' The index is remembered on entry so combo_leave can tell whether the user changed the
@@ -67,7 +67,7 @@ Partial Class Erlebensfall
 
     End Sub ' ### ENDE Sub ### TextBox ################################################################################
 
-    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo1.Leave, combo3.Leave, combo5.Leave, combo6.Leave, combo6b.Leave, combo2.Leave, Combo10.Leave, combo1b.Leave, combo3b.Leave, combo5b.Leave, combo6neu.Leave, combo6bneu.Leave, comboV.Leave, combo2b.Leave
 
         Try
 
@@ -88,7 +88,7 @@ Partial Class Erlebensfall
 
     End Sub ' ### ENDE Sub ### TextBox ################################################################################
 
-    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.GotFocus, check2.GotFocus, check3.GotFocus, check4.GotFocus, check5.GotFocus, check6.GotFocus, check7.GotFocus, check8.GotFocus, check1b.GotFocus, check2b.GotFocus, check3b.GotFocus
 
 
         tc = CType(sender, System.Windows.Forms.CheckBox)
@@ -98,7 +98,7 @@ Partial Class Erlebensfall
 
     End Sub ' ### ENDE Sub ### TextBox ################################################################################
 
-    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.Leave, check2.Leave, check3.Leave, check4.Leave, check5.Leave, check6.Leave, check7.Leave, check8.Leave, check1b.Leave, check2b.Leave, check3b.Leave
 
         tc = CType(sender, System.Windows.Forms.CheckBox)
 
@@ -109,7 +109,7 @@ Partial Class Erlebensfall
 
     End Sub ' ### ENDE Sub ### TextBox ################################################################################
     '## AB HIER EINGEMOGGELT ###### RENTENVERLAUF ###################################################################################################################
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
 
         Try
 
@@ -185,7 +185,7 @@ Partial Class Erlebensfall
 
         End Try
     End Sub
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         'GebJahr
         If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
             GebJahr.Visible = True
@@ -198,10 +198,10 @@ Partial Class Erlebensfall
         End If
     End Sub
 
-    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3.CheckedChanged
         checker()
     End Sub
-    Private Sub check3b_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3b_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3b.CheckedChanged
         checkerb()
 
     End Sub
@@ -218,17 +218,17 @@ Partial Class Erlebensfall
 
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem2.Click
         grunddaten()
         pdf_Kurzergebnis()
 
 
     End Sub
-    Private Sub PDF_Export_ButtonClick_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PDF_Export_ButtonClick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PDF_Export.ButtonClick
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
-    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauERlebensfallversicherungToolStripMenuItem.Click
         Try
             ' ###### Initialisierung PDF Export MatrixB ##########################################
 
@@ -304,7 +304,7 @@ Partial Class Erlebensfall
             Exit Sub
         End Try
     End Sub
-    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauERlebensfallversicherungToolStripMenuItem1.Click
         Try
             ' Unlike the PDF export, the Excel document name also contains Programmname.
             docname = toolname & Programmname & "     " & Dateiname

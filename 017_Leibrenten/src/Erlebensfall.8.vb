@@ -110,7 +110,7 @@ Partial Public Class Erlebensfall
     ''' <summary>
     ''' Prints the same table as the other menu entry.
     ''' </summary>
-    Private Sub BerechnungstableauErlebensfallversicherungToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauErlebensfallversicherungToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauErlebensfallversicherungToolStripMenuItem2.Click
         Tableau_Erlebensfallversicherung()
     End Sub
 
@@ -119,7 +119,7 @@ Partial Public Class Erlebensfall
     ''' starting capital buys. Any other index keeps the previous mode, and the combo is set back to
     ''' match it.
     ''' </summary>
-    Private Sub combo11_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo11_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo11.SelectedIndexChanged
         Select Case combo11.SelectedIndex
             Case 0
                 allhilfe = 0
@@ -285,23 +285,23 @@ Partial Public Class Erlebensfall
     ''' Turns off form-level key handling while the note field has focus, so keys typed into the
     ''' note are not taken as form shortcuts.
     ''' </summary>
-    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
         KeyPreview = False
     End Sub
 
     ''' <summary>
     ''' Restores form-level key handling when the note field loses focus.
     ''' </summary>
-    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
         KeyPreview = True
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem3.Click
         drucken_Kurzergebnis()
 
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         Tableau_Erlebensfallversicherung()
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class Todesfallversicherung
 
                     ' Each input is read from a fixed row of column 2 (row 8 is not read), so the
                     ' row numbers are the file layout. Moving one would misread existing files.
-                    EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
+                    EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
                     'letztes Argument sehe Hilfe 16.13.18
                     Dateiname = OpenFileDialog1.FileName
 
@@ -247,29 +247,29 @@ Partial Public Class Todesfallversicherung
     End Sub
 
 
-    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonSpeichern.Click
         EG.Focus()
         speichern()
     End Sub
 
-    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
         EG.Focus()
         speichern()
     End Sub
 
-    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
         EG.Focus()
         speichernunter()
     End Sub
 
-    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
         öffnen()
         ' This runs even when the dialog was cancelled or the file rejected, so old results are
         ' hidden in every case.
         Ausblenden()
     End Sub
 
-    Private Sub NeuToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub NeuToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
         leeren()
     End Sub
@@ -301,14 +301,14 @@ Partial Public Class Todesfallversicherung
     ''
     'Menu Bearbeiten
     ''
-    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RückgängigToolStripMenuItem.Click
         ' This removes the last character of the focused field, because SendKeys acts on whatever
         ' control has focus.
         SendKeys.Send("{end}")
         SendKeys.Send("{Backspace}")
     End Sub
 
-    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Home then Shift+End selects the whole line of the focused field before cutting, copying
         ' or pasting. Paste therefore replaces the full content.
         SendKeys.Send("{home}")
@@ -317,13 +317,13 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem4.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(C)")
     End Sub
 
-    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EinfügenToolStripMenuItem.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(V)")
@@ -333,7 +333,7 @@ Partial Public Class Todesfallversicherung
     ''
     'Menu Hilfe
     ''
-    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HilfeToolStripMenuItem.Click
         ' F1 is sent to the focused control, so the help shown depends on where focus is. True
         ' waits until the key is processed.
         My.Computer.Keyboard.SendKeys("{F1}", True)
@@ -475,7 +475,7 @@ Partial Public Class Todesfallversicherung
     End Sub
 
 
-    Private Sub check_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub check_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles check1.CheckedChanged, check2.CheckedChanged, check4.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged
         checker()
     End Sub
 
@@ -539,7 +539,7 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub check_CheckedChangedB(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub check_CheckedChangedB(ByVal sender As Object, ByVal e As EventArgs) Handles check1b.CheckedChanged, check2b.CheckedChanged
         checkerb()
     End Sub
 
@@ -577,7 +577,7 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
         leeren()
     End Sub

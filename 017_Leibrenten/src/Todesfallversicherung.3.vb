@@ -473,7 +473,7 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
         ' Berechnung der Todesfallversicherung
         ' --------------------------------------------------------------- 
         Try

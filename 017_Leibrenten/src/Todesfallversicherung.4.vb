@@ -164,7 +164,7 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub combo2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub combo2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles combo2.SelectedIndexChanged
         ' Index 0 and index 3 both close on 31.12. An index of −1 leaves abst and Kuda unchanged.
         Select Case combo2.SelectedIndex
             Case 0

@@ -4,7 +4,7 @@ Partial Public Class Todesfallversicherung
     'Variablen deklarieren
 
     'Änderungsmitteilungen an Grundbeträge neu festlegen
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged
         Try
             W1.Text = Combo10.Text
             W2.Text = Combo10.Text
@@ -46,7 +46,7 @@ Partial Public Class Todesfallversicherung
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Excel_Kurzergebnis()
     End Sub
     Private Sub Excel_Kurzergebnis() 'Kurzergebnis an Excel übertragen.
@@ -161,12 +161,12 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
     End Sub
 
 
-    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         ' Table_Zoom runs before the export only when Fak_zoom is 1, and after the export every
         ' time.
         If Fak_zoom = 1 Then

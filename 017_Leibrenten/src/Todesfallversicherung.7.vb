@@ -108,15 +108,15 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem1.Click
         ' Shrinks only from full size. The call after printing then restores it, so the grid ends
         ' at factor 1 whether or not check1 was set.
         If Fak_zoom = 1 Then
@@ -199,7 +199,7 @@ Partial Public Class Todesfallversicherung
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub Datum1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Datum1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Datum1.LostFocus
         Monatsende_Überprüfen()
     End Sub
 
@@ -216,7 +216,7 @@ Partial Public Class Todesfallversicherung
     End Sub
 
 
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
 
         Dim r As Object
         Try
@@ -242,7 +242,7 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.Leave, Anpassung2.Leave, Anpassung.Leave, Anpassung2b.Leave, Anpassungb.Leave, zinsb.Leave, ALb.Leave, Betrag.Leave, Minsparrate.Leave, Maxsparrate.Leave, DynAnz.Leave, Delta2.Leave, Delta.Leave, Anzahl.Leave, GebJahr.Leave, ALa.Leave, Aufschubjahre.Leave, MaxJahre.Leave, Betragb.Leave, MinJahre.Leave
         Try
             tb = CType(sender, TextBox)
             ' An empty field is treated as 0, so CDbl does not fail on it. Non-numeric text throws
@@ -261,7 +261,7 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.LostFocus, Anpassung2.LostFocus, Anpassung.LostFocus, Anpassung2b.LostFocus, Anpassungb.LostFocus, zinsb.LostFocus, ALb.LostFocus, Betrag.LostFocus, Minsparrate.LostFocus, Maxsparrate.LostFocus, DynAnz.LostFocus, Delta2.LostFocus, Delta.LostFocus, Anzahl.LostFocus, GebJahr.LostFocus, ALa.LostFocus, Aufschubjahre.LostFocus, MaxJahre.LostFocus, Betragb.LostFocus, MinJahre.LostFocus
 
         Try
             tb = CType(sender, TextBox)
@@ -279,14 +279,14 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.GotFocus, Anpassung2.GotFocus, Anpassung.GotFocus, Anpassung2b.GotFocus, Anpassungb.GotFocus, zinsb.GotFocus, ALb.GotFocus, Betrag.GotFocus, Minsparrate.GotFocus, Maxsparrate.GotFocus, DynAnz.GotFocus, Delta2.GotFocus, Delta.GotFocus, Anzahl.GotFocus, GebJahr.GotFocus, ALa.GotFocus, Aufschubjahre.GotFocus, MaxJahre.GotFocus, Betragb.GotFocus, MinJahre.GotFocus, Namen.GotFocus, Namen2.GotFocus, Stichtag.GotFocus, Gebdatum1.GotFocus, Gebdatum2.GotFocus, Datum1.GotFocus, Mindestdatum.GotFocus, Höchstdatum.GotFocus
         tb = CType(sender, TextBox)
         ' One shared field is enough because only one control has focus at a time. Each Leave or
         ' LostFocus handler compares against the value stored on entry.
         wertalt = tb.Text
     End Sub
 
-    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen.Leave, Namen2.Leave
         Try
             tb = CType(sender, TextBox)
             ' With Option Strict off this is a late-bound string comparison. Any difference in
@@ -302,7 +302,7 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen.LostFocus, Namen2.LostFocus
         Try
             tb = CType(sender, TextBox)
             If wertalt <> tb.Text Then
@@ -315,7 +315,7 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.Leave, Gebdatum1.Leave, Gebdatum2.Leave, Datum1.Leave, Mindestdatum.Leave, Höchstdatum.Leave
         Try
             tb = CType(sender, TextBox)
             If wertalt <> tb.Text Then
@@ -328,7 +328,7 @@ Partial Public Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum1.LostFocus, Gebdatum2.LostFocus, Datum1.LostFocus, Mindestdatum.LostFocus, Höchstdatum.LostFocus
 
         Try
             tb = CType(sender, TextBox)
@@ -344,12 +344,12 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo1.GotFocus, combo3.GotFocus, combo5.GotFocus, combo6.GotFocus, combo6b.GotFocus, combo2.GotFocus, Combo10.GotFocus, combo1b.GotFocus, combo3b.GotFocus, combo5b.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, comboV.GotFocus, combo2b.GotFocus
         tk = CType(sender, ComboBox)
         comboindexalt = tk.SelectedIndex
     End Sub
 
-    Private Sub combo_leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo_leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo1.Leave, combo3.Leave, combo5.Leave, combo6.Leave, combo6b.Leave, combo2.Leave, Combo10.Leave, combo1b.Leave, combo3b.Leave, combo5b.Leave, combo6neu.Leave, combo6bneu.Leave, comboV.Leave, combo2b.Leave
         Try
             tk = CType(sender, ComboBox)
             ' SelectedIndex is -1 when nothing is selected, so clearing a selection also counts as
@@ -365,12 +365,12 @@ Partial Public Class Todesfallversicherung
 
     End Sub
 
-    Private Sub checkbox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1.GotFocus, check2.GotFocus, check3.GotFocus, check4.GotFocus, check5.GotFocus, check6.GotFocus, check7.GotFocus, check8.GotFocus, check1b.GotFocus, check2b.GotFocus, check3b.GotFocus
         tc = CType(sender, CheckBox)
         checkindexalt = tc.Checked
     End Sub
 
-    Private Sub checkbox_leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1.Leave, check2.Leave, check3.Leave, check4.Leave, check5.Leave, check6.Leave, check7.Leave, check8.Leave, check1b.Leave, check2b.Leave, check3b.Leave
         tc = CType(sender, CheckBox)
         If tc.Checked <> checkindexalt Then
             datenänderung = True
@@ -378,7 +378,7 @@ Partial Public Class Todesfallversicherung
         End If
     End Sub
 
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
         Dim Vorlagedialog As Sterbetafel_Anlegen
         Try
             Me.Cursor = Cursors.WaitCursor

@@ -43,7 +43,7 @@ Partial Class Todesfallversicherung
         Catch
         End Try
     End Sub
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         ' Only the last two built-in tables show the birth-year field. Stored tables are appended
         ' after the built-in ones, so they never show it.
         If combo5b.SelectedIndex = (AnzahlFix_Tafeln - 1) Or combo5b.SelectedIndex = (AnzahlFix_Tafeln - 2) Then
@@ -55,10 +55,10 @@ Partial Class Todesfallversicherung
         End If
     End Sub
 
-    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3.CheckedChanged
         checker()
     End Sub
-    Private Sub check3b_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3b_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3b.CheckedChanged
         checkerb()
     End Sub
 
@@ -149,12 +149,12 @@ Partial Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem2.Click
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem2.Click
         Try
             Dim max1, Row_setzen As Integer
             docname = toolname & "     " & Dateiname
@@ -219,7 +219,7 @@ Partial Class Todesfallversicherung
         End Try
     End Sub
 
-    Private Sub PDF_Export_ButtonClick_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PDF_Export_ButtonClick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PDF_Export.ButtonClick
         grunddaten()
         pdf_Kurzergebnis()
     End Sub

@@ -172,7 +172,7 @@ Partial Public Class Todesfallversicherung
     ''' payout from a given capital (allhilfe 1). Any other index, such as -1, leaves allhilfe
     ''' unchanged, so the form stays in its previous mode.
     ''' </summary>
-    Private Sub combo11_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo11_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo11.SelectedIndexChanged
 
         Select Case combo11.SelectedIndex
             Case 0
@@ -211,25 +211,25 @@ Partial Public Class Todesfallversicherung
     ''' KeyPreview is off while the note field has focus, so keys typed into the note are not first
     ''' handled by the form.
     ''' </summary>
-    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
         KeyPreview = False
     End Sub
 
     ''' <summary>
     ''' Turns form-level key handling back on once the note field is left.
     ''' </summary>
-    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
         KeyPreview = True
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem3.Click
         drucken_Kurzergebnis()
     End Sub
 
     ''' <summary>
     ''' Table_Zoom runs before printing only when Fak_zoom is 1, and always runs after printing.
     ''' </summary>
-    Private Sub BerechnungstableauToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem3.Click
         If Fak_zoom = 1 Then
             Table_Zoom()
         End If
