@@ -48,7 +48,7 @@ Partial Public Class Prämie_Erlebensfall
 
                 ' The file is loaded into the grid, which acts as the carrier for all contract
                 ' fields.
-                EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Xml, FileFlags.AsDisplayed)
 
 
                 Dateiname = OpenFileDialog1.FileName 'Dateiname merken zum überschreiben
@@ -303,7 +303,7 @@ Partial Public Class Prämie_Erlebensfall
         End Try
 
     End Sub
-    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click
 
 
         ' Moving focus to the grid makes the input control being edited leave and validate, so its
@@ -313,7 +313,7 @@ Partial Public Class Prämie_Erlebensfall
         speichern()
 
     End Sub
-    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
 
         EG.Focus()
 
@@ -321,7 +321,7 @@ Partial Public Class Prämie_Erlebensfall
 
 
     End Sub
-    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
 
         EG.Focus()
 
@@ -330,14 +330,14 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         öffnen()
         ' Results shown before the load are hidden, and print and export stay disabled until
         ' einblenden runs again.
         Ausblenden()
     End Sub
 
-    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
 
         Änderungscheck()
         ' leeren runs after either answer, because Änderungscheck has no way to cancel this.
@@ -391,14 +391,14 @@ Partial Public Class Prämie_Erlebensfall
 
 
     End Sub
-    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
 
         ' End then Backspace removes the last character of the control that has focus.
         System.Windows.Forms.SendKeys.Send("{end}")
         System.Windows.Forms.SendKeys.Send("{Backspace}")
 
     End Sub
-    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
 
         ' Home then Shift+End selects the current line of the focused control before the cut
         ' shortcut is sent. "+" stands for Shift and "^" for Ctrl.
@@ -407,7 +407,7 @@ Partial Public Class Prämie_Erlebensfall
         System.Windows.Forms.SendKeys.Send("^(X)")
 
     End Sub
-      Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
 
         ' Home then Shift+End selects the whole line, so the copy always takes the full line, not
         ' just the text already selected.
@@ -417,7 +417,7 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EinfügenToolStripMenuItem.Click
 
         ' Home then Shift+End selects the current line first, so the paste replaces that whole
         ' line.
@@ -426,7 +426,7 @@ Partial Public Class Prämie_Erlebensfall
         System.Windows.Forms.SendKeys.Send("^(V)")
 
     End Sub
-    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
         ' F1 is sent to the focused control. Passing True waits until the key has been processed.
         My.Computer.Keyboard.SendKeys("{F1}", True)
     End Sub

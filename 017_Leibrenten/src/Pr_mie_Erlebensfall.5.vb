@@ -167,7 +167,7 @@ Partial Public Class Prämie_Erlebensfall
     End Sub
 #End Region
 #Region "TEXTE ÄNDERN"
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged
         Try
             W1.Text = Combo10.Text
             W2.Text = Combo10.Text
@@ -224,7 +224,7 @@ Partial Public Class Prämie_Erlebensfall
     End Sub
 #End Region
 #Region "Excel_Kurzergebnis"
-    Private Sub ToolStripExcel_ButtonClick(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(sender As System.Object, e As System.EventArgs) Handles ToolStripExcel.ButtonClick
 
         Excel_Kurzergebnis()
 

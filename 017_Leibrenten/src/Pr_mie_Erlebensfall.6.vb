@@ -77,7 +77,7 @@ Partial Public Class Prämie_Erlebensfall
         End Try
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
     End Sub
 

@@ -128,13 +128,13 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub p_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub p_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles p.ButtonClick
 
         drucken_Kurzergebnis()
 
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         drucken_Kurzergebnis()
 
     End Sub
@@ -255,7 +255,7 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
 
         Try
             If datenänderung = True Then
@@ -287,7 +287,8 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
     Private Sub TextBox_Leave_Zahl(ByVal sender As Object, ByVal e As System.EventArgs) Handles B_Kosten.Leave, _
-    A_Kosten.Leave, D1_Kosten.Leave, B_Kostenb.Leave, A_Kostenb.Leave, D1_Kostenb.Leave
+    A_Kosten.Leave, D1_Kosten.Leave, B_Kostenb.Leave, A_Kostenb.Leave, D1_Kostenb.Leave, _
+     Zins.Leave, zinsb.Leave, Betrag3.Leave, Betrag3b.Leave, Betragb.Leave, Anpassung.Leave, Anpassung2.Leave, Anpassungb.Leave, Anpassung2b.Leave, Anzahl.Leave, Delta.Leave, Delta2.Leave, DynAnz.Leave, Maxsparrate.Leave, Minsparrate.Leave, ALa.Leave, ALb.Leave, GebJahr.Leave, MinJahre.Leave, MaxJahre.Leave, Aufschubjahre.Leave
         Try
             tb = sender
             ' An empty box becomes 0 so that CDbl can read the new value. The comparison is
@@ -309,7 +310,8 @@ Partial Public Class Prämie_Erlebensfall
     End Sub
 
     Private Sub TextBox_lostfocus_Zahl(ByVal sender As Object, ByVal e As System.EventArgs) Handles B_Kosten.LostFocus, _
-     A_Kosten.LostFocus, D1_Kosten.LostFocus, B_Kostenb.LostFocus, A_Kostenb.LostFocus, D1_Kostenb.LostFocus
+     A_Kosten.LostFocus, D1_Kosten.LostFocus, B_Kostenb.LostFocus, A_Kostenb.LostFocus, D1_Kostenb.LostFocus, _
+     Zins.LostFocus, zinsb.LostFocus, Betrag3.LostFocus, Betrag3b.LostFocus, Betragb.LostFocus, Anpassung.LostFocus, Anpassung2.LostFocus, Anpassungb.LostFocus, Anpassung2b.LostFocus, Anzahl.LostFocus, Delta.LostFocus, Delta2.LostFocus, DynAnz.LostFocus, Maxsparrate.LostFocus, Minsparrate.LostFocus, ALa.LostFocus, ALb.LostFocus, GebJahr.LostFocus, MinJahre.LostFocus, MaxJahre.LostFocus, Aufschubjahre.LostFocus
         Try
 
             tb = sender
@@ -328,14 +330,15 @@ Partial Public Class Prämie_Erlebensfall
     End Sub
 
     Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles B_Kosten.GotFocus, _
-     A_Kosten.GotFocus, D1_Kosten.GotFocus, B_Kostenb.GotFocus, A_Kostenb.GotFocus, D1_Kostenb.GotFocus
+     A_Kosten.GotFocus, D1_Kosten.GotFocus, B_Kostenb.GotFocus, A_Kostenb.GotFocus, D1_Kostenb.GotFocus, _
+     Zins.GotFocus, zinsb.GotFocus, Betrag3.GotFocus, Betrag3b.GotFocus, Betragb.GotFocus, Anpassung.GotFocus, Anpassung2.GotFocus, Anpassungb.GotFocus, Anpassung2b.GotFocus, Anzahl.GotFocus, Delta.GotFocus, Delta2.GotFocus, DynAnz.GotFocus, Maxsparrate.GotFocus, Minsparrate.GotFocus, ALa.GotFocus, ALb.GotFocus, GebJahr.GotFocus, MinJahre.GotFocus, MaxJahre.GotFocus, Aufschubjahre.GotFocus, Namen.GotFocus, Namen2.GotFocus, Gebdatum1.GotFocus, Gebdatum2.GotFocus, Stichtag.GotFocus, Mindestdatum.GotFocus, Höchstdatum.GotFocus, Auszdatum.GotFocus, P_Datum1.GotFocus
 
 
         tb = sender
         wertalt = tb.Text
 
     End Sub
-    Private Sub TextBox_Leave_Text(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As Object, ByVal e As System.EventArgs) Handles Namen.Leave, Namen2.Leave
 
         Try
             tb = sender
@@ -350,7 +353,7 @@ Partial Public Class Prämie_Erlebensfall
         End Try
 
     End Sub
-    Private Sub TextBox_lostfocus_Text(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As Object, ByVal e As System.EventArgs) Handles Namen.LostFocus, Namen2.LostFocus
 
         Try
             tb = sender
@@ -364,7 +367,7 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Gebdatum1.Leave, Gebdatum2.Leave, Stichtag.Leave, Mindestdatum.Leave, Höchstdatum.Leave, Auszdatum.Leave, P_Datum1.Leave
 
         Try
             tb = sender
@@ -378,7 +381,7 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Gebdatum1.LostFocus, Gebdatum2.LostFocus, Stichtag.LostFocus, Mindestdatum.LostFocus, Höchstdatum.LostFocus, Auszdatum.LostFocus, P_Datum1.LostFocus
         Try
             tb = sender
             ' Only the LostFocus handler replaces empty text with 0. The Leave handler compares
@@ -395,13 +398,13 @@ Partial Public Class Prämie_Erlebensfall
         End Try
     End Sub
 
-    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo7.GotFocus, Combo7b.GotFocus
+    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo7.GotFocus, Combo7b.GotFocus, combo1.GotFocus, combo3.GotFocus, combo5.GotFocus, combo6.GotFocus, combo6b.GotFocus, Combo10.GotFocus, combo1b.GotFocus, combo3b.GotFocus, combo5b.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, comboV.GotFocus, combo2b.GotFocus
         tk = sender
         comboindexalt = tk.SelectedIndex
 
     End Sub
 
-    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo7.Leave, Combo7b.Leave
+    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo7.Leave, Combo7b.Leave, combo1.Leave, combo3.Leave, combo5.Leave, combo6.Leave, combo6b.Leave, Combo10.Leave, combo1b.Leave, combo3b.Leave, combo5b.Leave, combo6neu.Leave, combo6bneu.Leave, comboV.Leave, combo2b.Leave
 
         Try
             tk = sender
@@ -417,14 +420,14 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.GotFocus, check2.GotFocus, check3.GotFocus, check4.GotFocus, check5.GotFocus, check6.GotFocus, check7.GotFocus, check8.GotFocus, check1b.GotFocus, check2b.GotFocus, check3b.GotFocus
 
         tc = sender
         checkindexalt = tc.Checked
 
     End Sub
 
-    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.Leave, check2.Leave, check3.Leave, check4.Leave, check5.Leave, check6.Leave, check7.Leave, check8.Leave, check1b.Leave, check2b.Leave, check3b.Leave
 
         tc = sender
         If tc.Checked <> checkindexalt Then
@@ -433,7 +436,7 @@ Partial Public Class Prämie_Erlebensfall
         End If
     End Sub
 
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
         Try
 
             Me.Cursor = Cursors.WaitCursor

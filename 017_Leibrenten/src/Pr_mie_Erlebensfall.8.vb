@@ -56,7 +56,7 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         ' The birth-year input appears only for the last two fixed tables. Custom tables are
         ' appended after the fixed ones, so they never show it.
         If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
@@ -70,13 +70,13 @@ Partial Public Class Prämie_Erlebensfall
 #End Region
 
 #Region "exceljahre aufbauen"
-    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3.CheckedChanged
 
         checker()
 
     End Sub
 
-    Private Sub check3b_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3b_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3b.CheckedChanged
 
         checkerb()
 
@@ -450,7 +450,7 @@ Partial Public Class Prämie_Erlebensfall
 
     End Sub
 
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox1.Enter
 
     End Sub
 End Class

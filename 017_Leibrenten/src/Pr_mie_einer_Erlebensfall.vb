@@ -196,10 +196,10 @@ Partial Public Class Prämie_Erlebensfall
     End Sub
 
     ''' <summary>
-    ''' This has no Handles clause, so it only runs for check boxes whose CheckedChanged event has
-    ''' been attached to it. It re-evaluates all check boxes in the first set, not just the sender.
+    ''' It re-evaluates all check boxes in the first set, not just the sender (check3 has its own
+    ''' handler).
     ''' </summary>
-    Private Sub check_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1.CheckedChanged, check2.CheckedChanged, check4.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged
         checker()
     End Sub
 
@@ -254,10 +254,9 @@ Partial Public Class Prämie_Erlebensfall
     End Sub
 
     ''' <summary>
-    ''' This has no Handles clause, so it only runs for check boxes whose CheckedChanged event has
-    ''' been attached to it. It re-evaluates all check boxes in the second set.
+    ''' It re-evaluates all check boxes in the second set (check3b has its own handler).
     ''' </summary>
-    Private Sub check_CheckedChangedB(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check_CheckedChangedB(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1b.CheckedChanged, check2b.CheckedChanged
         checkerb()
     End Sub
 
@@ -292,7 +291,7 @@ Partial Public Class Prämie_Erlebensfall
     ''' <summary>
     ''' Änderungscheck runs before leeren, so the current entries are still in place while it runs.
     ''' </summary>
-    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
         leeren()
 
