@@ -29,6 +29,7 @@ Public Class Auswahl
         Knopf("Auszahlungsbetrag einer Erlebensfallversicherung", 1, Function() My.Forms.Erlebensfall)
         Knopf("Barwert einer Todesfall-/Risikoversicherung", 0, Function() My.Forms.Todesfallversicherung)
         Knopf("Auszahlungsbetrag einer Todesfall-/Risikoversicherung", 1, Function() My.Forms.Todesfallversicherung)
+        Knopf("Prämie einer Erlebensfallversicherung", 0, Function() My.Forms.Prämie_Erlebensfall)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))
