@@ -11,8 +11,8 @@ Partial Public Class Prämie_Leibrente
     Dim z, Abstand As Integer
     Dim x As Date
     Dim Barwert, Jahre, Tage, lx1, lx2 As Object
-    Dim P1 As Long()
-    Dim P2 As Long()
+    Dim P1(115) As Long
+    Dim P2(115) As Long
     Dim prompt As String
     ''' <summary>
     ''' Shared between calls. stichtagszahlung overwrites it while comparing dates.
@@ -329,13 +329,13 @@ Partial Public Class Prämie_Leibrente
     ''' KeyPreview is switched off while Notiz has focus, so the form's own key handling does not
     ''' react to typing in the note. The LostFocus handler below switches it back on.
     ''' </summary>
-    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus
+    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
 
         KeyPreview = False
 
     End Sub
 
-    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus
+    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
 
         ' Restores form-level key handling once Notiz loses focus. It must stay paired with the
         ' GotFocus handler above.
@@ -430,7 +430,7 @@ Partial Public Class Prämie_Leibrente
 
     End Sub
 
-    Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
 
         ' Moving focus off the control being edited raises its Leave and Validating events. That
         ' commits a value still being typed before the calculation reads the inputs.

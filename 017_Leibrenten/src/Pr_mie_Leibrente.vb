@@ -236,10 +236,9 @@ Partial Public Class Prämie_Leibrente
     ''' </summary>
     Dim Fak_zoom As Double
     ''' <summary>
-    ''' Holds a reference to a grid, not a copy of it. Changes made through fgSpeich show up in the
-    ''' grid it points to.
+    ''' The form's own grid for reading the user mortality tables (combo5_aufbauen).
     ''' </summary>
-    Dim fgSpeich As C1.Win.C1FlexGrid.C1FlexGrid
+    Dim fgSpeich As New C1.Win.C1FlexGrid.C1FlexGrid
     Dim merk As Integer
     Dim Zielbarwert As Double
 End Class
