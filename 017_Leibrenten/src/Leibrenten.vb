@@ -89,11 +89,11 @@ weiter:
         End Try
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         ' The Table_Zoom call after the export always runs. The one before it runs only when
         ' Fak_zoom = 1.
         If Fak_zoom = 1 Then 'nur wenn noch im ZOOM_MOD, sonst bleibt Berechnungstabelle kLein

@@ -35,7 +35,7 @@ Partial Public Class Prämie_LV
                 ' Each saved field sits in column 2 of a fixed row, so the row numbers below are
                 ' the file layout. Rows 8, 51, 63, 66 and 67 are not read here, but they keep
                 ' their places. Moving or inserting a row shifts every later field.
-                EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Binary, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)  'Datei öffnen
+                EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)  'Datei öffnen
 
                 Dateiname = OpenFileDialog1.FileName
                 Me.Text = toolname & Programmname & "     " & Dateiname
@@ -205,25 +205,25 @@ Partial Public Class Prämie_LV
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click
         EG.Focus()
         speichern()
     End Sub
-    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
         EG.Focus()
         speichern()
     End Sub
-    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
         EG.Focus()
         speichernunter()
     End Sub
-    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         öffnen()
         ' Result panels and export buttons are hidden after loading, even if the dialog was
         ' cancelled, so older results are never shown next to the new inputs.
         Ausblenden()
     End Sub
-    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
         leeren()
     End Sub
@@ -251,30 +251,30 @@ Partial Public Class Prämie_LV
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
         ' Deletes only the last character of the focused field, not a full undo.
         SendKeys.Send("{end}")
         SendKeys.Send("{Backspace}")
     End Sub
-    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Home then Shift+End selects the whole line of the focused field, so cut, copy and paste
         ' all act on that entire line.
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(X)")
     End Sub
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(C)")
     End Sub
-    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EinfügenToolStripMenuItem.Click
         ' Paste replaces the selected line rather than inserting at the cursor.
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
         SendKeys.Send("^(V)")
     End Sub
-    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
         ' Sends F1 to the focused control and waits until it is processed, so that control's help
         ' is shown.
         My.Computer.Keyboard.SendKeys("{F1}", True)

@@ -316,10 +316,7 @@ Partial Public Class Prämie_LV
     End Sub
 
 
-    ''' <summary>
-    ''' There is no Handles clause, so this runs only for checkboxes attached with AddHandler.
-    ''' </summary>
-    Private Sub check_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub check_CheckedChanged(sender As Object, e As EventArgs) Handles check1.CheckedChanged, check2.CheckedChanged, check4.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged
         checker()
     End Sub
 
@@ -379,10 +376,7 @@ Partial Public Class Prämie_LV
         End Try
     End Sub
 
-    ''' <summary>
-    ''' There is no Handles clause, so this runs only for checkboxes attached with AddHandler.
-    ''' </summary>
-    Private Sub check_CheckedChangedB(sender As Object, e As EventArgs)
+    Private Sub check_CheckedChangedB(sender As Object, e As EventArgs) Handles check1b.CheckedChanged, check2b.CheckedChanged
         checkerb()
     End Sub
 
@@ -417,10 +411,9 @@ Partial Public Class Prämie_LV
 
     ''' <summary>
     ''' Änderungscheck is called before leeren, so it sees the form contents before they are
-    ''' cleared. leeren runs after it in every case unless it throws. There is no Handles clause
-    ''' here either.
+    ''' cleared. leeren runs after it in every case unless it throws.
     ''' </summary>
-    Private Sub ToolStripButtonNeu_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonNeu_Click(sender As Object, e As EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
         leeren()
     End Sub

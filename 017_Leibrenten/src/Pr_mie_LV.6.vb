@@ -226,10 +226,13 @@ Partial Public Class Prämie_LV
 
 
 
-    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
 
 
         Try
+            ' The premium due on the valuation date belongs to the premium series (L_Zahlungsreihe
+            ' leaves it out while Einbeziehen is False, as another form's Abfrage may have left it).
+            Einbeziehen = True
 
             ' Test mode writes the same values into both the detailed and the simple fields, so
             ' either tab computes with them.
@@ -360,6 +363,116 @@ Partial Public Class Prämie_LV
         einblenden()
     End Sub
 
+    ''' <summary>
+    ''' The premium by the equivalence principle: Prämie is set so that the present value of the
+    ''' premiums in MatrixC (from P_Datum1 every Combo7 months up to the insurance end) equals
+    ''' Zielbarwert, found by the secant steps of iterationen.
+    ''' </summary>
+    Private Sub Prämien_iterationen()
+        Dim reihe = Sub() Leib_Rente.L_Zahlungsreihe(MatrixC, kumBarwert, check1.Checked, check2.Checked, True, False, _
+                                  check5.Checked, check6.Checked, check7.Checked, check8.Checked, Gebdatum1.Value, _
+                                  Gebdatum2.Value, Anpassung.Value, Anpassung2.Value, Stichtag.Value, Zins.Value, _
+                                  P_Datum1.Value, Mindestdatum.Value, Höchstdatum.Value, Combo7.SelectedIndex, _
+                                  combo6.SelectedIndex, combo6b.SelectedIndex, _
+                                  Prämie, 0, 0, 0, 0, 0, 0, P1, P2)
+        Try
+            Prämie = 1000
+            reihe()
+            L1 = Prämie
+            Ko1 = kumBarwert
+            Prämie = Prämie * Zielbarwert / kumBarwert
+            runden(Prämie, 2)
+            reihe()
+            L2 = Prämie
+            Ko2 = kumBarwert
+            it = 0
+
+            Ko1 = Ko1 - Zielbarwert
+            Ko2 = Ko2 - Zielbarwert
+            Do
+                it = it + 1
+                If Ko2 = Ko1 Then Exit Do
+                Prämie = L1 - Ko1 * (L2 - L1) / (Ko2 - Ko1)
+                If Prämie < 0 Then Prämie = 0
+                reihe()
+                L1 = L2 : Ko1 = Ko2
+                L2 = Prämie : Ko2 = kumBarwert - Zielbarwert
+            Loop Until Math.Abs(Ko2 - Ko1) < 0.1 Or it = 10
+
+            If Math.Abs(Ko2) > Zielbarwert / 1000 Then
+                prompt = "Es wurde keine Lösung gefunden. Prüfen Sie die Eingabedaten."
+                reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
+                Exit Sub
+            Else
+                runden(Prämie, 2)
+            End If
+        Catch ex As Exception
+            TTs.Text = "Fehler: " & ex.Message
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The death benefit whose present value (zahlungsreihe) equals Betrag, by secant steps.
+    ''' </summary>
+    Private Sub iterationen()
+
+        Try
+            Leibrentenbetrag = 1000
+            zahlungsreihe()
+            L1 = Leibrentenbetrag
+            Ko1 = kumBarwert
+            Leibrentenbetrag = Leibrentenbetrag * Betrag.Value / kumBarwert
+            runden(Leibrentenbetrag, 2)
+            zahlungsreihe()
+            L2 = Leibrentenbetrag
+            Ko2 = kumBarwert
+            it = 0
+
+            Ko1 = Ko1 - Betrag.Value
+            Ko2 = Ko2 - Betrag.Value
+            Do
+                it = it + 1
+                If Ko2 = Ko1 Then Exit Do
+                Leibrentenbetrag = L1 - Ko1 * (L2 - L1) / (Ko2 - Ko1)
+                If Leibrentenbetrag < 0 Then Leibrentenbetrag = 0
+                zahlungsreihe()
+                L1 = L2 : Ko1 = Ko2
+                L2 = Leibrentenbetrag : Ko2 = kumBarwert - Betrag.Value
+            Loop Until Math.Abs(Ko2 - Ko1) < 0.1 Or it = 10
+
+            If Math.Abs(Ko2) > Betrag.Value / 1000 Then
+                prompt = "Es wurde keine Lösung gefunden. Prüfen Sie die Eingabedaten."
+                reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
+                Exit Sub
+            Else
+                runden(Leibrentenbetrag, 2)
+            End If
+        Catch ex As Exception
+            Me.TTs.Text = "Fehler: " & ex.Message
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' abst is the number of months between the possible payout dates and Kuda the period-end
+    ''' day and month that zahlungsreihe starts from.
+    ''' </summary>
+    Private Sub combo2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles combo2.SelectedIndexChanged
+        Select Case combo2.SelectedIndex
+            Case 0
+                abst = 1
+                Kuda = "31.12."
+            Case 1
+                abst = 3
+                Kuda = "31.03."
+            Case 2
+                abst = 6
+                Kuda = "30.06."
+            Case 3
+                abst = 12
+                Kuda = "31.12."
+        End Select
+    End Sub
 
 #End Region
 

@@ -147,7 +147,7 @@ Partial Public Class Prämie_LV
         End Try
 
     End Sub
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged
         Try
             Dim i As Integer
             W1.Text = Combo10.Text
@@ -197,7 +197,7 @@ Partial Public Class Prämie_LV
 
     End Sub
 
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Call Excel_Kurzergebnis()
     End Sub
 

@@ -136,15 +136,15 @@ Partial Public Class Prämie_LV
 	End Sub
 
 
-	Private Sub p_ButtonClick(sender As Object, e As System.EventArgs)
+	Private Sub p_ButtonClick(sender As Object, e As System.EventArgs) Handles p.ButtonClick
 		drucken_Kurzergebnis()
 	End Sub
 
-	Private Sub KurzergebnisToolStripMenuItem1_Click(sender As Object, e As System.EventArgs)
+	Private Sub KurzergebnisToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
 		drucken_Kurzergebnis()
 	End Sub
 
-	Private Sub BerechnungstableauToolStripMenuItem1_Click(sender As Object, e As System.EventArgs)
+	Private Sub BerechnungstableauToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem1.Click
 
 		' When check1 is checked, the table prints shrunk to 0.6; the call after printing returns
 		' it to factor 1.
@@ -256,7 +256,7 @@ Partial Public Class Prämie_LV
 		grunddaten()
 		pdf_Kurzergebnis()
 	End Sub
-	Private Sub Datum1_TextChanged(sender As Object, e As System.EventArgs)
+	Private Sub Datum1_TextChanged(sender As Object, e As System.EventArgs) Handles Datum1.LostFocus
 		Monatsende_Überprüfen()
 	End Sub
 
@@ -276,7 +276,7 @@ Partial Public Class Prämie_LV
 		End If
 
 	End Sub
-	Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As System.EventArgs)
+	Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
 		Try
 
 
@@ -306,7 +306,8 @@ Partial Public Class Prämie_LV
 
 	End Sub
 
-	Private Sub TextBox_Leave_Zahl(sender As Object, e As System.EventArgs) Handles MinJahre.Leave, A_Kosten.Leave, A_Kostenb.Leave, B_Kosten.Leave, B_Kostenb.Leave, D1_Kosten.Leave, D1_Kostenb.Leave
+	Private Sub TextBox_Leave_Zahl(sender As Object, e As System.EventArgs) Handles MinJahre.Leave, A_Kosten.Leave, A_Kostenb.Leave, B_Kosten.Leave, B_Kostenb.Leave, D1_Kosten.Leave, D1_Kostenb.Leave, _
+			Anpassung.Leave, Anpassung2.Leave, Anpassung2b.Leave, Zins.Leave, zinsb.Leave, ALb.Leave
 		Try
 
 
@@ -330,7 +331,8 @@ Partial Public Class Prämie_LV
 		End Try
 	End Sub
 
-	Private Sub TextBox_lostfocus_Zahl(sender As Object, e As System.EventArgs) Handles MinJahre.LostFocus, A_Kosten.LostFocus, A_Kostenb.LostFocus, B_Kosten.LostFocus, B_Kostenb.LostFocus, D1_Kosten.LostFocus, D1_Kostenb.LostFocus
+	Private Sub TextBox_lostfocus_Zahl(sender As Object, e As System.EventArgs) Handles MinJahre.LostFocus, A_Kosten.LostFocus, A_Kostenb.LostFocus, B_Kosten.LostFocus, B_Kostenb.LostFocus, D1_Kosten.LostFocus, D1_Kostenb.LostFocus, _
+			Anpassung.LostFocus, Anpassungb.LostFocus, Anpassung2.LostFocus, Anpassung2b.LostFocus, Zins.LostFocus, zinsb.LostFocus, ALb.LostFocus
 		Try
 
 
@@ -348,12 +350,13 @@ Partial Public Class Prämie_LV
 			TTs.Text = "Fehler: " + ex.Message
 		End Try
 	End Sub
-	Private Sub TextBox_gotfocus(sender As Object, e As System.EventArgs) Handles MinJahre.GotFocus, A_Kosten.GotFocus, A_Kostenb.GotFocus, B_Kosten.GotFocus, B_Kostenb.GotFocus, D1_Kosten.GotFocus, D1_Kostenb.GotFocus
+	Private Sub TextBox_gotfocus(sender As Object, e As System.EventArgs) Handles MinJahre.GotFocus, A_Kosten.GotFocus, A_Kostenb.GotFocus, B_Kosten.GotFocus, B_Kostenb.GotFocus, D1_Kosten.GotFocus, D1_Kostenb.GotFocus, _
+			Anpassung.GotFocus, Anpassungb.GotFocus, Anpassung2.GotFocus, Anpassung2b.GotFocus, Zins.GotFocus, zinsb.GotFocus, ALb.GotFocus, Namen.GotFocus, Namen2.GotFocus
 		tb = sender
 		wertalt = tb.Text
 	End Sub
 
-	Private Sub TextBox_Leave_Text(sender As Object, e As System.EventArgs)
+	Private Sub TextBox_Leave_Text(sender As Object, e As System.EventArgs) Handles Namen.Leave, Namen2.Leave
 		Try
 
 
@@ -369,7 +372,7 @@ Partial Public Class Prämie_LV
 			TTs.Text = "Fehler: " + ex.Message
 		End Try
 	End Sub
-	Private Sub TextBox_lostfocus_Text(sender As Object, e As System.EventArgs)
+	Private Sub TextBox_lostfocus_Text(sender As Object, e As System.EventArgs) Handles Namen.LostFocus, Namen2.LostFocus
 		Try
 
 			tb = sender
@@ -384,7 +387,7 @@ Partial Public Class Prämie_LV
 		End Try
 	End Sub
 
-	Private Sub TextBox_Leave_Datum(sender As Object, e As System.EventArgs)
+	Private Sub TextBox_Leave_Datum(sender As Object, e As System.EventArgs) Handles Gebdatum1.Leave, Gebdatum2.Leave
 		Try
 
 
@@ -400,7 +403,7 @@ Partial Public Class Prämie_LV
 			TTs.Text = "Fehler: " + ex.Message
 		End Try
 	End Sub
-	Private Sub TextBox_lostfocus_Datum(sender As Object, e As System.EventArgs)
+	Private Sub TextBox_lostfocus_Datum(sender As Object, e As System.EventArgs) Handles Gebdatum1.LostFocus, Gebdatum2.LostFocus, Datum1.LostFocus
 		Try
 
 
@@ -417,12 +420,12 @@ Partial Public Class Prämie_LV
 			TTs.Text = "Fehler: " + ex.Message
 		End Try
 	End Sub
-	Private Sub combo_gotfocus(sender As Object, e As System.EventArgs) Handles Combo7.GotFocus, Combo7b.GotFocus
+	Private Sub combo_gotfocus(sender As Object, e As System.EventArgs) Handles Combo7.GotFocus, Combo7b.GotFocus, combo1.GotFocus, combo3.GotFocus, combo3b.GotFocus, combo5.GotFocus, combo5b.GotFocus, combo6.GotFocus, combo6b.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus
 		tk = sender
 		comboindexalt = tk.SelectedIndex
 
 	End Sub
-	Private Sub combo_leave(sender As Object, e As System.EventArgs) Handles Combo7.Leave, Combo7b.Leave
+	Private Sub combo_leave(sender As Object, e As System.EventArgs) Handles Combo7.Leave, Combo7b.Leave, combo1.Leave, combo3.Leave, combo3b.Leave, combo5.Leave, combo5b.Leave, combo6.Leave, combo6b.Leave, combo6neu.Leave, combo6bneu.Leave
 		Try
 
 
@@ -437,12 +440,12 @@ Partial Public Class Prämie_LV
 			TTs.Text = "Fehler: " + ex.Message
 		End Try
 	End Sub
-	Private Sub checkbox_gotfocus(sender As Object, e As System.EventArgs)
+	Private Sub checkbox_gotfocus(sender As Object, e As System.EventArgs) Handles check1.GotFocus, check1b.GotFocus
 		tc = sender
 		checkindexalt = tc.Checked
 
 	End Sub
-	Private Sub checkbox_leave(sender As Object, e As System.EventArgs)
+	Private Sub checkbox_leave(sender As Object, e As System.EventArgs) Handles check1.Leave, check1b.Leave
 
 		tc = sender
 
@@ -455,7 +458,7 @@ Partial Public Class Prämie_LV
 	End Sub
 
 
-	Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+	Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
 		Try
 			Me.Cursor = Cursors.WaitCursor
 			Dim st As New Sterbetafel_Anlegen

@@ -49,7 +49,7 @@ Partial Public Class Prämie_LV
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         ' Only the last two fixed tables show the birth-year field. Tables loaded from the file
         ' never show it.
         If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
@@ -61,7 +61,7 @@ Partial Public Class Prämie_LV
         End If
 
     End Sub
-    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub check3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3.CheckedChanged
 
         checker()
 
@@ -384,7 +384,7 @@ Partial Public Class Prämie_LV
                 Matrix.Location = New System.Drawing.Point(10000, 10000)
         End Select
     End Sub
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox1.Enter
 
     End Sub
 End Class
