@@ -31,6 +31,7 @@ Public Class Auswahl
         Knopf("Auszahlungsbetrag einer Todesfall-/Risikoversicherung", 1, Function() My.Forms.Todesfallversicherung)
         Knopf("Prämie einer Erlebensfallversicherung", 0, Function() My.Forms.Prämie_Erlebensfall)
         Knopf("Prämie einer Leibrentenversicherung", 0, Function() My.Forms.Prämie_Leibrente)
+        Knopf("Prämie einer Lebensversicherung (Todes u. Erlebensfall)", 0, Function() My.Forms.Prämie_LV)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))
