@@ -25,6 +25,12 @@ Public Class Auswahl
         Knopf("Barwert einer Leibrente (gem. Bewertungsgesetz)", 2, Function() My.Forms.BewGLeibrente)
         Knopf("Leibrente aus vorhandenem Kapital (gem. Bewertungsgesetz)", 3, Function() My.Forms.BewGLeibrente)
         Knopf("Lebenserwartung und Sterbewahrscheinlichkeit", 0, Function() My.Forms.Lebensdauer)
+        Knopf("Barwert einer Leibrente (Versicherungsmathematisch)", 0, Function() My.Forms.Leibrente)
+        Knopf("Leibrente aus vorhandenem Kapital (Versicherungsmathematisch)", 1, Function() My.Forms.Leibrente)
+        Knopf("Barwert einer Witwenrente (Versicherungsmathematisch)", 2, Function() My.Forms.Witwenrente)
+        Knopf("Barwert einer Witwerrente (Versicherungsmathematisch)", 3, Function() My.Forms.Witwenrente)
+        Knopf("Höhe einer Witwenrente (Versicherungsmathematisch)", 4, Function() My.Forms.Witwenrente)
+        Knopf("Höhe einer Witwerrente (Versicherungsmathematisch)", 5, Function() My.Forms.Witwenrente)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))

@@ -6,7 +6,7 @@ Partial Public Class Leibrente
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub BerechnungstableauToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles BerechnungstableauToolStripMenuItem2.Click
         Try
             Dim i As Integer = 1
             Dim Zeile As Integer
@@ -105,21 +105,21 @@ HeadlinePlus:
 
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem2_Click_1(sender As Object, e As EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem2_Click_1(sender As Object, e As EventArgs) Handles KurzergebnisToolStripMenuItem2.Click
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub PDF_Export_ButtonClick(sender As Object, e As EventArgs)
+    Private Sub PDF_Export_ButtonClick(sender As Object, e As EventArgs) Handles PDF_Export.ButtonClick
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles KurzergebnisToolStripMenuItem3.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles BerechnungstableauToolStripMenuItem3.Click
         ' Table_Zoom always runs after printing, but before printing only when Fak_zoom is 1.
         If Fak_zoom = 1 Then
             Table_Zoom()

@@ -5,7 +5,7 @@ Partial Public Class Leibrente
     ''' Copies the chosen currency into the four unit labels and rebuilds both adjustment lists so
     ''' that their amount entries carry the currency.
     ''' </summary>
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged, Combo10.LostFocus, Combo10.Click
         Try
             W1.Text = Combo10.Text
             W2.Text = Combo10.Text
@@ -44,7 +44,7 @@ Partial Public Class Leibrente
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Excel_Kurzergebnis()
     End Sub
     Private Sub Excel_Kurzergebnis()
@@ -166,10 +166,10 @@ Partial Public Class Leibrente
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
     End Sub
-    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         ' Table_Zoom always runs after the export; when Fak_zoom is 1 it also runs before it.
         If Fak_zoom = 1 Then
             Table_Zoom()

@@ -125,16 +125,16 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick
         drucken_Kurzergebnis()
     End Sub
 
 
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem1.Click
         ' Table_Zoom toggles, so the call before printing and the one after must pair up. With
         ' check1 checked, a width of 100 becomes 60 for printing and 60 / 0.6 = 100 afterwards.
         ' With check1 clear, both calls leave the widths as they are.
@@ -229,7 +229,7 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub Datum1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Datum1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Datum1.LostFocus
         Monatsende_Überprüfen()
     End Sub
 
@@ -247,7 +247,7 @@ Partial Public Class Leibrente
         End If
     End Sub
 
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Try
             If datenänderung = True Then
                 Dim antwort As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & Chr(13) & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & Chr(13) & Chr(13) & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNoCancel, "Speichern")
@@ -270,7 +270,7 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Minsparrate.Leave, Maxsparrate.Leave, DynAnz.Leave, Delta2.Leave, Delta.Leave, Anzahl.Leave, Zins.Leave, Betrag.Leave, Anpassung2.Leave, Anpassung.Leave, MinJahre.Leave, zinsb.Leave, ALb.Leave, Anpassung2b.Leave
         Try
             tb = sender
             ' An empty field is set to 0 so CDbl does not fail on it. Values are compared as
@@ -292,7 +292,7 @@ Partial Public Class Leibrente
     ''' Leave and LostFocus can both run for one exit. The flag is only ever set to True, so a
     ''' second run gives the same result.
     ''' </summary>
-    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Minsparrate.LostFocus, Maxsparrate.LostFocus, DynAnz.LostFocus, Delta2.LostFocus, Delta.LostFocus, Anzahl.LostFocus, Zins.LostFocus, Betrag.LostFocus, Anpassung2.LostFocus, Anpassung.LostFocus, MinJahre.LostFocus, zinsb.LostFocus, ALb.LostFocus, Anpassungb.LostFocus, Anpassung2b.LostFocus
         Try
             tb = sender
             If tb.Text = "" Then
@@ -307,12 +307,12 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.GotFocus, Betrag.GotFocus, Maxsparrate.GotFocus, Minsparrate.GotFocus, DynAnz.GotFocus, Delta2.GotFocus, Anzahl.GotFocus, Delta.GotFocus, Anpassung2.GotFocus, Anpassung.GotFocus, Namen2.GotFocus, Namen.GotFocus, MinJahre.GotFocus, Anpassungb.GotFocus, Anpassung2b.GotFocus, zinsb.GotFocus, ALb.GotFocus
         tb = sender
         wertalt = tb.Text
     End Sub
 
-    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen2.Leave, Namen.Leave
         Try
             tb = sender
             ' This compares as text, unlike the number handlers, so the same value written
@@ -326,7 +326,7 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen2.LostFocus, Namen.LostFocus
         Try
             tb = sender
             If wertalt <> tb.Text Then
@@ -338,7 +338,7 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.Leave, Gebdatum2.Leave, Gebdatum1.Leave, Datum1.Leave, Höchstdatum.Leave
         Try
             tb = sender
             If wertalt <> tb.Text Then
@@ -350,7 +350,7 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum2.LostFocus, Gebdatum1.LostFocus, Datum1.LostFocus, Höchstdatum.LostFocus
         Try
             tb = sender
             ' An emptied date field becomes "0" and counts as a change unless it held "0" before.
@@ -367,12 +367,12 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo1.GotFocus, combo5.GotFocus, combo6b.GotFocus, combo6.GotFocus, combo3.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, combo5b.GotFocus, combo3b.GotFocus, Combo10.GotFocus, combo2.GotFocus
         tk = sender
         comboindexalt = tk.SelectedIndex
     End Sub
 
-    Private Sub combo_leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo_leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo1.Leave, combo5.Leave, combo6b.Leave, combo6.Leave, combo3.Leave, combo6neu.Leave, combo6bneu.Leave, combo5b.Leave, combo3b.Leave, Combo10.Leave, combo2.Leave
         Try
             tk = sender
             ' SelectedIndex is -1 when nothing is selected, so clearing a selection also counts as
@@ -386,12 +386,12 @@ Partial Public Class Leibrente
         End Try
     End Sub
 
-    Private Sub checkbox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3.GotFocus, check4.GotFocus, check5.GotFocus, check1.GotFocus, check6.GotFocus, check2.GotFocus, check1b.GotFocus, check8.GotFocus, check7.GotFocus
         tc = sender
         checkindexalt = tc.Checked
     End Sub
 
-    Private Sub checkbox_leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check3.Leave, check4.Leave, check5.Leave, check1.Leave, check6.Leave, check2.Leave, check1b.Leave, check8.Leave, check7.Leave
         tc = sender
         If tc.Checked <> checkindexalt Then
             datenänderung = True
@@ -399,7 +399,7 @@ Partial Public Class Leibrente
         End If
     End Sub
 
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim st As New Sterbetafel_Anlegen

@@ -44,7 +44,7 @@ Partial Public Class Leibrente
         Catch
         End Try
     End Sub
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         ' Only the last two fixed tables show the GebJahr field. Tables loaded from the file have
         ' higher indices and keep it hidden.
         If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
@@ -186,7 +186,7 @@ Partial Public Class Leibrente
     ''' (index 1). allhilfe must be set before tooltip_Texte and the label updates below, because
     ''' both read it.
     ''' </summary>
-    Private Sub combo11_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo11_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo11.SelectedIndexChanged
         Select Case Me.combo11.SelectedIndex
             Case 0
                 allhilfe = 0
@@ -221,10 +221,10 @@ Partial Public Class Leibrente
     ''' With KeyPreview off, keys typed into the note go to the note field instead of first passing
     ''' through the form's key handlers. The lost-focus handler turns it back on.
     ''' </summary>
-    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
         KeyPreview = False
     End Sub
-    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
         KeyPreview = True
     End Sub
     ''' <summary>
@@ -283,7 +283,7 @@ Partial Public Class Leibrente
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.ButtonClick
         ' Verhindern, daß das ToolTip-Text übertragen wird
         Me.ProcessTabKey(True)
         ' Moves focus away from the field being edited before any input is read, so the value
@@ -305,7 +305,7 @@ Partial Public Class Leibrente
     ''' <summary>
     ''' Does the same as Berechnen_ButtonClick. Keep both in step when either one changes.
     ''' </summary>
-    Private Sub BarwertZumBewertungsstichtagToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BarwertZumBewertungsstichtagToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarwertZumBewertungsstichtagToolStripMenuItem.Click
         ' Verhindern, daß das ToolTip-Text übertragen wird
         Me.ProcessTabKey(True)
         EG.Focus()
@@ -354,7 +354,7 @@ Partial Public Class Leibrente
     ''' dates. The table flag is set only after that dialog and before Berechnung, which reads the
     ''' inputs.
     ''' </summary>
-    Private Sub BarwerttabelleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BarwerttabelleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarwerttabelleToolStripMenuItem.Click
         EG.Focus()
         Call stichtagszahlung()
         Barwerttabelle_rechnen = True

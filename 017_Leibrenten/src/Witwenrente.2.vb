@@ -273,7 +273,7 @@ Partial Public Class Witwenrente
     ''' The entry point for both tabs. In the test version, rate and amount are overwritten on both
     ''' tabs before dispatch, so both paths compute with 10 % and the fixed amount.
     ''' </summary>
-    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
 
         Try
 

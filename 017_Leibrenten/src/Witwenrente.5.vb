@@ -9,7 +9,7 @@ Partial Public Class Witwenrente
 
 #Region "Ereignisse"
 
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged, Combo10.LostFocus, Combo10.Click
         Try
 
             W1.Text = Combo10.Text
@@ -54,7 +54,7 @@ Partial Public Class Witwenrente
 #End Region
 
 #Region "Menü"
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Excel_Kurzergebnis()
     End Sub
 
@@ -142,11 +142,11 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         ' When Fak_zoom is 1, Table_Zoom runs once before and once after the export; otherwise it
         ' runs only after.
         If Fak_zoom = 1 Then

@@ -98,16 +98,16 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick
         drucken_Kurzergebnis()
     End Sub
 
 
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem1.Click
         ' Zoom out for printing only when the grid is at normal size. The second Table_Zoom call
         ' restores it afterwards. If check1 is unchecked, both calls leave Fak_zoom at 1.
         If Fak_zoom = 1 Then
@@ -218,7 +218,7 @@ Partial Public Class Witwenrente
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub Datum1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Datum1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Datum1.LostFocus
         Monatsende_Überprüfen()
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class Witwenrente
 
     End Sub
 
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Try
             If datenänderung Then
                 Dim re As Object
@@ -266,7 +266,7 @@ Partial Public Class Witwenrente
     End Sub
 
 
-    Private Sub TextBox_Leave_Zahl(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Zahl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Minsparrate.Leave, Maxsparrate.Leave, DynAnz.Leave, Delta2.Leave, Delta.Leave, Anzahl.Leave, Zins.Leave, Betrag.Leave, Anpassung2.Leave, Anpassung.Leave, MinJahre.Leave, zinsb.Leave, ALb.Leave, Anpassung2b.Leave
         Try
 
 
@@ -286,7 +286,7 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Zahl(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Zahl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Minsparrate.LostFocus, Maxsparrate.LostFocus, DynAnz.LostFocus, Delta2.LostFocus, Delta.LostFocus, Anzahl.LostFocus, Zins.LostFocus, Betrag.LostFocus, Anpassung2.LostFocus, Anpassung.LostFocus, MinJahre.LostFocus, zinsb.LostFocus, ALb.LostFocus, Anpassungb.LostFocus, Anpassung2b.LostFocus
         Try
 
 
@@ -303,12 +303,12 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Zins.GotFocus, Betrag.GotFocus, Maxsparrate.GotFocus, Minsparrate.GotFocus, DynAnz.GotFocus, Delta2.GotFocus, Anzahl.GotFocus, Delta.GotFocus, Anpassung2.GotFocus, Anpassung.GotFocus, Namen2.GotFocus, Namen.GotFocus, MinJahre.GotFocus, Anpassungb.GotFocus, Anpassung2b.GotFocus, zinsb.GotFocus, ALb.GotFocus
         tb = DirectCast(sender, TextBox)
         wertalt = tb.Text
     End Sub
 
-    Private Sub TextBox_Leave_Text(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As Object, ByVal e As System.EventArgs) Handles Namen2.Leave, Namen.Leave
         Try
             tb = DirectCast(sender, TextBox)
             ' Plain string comparison: any textual difference, even in format, sets datenänderung.
@@ -320,7 +320,7 @@ Partial Public Class Witwenrente
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub TextBox_lostfocus_Text(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As Object, ByVal e As System.EventArgs) Handles Namen2.LostFocus, Namen.LostFocus
         Try
 
 
@@ -334,7 +334,7 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.Leave, Gebdatum2.Leave, Gebdatum1.Leave, Datum1.Leave, Höchstdatum.Leave
         Try
 
 
@@ -348,7 +348,7 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum2.LostFocus, Gebdatum1.LostFocus, Datum1.LostFocus, Höchstdatum.LostFocus
         Try
 
 
@@ -366,12 +366,12 @@ Partial Public Class Witwenrente
         End Try
     End Sub
 
-    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo1.GotFocus, combo5.GotFocus, combo6b.GotFocus, combo6.GotFocus, combo3.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, combo5b.GotFocus, combo3b.GotFocus, Combo10.GotFocus, combo2.GotFocus
         tk = DirectCast(sender, ComboBox)
         comboindexalt = tk.SelectedIndex
     End Sub
 
-    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo1.Leave, combo5.Leave, combo6b.Leave, combo6.Leave, combo3.Leave, combo6neu.Leave, combo6bneu.Leave, combo5b.Leave, combo3b.Leave, Combo10.Leave, combo2.Leave
         Try
             tk = DirectCast(sender, ComboBox)
             If tk.SelectedIndex <> comboindexalt Then
@@ -384,12 +384,12 @@ Partial Public Class Witwenrente
     End Sub
 
 
-    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles check3.GotFocus, check4.GotFocus, check5.GotFocus, check1.GotFocus, check6.GotFocus, check2.GotFocus, check1b.GotFocus, check8.GotFocus, check7.GotFocus
         tc = DirectCast(sender, CheckBox)
         checkindexalt = tc.Checked
     End Sub
 
-    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles check3.Leave, check4.Leave, check5.Leave, check1.Leave, check6.Leave, check2.Leave, check1b.Leave, check8.Leave, check7.Leave
 
         tc = DirectCast(sender, CheckBox)
         If tc.Checked <> checkindexalt Then
@@ -400,7 +400,7 @@ Partial Public Class Witwenrente
     End Sub
 
 
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim st As New Sterbetafel_Anlegen

@@ -49,7 +49,7 @@ Private Sub combo5_aufbauen()
     Catch
     End Try
 End Sub
-Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
     ' Only the last two fixed tables show the birth-year field GebJahr and its label. For example,
     ' with AnzahlFix_Tafeln = 10 these are indices 8 and 9. Tables loaded from the file sit at
     ' index AnzahlFix_Tafeln or above, so they always hide the field. This check exists for
@@ -63,24 +63,24 @@ Private Sub combo5b_SelectedIndexChanged(ByVal sender As System.Object, ByVal e 
     End If
 End Sub
 
-Private Sub Label35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub Label35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label35.Click
 
 End Sub
 
-Private Sub MaxJahre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub MaxJahre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxJahre.TextChanged
 
 End Sub
-Private Sub KurzergebnisToolStripMenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub KurzergebnisToolStripMenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem2.Click
     ' grunddaten runs before the short-result PDF is built, in both the menu entry and the toolbar
     ' button.
     grunddaten()
     pdf_Kurzergebnis()
 End Sub
-Private Sub PDF_Export_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub PDF_Export_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PDF_Export.ButtonClick
     grunddaten()
     pdf_Kurzergebnis()
 End Sub
-Private Sub BerechnungstableauToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Private Sub BerechnungstableauToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem2.Click
     Dim myPDF As FlexPdfCreator
     ' These locals hide the fields i and x; the field x is a DateTime, but here x is an Integer
     ' column index.

@@ -6,7 +6,7 @@ Partial Public Class Witwenrente
     ''' pension bought with a capital (4 or 5). Only the kind of calculation changes; widow's (2, 4)
     ''' or widower's (3, 5) stays as it was.
     ''' </summary>
-    Private Sub combo11_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo11_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo11.SelectedIndexChanged
         Select Case combo11.SelectedIndex
             Case 0
                 If allhilfe = 4 Then
@@ -93,19 +93,19 @@ Partial Public Class Witwenrente
     ''' Turns off form-level key handling while the note has focus, so keys typed there reach the
     ''' note. The lost-focus handler turns it back on.
     ''' </summary>
-    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_Gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
         Me.KeyPreview = False
     End Sub
 
-    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Notiz_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
         Me.KeyPreview = True
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem3.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem3.Click
         ' Table_Zoom runs before printing only when Fak_zoom is 1, and always runs once
         ' afterwards.
         If Me.Fak_zoom = 1 Then

@@ -2,7 +2,10 @@ Imports System.IO
 Imports Leibrenten
 
 Module Common
-    ''' <summary>Opens a calculator through the launcher's button, as a user does.</summary>
+    ''' <summary>
+    ''' Opens a calculator through the launcher's button, as a user does (of two buttons with one
+    ''' title, BewGLeibrente's and Leibrente's, the later one).
+    ''' </summary>
     Function Open(Of T As Form)(titel As String) As T
         Ui.Reset()
         Daten()
@@ -14,7 +17,7 @@ Module Common
         End If
         Ui.Answer = DialogResult.No   ' a change left by an earlier test is not saved
         Dim a = Ui.Show(Of Auswahl)()
-        a.Liste.Controls.Cast(Of Button)().First(Function(b) b.Text = titel).PerformClick()
+        a.Liste.Controls.Cast(Of Button)().Last(Function(b) b.Text = titel).PerformClick()
         Ui.Pump()
         Ui.Reset()
         Return Ui.DefaultInstance(Of T)()
