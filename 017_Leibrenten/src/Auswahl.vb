@@ -32,6 +32,12 @@ Public Class Auswahl
         Knopf("Prämie einer Erlebensfallversicherung", 0, Function() My.Forms.Prämie_Erlebensfall)
         Knopf("Prämie einer Leibrentenversicherung", 0, Function() My.Forms.Prämie_Leibrente)
         Knopf("Prämie einer Lebensversicherung (Todes u. Erlebensfall)", 0, Function() My.Forms.Prämie_LV)
+        Knopf("Barwert einer Leibrente (Versicherungsmathematisch)", 0, Function() My.Forms.Leibrente)
+        Knopf("Leibrente aus vorhandenem Kapital (Versicherungsmathematisch)", 1, Function() My.Forms.Leibrente)
+        Knopf("Barwert einer Witwenrente (Versicherungsmathematisch)", 2, Function() My.Forms.Witwenrente)
+        Knopf("Barwert einer Witwerrente (Versicherungsmathematisch)", 3, Function() My.Forms.Witwenrente)
+        Knopf("Höhe einer Witwenrente (Versicherungsmathematisch)", 4, Function() My.Forms.Witwenrente)
+        Knopf("Höhe einer Witwerrente (Versicherungsmathematisch)", 5, Function() My.Forms.Witwenrente)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))
