@@ -25,6 +25,9 @@ Public Class Auswahl
         Knopf("Barwert einer Leibrente (gem. Bewertungsgesetz)", 2, Function() My.Forms.BewGLeibrente)
         Knopf("Leibrente aus vorhandenem Kapital (gem. Bewertungsgesetz)", 3, Function() My.Forms.BewGLeibrente)
         Knopf("Lebenserwartung und Sterbewahrscheinlichkeit", 0, Function() My.Forms.Lebensdauer)
+        Knopf("Barwert einer Lebensversicherung (Todes u. Erlebensfall)", 0, Function() My.Forms.Lebensversicherung)
+        Knopf("Anfangskapital einer Zeitrente", 0, Function() My.Forms.Rente_Anfangskapital)
+        Knopf("Entnahmedauer einer Zeitrente", 0, Function() My.Forms.Rente_Entnahmedauer)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))

@@ -47,7 +47,7 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub combo5b_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo5b_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo5b.SelectedIndexChanged
         ' Only the last two fixed tables need a birth year. This works because combo5b keeps the
         ' same order as combo5.
         If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
@@ -58,11 +58,11 @@ Partial Public Class Lebensversicherung
             Label39.Visible = False
         End If
     End Sub
-    Private Sub check3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub check3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles check3.CheckedChanged
         checker()
     End Sub
 
-    Private Sub check3b_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub check3b_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles check3b.CheckedChanged
         checkerb()
     End Sub
 
@@ -131,7 +131,7 @@ Partial Public Class Lebensversicherung
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub KurzergebnisToolStripMenuItem2_Click_2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem2_Click_2(ByVal sender As Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem2.Click
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
@@ -139,7 +139,7 @@ Partial Public Class Lebensversicherung
     ''' <summary>
     ''' Ausdruck nur ganze Jahre
     ''' </summary>
-    Private Sub BerechnungstableauToolStripMenuItem2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem2.Click
         Try
             docname = toolname & "     " & Dateiname
             Me.TTs.BackColor = System.Drawing.Color.Empty
@@ -180,7 +180,7 @@ Partial Public Class Lebensversicherung
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub PDF_Export_ButtonClick_1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PDF_Export_ButtonClick_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles PDF_Export.ButtonClick
         grunddaten()
         pdf_Kurzergebnis()
     End Sub
@@ -188,7 +188,7 @@ Partial Public Class Lebensversicherung
     ''' The grid not shown is moved off-screen to (10000, 10000) instead of being hidden. Any other
     ''' index leaves both positions unchanged.
     ''' </summary>
-    Private Sub combo7_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub combo7_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles combo7.SelectedIndexChanged
         Select Case combo7.SelectedIndex
             Case 0
                 Matrix.Location = New Point(6, 47)
@@ -198,14 +198,14 @@ Partial Public Class Lebensversicherung
                 Matrix.Location = New Point(10000, 10000)
         End Select
     End Sub
-    Private Sub GroupBox1_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.Enter
 
     End Sub
 
     ''' <summary>
     ''' This is the same export as for Matrix, but it uses MatrixB and marks rows by row index.
     ''' </summary>
-    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BerechnungstableauERlebensfallversicherungToolStripMenuItem.Click
         Try
             docname = toolname & "     " & Dateiname
             Me.TTs.BackColor = System.Drawing.Color.Empty
@@ -245,8 +245,10 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Tableau_Erlebensfallversicherung()
+    Private Sub BerechnungstableauERlebensfallversicherungToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BerechnungstableauERlebensfallversicherungToolStripMenuItem1.Click
+        ' The item of the Excel menu: the endowment part's tableau goes to Excel (printed by the
+        ' Drucken items).
+        Excel_Berechnungstabelle(MatrixB)
     End Sub
 
 End Class

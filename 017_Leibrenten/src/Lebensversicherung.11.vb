@@ -101,25 +101,25 @@ Partial Public Class Lebensversicherung
 
     End Sub
 
-    Private Sub BerechnungstableauErlebensfallversicherungToolStripMenuItem2_Click(sender As Object, e As EventArgs)
-
+    Private Sub BerechnungstableauErlebensfallversicherungToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles BerechnungstableauErlebensfallversicherungToolStripMenuItem2.Click
+        Tableau_Erlebensfallversicherung()
     End Sub
 
-    Private Sub Notiz_Gotfocus(sender As Object, e As EventArgs)
+    Private Sub Notiz_Gotfocus(sender As Object, e As EventArgs) Handles Notiz.GotFocus, Notizb.GotFocus
         ' While the note has focus, the form's own key handling must not take the keys typed into
         ' it.
         Me.KeyPreview = False
     End Sub
 
-    Private Sub Notiz_lostfocus(sender As Object, e As EventArgs)
+    Private Sub Notiz_lostfocus(sender As Object, e As EventArgs) Handles Notiz.LostFocus, Notizb.LostFocus
         Me.KeyPreview = True
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles KurzergebnisToolStripMenuItem3.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles BerechnungstableauToolStripMenuItem3.Click
         ' When Fak_zoom is 1, Table_Zoom runs both before and after printing. Otherwise it runs
         ' only after.
         If Fak_zoom = 1 Then Table_Zoom()
@@ -127,7 +127,7 @@ Partial Public Class Lebensversicherung
         Table_Zoom()
     End Sub
 
-    Private Sub BerechnungstableauErlebensfallversicherungToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub BerechnungstableauErlebensfallversicherungToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles BerechnungstableauErlebensfallversicherungToolStripMenuItem3.Click
         Tableau_Erlebensfallversicherung()
     End Sub
 

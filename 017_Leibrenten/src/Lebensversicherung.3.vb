@@ -45,14 +45,14 @@ Partial Public Class Lebensversicherung
     End Sub
 
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, _
-                                                  ByVal e As System.EventArgs)
+                                                  ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
         ' Acts on whichever control has focus and removes its last character.
         SendKeys.Send("{end}")
         SendKeys.Send("{Backspace}")
     End Sub
 
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, _
-                                                    ByVal e As System.EventArgs)
+                                                    ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Selects the whole line of the focused control before cutting, so the entire field text
         ' goes to the clipboard.
         SendKeys.Send("{home}")
@@ -61,7 +61,7 @@ Partial Public Class Lebensversicherung
     End Sub
 
     Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, _
-                                         ByVal e As System.EventArgs)
+                                         ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         ' Selects the whole line of the focused control first, so the entire field text is copied.
         SendKeys.Send("{home}")
         SendKeys.Send("+({end})")
@@ -69,7 +69,7 @@ Partial Public Class Lebensversicherung
     End Sub
 
     Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, _
-                                                ByVal e As System.EventArgs)
+                                                ByVal e As System.EventArgs) Handles EinfügenToolStripMenuItem.Click
         ' Selects the whole line first, so the pasted text replaces the field's content instead of
         ' being inserted.
         SendKeys.Send("{home}")
@@ -78,7 +78,7 @@ Partial Public Class Lebensversicherung
     End Sub
 
     Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, _
-                                             ByVal e As System.EventArgs)
+                                             ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
         ' Sends F1 to the focused control and waits until it has been processed.
         My.Computer.Keyboard.SendKeys("{F1}", True)
     End Sub
@@ -315,7 +315,7 @@ Partial Public Class Lebensversicherung
 
     Private Sub check_CheckedChanged( _
                                 ByVal sender As Object, _
-                                ByVal e As System.EventArgs)
+                                ByVal e As System.EventArgs) Handles check1.CheckedChanged, check2.CheckedChanged, check4.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged
         checker()
     End Sub
 
@@ -368,7 +368,7 @@ Partial Public Class Lebensversicherung
 
     Private Sub check_CheckedChangedB( _
                                 ByVal sender As Object, _
-                                ByVal e As System.EventArgs)
+                                ByVal e As System.EventArgs) Handles check1b.CheckedChanged, check2b.CheckedChanged
         checkerb()
     End Sub
 
@@ -401,7 +401,7 @@ Partial Public Class Lebensversicherung
     ''' leeren runs after Änderungscheck whatever the answer and whatever datok is. After a
     ''' successful save, the form is already closing when it runs.
     ''' </summary>
-    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
         leeren()
     End Sub

@@ -1,7 +1,7 @@
 Partial Public Class Lebensversicherung
     Inherits System.Windows.Forms.Form
 
-    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
         Try
 
             ' Both the simple and the professional fields are overwritten before either mode runs.
@@ -284,7 +284,7 @@ Partial Public Class Lebensversicherung
     '--- Auswahl des Jahresabstands der Zahlungsreihe
     '--------------------------------------------------------------------------------
     '
-    Private Sub combo2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo2.SelectedIndexChanged
         ' abst is the number of months between payments and Kuda is the matching period-end day
         ' and month. Any other index, such as -1, leaves both unchanged.
         Select Case combo2.SelectedIndex

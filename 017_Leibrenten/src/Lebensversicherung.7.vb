@@ -144,7 +144,7 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo10.SelectedIndexChanged
         Try
 
             ' Every currency label shows the selected currency text.
@@ -188,7 +188,7 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripExcel_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.ButtonClick
         Excel_Kurzergebnis()
     End Sub
 End Class

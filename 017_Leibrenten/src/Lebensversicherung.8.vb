@@ -71,7 +71,7 @@ Partial Public Class Lebensversicherung
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private Sub Excel_Berechnungstabelle()
+    Private Sub Excel_Berechnungstabelle(ByVal Tabelle As C1FlexGrid)
         Try
             docname = toolname & Programmname & "     " & Dateiname
             Fußzeile = ""
@@ -116,26 +116,26 @@ Partial Public Class Lebensversicherung
                 Kopfzeile = Kopfzeile + vbCr + fgVW(19, 1)
             End If
             ' Column 1 is typed as Date just before the export, and it keeps that type afterwards.
-            Matrix.Cols(1).DataType = GetType(Date)
-            ExcelExport1.Excel_Export(Matrix, Excel_Speicherort, True)
-            Matrix.Select(0, 0, 0, 0)
+            Tabelle.Cols(1).DataType = GetType(Date)
+            ExcelExport1.Excel_Export(Tabelle, Excel_Speicherort, True)
+            Tabelle.Select(0, 0, 0, 0)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
     Private Sub KurzergebnisToolStripMenuItem_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem.Click
         Excel_Kurzergebnis()
 
         End Sub
 
     Private Sub BerechnungstableauToolStripMenuItem_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem.Click
         ' When Fak_zoom is 1, Table_Zoom runs once before the export. It always runs once after
         ' the export.
         If Fak_zoom = 1 Then Table_Zoom()
-        Excel_Berechnungstabelle()
+        Excel_Berechnungstabelle(Matrix)
         Table_Zoom()
 
     End Sub

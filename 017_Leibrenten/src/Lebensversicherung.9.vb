@@ -122,15 +122,15 @@ Partial Public Class Lebensversicherung
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KurzergebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KurzergebnisToolStripMenuItem1.Click
         drucken_Kurzergebnis()
     End Sub
 
-    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BerechnungstableauToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnungstableauToolStripMenuItem1.Click
         ' Zoom is applied only from the unscaled state, so widths are never multiplied by 0.6
         ' twice. The call after printing restores the screen layout.
         If Fak_zoom = 1 Then
@@ -233,7 +233,7 @@ Partial Public Class Lebensversicherung
         pdf_Kurzergebnis()
     End Sub
 
-    Private Sub Datum1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Datum1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Datum1.LostFocus
 
         Monatsende_Überprüfen()
 
@@ -252,7 +252,7 @@ Partial Public Class Lebensversicherung
         End If
     End Sub
 
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Try
             If datenänderung Then
 
@@ -275,7 +275,7 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.Leave, Betrag.Leave, Betrag3.Leave, Anpassung.Leave, Anpassung2.Leave, Anzahl.Leave, Delta.Leave, Delta2.Leave, DynAnz.Leave, Maxsparrate.Leave, Minsparrate.Leave, zinsb.Leave, Betragb.Leave, Betrag3b.Leave, ALa.Leave, ALb.Leave, Anpassungb.Leave, Anpassung2b.Leave, MinJahre.Leave, MaxJahre.Leave, Aufschubjahre.Leave, GebJahr.Leave
         Try
             tb = CType(sender, TextBox)
             ' An empty field is set to 0 so that CDbl does not fail. A non-numeric entry throws,
@@ -292,7 +292,7 @@ Partial Public Class Lebensversicherung
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Zahl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.LostFocus, Betrag.LostFocus, Betrag3.LostFocus, Anpassung.LostFocus, Anpassung2.LostFocus, Anzahl.LostFocus, Delta.LostFocus, Delta2.LostFocus, DynAnz.LostFocus, Maxsparrate.LostFocus, Minsparrate.LostFocus, zinsb.LostFocus, Betragb.LostFocus, Betrag3b.LostFocus, ALa.LostFocus, ALb.LostFocus, Anpassungb.LostFocus, Anpassung2b.LostFocus, MinJahre.LostFocus, MaxJahre.LostFocus, Aufschubjahre.LostFocus, GebJahr.LostFocus
         Try
             tb = CType(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
@@ -305,12 +305,12 @@ Partial Public Class Lebensversicherung
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zins.GotFocus, Betrag.GotFocus, Betrag3.GotFocus, Anpassung.GotFocus, Anpassung2.GotFocus, Anzahl.GotFocus, Delta.GotFocus, Delta2.GotFocus, DynAnz.GotFocus, Maxsparrate.GotFocus, Minsparrate.GotFocus, zinsb.GotFocus, Betragb.GotFocus, Betrag3b.GotFocus, ALa.GotFocus, ALb.GotFocus, Anpassungb.GotFocus, Anpassung2b.GotFocus, MinJahre.GotFocus, MaxJahre.GotFocus, Aufschubjahre.GotFocus, GebJahr.GotFocus, Namen.GotFocus, Namen2.GotFocus, Stichtag.GotFocus, Gebdatum1.GotFocus, Gebdatum2.GotFocus, Datum1.GotFocus, Mindestdatum.GotFocus, Höchstdatum.GotFocus, Auszdatum.GotFocus
         tb = CType(sender, TextBox)
         wertalt = tb.Text
     End Sub
 
-    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen.Leave, Namen2.Leave
         Try
             tb = CType(sender, TextBox)
 
@@ -324,7 +324,7 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Text(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Namen.LostFocus, Namen2.LostFocus
         Try
             tb = CType(sender, TextBox)
 
@@ -336,7 +336,7 @@ Partial Public Class Lebensversicherung
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
-    Private Sub TextBox_Leave_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.Leave, Gebdatum1.Leave, Gebdatum2.Leave, Datum1.Leave, Mindestdatum.Leave, Höchstdatum.Leave, Auszdatum.Leave
 
         Try
             tb = CType(sender, TextBox)
@@ -350,7 +350,7 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum1.LostFocus, Gebdatum2.LostFocus, Datum1.LostFocus, Mindestdatum.LostFocus, Höchstdatum.LostFocus, Auszdatum.LostFocus
         Try
             tb = CType(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
@@ -363,12 +363,12 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo1.GotFocus, combo3.GotFocus, combo5.GotFocus, combo6.GotFocus, combo6b.GotFocus, combo2.GotFocus, Combo10.GotFocus, combo1b.GotFocus, combo3b.GotFocus, combo5b.GotFocus, combo6neu.GotFocus, combo6bneu.GotFocus, combo2b.GotFocus, comboV.GotFocus
         tk = CType(sender, ComboBox)
         comboindexalt = tk.SelectedIndex
     End Sub
 
-    Private Sub combo_leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combo_leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo1.Leave, combo3.Leave, combo5.Leave, combo6.Leave, combo6b.Leave, combo2.Leave, Combo10.Leave, combo1b.Leave, combo3b.Leave, combo5b.Leave, combo6neu.Leave, combo6bneu.Leave, combo2b.Leave, comboV.Leave
 
         Try
             tk = CType(sender, ComboBox)
@@ -384,11 +384,11 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
 
-    Private Sub checkbox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1.GotFocus, check2.GotFocus, check3.GotFocus, check4.GotFocus, check5.GotFocus, check6.GotFocus, check7.GotFocus, check8.GotFocus, check1b.GotFocus, check2b.GotFocus, check3b.GotFocus
         tc = CType(sender, CheckBox)
         checkindexalt = tc.Checked
     End Sub
-    Private Sub checkbox_leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check1.Leave, check2.Leave, check3.Leave, check4.Leave, check5.Leave, check6.Leave, check7.Leave, check8.Leave, check1b.Leave, check2b.Leave, check3b.Leave
         tc = CType(sender, CheckBox)
         If tc.Checked <> checkindexalt Then
             datenänderung = True
@@ -396,7 +396,7 @@ Partial Public Class Lebensversicherung
         End If
     End Sub
 
-    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnzeigenUndErstellenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenUndErstellenToolStripMenuItem.Click
 
         Try
             Me.Cursor = Cursors.WaitCursor

@@ -11,6 +11,8 @@ Partial Public Class Rente_Anfangskapital
 
         ' 1) Zinsänderungen und -Messdaten
         fg.Clear()
+        ' zinsstaffelrechnen_St typed column 1 as text in the previous run: the dates sort as dates.
+        fg.Cols(1).DataType = Nothing
         ' Row 0 is the header, so the first rate condition goes into row 1.
         startzeile = 1
 

@@ -112,9 +112,9 @@ Partial Public Class Rente_Entnahmedauer
             enddatum = DateAdd(DateInterval.Day, hi1, enddatum)
             enddatum_Alt = enddatum
 
-            ' Bisection on the end date. Each pass rebuilds the whole schedule for enddatum. It
-            ' steps forward while the final balance is below the end value and backward otherwise,
-            ' with the step halved every pass.
+            ' Bisection on the end date. Each pass rebuilds the whole schedule for enddatum. The
+            ' withdrawals make the balance fall with time, so it steps back while the final balance
+            ' is below the end value and forward otherwise, with the step halved every pass.
             Do
                 iteration()
                 Dim compare As Object
@@ -131,13 +131,13 @@ Partial Public Class Rente_Entnahmedauer
                     ' KStU and KSTO record whether each side was reached at all.
                     enddatumU = enddatum_Alt
                     kontostandU = fg(fg.Rows.Count - 1, 24)
-                    enddatum = DateAdd(DateInterval.Day, hi1, enddatum)
+                    enddatum = DateAdd(DateInterval.Day, -hi1, enddatum)
                     KStU = 1
                 Else
                     enddatum = enddatum_Alt
                     enddatumO = enddatum_Alt
                     KontostandO = fg(fg.Rows.Count - 1, 24)
-                    enddatum = DateAdd(DateInterval.Day, -hi1, enddatum)
+                    enddatum = DateAdd(DateInterval.Day, hi1, enddatum)
                     KSTO = 1
                 End If
 
@@ -236,6 +236,8 @@ Partial Public Class Rente_Entnahmedauer
     ''' </summary>
     Private Sub iteration()
         fg.Clear()
+        ' zinsstaffelrechnen_St typed column 1 as text in the previous run: the dates sort as dates.
+        fg.Cols(1).DataType = Nothing
 
         startzeile = 1
 

@@ -1,0 +1,124 @@
+Imports System.IO
+Imports Leibrenten
+
+' Trial mode: 10 % and 1.000 € a year from 31.12.2020 out of 2.500 € on 31.12.2019; interest
+' credited yearly (30/360); from 31.12.2021 the rate is 5 %; 25 % tax above 200 € a year:
+'   31.12.2020: 2.500 + 250 - 0,25 x 50 - 1.000 = 1.737,50
+'   31.12.2021: 1.737,50 + 173,75 - 1.000       =   911,25
+'   31.12.2022: 911,25 + 45,56 - 1.000           =   -43,19 (on 30.12.2022 still 956,81)
+' The capital lasts until the payment of 31.12.2022, whose balance lies nearer to 0.
+Public Class RenteEntnahmedauerTests
+
+    Friend Shared Function Start() As Rente_Entnahmedauer
+        Dim f = Open(Of Rente_Entnahmedauer)("Entnahmedauer einer Zeitrente")
+        f.NeuToolStripMenuItem.PerformClick()
+        f.Anfvermögen.Value = 2500
+        f.Anfdatum.Value = #12/31/2019#
+        f.ratdatum1.Value = #12/31/2020#
+        f.combo1.SelectedIndex = 11   ' every 12 months
+        f.Combo4.SelectedIndex = 5    ' yearly interest
+        f.fgzins(1, 1) = "31.12.2021"
+        f.fgzins(1, 2) = "5"
+        f.check6.Checked = True
+        For Each c In {1, 2, 3, 4, 5}
+            f.fgV(1, c) = {"", "2020", "200", "Grundtarif", "0", "25"}(c)
+        Next
+        Ui.Reset()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Duration_with_a_rate_change_and_taxes_in_trial_mode()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Berechnen.PerformClick()
+                   Assert.StartsWith(Trial, Ui.Messages.Single())
+                   Assert.Equal(#12/31/2022#, CDate(f.DatumU.Value))
+                   Assert.Equal(-43.19, CDbl(f.KoStandU.Value), 2)
+                   Assert.Equal(#12/30/2022#, CDate(f.DatumO.Value))
+                   Assert.Equal(956.81, CDbl(f.KoStandO.Value), 2)
+                   Assert.Equal(-43.19, CDbl(f.EV.Value), 2)
+                   Assert.Equal(469.31, CDbl(f.Gesamtzinsen.Value), 2)
+                   Assert.Equal(12.5, CDbl(f.Tax.Value), 2)
+                   Assert.True(f.ErgBox.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_capital_that_outlasts_150_years_and_too_small_a_capital_give_messages()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Anfvermögen.Value = 100000
+                   f.Berechnen.PerformClick()
+                   Assert.StartsWith("Das Programm berechnet nur bis zu 150 Jahren.", Ui.Messages.Last())
+                   Assert.False(f.ErgBox.Visible)
+                   f.Anfvermögen.Value = 900
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("Das Anfangsvermögen muss mindestens so groß sein wie die erste Rentenzahlung.", f.TTs.Text)
+                   Assert.False(f.ErgBox.Visible)
+               End Sub)
+    End Sub
+End Class
+
+Public Class RenteEntnahmedauerFileTests
+
+    Private Shared Function Berechnet() As Rente_Entnahmedauer
+        Dim f = RenteEntnahmedauerTests.Start()
+        f.Berechnen.PerformClick()
+        Ui.Reset()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Print_Excel_and_Pdf_of_the_schedule()
+        Ui.Run(Sub()
+                   Dim f = Berechnet()
+                   f.p.PerformClick()
+                   Assert.True(Ui.PreviewPages.Single() >= 1)
+                   Dim xls = Export(".xls")
+                   f.ToolStripExcel.PerformClick()
+                   Dim pdf = Export(".pdf")
+                   f.PDF_Export.PerformClick()
+                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim back = Ui.ReadExcel(xls)
+                   Assert.Equal("Startkapital", CStr(back(2, 7)))
+                   Assert.Equal(2500.0, CDbl(back(2, 3)), 2)
+                   Assert.True(New FileInfo(pdf).Length > 1000)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_new_and_open_restore_inputs_rate_changes_and_taxes()
+        Ui.Run(Sub()
+                   Dim f = Berechnet()
+                   Dim file = Ui.TestFile("plan.ZRE")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim dir = Path.GetDirectoryName(file)
+                   Assert.True(IO.File.Exists(Path.Combine(dir, "Ratenkredit_ZinsRE_plan")))
+                   Assert.True(IO.File.Exists(Path.Combine(dir, "Ratenkredit_fgVRE_plan")))
+                   f.ToolStripButtonNeu.PerformClick()
+                   Assert.Equal(0.0, CDbl(f.Anfvermögen.Value))
+                   Assert.Equal("", CStr(f.fgzins(1, 1)))
+                   Assert.False(f.ErgBox.Visible)
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(2500.0, CDbl(f.Anfvermögen.Value))
+                   Assert.Equal(#12/31/2019#, CDate(f.Anfdatum.Value))
+                   Assert.Equal(#12/31/2020#, CDate(f.ratdatum1.Value))
+                   Assert.Equal(5, f.Combo4.SelectedIndex)
+                   Assert.True(f.check6.Checked)
+                   Assert.Equal("31.12.2021", CStr(f.fgzins(1, 1)))
+                   Assert.Equal("200", CStr(f.fgV(1, 2)))
+                   Assert.Empty(Ui.Messages)
+                   f.Berechnen.PerformClick()
+                   Assert.Equal(#12/31/2022#, CDate(f.DatumU.Value))
+                   ' another type is refused
+                   Dim other = Ui.TestFile("plan.ZRA")
+                   IO.File.Copy(file, other, True)
+                   Ui.Files.Enqueue(other)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+               End Sub)
+    End Sub
+End Class
