@@ -38,6 +38,9 @@ Public Class Auswahl
         Knopf("Barwert einer Witwerrente (Versicherungsmathematisch)", 3, Function() My.Forms.Witwenrente)
         Knopf("Höhe einer Witwenrente (Versicherungsmathematisch)", 4, Function() My.Forms.Witwenrente)
         Knopf("Höhe einer Witwerrente (Versicherungsmathematisch)", 5, Function() My.Forms.Witwenrente)
+        Knopf("Barwert einer Lebensversicherung (Todes u. Erlebensfall)", 0, Function() My.Forms.Lebensversicherung)
+        Knopf("Anfangskapital einer Zeitrente", 0, Function() My.Forms.Rente_Anfangskapital)
+        Knopf("Entnahmedauer einer Zeitrente", 0, Function() My.Forms.Rente_Entnahmedauer)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))
