@@ -4,7 +4,14 @@ Imports Einkommensteuerrechner
 
 Public Class Form1Tests
 
+    ''' <summary>
+    ''' The program reset through New. Its first run copies the icon from its own folder, which under
+    ''' the test host is the host's, so it is placed where that copy would put it.
+    ''' </summary>
     Private Shared Function Start() As Form1
+        IO.Directory.CreateDirectory(appdatapath)
+        Dim ico = IO.Path.Combine(appdatapath, "Prideno2.ico")
+        If Not IO.File.Exists(ico) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Prideno2.ico"), ico)
         Return Ui.Fresh(Of Form1)(Sub(f) f.NeuToolStripMenuItem.PerformClick())
     End Function
 
