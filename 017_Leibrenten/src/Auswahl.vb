@@ -25,6 +25,8 @@ Public Class Auswahl
         Knopf("Barwert einer Leibrente (gem. Bewertungsgesetz)", 2, Function() My.Forms.BewGLeibrente)
         Knopf("Leibrente aus vorhandenem Kapital (gem. Bewertungsgesetz)", 3, Function() My.Forms.BewGLeibrente)
         Knopf("Lebenserwartung und Sterbewahrscheinlichkeit", 0, Function() My.Forms.Lebensdauer)
+        Knopf("Prämie einer Todesfall-/Risikoversicherung", 0, Function() My.Forms.Prämie_Todesfallversicherung)
+        Knopf("Rente - Rentenbetrag", 0, Function() My.Forms.Rente_Rate)
     End Sub
 
     Private Sub Knopf(titel As String, modus As Integer, form As Func(Of Form))

@@ -65,7 +65,7 @@ Module Steuermodul
                 fg(0, 24) = "Kontostand"
 
                 ' Spaltenformating ---------
-                .Cols(1).DataType = GetType(String)
+                .Cols(1).DataType = GetType(Date)
                 .Cols(3).DataType = GetType(Double)
                 .Cols(4).DataType = GetType(Double)
                 .Cols(5).DataType = GetType(Byte)

@@ -323,7 +323,7 @@ namespace C1.Win.C1FlexGrid
             get => Grid != null && Grid.Rows.Count > 0 ? Convert.ToString(Grid[0, Index]) : "";
             set { if (Grid != null && Grid.Rows.Count > 0) Grid[0, Index] = value; }
         }
-        public SortFlags Sort { get; set; } = SortFlags.Ascending;
+        public SortFlags Sort { get; set; } = SortFlags.None;
         public object this[int row] { get => Grid[row, Index]; set => Grid[row, Index] = value; }
         public void Move(int index) => Grid.Cols.Move(Index, index);
     }
@@ -939,6 +939,8 @@ namespace C1.Win.C1FlexGrid
                 for (int c = c1; c <= c2; c++)
                 {
                     var f = (flags & SortFlags.UseColSort) != 0 ? Cols[c].Sort : flags;
+                    // with UseColSort a column whose Sort is None is no sort key
+                    if ((flags & SortFlags.UseColSort) != 0 && f == SortFlags.None) continue;
                     a.Data.TryGetValue(Cols[c], out var va); b.Data.TryGetValue(Cols[c], out var vb);
                     int r = CompareValues(va, vb, (f & SortFlags.IgnoreCase) != 0);
                     if ((f & SortFlags.Descending) != 0) r = -r;
