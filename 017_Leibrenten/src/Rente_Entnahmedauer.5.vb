@@ -236,8 +236,6 @@ Partial Public Class Rente_Entnahmedauer
     ''' </summary>
     Private Sub iteration()
         fg.Clear()
-        ' zinsstaffelrechnen_St typed column 1 as text in the previous run: the dates sort as dates.
-        fg.Cols(1).DataType = Nothing
 
         startzeile = 1
 
