@@ -307,7 +307,7 @@ Partial Public Class Prämie_LV
 	End Sub
 
 	Private Sub TextBox_Leave_Zahl(sender As Object, e As System.EventArgs) Handles MinJahre.Leave, A_Kosten.Leave, A_Kostenb.Leave, B_Kosten.Leave, B_Kostenb.Leave, D1_Kosten.Leave, D1_Kostenb.Leave, _
-			Anpassung.Leave, Anpassung2.Leave, Anpassung2b.Leave, Zins.Leave, zinsb.Leave, ALb.Leave
+			Anpassung.Leave, Anpassungb.Leave, Anpassung2.Leave, Anpassung2b.Leave, Zins.Leave, zinsb.Leave, ALb.Leave
 		Try
 
 

@@ -11,7 +11,6 @@ Partial Public Class Prämie_Leibrente
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             KeyPreview = True
-            ' A missing icon file throws and skips the rest of the setup, as in the sister forms.
             If geba = True Then
                 Me.Icon = New Drawing.Icon(appdatapath + "\prideno2.ico")
                 PBox.Visible = False
@@ -447,7 +446,7 @@ Partial Public Class Prämie_Leibrente
         Me.KeyPreview = True
     End Sub
 
-    ''' <summary>Offers to save unsaved inputs; after a save it closes the form, as the sister forms do.</summary>
+    ''' <summary>Offers to save unsaved inputs.</summary>
     Private Sub Änderungscheck()
         Try
             ToolStrip1.Focus()
