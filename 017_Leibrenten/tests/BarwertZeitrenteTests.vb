@@ -1,4 +1,3 @@
-Imports System.IO
 Imports C1.Win.C1FlexGrid
 Imports Leibrenten
 
@@ -72,16 +71,10 @@ Public Class BarwertZeitrenteFileTests
                    Dim f = Start()
                    f.p.PerformButtonClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   ' Mono hands no document to the desktop's opener (README): the exports' own messages
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Assert.Equal(3, Überschriften)
                    Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Bewertungsstichtag", CStr(back(1, 1)))
-                   Assert.True(New FileInfo(pdf).Length > 1000)
                End Sub)
     End Sub
 
@@ -89,14 +82,11 @@ Public Class BarwertZeitrenteFileTests
     Public Sub Save_and_open_restore_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Ui.TestFile("fall.BZR")
                    f.Notiz.Value = "Notiz, mit Komma"
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.BZR")
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal(Today, CDate(f.Anfdatum.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal(#1/1/2020#, CDate(f.Anfdatum.Value))
                    Assert.Equal(#1/1/2023#, CDate(f.Ende_Datum.Value))
                    Assert.Equal(11, f.combo1.SelectedIndex)

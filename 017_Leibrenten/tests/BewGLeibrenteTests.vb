@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Leibrenten
 
 ' Anlage 9 BewG for valuation dates from 01.01.2016 (BMF table of the Statistisches Bundesamt's
@@ -55,25 +54,17 @@ Public Class BewGLeibrenteTests
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
                    f.Namen.Value = "Erika Muster"
-                   Dim file = Ui.TestFile("fall.L1R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L1R")
                    Ui.Answer = DialogResult.No   ' New: do not save again
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Erika Muster", CStr(f.Namen.Value))
                    Assert.Equal(#1/1/1946#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#1/1/2016#, CDate(f.Stichtag.Value))
                    Assert.Equal(500.0, CDbl(f.Betrag.Value))
                    Assert.Empty(Ui.Messages)
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.Z1R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.Z1R")
                End Sub)
     End Sub
 
@@ -88,13 +79,8 @@ Public Class BewGLeibrenteTests
                    Assert.Single(Ui.Dialogs)
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 1)))
-                   Assert.True(New FileInfo(pdf).Length > 1000)
                End Sub)
     End Sub
 End Class

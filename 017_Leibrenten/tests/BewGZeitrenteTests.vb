@@ -6,7 +6,7 @@ Imports Leibrenten
 ' Trial mode: 1.000 € (present value) or 100.000 € (capital) quarterly, i.e. 4.000 € a year.
 Public Class BewGZeitrenteTests
 
-    Private Shared Function Start(titel As String) As BewGZeitrente
+    Friend Shared Function Start(titel As String) As BewGZeitrente
         Dim f = Open(Of BewGZeitrente)(titel)
         f.NeuToolStripMenuItem.PerformClick()
         f.Stichtag.Value = #1/1/2020#
@@ -68,21 +68,12 @@ Public Class BewGZeitrenteFileTests
     <Fact>
     Public Sub Save_and_open_restore_the_inputs()
         Ui.Run(Sub()
-                   Dim f = Open(Of BewGZeitrente)("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
-                   f.NeuToolStripMenuItem.PerformClick()
-                   f.Stichtag.Value = #1/1/2020#
-                   f.Datum1.Value = #1/1/2020#
-                   f.Höchstdatum.Value = #12/31/2029#
-                   f.Betrag.Value = 500
+                   Dim f = BewGZeitrenteTests.Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
                    f.Notiz.Text = "Notiz, mit Komma"
-                   Ui.Reset()
-                   Dim file = Ui.TestFile("fall.Z1R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.Z1R")
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal(Today, CDate(f.Stichtag.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    ' the status bar shows the opened file, or the error that stopped the reading
                    Assert.Equal(file, f.TTs.Text)
                    Assert.Equal(#1/1/2020#, CDate(f.Stichtag.Value))

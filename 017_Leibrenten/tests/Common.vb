@@ -42,6 +42,47 @@ Module Common
         Return f
     End Function
 
+    ''' <summary>
+    ''' Exports to Excel, then each Pdf (a split button on its button part), and checks the Pdfs and
+    ''' the exports' own messages (Mono hands no document to the desktop's opener, README).
+    ''' </summary>
+    Function Exporte(excel As ToolStripItem, ParamArray pdfs As ToolStripItem()) As String
+        Dim xls = Export(".xls")
+        Klick(excel)
+        For Each p In pdfs
+            Dim pdf = Export(".pdf")
+            Klick(p)
+            Assert.True(New FileInfo(pdf).Length > 1000)
+        Next
+        Assert.Equal({"Fehler: Access denied"}.Concat(Enumerable.Repeat("Es ist bereits eine Datei mit gleichem Namen geöffnet !", pdfs.Length)), Ui.Messages)
+        Return xls
+    End Function
+
+    Private Sub Klick(k As ToolStripItem)
+        If TypeOf k Is ToolStripSplitButton Then DirectCast(k, ToolStripSplitButton).PerformButtonClick() Else k.PerformClick()
+    End Sub
+
+    ''' <summary>Saves the case through "Speichern unter" as a new test file and returns its path.</summary>
+    Function Speichern_unter(menü As ToolStripItem, name As String) As String
+        Dim datei = Ui.TestFile(name)
+        Ui.Files.Enqueue(datei)
+        menü.PerformClick()
+        Return datei
+    End Function
+
+    Sub Datei_öffnen(menü As ToolStripItem, datei As String)
+        Ui.Files.Enqueue(datei)
+        menü.PerformClick()
+    End Sub
+
+    ''' <summary>A copy of the saved case under another calculator's ending is refused.</summary>
+    Sub Fremdtyp_abgelehnt(menü As ToolStripItem, tts As ToolStripItem, datei As String, name As String, Optional meldung As String = "Kein zulässiger Dateityp.")
+        Dim anderer = Ui.TestFile(name)
+        File.Copy(datei, anderer, True)
+        Datei_öffnen(menü, anderer)
+        Assert.StartsWith(meldung, tts.Text)
+    End Sub
+
     ''' <summary>The answer given to the dialog Abfrage (payment on the valuation date included?).</summary>
     Public Abfrage_Antwort As DialogResult
     Public Abfragen As Integer

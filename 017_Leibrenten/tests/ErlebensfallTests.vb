@@ -79,16 +79,13 @@ Public Class ErlebensfallTests
                    Dim f = Start("Barwert einer Erlebensfallversicherung")
                    f.Namen.Value = "Erika Muster"
                    f.Notiz.Text = "Notiz, mit Komma"
-                   Dim file = Ui.TestFile("fall.L7R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L7R")
                    Assert.EndsWith(file, f.Text)
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
                    Assert.Equal(Today, CDate(f.Auszdatum.Value))
                    Assert.Equal(0.0, CDbl(f.Betrag3.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Empty(Ui.Messages)
                    Assert.Equal(file, f.TTs.Text)
                    Assert.Equal("Erika Muster", CStr(f.Namen.Value))
@@ -99,12 +96,7 @@ Public Class ErlebensfallTests
                    Assert.Equal(0, f.combo5.SelectedIndex)
                    Assert.Equal(5000.0, CDbl(f.Betrag3.Value))
                    Assert.False(f.Ergbox1.Visible)
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.L5R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp. Nur Dateien mit der Endung .L7R", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L5R", "Kein zulässiger Dateityp. Nur Dateien mit der Endung .L7R")
                End Sub)
     End Sub
 

@@ -6,7 +6,7 @@ Imports Leibrenten
 ' 56.640 / 81.459 = 69,5319 %.
 Public Class LebensdauerTests
 
-    Private Shared Function Start() As Lebensdauer
+    Friend Shared Function Start() As Lebensdauer
         Dim f = Open(Of Lebensdauer)("Lebenserwartung und Sterbewahrscheinlichkeit")
         f.NeuToolStripMenuItem.PerformClick()
         f.Gebdatum1.Value = #1/1/1950#
@@ -38,22 +38,12 @@ Public Class LebensdauerFileTests
     <Fact>
     Public Sub Save_and_open_restore_the_inputs()
         Ui.Run(Sub()
-                   Dim f = Open(Of Lebensdauer)("Lebenserwartung und Sterbewahrscheinlichkeit")
-                   f.NeuToolStripMenuItem.PerformClick()
-                   f.Gebdatum1.Value = #1/1/1950#
-                   f.Stichtag.Value = #1/1/2020#
-                   f.Höchstdatum.Value = #1/1/2030#
-                   f.combo1.SelectedIndex = 0
-                   f.combo5.SelectedIndex = 3
+                   Dim f = LebensdauerTests.Start()
                    f.Notiz.Text = "Notiz, mit Komma"
-                   Ui.Reset()
-                   Dim file = Ui.TestFile("fall.L8R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L8R")
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal(Today, CDate(f.Gebdatum1.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal(#1/1/1950#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#1/1/2020#, CDate(f.Stichtag.Value))
                    Assert.Equal(#1/1/2030#, CDate(f.Höchstdatum.Value))

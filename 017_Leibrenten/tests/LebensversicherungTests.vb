@@ -194,15 +194,12 @@ Public Class LebensversicherungFileTests
         Ui.Run(Sub()
                    Dim f = Berechnet()
                    f.Namen.Value = "Max Muster"
-                   Dim file = Ui.TestFile("fall.L6R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L6R")
                    f.ToolStripButtonNeu.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
                    Assert.Equal(Today, CDate(f.Stichtag.Value))
                    Assert.False(f.Ergbox1.Visible)
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
                    Assert.Equal(#12/31/1959#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#12/31/2021#, CDate(f.Auszdatum.Value))
@@ -210,12 +207,7 @@ Public Class LebensversicherungFileTests
                    Assert.Equal(100000.0, CDbl(f.Betrag3.Value))
                    Assert.True(f.check3.Checked)
                    Assert.Empty(Ui.Messages)
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.L7R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L7R")
                End Sub)
     End Sub
 End Class

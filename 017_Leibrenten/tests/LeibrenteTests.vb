@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Leibrenten
 
 ' Leibrente in trial mode: 10 % interest, table 1986/1988 BRD (men l70 = 65.508, l71 = 62.966), an
@@ -154,17 +153,8 @@ Public Class LeibrenteTests
                    Assert.Equal("1.873,81 €", CStr(f.fgG(f.fgG.Rows.Count - 2, 2)))
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.Equal(2, Ui.PreviewPages.Count)
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export, f.BerechnungstableauToolStripMenuItem2)
                    Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 1)))
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   Assert.True(New FileInfo(pdf).Length > 1000)
-                   Dim tableau = Export(".pdf")
-                   f.BerechnungstableauToolStripMenuItem2.PerformClick()
-                   Assert.True(New FileInfo(tableau).Length > 1000)
-                   ' the written files are not opened here (no desktop opener): the program's own messages
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                End Sub)
     End Sub
 
@@ -174,9 +164,7 @@ Public Class LeibrenteTests
                    Dim f = Start("Leibrente aus vorhandenem Kapital (Versicherungsmathematisch)")
                    f.Namen.Value = "Max Muster"
                    f.Betrag.Value = 250000
-                   Dim file = Ui.TestFile("fall.L2R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L2R")
                    f.Berechnen.PerformButtonClick()
                    Assert.True(f.Ergbox1.Visible)
 
@@ -186,8 +174,7 @@ Public Class LeibrenteTests
                    Assert.False(f.Ergbox1.Visible Or f.p.Enabled Or f.PDF_Export.Enabled)
 
                    f.combo11.SelectedIndex = 0
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
                    Assert.Equal(250000.0, CDbl(f.Betrag.Value))
                    Assert.Equal(#1/1/2017#, CDate(f.Höchstdatum.Value))
@@ -198,11 +185,7 @@ Public Class LeibrenteTests
                    Assert.Equal(1, allhilfe)
                    Assert.Contains(file, f.Text)
 
-                   Dim other = Ui.TestFile("fall.L1R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L1R")
                End Sub)
     End Sub
 End Class

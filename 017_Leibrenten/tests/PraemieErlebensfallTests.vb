@@ -95,16 +95,13 @@ Public Class PraemieErlebensfallTests
     Public Sub Save_New_and_open_restore_the_inputs()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim file = Ui.TestFile("fall.L7R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L7R")
                    Ui.Answer = DialogResult.No
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
                    Assert.Equal(0.0, CDbl(f.A_Kosten.Value))
                    Assert.Equal(Today, CDate(f.Gebdatum1.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
                    Assert.Equal(#1/1/1966#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#1/1/2031#, CDate(f.Höchstdatum.Value))
@@ -113,12 +110,7 @@ Public Class PraemieErlebensfallTests
                    Assert.Equal(1000.0, CDbl(f.A_Kosten.Value))
                    Assert.Equal(5.0, CDbl(f.D1_Kosten.Value))
                    Assert.Empty(Ui.Messages)
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.L6R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L6R")
                End Sub)
     End Sub
 End Class

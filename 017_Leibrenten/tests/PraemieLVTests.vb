@@ -98,17 +98,14 @@ Public Class PraemieLVTests
         Ui.Run(Sub()
                    Dim f = Start()
                    f.Namen.Value = "Max Muster"
-                   Dim file = Ui.TestFile("fall.L6R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L6R")
                    Assert.Equal("Max Muster", CStr(Ui.ReadExcel(file)(3, 2)))
                    f.ToolStripButtonNeu.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
                    Assert.Equal(0.0, CDbl(f.A_Kosten.Value))
                    Assert.Equal(Today, CDate(f.Höchstdatum.Value))
                    Assert.False(f.Ergbox1.Visible)
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
                    Assert.Equal(#12/31/2026#, CDate(f.Höchstdatum.Value))
                    Assert.Equal(#12/31/2024#, CDate(f.P_Datum1.Value))
@@ -116,12 +113,7 @@ Public Class PraemieLVTests
                    Assert.Equal(3, f.combo2.SelectedIndex)
                    Assert.Equal(5.0, CDbl(f.D1_Kosten.Value))
                    Assert.Empty(Ui.Messages)
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.L5R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L5R")
                End Sub)
     End Sub
 

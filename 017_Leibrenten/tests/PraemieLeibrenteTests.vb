@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Leibrenten
 
 ' Trial mode: interest 10 %, table 0 (Tabelle 1 of sterbetafelDaten, men l60 = 83.767,
@@ -131,15 +130,10 @@ Public Class PraemieLeibrenteTests
                    f.BerechnungstableauPrämieToolStripMenuItem.PerformClick()
                    Assert.Equal(3, Ui.PreviewPages.Count)
                    Assert.All(Ui.PreviewPages, Sub(n) Assert.True(n >= 1))
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Prämie einer Leibrentenversicherung", CStr(back(0, 1)).Trim())
                    Assert.Equal("923,03 €", CStr(back(back.Rows.Count - 1, 2)))
-                   Assert.True(New FileInfo(pdf).Length > 1000)
                End Sub)
     End Sub
 
@@ -148,17 +142,14 @@ Public Class PraemieLeibrenteTests
         Ui.Run(Sub()
                    Dim f = Start()
                    f.Namen.Value = "Max Muster"
-                   Dim file = Ui.TestFile("fall.L4R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L4R")
                    Ui.Answer = DialogResult.No
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
                    Assert.Equal(Today, CDate(f.P_Datum1.Value))
                    Assert.Equal(0.0, CDbl(f.C1_Kosten.Value))
                    Assert.False(f.check3.Checked)
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
                    Assert.Equal(#1/1/1960#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#1/1/2023#, CDate(f.Höchstdatum.Value))
@@ -167,12 +158,7 @@ Public Class PraemieLeibrenteTests
                    Assert.Equal(2.0, CDbl(f.C1_Kosten.Value))
                    Assert.Equal(5.0, CDbl(f.D1_Kosten.Value))
                    Assert.Empty(Ui.Messages)
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.L5R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L5R")
                End Sub)
     End Sub
 End Class

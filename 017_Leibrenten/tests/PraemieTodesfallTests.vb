@@ -132,18 +132,12 @@ Public Class PraemieTodesfallFileTests
                    f.BerechnungstableauPrämieToolStripMenuItem2.PerformClick()
                    Assert.Equal(2, Ui.PreviewPages.Count)
                    Assert.True(Ui.PreviewPages.All(Function(n) n >= 1))
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Dim back = Ui.ReadExcel(xls)
                    Assert.Equal("Prämie einer Todesfall-/Risikoversicherung ", CStr(back(0, 1)))
                    Dim letzte = back.Rows.Count - 1
                    Assert.Equal("Prämie incl. Inkassokosten", CStr(back(letzte, 1)))
                    Assert.Equal("403,75 €", CStr(back(letzte, 2)))
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   Assert.True(New FileInfo(pdf).Length > 1000)
-                   ' Mono hands no document to the desktop's opener (README): the exports' own messages
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                    Assert.Equal(4, Überschriften)
                End Sub)
     End Sub
@@ -153,9 +147,7 @@ Public Class PraemieTodesfallFileTests
         Ui.Run(Sub()
                    Dim f = PraemieTodesfallTests.Start()
                    f.Notiz.Text = "Notiz, mit Komma"
-                   Dim file = Ui.TestFile("fall.L5R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L5R")
                    f.Berechnen.PerformClick()
                    Assert.True(f.Ergbox2.Visible)
                    f.NeuToolStripMenuItem.PerformClick()
@@ -164,8 +156,7 @@ Public Class PraemieTodesfallFileTests
                    Assert.Equal(0, f.Combo7.SelectedIndex)
                    Assert.Equal(0.0, CDbl(f.A_Kosten.Value))
                    Ui.Reset()
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal(file, f.TTs.Text)
                    Assert.Equal(#12/31/1984#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#12/31/2024#, CDate(f.Stichtag.Value))
@@ -186,8 +177,7 @@ Public Class PraemieTodesfallFileTests
                    ' only .L5R files are read
                    Dim txt = Ui.TestFile("fall.txt")
                    IO.File.WriteAllText(txt, "")
-                   Ui.Files.Enqueue(txt)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, txt)
                    Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
                End Sub)
     End Sub

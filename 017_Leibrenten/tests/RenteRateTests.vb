@@ -119,13 +119,7 @@ Public Class RenteRateFileTests
                    Überschriften = 0
                    f.p.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformClick()
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformClick()
-                   Assert.True(New FileInfo(pdf).Length > 1000)
-                   ' Mono hands no document to the desktop's opener (README): the exports' own messages
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Assert.Equal(3, Überschriften)
                    ' the schedule in the view "Ansicht 2": the three payments of -40.211,48
                    Dim back = Ui.ReadExcel(xls)
@@ -153,18 +147,15 @@ Public Class RenteRateFileTests
                    f.fgV(1, 5) = "25"
                    f.check6.Checked = True
                    f.Notiz.Value = "Notiz, mit Komma"
-                   Dim file = Ui.TestFile("rente.ZRB")
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "rente.ZRB")
                    Dim zinsen = Path.Combine(Path.GetDirectoryName(file), "Ratenkredit_ZinsRR_rente")
                    Dim steuern = Path.Combine(Path.GetDirectoryName(file), "Ratenkredit_fgVRR_rente")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
                    Assert.True(IO.File.Exists(zinsen))
                    Assert.True(IO.File.Exists(steuern))
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.fgzins(1, 1)))
                    Assert.Equal(Today, CDate(f.Anfdatum.Value))
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal(file, f.Text.Substring(f.Text.Length - file.Length))
                    Assert.Equal(#12/31/2024#, CDate(f.Anfdatum.Value))
                    Assert.Equal(#12/31/2025#, CDate(f.ratdatum1.Value))

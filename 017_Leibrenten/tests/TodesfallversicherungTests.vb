@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Leibrenten
 
 ' A man born 31.12.1950 is 65 on the valuation date 31.12.2015; the insurance ends 31.12.2016 and
@@ -62,14 +61,9 @@ Public Class TodesfallversicherungTests
                    Assert.Equal("Barwert einer Todesfall-/Risikoversicherung ", CStr(f.fgG(0, 1)))
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.Equal("Print", Ui.Dialogs.Last())
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Dim x = Ui.ReadExcel(xls)
                    Assert.Equal("Barwert einer Todesfall-/Risikoversicherung", CStr(x(0, 1)).Trim())
-                   Assert.True(New FileInfo(pdf).Length > 1000)
                End Sub)
     End Sub
 
@@ -81,17 +75,14 @@ Public Class TodesfallversicherungTests
                    f.Notiz.Text = "Notiz, mit Komma"
                    f.Berechnen.PerformClick()
                    Ui.Reset()
-                   Dim file = Ui.TestFile("fall.L5R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L5R")
                    Assert.EndsWith(file, f.Text)
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
                    Assert.Equal(Today, CDate(f.Gebdatum1.Value))
                    Assert.Equal(0.0, CDbl(f.Betrag.Value))
                    Assert.False(f.Ergbox1.Visible)
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Empty(Ui.Messages)
                    Assert.Equal(file, f.TTs.Text)
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
@@ -101,12 +92,7 @@ Public Class TodesfallversicherungTests
                    Assert.Equal(3, f.combo2.SelectedIndex)
                    Assert.Equal(0, f.combo5.SelectedIndex)
                    Assert.Equal(100000.0, CDbl(f.Betrag.Value))
-                   ' another type is refused
-                   Dim other = Ui.TestFile("fall.L7R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp. Nur Dateien mit der Endung .L5R", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L7R", "Kein zulässiger Dateityp. Nur Dateien mit der Endung .L5R")
                End Sub)
     End Sub
 

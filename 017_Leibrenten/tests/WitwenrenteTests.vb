@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Leibrenten
 
 ' Witwenrente in trial mode: 10 % interest, a pension of 1.000 € or a capital of 100.000 €. Table
@@ -117,17 +116,8 @@ Public Class WitwenrenteTests
                    Assert.Equal("34,59 €", CStr(f.fgG(f.fgG.Rows.Count - 2, 2)))
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
-                   Dim xls = Export(".xls")
-                   f.ToolStripExcel.PerformButtonClick()
+                   Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export, f.BerechnungstableauToolStripMenuItem2)
                    Assert.Equal("Barwert einer Witwenrente", CStr(Ui.ReadExcel(xls)(0, 1)))
-                   Dim pdf = Export(".pdf")
-                   f.PDF_Export.PerformButtonClick()
-                   Assert.True(New FileInfo(pdf).Length > 1000)
-                   Dim tableau = Export(".pdf")
-                   f.BerechnungstableauToolStripMenuItem2.PerformClick()
-                   Assert.True(New FileInfo(tableau).Length > 1000)
-                   ' the written files are not opened here (no desktop opener): the program's own messages
-                   Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                End Sub)
     End Sub
 
@@ -137,9 +127,7 @@ Public Class WitwenrenteTests
                    Dim f = Start("Höhe einer Witwenrente (Versicherungsmathematisch)")
                    f.Namen.Value = "Hans Muster"
                    f.Namen2.Value = "Eva Muster"
-                   Dim file = Ui.TestFile("fall.L3R")
-                   Ui.Files.Enqueue(file)
-                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L3R")
 
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen2.Value))
@@ -148,8 +136,7 @@ Public Class WitwenrenteTests
 
                    f.combo11.SelectedIndex = 0
                    Assert.Equal(2, allhilfe)
-                   Ui.Files.Enqueue(file)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Eva Muster", CStr(f.Namen2.Value))
                    Assert.True(f.check1.Checked)
                    Assert.Equal(#1/1/1946#, CDate(f.Gebdatum2.Value))
@@ -157,11 +144,7 @@ Public Class WitwenrenteTests
                    Assert.Equal(4, allhilfe)
                    Assert.Equal("zu verrentendes Kapital", f.Label10.Text)
 
-                   Dim other = Ui.TestFile("fall.L2R")
-                   IO.File.Copy(file, other, True)
-                   Ui.Files.Enqueue(other)
-                   f.ÖffnenToolStripMenuItem.PerformClick()
-                   Assert.StartsWith("Kein zulässiger Dateityp.", f.TTs.Text)
+                   Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L2R")
                End Sub)
     End Sub
 End Class
