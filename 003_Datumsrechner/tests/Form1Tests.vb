@@ -15,10 +15,7 @@ Public Class Form1Tests
     ''' so they are placed where that copy would put them.
     ''' </summary>
     Private Shared Function Start() As Form1
-        Directory.CreateDirectory(AppData)
-        For Each n In {"Aufbewahrungsfristen.xls", "Prideno2.ico"}
-            If Not File.Exists(Path.Combine(AppData, n)) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n))
-        Next
+        Ui.Seed(AppData, False, "Aufbewahrungsfristen.xls", "Prideno2.ico")
         Dim f = Ui.Fresh(Of Form1)()
         Ui.Reset()
         Return f

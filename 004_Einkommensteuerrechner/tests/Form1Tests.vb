@@ -9,9 +9,7 @@ Public Class Form1Tests
     ''' the test host is the host's, so it is placed where that copy would put it.
     ''' </summary>
     Private Shared Function Start() As Form1
-        IO.Directory.CreateDirectory(appdatapath)
-        Dim ico = IO.Path.Combine(appdatapath, "Prideno2.ico")
-        If Not IO.File.Exists(ico) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Prideno2.ico"), ico)
+        Ui.Seed(appdatapath, False, "Prideno2.ico")
         Return Ui.Fresh(Of Form1)(Sub(f) f.NeuToolStripMenuItem.PerformClick())
     End Function
 

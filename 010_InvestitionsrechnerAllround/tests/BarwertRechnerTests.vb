@@ -16,10 +16,7 @@ Public Class BarwertRechnerTests
     ''' fresh copies are placed where that copy puts them.
     ''' </summary>
     Private Shared Function Start() As BarwertRechner
-        Directory.CreateDirectory(AppData)
-        For Each n In {"Inv_Typus", "Inv_Typus_DateiAllgemeine Investitionen", "Inv_Typus_DateiVermietung und Verpachtung"}
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n), True)
-        Next
+        Ui.Seed(AppData, True, "Inv_Typus", "Inv_Typus_DateiAllgemeine Investitionen", "Inv_Typus_DateiVermietung und Verpachtung")
         Ui.Reset()
         Dim f = Ui.Show(Of BarwertRechner)()
         Ui.Answer = DialogResult.No

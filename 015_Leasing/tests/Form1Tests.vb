@@ -17,10 +17,7 @@ Public Class Form1Tests
     ''' shipped seeds where that copy puts them.
     ''' </summary>
     Friend Shared Function Start() As Form1
-        Directory.CreateDirectory(AppData)
-        For Each n In Seeds
-            If Not File.Exists(Path.Combine(AppData, n)) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n))
-        Next
+        Ui.Seed(AppData, False, Seeds)
         Ui.Reset()
         Dim f = Ui.Show(Of Form1)()
         Ui.Reset()
@@ -142,9 +139,7 @@ Public Class Form1Tests
                        Assert.Equal(450.0, CDbl(back(2, 2)))
                    Finally
                        v.Close()
-                       For Each n In Seeds
-                           File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n), True)
-                       Next
+                       Ui.Seed(AppData, True, Seeds)
                        Verwaltungladen()
                    End Try
                End Sub)

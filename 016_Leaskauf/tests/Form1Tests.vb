@@ -15,10 +15,7 @@ Public Class Form1Tests
     ''' placed where that copy would put them.
     ''' </summary>
     Private Shared Function Start() As Form1
-        Directory.CreateDirectory(Module1.appdatapath)
-        For Each n In {"Prideno2.ico", "ALLEVIO.ico"}
-            If Not File.Exists(Path.Combine(Module1.appdatapath, n)) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(Module1.appdatapath, n))
-        Next
+        Ui.Seed(Module1.appdatapath, False, "Prideno2.ico", "ALLEVIO.ico")
         Ui.Reset()
         Ui.Answers.Enqueue(DialogResult.No)
         Dim f = Ui.Show(Of Form1)()

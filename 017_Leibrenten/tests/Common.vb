@@ -28,11 +28,7 @@ Module Common
     ''' which is the test runner's here: they are put into the data folder first.
     ''' </summary>
     Sub Daten()
-        Dim ziel = appdatapath.Replace("\", "/")
-        Directory.CreateDirectory(ziel)
-        For Each datei In {"prideno2.ico", "ALLEVIO.ico", "G_Tafel_M.xls", "G_Tafel_F.xls", "G_Tafel_M2009.xls", "G_Tafel_F2009.xls"}
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, datei), Path.Combine(ziel, datei), True)
-        Next
+        Ui.Seed(appdatapath.Replace("\", "/"), True, "prideno2.ico", "ALLEVIO.ico", "G_Tafel_M.xls", "G_Tafel_F.xls", "G_Tafel_M2009.xls", "G_Tafel_F2009.xls")
     End Sub
 
     ''' <summary>Where the exports land (Excel_Speicherort of the linked Module1).</summary>

@@ -11,8 +11,7 @@ Public Class Form1Tests
 
     Private Shared Function Start() As Form1
         ' the program reads the table from its own folder, under the test host a shadow copy
-        Dim ziel = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), Tabelle)
-        If Not File.Exists(ziel) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Tabelle), ziel)
+        Ui.Seed(Path.GetDirectoryName(GetType(Form1).Assembly.Location), False, Tabelle)
         Dim f = Ui.Fresh(Of Form1)()
         f.TabA.SelectedTab = f.TabPage2
         Ui.Pump()

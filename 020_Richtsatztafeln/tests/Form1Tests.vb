@@ -14,10 +14,7 @@ Public Class Form1Tests
     ''' which under the test host is the host's, so they are placed where that copy puts them.
     ''' </summary>
     Private Shared Function Start() As Form1
-        Directory.CreateDirectory(AppData)
-        For Each n In {"RT2014.xls", "Prideno2.ico", "ALLEVIO.ico"}
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(AppData, n), True)
-        Next
+        Ui.Seed(AppData, True, "RT2014.xls", "Prideno2.ico", "ALLEVIO.ico")
         Dim f = Ui.Fresh(Of Form1)(Sub(x) x.ToolStripButtonNeu.PerformClick())
         Ui.Reset()
         Return f

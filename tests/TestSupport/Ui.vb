@@ -150,6 +150,19 @@ Public NotInheritable Class Ui
         Return IO.Path.Combine({Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)}.Concat(names).ToArray())
     End Function
 
+    ''' <summary>
+    ''' Puts files shipped beside the tests into a program's data folder, as the program's first start
+    ''' copies them from its own folder (under the test host that is the host's). With replace False a
+    ''' file already there stays, as the program's own copy leaves it.
+    ''' </summary>
+    Public Shared Sub Seed(folder As String, replace As Boolean, ParamArray names As String())
+        IO.Directory.CreateDirectory(folder)
+        For Each n In names
+            Dim ziel = IO.Path.Combine(folder, n)
+            If replace OrElse Not IO.File.Exists(ziel) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), ziel, True)
+        Next
+    End Sub
+
     ''' <summary>Deletes the file if it is there and returns its path (for a file a job is to write).</summary>
     Public Shared Function Deleted(file As String) As String
         If IO.File.Exists(file) Then IO.File.Delete(file)
