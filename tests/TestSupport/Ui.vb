@@ -145,6 +145,35 @@ Public NotInheritable Class Ui
         Return shown
     End Function
 
+    Private Shared ReadOnly WndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+
+    ''' <summary>
+    ''' Types text into a control as the keyboard does: each character's key down, the character and
+    ''' key up go through the control's message handling, pre-processing included. Call inside Run.
+    ''' </summary>
+    Public Shared Sub Type(c As Control, text As String)
+        c.Focus()
+        For Each ch In text
+            Dim vk = If(Char.IsLetterOrDigit(ch), AscW(Char.ToUpperInvariant(ch)), If(ch = ","c, Keys.Oemcomma, If(ch = "."c, Keys.OemPeriod, If(ch = "-"c, Keys.OemMinus, If(ch = " "c, Keys.Space, 0)))))
+            Send(c, &H100, vk) : Send(c, &H102, AscW(ch)) : Send(c, &H101, vk)
+        Next
+        Pump()
+    End Sub
+
+    ''' <summary>Presses one key (Tab, Enter, Back ...) on the control, as Type does. Call inside Run.</summary>
+    Public Shared Sub Press(c As Control, key As Keys)
+        Send(c, &H100, key)
+        If key = Keys.Enter OrElse key = Keys.Back Then Send(c, &H102, key)
+        Send(c, &H101, key)
+        Pump()
+    End Sub
+
+    Private Shared Sub Send(c As Control, msg As Integer, w As Integer)
+        Dim m = Message.Create(c.Handle, msg, New IntPtr(w), IntPtr.Zero)
+        If c.PreProcessMessage(m) Then Return
+        WndProc.Invoke(c, {m})
+    End Sub
+
     ''' <summary>A path below the user's application data folder (~/.config), where the programs write.</summary>
     Public Shared Function AppData(ParamArray names As String()) As String
         Return IO.Path.Combine({Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)}.Concat(names).ToArray())
