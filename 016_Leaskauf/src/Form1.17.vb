@@ -262,7 +262,7 @@ Partial Public Class Form1
                 Next i
 
                 'Barwert der Zahlungsreihe
-                Call BarwertISMABar(fgMietBW, CSng(Kalk_Zins.Value), AK_Datum.Value, 1, Barwert_Mietzahlungen, fgMietBW)
+                Call BarwertISMABar(fgMietBW, abzi_nachSteuern, AK_Datum.Value, 1, Barwert_Mietzahlungen, fgMietBW)
                 ' Trims the grid to the j year rows actually filled, after the present value is
                 ' computed.
                 .Rows.Count = j + 1 'Anpassung auf die Anzahl der tatsächlichen Zahlungen

@@ -187,8 +187,10 @@ Public Class Form1Tests
                                  Assert.Equal(Barwert(238, 7, #7/1/2020#, #1/1/2021#, #7/1/2021#), CDbl(v(6, 5)), 4)
                                  ' 24 rates of 2.000 then 12 of 2.380, net
                                  Assert.Equal(Barwert(2000 / 1.19, 7, Monatlich(#1/1/2020#, 24)) + Barwert(2380 / 1.19, 7, Monatlich(#1/1/2022#, 12)), CDbl(v(3, 5)), 4)
-                                 ' rent 500 € net from the lease end 01.01.2023 to the end of the period, at the calculation rate 10 %
-                                 Assert.Equal(Barwert(500, 10, Monatlich(#1/1/2023#, 24)), CDbl(v(9, 5)), 4)
+                                 ' rent 500 € net from the lease end 01.01.2023 to the end of the period, at the rate after tax 7 % as
+                                 ' its tax saving and every other series; the leasing total takes it
+                                 Assert.Equal(Barwert(500, 7, Monatlich(#1/1/2023#, 24)), CDbl(v(9, 5)), 4)
+                                 Assert.Equal(Enumerable.Range(3, 11).Sum(Function(r) CDbl(v(r, 5))), CDbl(v(14, 5)), 4)
                                  Assert.Equal(36, Tabelle(d, 13).Rows.Count - 1)
                                  Dim miete = Tabelle(d, 15)
                                  Assert.Equal(24, miete.Rows.Count - 1)
