@@ -345,7 +345,7 @@ Partial Public Class BarwertRechner
                 rb3.Checked = CBool(EG(3, 2))
                 rb4.Checked = CBool(EG(4, 2))
 
-                Combo2.SelectedIndex = CByte(EG(5, 2))
+                Combo2.SelectedIndex = IIf(CBool(EG(5, 2)), 1, 0)
 
                 ' Tab 1 shows image 0 only while the note holds text. leeren and Notiz_lostfocus
                 ' follow the same rule.

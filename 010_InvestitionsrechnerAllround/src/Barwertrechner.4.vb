@@ -148,7 +148,7 @@ Partial Public Class BarwertRechner
                 If fgB.Item(j, 8) > 0 Then
 
                     For v = 1 To k
-                        If fgB.Item(v, 2) = fgB.Item(j, 2) Then GoTo weiter1
+                        If fgGuV.Item(v, 1) = fgB.Item(j, 2) Then GoTo weiter1
                     Next v
 
                     k = k + 1

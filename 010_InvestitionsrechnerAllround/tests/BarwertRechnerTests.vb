@@ -141,6 +141,20 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
+    Public Sub Taxes_give_each_Vorgang_one_row_after_a_line_outside_the_GuV()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.rb2.Checked = True
+                   Investment(f)
+                   Calc(f, 2)
+                   Assert.Single(Enumerable.Range(1, f.fgGuV.Rows.Count - 1).Where(Function(x) CStr(f.fgGuV(x, 1)) = "Umsatzerlöse"))
+                   ' 2023: 6.000 × 3,5 % × 400 % (the Freibetrag used up)
+                   Assert.Equal(6000.0, GuV(f, "Ergebnis vor Steuern", 4))
+                   Assert.Equal(840.0, GuV(f, "Gewerbesteuer", 4))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Present_value_after_taxes_books_the_extra_taxes_on_31_december()
         Ui.Run(Sub()
                    Dim f = Start()
@@ -245,6 +259,27 @@ Public Class BarwertRechnerTests
                    Assert.Equal("Halle Nord", f.Notiz.Text)
                    Assert.Equal(0, f.TabA.TabPages(1).ImageIndex)
                    Assert.EndsWith(file, f.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Open_gives_back_the_Ueberschussrechnung()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests-010")).FullName
+                   Dim file = Path.Combine(dir, "ueb.BWR")
+                   Investment(f)
+                   f.rb2.Checked = True
+                   f.Combo2.SelectedIndex = 1
+                   f.Notiz.Text = "EÜR"
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.DoesNotContain("Fehler", f.TTs.Text)
+                   Assert.Equal("Überschussrechnung", f.Combo2.Text)
+                   Assert.Equal(0, f.TabA.TabPages(1).ImageIndex)
                End Sub)
     End Sub
 
