@@ -266,9 +266,7 @@ Public Class BarwertRechnerTests
     Public Sub Open_gives_back_the_Ueberschussrechnung()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests-010")).FullName
-                   Dim file = Path.Combine(dir, "ueb.BWR")
-                   Investment(f)
+                   Dim file = Ui.TestFile("ueb.BWR")
                    f.rb2.Checked = True
                    f.Combo2.SelectedIndex = 1
                    f.Notiz.Text = "EÜR"
