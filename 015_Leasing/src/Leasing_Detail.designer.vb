@@ -283,7 +283,7 @@ Partial Class Leasing_Detail
         Me.TabA.ImageList = Me.ImageList1
         Me.TabA.Location = New System.Drawing.Point(4, 52)
         Me.TabA.Name = "TabA"
-        Me.TabA.Size = New System.Drawing.Size(994, 570)
+        Me.TabA.Size = New System.Drawing.Size(994, 770)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Text = "Eingaben"
         Me.TabPage1.UseVisualStyleBackColor = True
@@ -297,7 +297,7 @@ Partial Class Leasing_Detail
         Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
         Me.GroupBox1.Location = New System.Drawing.Point(3, 6)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(360, 345)
+        Me.GroupBox1.Size = New System.Drawing.Size(360, 430)
         Me.GroupBox1.TabIndex = 1
         Me.GroupBox1.Text = "Eingaben"
         Me.Label16.Location = New System.Drawing.Point(10, 18)
@@ -472,9 +472,9 @@ Partial Class Leasing_Detail
         Me.Check2.Size = New System.Drawing.Size(330, 20)
         Me.Check2.TabIndex = 33
         Me.Check2.Text = "Steuerliche Auswirkungen berechnen"
-        Me.ErgBox.Location = New System.Drawing.Point(3, 355)
+        Me.ErgBox.Location = New System.Drawing.Point(3, 440)
         Me.ErgBox.Name = "ErgBox"
-        Me.ErgBox.Size = New System.Drawing.Size(360, 270)
+        Me.ErgBox.Size = New System.Drawing.Size(360, 295)
         Me.ErgBox.TabIndex = 34
         Me.ErgBox.Text = "Ergebnis"
         Me.Label15.Location = New System.Drawing.Point(10, 23)
@@ -598,7 +598,7 @@ Partial Class Leasing_Detail
         Me.Hinweis.DataType = GetType(String)
         Me.Hinweis.ReadOnly = True
         Me.Hinweis.Multiline = True
-        Me.Hinweis.Size = New System.Drawing.Size(335, 45)
+        Me.Hinweis.Size = New System.Drawing.Size(335, 75)
         Me.ErgBox2.Location = New System.Drawing.Point(370, 6)
         Me.ErgBox2.Name = "ErgBox2"
         Me.ErgBox2.Size = New System.Drawing.Size(620, 560)
@@ -786,7 +786,7 @@ Partial Class Leasing_Detail
         Me.GroupEst.Controls.AddRange(New System.Windows.Forms.Control() {Me.fgEst})
         Me.TabPage3.Controls.AddRange(New System.Windows.Forms.Control() {Me.Notiz})
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1010, 680)
+        Me.ClientSize = New System.Drawing.Size(1010, 880)
         Me.Controls.Add(Me.TabA)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.sst)

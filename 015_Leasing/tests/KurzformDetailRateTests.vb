@@ -78,7 +78,7 @@ Public Class KurzformDetailRateTests
                End Sub)
     End Sub
 
-    Private Shared Function Detail() As Leasing_Detail
+    Friend Shared Function Detail() As Leasing_Detail
         Form1Tests.Start()
         Dim f = Ui.Show(Of Leasing_Detail)()
         f.NeuToolStripMenuItem.PerformClick()
@@ -87,7 +87,7 @@ Public Class KurzformDetailRateTests
     End Function
 
     ''' <summary>As in the short form, from 01.01.2010: 48 monthly rates from 01.02.2010, the residual value with the last rate.</summary>
-    Private Shared Sub DetailInput(f As Leasing_Detail)
+    Friend Shared Sub DetailInput(f As Leasing_Detail)
         f.AK.Value = 30000 : f.AK_Datum.Value = #1/1/2010#
         f.Sz.Value = 3000 : f.Sz_Datum.Value = #1/1/2010#
         f.Leasingrate.Value = 500
@@ -101,7 +101,7 @@ Public Class KurzformDetailRateTests
         f.Combo1.SelectedIndex = 3
     End Sub
 
-    Private Shared Sub RateInput(f As Leasing_Rate)
+    Friend Shared Sub RateInput(f As Leasing_Rate)
         f.AK.Value = 30000 : f.AK_Datum.Value = #1/1/2010#
         f.Sz.Value = 3000 : f.Sz_Datum.Value = #1/1/2010#
         f.EffzivorSteu.Value = 9.51004

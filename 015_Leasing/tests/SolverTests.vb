@@ -92,6 +92,82 @@ Public Class SolverTests
                End Sub)
     End Sub
 
+    Private Shared ReadOnly WndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+    ''' <summary>
+    ''' The control a mouse at the middle of c hits (the topmost visible one there), or Nothing
+    ''' where c does not lie wholly inside each container's client area up to the form.
+    ''' </summary>
+    Private Shared Function Getroffen(c As Control) As Control
+        Dim r = c.Parent.RectangleToScreen(c.Bounds)
+        Dim p = c.Parent
+        Do While p IsNot Nothing
+            If Not p.RectangleToScreen(p.ClientRectangle).Contains(r) Then Return Nothing
+            p = p.Parent
+        Loop
+        Dim mitte As New Drawing.Point(r.X + r.Width \ 2, r.Y + r.Height \ 2), at As Control = c.FindForm()
+        Do
+            Dim child = at.GetChildAtPoint(at.PointToClient(mitte), GetChildAtPointSkip.Invisible)
+            If child Is Nothing Then Return at
+            at = child
+        Loop
+    End Function
+
+    ''' <summary>A left mouse click at the control's middle, through its own message handling.</summary>
+    Private Shared Sub Klick(c As Control)
+        Dim mitte As New IntPtr((c.Height \ 2) << 16 Or (c.Width \ 2))
+        WndProc.Invoke(c, {Message.Create(c.Handle, &H201, New IntPtr(1), mitte)})
+        WndProc.Invoke(c, {Message.Create(c.Handle, &H202, IntPtr.Zero, mitte)})
+        Ui.Pump()
+    End Sub
+
+    ''' <summary>
+    ''' Computes, then asserts every control the boxes show in reach of the mouse (the code parks
+    ''' the grids it does not show at 10000, 10000; an empty label shows nothing).
+    ''' </summary>
+    Private Shared Sub AlleInReichweite(berechnen As ToolStripItem, ParamArray boxes As Control())
+        berechnen.PerformClick()
+        For Each box In boxes
+            Assert.True(box.Visible, box.Name)
+            For Each c As Control In box.Controls
+                If c.Visible AndAlso c.Left < 10000 AndAlso Not (TypeOf c Is Label AndAlso c.Text = "") Then Assert.True(Getroffen(c) Is c, box.FindForm().Name & "." & c.Name)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The five forms whose layout was written here: the check boxes below the inputs and the
+    ''' result box's last rows lay outside their group and tab. check3, clicked by mouse, then puts
+    ''' the residual value on the last rate's date (40.000 €, 700 € × 48 from 15.01.2027, 12.000 €
+    ''' residual value, 10,02868 % as Leasing_Detail gives for a 4.000 € special payment).
+    ''' </summary>
+    <Fact>
+    Public Sub Five_forms_keep_every_box_in_reach_and_check3_clicked_dates_the_residual_value()
+        Ui.Run(Sub()
+                   Dim d = KurzformDetailRateTests.Detail()
+                   KurzformDetailRateTests.DetailInput(d)
+                   AlleInReichweite(d.Berechnen, d.GroupBox1, d.ErgBox, d.ErgBox2)
+                   Dim r = Ui.Show(Of Leasing_Rate)()
+                   KurzformDetailRateTests.RateInput(r)
+                   AlleInReichweite(r.Berechnen, r.GroupBox1, r.ErgBox, r.ErgBox2)
+                   Dim a = Anschaffungswert()
+                   AlleInReichweite(a.Berechnen, a.GroupBox1, a.ErgBox, a.ErgBox2)
+                   Dim w = Restwert()
+                   AlleInReichweite(w.Berechnen, w.GroupBox1, w.ErgBox, w.ErgBox2)
+                   Dim f = Sonderzahlung()
+                   AlleInReichweite(f.Berechnen, f.GroupBox1, f.ErgBox, f.ErgBox2)
+                   f.AK.Value = 40000 : f.AK_Datum.Value = #12/15/2026# : f.Sz_Datum.Value = #12/15/2026#
+                   f.Leasingrate.Value = 700 : f.Leasing_Datum.Value = #1/15/2027#
+                   f.EffzivorSteu.Value = 10.02868
+                   f.Restwert.Value = 12000
+                   Klick(Getroffen(f.check3))
+                   Assert.Equal(#12/15/2030#, CDate(f.RW_Datum.Value))
+                   f.Berechnen.PerformClick()
+                   Assert.Empty(Ui.Messages)
+                   Assert.Equal(4000.0, CDbl(f.Leas_Sonderzahlung.Value), 0)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Anschaffungswert_saves_opens_prints_and_exports()
         Ui.Run(Sub()
