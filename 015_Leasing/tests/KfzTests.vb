@@ -49,4 +49,44 @@ Public Class KfzTests
                    IO.File.Delete(file)
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Types rate rows (from, to, rate) into a rate grid, each cell key by key through the grid
+    ''' and its editor; selecting the next cell commits it.
+    ''' </summary>
+    Private Shared Sub Raten(g As C1FlexGrid, ParamArray werte As String())
+        For c = 1 To werte.Length
+            g.Select(1, c)
+            Ui.Type(g, werte(c - 1).Substring(0, 1))
+            Ui.Type(g.Editor, werte(c - 1).Substring(1))
+        Next
+        g.Select(2, 1)
+    End Sub
+
+    ''' <summary>"Kreditraten sind gegeben": the dealer's twelve rates of 850 € typed into the grid, in both forms.</summary>
+    <Fact>
+    Public Sub Given_dealer_rates_typed_into_the_grid_are_compared_in_Kfz_and_Mindestrabatt()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.Combo1.SelectedIndex = 0
+                   Raten(f.fgH, "1", "12", "850")
+                   f.Berechnen.PerformClick()
+                   Assert.Empty(Ui.Messages)
+                   ' 12 × 850 for 10.000 in arrears: 3,73417 % (PAngV); the bank's 9.540 is cheaper
+                   Assert.Equal(10200.0, CDbl(f.H_Gesamtkosten.Value))
+                   Assert.Equal(3.73417, CDbl(Replace(CStr(f.H_effzins.Value), " %", "")), 5)
+                   Assert.Equal("Barzahlung und Restfinanzierung über Hausbank ist vorteilhafter", CStr(f.Hinweis.Value))
+                   Dim m = RapMindestrabattTests.Mr()
+                   m.Combo1.SelectedIndex = 0
+                   m.AK.Value = 10000 : m.Anzahlung.Value = 0
+                   m.Combo7.SelectedIndex = 0 : m.Combo8.SelectedIndex = 0
+                   m.EziB.Value = 6
+                   Raten(m.fgH, "1", "12", "850")
+                   m.Berechnen.PerformClick()
+                   Assert.Empty(Ui.Messages)
+                   ' 10.000 − the 850 € rates discounted at 6 %: 9.884,48
+                   Assert.Equal(3.73417, CDbl(Replace(CStr(m.H_effzins.Value), " %", "")), 5)
+                   Assert.Equal(115.52, CDbl(m.Erg_Rabatt.Value), 2)
+               End Sub)
+    End Sub
 End Class

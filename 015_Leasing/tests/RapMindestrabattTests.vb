@@ -117,7 +117,7 @@ Public Class RapMindestrabattTests
                End Sub)
     End Sub
 
-    Private Shared Function Mr() As Mindestrabatt
+    Friend Shared Function Mr() As Mindestrabatt
         Form1Tests.Start()
         Dim f = Ui.Show(Of Mindestrabatt)()
         f.NeuToolStripMenuItem.PerformClick()
