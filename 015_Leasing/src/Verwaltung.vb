@@ -226,7 +226,7 @@ Public Class Verwaltung
         'Zusatzangaben
         fgVW(11, 1) = F10.Value
         'Anzeige Hilfetexte
-        fgVW(12, 1) = ComboV2.SelectedIndex
+        fgVW(12, 1) = CStr(ComboV2.SelectedIndex)
         'Firmendaten Anzeige
         If Check1.Checked Then
             fgVW(13, 1) = 1

@@ -113,7 +113,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Settings_are_saved_and_read_back()
+    Public Sub Settings_are_saved_and_read_back_and_the_forms_load_after_the_save()
         Ui.Run(Sub()
                    Start()
                    Dim v = Ui.Show(Of Verwaltung)()
@@ -129,6 +129,19 @@ Public Class Form1Tests
                        v.ToolStripButtonSpeichern.PerformClick()
                        Assert.Equal("", v.TTs.Text)
                        Assert.Equal("Muster GmbH", fgVW(2, 1))
+                       ' with the tooltip mode (row 12) the save stored, RAP_Leasing and Kfz_Finanzierung
+                       ' load fresh without their error message ("Fehler: ...") and compute
+                       Ui.DefaultInstance(Of RAP_Leasing)().Dispose()
+                       Ui.DefaultInstance(Of Kfz_Finanzierung)().Dispose()
+                       Ui.Reset()
+                       Dim r = Ui.Show(Of RAP_Leasing)()
+                       RapMindestrabattTests.RapInput(r)
+                       Assert.Equal(240.0, CDbl(r.fg(1, 3)))
+                       Dim k = Ui.Show(Of Kfz_Finanzierung)()
+                       KfzTests.KfzInput(k)
+                       k.Berechnen.PerformClick()
+                       Assert.Equal(9540.0, CDbl(k.B_Gesamtkosten.Value))
+                       Assert.DoesNotContain(Ui.Messages, Function(m) m.StartsWith("Fehler"))
                        fgVW.Clear()
                        Verwaltungladen()
                        Assert.Equal("Muster GmbH", fgVW(2, 1))

@@ -5,12 +5,17 @@ Imports Leasing
 ''' <summary>Kfz_Finanzierung: the dealer's loan against cash with the bank's loan.</summary>
 Public Class KfzTests
 
-    ''' <summary>Dealer: 10.000 € at 0 %, 12 monthly rates. Bank: 1.000 € cash discount, 12 rates at 0,5 % p.m. flat.</summary>
     Private Shared Function Kfz() As Kfz_Finanzierung
         Form1Tests.Start()
         Dim f = Ui.Show(Of Kfz_Finanzierung)()
         f.NeuToolStripMenuItem.PerformClick()
         Ui.Reset()
+        KfzInput(f)
+        Return f
+    End Function
+
+    ''' <summary>Dealer: 10.000 € at 0 %, 12 monthly rates. Bank: 1.000 € cash discount, 12 rates at 0,5 % p.m. flat.</summary>
+    Friend Shared Sub KfzInput(f As Kfz_Finanzierung)
         f.Combo1.SelectedIndex = 1
         f.AK.Value = 10000 : f.Anzahlung.Value = 0
         f.Ratenzahl.Value = 12 : f.combo3.SelectedIndex = 0 : f.zins.Value = 0 : f.BebGeb.Value = 0
@@ -19,8 +24,7 @@ Public Class KfzTests
         f.Rabatt.Value = 1000 : f.Anzahlung_B.Value = 0
         f.Ratenzahl_B.Value = 12 : f.Combo3b.SelectedIndex = 0 : f.zins_B.Value = 0.5 : f.BebGeb_B.Value = 0
         f.Combo4b.SelectedIndex = 0 : f.Combo7b.SelectedIndex = 0 : f.Combo8b.SelectedIndex = 0
-        Return f
-    End Function
+    End Sub
 
     <Fact>
     Public Sub Kfz_compares_dealer_loan_and_cash_with_bank_loan()

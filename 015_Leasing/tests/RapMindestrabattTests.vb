@@ -14,7 +14,7 @@ Public Class RapMindestrabattTests
     End Function
 
     ''' <summary>3.000 € special payment from January 2024, monthly, sum-of-digits release (trial: 24 rates).</summary>
-    Private Shared Sub RapInput(f As RAP_Leasing)
+    Friend Shared Sub RapInput(f As RAP_Leasing)
         f.Combo1.SelectedIndex = 0
         f.Combo2.SelectedIndex = 0
         f.Sz.Value = 3000
