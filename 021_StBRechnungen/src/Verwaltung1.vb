@@ -21,7 +21,7 @@ Public Class Verwaltung1
     Dim Abschlussarbeiten_index As Byte
     ''' <summary>
     ''' Loads the fee table of the selected ordinance into fgGG, then imposes the fixed layout:
-    ''' widths, 12 columns, 115 rows with a hidden swap row, and header labels.
+    ''' widths, 12 columns, 118 rows with a hidden swap row, and header labels.
     ''' </summary>
     Private Sub Verwaltung1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' geba only chooses between two icon files. If the file is missing, the Icon constructor
@@ -62,12 +62,12 @@ Public Class Verwaltung1
 
         ' Any columns past index 11 in the file are dropped.
         fgGG.Cols.Count = 12
-        ' Setting 115 rows drops any rows past index 114 in the loaded file and pads a shorter
-        ' file with blank rows. Count must be set before the next line so that Rows.Count - 1
-        ' names the new last row. Row 114 is hidden with height 0 and used by both move buttons as
-        ' swap space. Any data that lands there is out of sight and is overwritten by the next
-        ' move.
-        fgGG.Rows.Count = 115
+        ' Setting 118 rows drops any rows past index 117 in the loaded file and pads a shorter
+        ' file with blank rows: the header, the 115 matters of the old schedule, a blank row that
+        ' ends the list (form_Neu and the move buttons stop at it) and the swap row. Count must be
+        ' set before the next line so that Rows.Count - 1 names the new last row. Row 117 is
+        ' hidden with height 0 and used by both move buttons as swap space.
+        fgGG.Rows.Count = 118
         fgGG.Rows(fgGG.Rows.Count - 1).Height = 0
         ' The labels are written after loading, so they replace whatever the file has in row 0.
         ' The header of column 0 stays as loaded.
@@ -2622,7 +2622,7 @@ Public Class Verwaltung1
                 ' The hidden last row is the temporary slot for a three-step swap. To move row 5
                 ' down, the last row takes a copy of row 6, row 6 takes row 5, and row 5 takes the
                 ' copy back. The last row keeps that copy afterwards, so it is blank only until
-                ' the first move. Rows.Count - 1 is 114 only after the load handler has run; after
+                ' the first move. Rows.Count - 1 is 117 only after the load handler has run; after
                 ' a reset it is whatever last row the file brought.
                 fgGG(fgGG.Rows.Count - 1, j) = fgGG(i + 1, j)
                 fgGG(i + 1, j) = fgGG(i, j)

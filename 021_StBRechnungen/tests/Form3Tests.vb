@@ -217,6 +217,34 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub Old_schedule_keeps_all_115_matters_through_a_move_and_a_save()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Combo3.SelectedIndex = 1          ' StBGebV (bis 2012)
+                   WhenShown(Of Verwaltung1)(Sub(v)
+                                                 Assert.Equal("./. Nachlass", v.fgGG(115, 2))
+                                                 v.fgGG.Row = 114
+                                                 v.ToolStripButtonRunter.PerformClick()
+                                                 ' the last matter is not swapped into the hidden row
+                                                 v.ToolStripButtonRunter.PerformClick()
+                                                 v.ToolStripButtonSpeichern.PerformClick()
+                                                 v.ToolStripButtonVerwerfen.PerformClick()
+                                             End Sub)
+                   f.GebührenordnungToolStripMenuItem.PerformClick()
+                   Geprüft()
+                   Eintrag(f, 1, Sub(d)
+                                     Assert.Equal(115, d.Combo2.Items.Count)
+                                     Assert.EndsWith("./. Nachlass", d.Combo2.Items(113))
+                                     Assert.EndsWith("erhaltene Anzahlungen (Netto)", d.Combo2.Items(114))
+                                     d.Button3.PerformClick()
+                                 End Sub)
+                   WhenShown(Of Verwaltung1)(Sub(v) v.ToolStripButton1.PerformClick())
+                   f.GebührenordnungToolStripMenuItem.PerformClick()
+                   Geprüft()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Invoice_is_saved_opened_and_cleared_by_Neu()
         Ui.Run(Sub()
                    Dim f = Start()
