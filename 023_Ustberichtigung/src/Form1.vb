@@ -61,6 +61,9 @@ Public Class Form1
 
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' toolname stands in 020's Module1 (taken by link) as "Richtsatzrechner"; this program's own
+        ' name is set here, before neu puts it into the title.
+        toolname = "Vorsteuerkorrektur"
         Try
             Me.KeyPreview = True
             Me.Location = New Point(0, 0)

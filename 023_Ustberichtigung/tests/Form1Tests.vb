@@ -65,9 +65,10 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job2_results_window_views_print_excel_and_pdf()
+    Public Sub Job2_results_window_views_print_excel_and_pdf_under_the_programs_own_name()
         Ui.Run(Sub()
                    Dim f = Start()
+                   Assert.Equal("Vorsteuerkorrektur - syvibex-soft.com", f.Text)
                    Change(f, 1, "01.01.2016", 0, "60")
                    Dim xls = Ui.Deleted(Ui.AppData("Richtsatzrechner_ALLEVIO", "Richtsatzrechner.xls")), pdf = Ui.Deleted(Ui.AppData("Richtsatzrechner_ALLEVIO", "Richtsatzrechner.pdf"))
                    Calculate(f, Sub(d)
@@ -78,8 +79,11 @@ Public Class Form1Tests
                                     Ui.Messages.Clear()
                                     d.p.PerformClick()
                                     Assert.True(Ui.PreviewPages(0) >= 1)
+                                    Assert.Equal({"Vorsteuerkorrektur"}, Ui.Dialogs.ToArray())
                                     d.ToolStripExcel.PerformClick()
                                     d.Export.PerformClick()
+                                    ' the PDF's headline
+                                    Assert.Equal("Vorsteuerkorrektur", docname)
                                     ' Mono hands no document to the desktop's opener: the programs' own messages
                                     Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                                 End Sub)
