@@ -76,20 +76,18 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
-        ' Home and Shift+End select the whole field first.
-        SendKeys.Send("{home}")
-        SendKeys.Send("+({end})")
-        SendKeys.Send("^(X)")
+        ' These items own Ctrl+X/C/V, so the keys typed in a text box come here too. Each acts on
+        ' the whole field of the focused text box.
+        Dim feld = TryCast(ActiveControl, TextBoxBase)
+        If feld IsNot Nothing Then feld.SelectAll() : feld.Cut()
     End Sub
     Private Sub KopierenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
-        SendKeys.Send("{home}")
-        SendKeys.Send("+({end})")
-        SendKeys.Send("^(C)")
+        Dim feld = TryCast(ActiveControl, TextBoxBase)
+        If feld IsNot Nothing Then feld.SelectAll() : feld.Copy()
     End Sub
     Private Sub EinfügenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EinfügenToolStripMenuItem.Click
-        SendKeys.Send("{home}")
-        SendKeys.Send("+({end})")
-        SendKeys.Send("^(V)")
+        Dim feld = TryCast(ActiveControl, TextBoxBase)
+        If feld IsNot Nothing Then feld.SelectAll() : feld.Paste()
     End Sub
 
     Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click

@@ -41,6 +41,18 @@ Public Class Form1Tests
         Return CDbl(f.fg(row, 2))
     End Function
 
+    Private Shared ReadOnly CmdKey As Reflection.MethodInfo = GetType(Control).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+    ''' <summary>
+    ''' A shortcut typed in the focused control, taken as the framework takes it: its ProcessCmdKey,
+    ''' which passes it up to the form's menu (Mono reads the modifier keys from X, so a test can't type them).
+    ''' </summary>
+    Private Shared Sub Shortcut(f As Form1, keyData As Keys)
+        Dim c = f.ActiveControl
+        CmdKey.Invoke(c, {Message.Create(c.Handle, &H100, New IntPtr(keyData And Keys.KeyCode), IntPtr.Zero), keyData})
+        Ui.Pump()
+    End Sub
+
     <Fact>
     Public Sub Start_asks_about_the_expired_version_then_opens_behind_it()
         Ui.Run(Sub()
@@ -130,6 +142,35 @@ Public Class Form1Tests
                    Ui.Answers.Enqueue(DialogResult.Cancel)
                    f.BeendenToolStripMenuItem.PerformClick()
                    Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Last())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Edit_menu_and_Ctrl_X_C_V_take_a_figure_from_Gewinn_into_ZA()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Schritt1(f, "5000000", "1000000")
+                   BisSchritt5(f, "6000000", "0")
+                   f.Gewinn.Focus()
+                   f.KopierenToolStripMenuItem.PerformClick()
+                   ' ZA shows step 1's interest expense: the figure goes in there
+                   f.TabC.SelectedIndex = 0
+                   f.Zinsaufwand.Focus()
+                   f.EinfügenToolStripMenuItem.PerformClick()
+                   f.TabC.SelectedIndex = 4
+                   Assert.Equal(6000000.0, CDbl(f.ZA.Value))
+                   f.Gewinn.Text = "7000000"
+                   f.Gewinn.Focus()
+                   Shortcut(f, Keys.Control Or Keys.X)
+                   Assert.Equal("", f.Gewinn.Text)
+                   f.Gewinn.Focus()
+                   Shortcut(f, Keys.Control Or Keys.V)
+                   Shortcut(f, Keys.Control Or Keys.C)
+                   f.TabC.SelectedIndex = 0
+                   f.Zinsaufwand.Focus()
+                   Shortcut(f, Keys.Control Or Keys.V)
+                   f.TabC.SelectedIndex = 4
+                   Assert.Equal(7000000.0, CDbl(f.ZA.Value))
                End Sub)
     End Sub
 
