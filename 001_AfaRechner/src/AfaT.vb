@@ -14,6 +14,9 @@ Public Class AfaT
     Dim länge As Integer
     Dim start As Boolean
     Dim test As Object
+    ' Form1's group box enabled and visible, read by Form1 before ShowDialog (Mono disables the
+    ' owner while the dialog is open).
+    Public Übernahme As Boolean
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim Pfad, PfadZ As String
@@ -95,7 +98,7 @@ Public Class AfaT
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If Form1.groupbox.Enabled = True Then
+        If Übernahme = True Then
             If fgZ.Item(fgZ.Row, 2) <> "" Then
                 Form1.WG_Name.Value = fgZ.Item(fgZ.Row, 1)
                 ' Table lives are in years and the form takes months, so 8 years becomes 96. CInt
@@ -116,7 +119,7 @@ Public Class AfaT
         Try
             ' Transfer is offered only when the main form's group box is enabled and visible and
             ' the row has a useful life. An indexing error leaves the button state unchanged.
-            If Form1.groupbox.Enabled And Form1.groupbox.Visible And fgZ.Item(fgZ.Row, 2) <> "" Then
+            If Übernahme And fgZ.Item(fgZ.Row, 2) <> "" Then
                 Button1.Enabled = True
             Else
                 Button1.Enabled = False

@@ -419,17 +419,20 @@ DSFTEST:
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        AfaT.Übernahme = groupbox.Enabled And groupbox.Visible
         AfaT.ShowDialog()
 
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        AfaT.Übernahme = groupbox.Enabled And groupbox.Visible
         AfaT.ShowDialog()
     End Sub
 
     Private Sub ToolStripButton_AfaTabellen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton_AfaTabellen.Click
         ' The wait cursor stays only while the modal dialog is open.
         Me.Cursor = Cursors.WaitCursor
+        AfaT.Übernahme = groupbox.Enabled And groupbox.Visible
         AfaT.ShowDialog()
         Me.Cursor = Cursors.Default
     End Sub

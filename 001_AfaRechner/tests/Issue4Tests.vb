@@ -140,7 +140,7 @@ Partial Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Afa_table_filters_by_table_and_searches_by_name()
+    Public Sub Afa_table_filters_searches_and_hands_an_asset_to_the_asset_form()
         Ui.Run(Sub()
                    Dim f = Start()
                    f.ToolStripButtonNeu.PerformClick()
@@ -153,8 +153,15 @@ Partial Public Class Form1Tests
                                          ' AfA table AV 4.2.1: 6 years
                                          Assert.Equal("Personenkraftwagen und Kombiwagen", CStr(d.fgZ(d.fgZ.Row, 1)))
                                          Assert.Equal("6", CStr(d.fgZ(d.fgZ.Row, 2)))
+                                         ' a click on an asset offers "Datenübernahme" (Mono disables Form1 while the dialog is open)
+                                         Klick(d.fgZ, Enumerable.Range(1, d.fgZ.Rows.Count - 1).First(Function(i) CStr(d.fgZ(i, 1)) = "Büromöbel"))
+                                         Assert.True(d.Button1.Enabled)
+                                         d.Button1.PerformClick()
                                      End Sub)
                    f.Button6.PerformClick() : Fertig()
+                   ' AV 6.15: 13 years, the form takes months
+                   Assert.Equal("Büromöbel", f.WG_Name.Text)
+                   Assert.Equal("156", f.ND.Text)
                End Sub)
     End Sub
 
