@@ -36,7 +36,7 @@ Public Class BerechnenForm
         ' The value is recomputed here because rb3 has no handler of its own.
         Call Aktion()
         Me.Cursor = Cursors.WaitCursor
-        Me.Visible = False
+        Me.Close()
         If Berechnenaktion = 1 Then
             AnlagenkarteiAbfrage.ShowDialog()
         ElseIf Berechnenaktion = 2 Then
@@ -45,7 +45,7 @@ Public Class BerechnenForm
             AnlagenverzeichnisAbfrage.ShowDialog()
         End If
         ' If the sub-dialog set Berechnenaktion to 0, it stays 0. Otherwise it is rebuilt from
-        ' the radio buttons. This form stays hidden and is not closed.
+        ' the radio buttons.
         If Berechnenaktion <> 0 Then
             Call Aktion()
         End If

@@ -119,6 +119,8 @@ Partial Public Class Form1Tests
                    Dim deg = Zeilen(datei, "Maschine degressiv")(0)
                    Betrag(1484.38, deg(4)) : Betrag(371.09, deg(9)) : Betrag(1113.28, deg(12))
                    Assert.Contains(Zeilen(datei, "Gesamtsumme"), Function(z) z.Length > 12)
+                   ' the report's end gives the main form back for the next one
+                   Assert.True(f.Enabled)
                    Pdf(Sub() Berechne(Of AnlagenspiegelAbfrage)(f, 2, Sub(d)
                                                                         d.W_Jahr.Text = "2011"
                                                                         d.rb2.Checked = True : d.combo1.SelectedIndex = 0
