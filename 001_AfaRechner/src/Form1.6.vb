@@ -163,10 +163,14 @@ Partial Public Class Form1
                 zeile = fg.Rows.Count
                 fg.Rows.Count = fg.Rows.Count + 1
             End If
-            ' The row index is the asset number. It is kept in column 58 and becomes part of the
-            ' side file names, so a reused row also reuses those files.
-            fg(zeile, 58) = zeile
-            WG_Nr = zeile
+            ' The asset number is one past the highest in column 58, so no asset holds it. It is
+            ' kept in column 58 and becomes part of the side file names.
+            WG_Nr = 0
+            For j = 1 To (fg.Rows.Count - 1)
+                If Val(fg(j, 58) & "") > WG_Nr Then WG_Nr = Val(fg(j, 58) & "")
+            Next
+            WG_Nr = WG_Nr + 1
+            fg(zeile, 58) = WG_Nr
             fg(zeile, 1) = InvNr.Text
             fg(zeile, 2) = WG_Name.Text
             fg(zeile, 3) = AD_Datum.Text

@@ -108,6 +108,33 @@ Partial Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub New_asset_after_a_delete_gets_a_number_no_asset_holds()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   For Each name In {"Alpha", "Beta", "Gamma"}
+                       NeuesAnlagegut(f, name, "10.01.2024", 60)
+                       If name = "Gamma" Then
+                           f.TabA.SelectedIndex = 5
+                           f.ListBox1.SelectedIndex = 0
+                           f.BewDate.Value = CDate("01.06.2024") : f.BewBetrag.Value = 500 : f.BewBeschreibung.Text = "ZugGamma"
+                           f.Button2.PerformClick()
+                       End If
+                       Speichern(f, name)
+                   Next
+                   Klick(f.fg, Enumerable.Range(1, f.fg.Rows.Count - 1).Last(Function(i) CStr(f.fg(i, 2)) = "Alpha"))
+                   Ui.Answer = DialogResult.Yes
+                   f.ToolStripButton_Löschen.PerformClick()
+                   NeuesAnlagegut(f, "Delta", "10.01.2024", 60)
+                   Speichern(f, "Delta")
+                   Dim datei As New C1FlexGrid()
+                   datei.LoadGrid(WG_Speicherort & "1", FileFormatEnum.TextComma, FileFlags.AsDisplayed)
+                   Dim nr = Function(name As String) CStr(datei(Enumerable.Range(1, datei.Rows.Count - 1).Last(Function(i) CStr(datei(i, 2)) = name), 58))
+                   Assert.Equal(3, {nr("Beta"), nr("Gamma"), nr("Delta")}.Distinct().Count())
+                   Assert.Contains("ZugGamma", File.ReadAllText(Bew_Speicherort & "1T" & nr("Gamma")))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Degressive_rate_is_capped_by_the_year_of_acquisition()
         Ui.Run(Sub()
                    Dim f = Start()
