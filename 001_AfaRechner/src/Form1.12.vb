@@ -322,8 +322,9 @@ DSFTEST:
                 pru = False
             End If
             ' Files of the same name in the data folder are overwritten with those from the chosen
-            ' folder.
+            ' folder, then loaded as at the start.
             My.Computer.FileSystem.CopyDirectory(cpfad, appdatapath, True)
+            Form1_Load(Me, EventArgs.Empty)
             Me.Cursor = Cursors.Default
         Else
             Me.Cursor = Cursors.Default

@@ -203,6 +203,7 @@ Partial Public Class Form1Tests
     Public Sub Backup_copies_the_data_folder_and_restore_brings_it_back()
         Ui.Run(Sub()
                    Dim f = Start()
+                   Bestand(f)
                    File.Delete(appdatapath & "\SDatei.txt")
                    f.DatenrücksicherungToolStripMenuItem.PerformClick()
                    Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Eine Datenrücksicherung ist nicht möglich"))
@@ -215,9 +216,17 @@ Partial Public Class Form1Tests
                    Assert.StartsWith(ziel, sicherung)
                    Assert.Equal(File.ReadAllText(WG_Speicherort & "1"), File.ReadAllText(sicherung & "\WGDatei1"))
                    Dim vorher = File.ReadAllText(WG_Speicherort & "1")
-                   File.WriteAllText(WG_Speicherort & "1", "")
+                   NeuesAnlagegut(f, "Nach der Sicherung", "10.01.2024", 60)
+                   Speichern(f, "Nach der Sicherung")
                    f.DatenrücksicherungToolStripMenuItem.PerformClick()
                    Assert.Equal(vorher, File.ReadAllText(WG_Speicherort & "1"))
+                   ' the list shows the restored assets, and the schedule is built from them
+                   Assert.DoesNotContain(Enumerable.Range(1, f.fg.Rows.Count - 1), Function(i) CStr(f.fg(i, 2)) = "Nach der Sicherung")
+                   Pdf(Sub() Berechne(Of AnlagenspiegelAbfrage)(f, 2, Sub(d)
+                                                                        d.W_Jahr.Text = "2011"
+                                                                        d.rb2.Checked = True : d.combo1.SelectedIndex = 0
+                                                                        d.OK_Button.PerformClick()
+                                                                    End Sub))
                    Directory.Delete(ziel, True)
                End Sub)
     End Sub
