@@ -3,8 +3,7 @@ Imports Leibrenten
 
 Module Common
     ''' <summary>
-    ''' Opens a calculator through the launcher's button, as a user does (of two buttons with one
-    ''' title, BewGLeibrente's and Leibrente's, the later one).
+    ''' Opens a calculator through the launcher's button, as a user does.
     ''' </summary>
     Function Open(Of T As Form)(titel As String) As T
         Ui.Reset()
@@ -17,7 +16,7 @@ Module Common
         End If
         Ui.Answer = DialogResult.No   ' a change left by an earlier test is not saved
         Dim a = Ui.Show(Of Auswahl)()
-        a.Liste.Controls.Cast(Of Button)().Last(Function(b) b.Text = titel).PerformClick()
+        a.Liste.Controls.Cast(Of Button)().Single(Function(b) b.Text = titel).PerformClick()
         Ui.Pump()
         Ui.Reset()
         Return Ui.DefaultInstance(Of T)()

@@ -19,6 +19,8 @@ Public Class LauncherTests
                        Dim f = Application.OpenForms.Cast(Of Form)().Last()
                        Assert.Equal(b.Text.Trim(), f.Text.Replace(Programmname, "").Trim())
                        Assert.Empty(Ui.Messages)
+                       ' BewGZeitrente and BewGLeibrente compute by the Bewertungsgesetz only (modes 2, 3)
+                       If TypeOf f Is BewGZeitrente OrElse TypeOf f Is BewGLeibrente Then Assert.Contains("Bewertungsgesetz", f.Text)
                    Next
                End Sub)
     End Sub
