@@ -116,7 +116,7 @@ Partial Public Class Witwenrente
 
             Gebdatum1.Value = Today
             Namen.Value = ""
-            check1.Checked = False
+            check1.Checked = True
             Gebdatum2.Value = Today
             Namen2.Value = ""
             Anpassung.Value = 100
@@ -149,7 +149,7 @@ Partial Public Class Witwenrente
 
             ' b-Fall
             ALa.Value = 0
-            check1b.Checked = False
+            check1b.Checked = True
             ALb.Value = 0
             Anpassungb.Value = 100
             Anpassung2b.Value = 100

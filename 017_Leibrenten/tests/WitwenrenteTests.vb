@@ -11,7 +11,6 @@ Public Class WitwenrenteTests
         Dim f = Open(Of Witwenrente)(titel)
         f.NeuToolStripMenuItem.PerformClick()
         f.TabC.SelectedIndex = 1   ' Profi-Version
-        f.check1.Checked = True
         f.Gebdatum1.Value = #1/1/1946#
         f.Gebdatum2.Value = #1/1/1946#
         f.Stichtag.Value = #1/1/2016#
@@ -35,6 +34,10 @@ Public Class WitwenrenteTests
                    Assert.Equal(1000.0, CDbl(f.Matrix(2, 4)))
                    Assert.Equal(0.038047, CDbl(f.Matrix(2, 14)), 6)   ' he has died, she lives
                    Assert.True(f.Ergbox1.Visible And f.p.Enabled)
+                   ' a wife of 55 (l55 = 94.156, l56 = 93.723): 1.000 x (1 - pm) x 0,995401 / 1,1
+                   f.Gebdatum2.Value = #1/1/1961#
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("35,11", f.L_Barwert.Text)
 
                    ' the widower's pension a capital buys: 100.000 / (1 x (1 - pf) x pm / 1,1)
                    f = Start("Höhe einer Witwerrente (Versicherungsmathematisch)")
@@ -59,7 +62,6 @@ Public Class WitwenrenteTests
                    Dim f = Start("Barwert einer Witwenrente (Versicherungsmathematisch)")
                    f.TabC.SelectedIndex = 0
                    f.ALa.Value = 70
-                   f.check1b.Checked = True
                    f.ALb.Value = 70
                    f.combo5b.SelectedIndex = 0
                    f.combo2b.SelectedIndex = 11
@@ -131,7 +133,7 @@ Public Class WitwenrenteTests
 
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen2.Value))
-                   Assert.False(f.check1.Checked)
+                   Assert.True(f.check1.Checked)
                    Assert.Equal({0, 1}, {f.combo1.SelectedIndex, f.combo3.SelectedIndex})   ' still man, woman
 
                    f.combo11.SelectedIndex = 0
