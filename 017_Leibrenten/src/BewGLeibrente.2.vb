@@ -264,7 +264,9 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
 
         Try
             ' Needed so Form1_Keydown sees Enter before the focused control does.

@@ -266,7 +266,9 @@ Partial Public Class BewGZeitrente
         End If
     End Sub
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
         Try
             Me.KeyPreview = True
 

@@ -93,7 +93,9 @@ Partial Public Class Lebensversicherung
         End If
     End Sub
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
         ' Any exception in here shows a message and skips the rest of the setup, including
         ' tooltips, checkbox states and table lists.
         Try

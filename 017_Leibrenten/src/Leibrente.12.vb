@@ -14,7 +14,9 @@ Partial Public Class Leibrente
         End If
     End Sub
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
         Try
             Me.KeyPreview = True
             If geba = True Then

@@ -5,7 +5,9 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class Prämie_LV
     Inherits System.Windows.Forms.Form
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
 
         Try
             ' The form receives key events before the focused control does. The Matrix tooltip

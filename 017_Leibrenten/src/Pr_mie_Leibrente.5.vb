@@ -8,7 +8,9 @@ Partial Public Class Prämie_Leibrente
 
 #Region "Laden"
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
         Try
             KeyPreview = True
             If geba = True Then

@@ -8,6 +8,7 @@ Partial Public Class Prämie_Todesfallversicherung
     Dim Barwert, Tage As Object
     Dim lx1 As Object
     Dim Prämie As Double
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
 
     ''' <summary>
     ''' Sets up the form once on load: icon, title, data folder, copies of the mortality tables,
@@ -15,6 +16,7 @@ Partial Public Class Prämie_Todesfallversicherung
     ''' a message box and skips the rest of the setup.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
         Try
             ' Lets the form see key presses before the focused control does, so a form-level key
             ' handler gets them whatever control has focus.

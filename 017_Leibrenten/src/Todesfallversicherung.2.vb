@@ -350,7 +350,9 @@ Partial Public Class Todesfallversicherung
     End Sub
 
 
+    Friend allhilfe As Integer   ' the mode the launcher opened the form with; the form computes in it
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        allhilfe = Module1.allhilfe
         'Start!
         Try
             ' KeyPreview must be on for Form1_Keydown to turn Enter into Tab.

@@ -182,7 +182,7 @@ Public Class LeibrenteTests
                    Assert.Equal(11, f.combo2.SelectedIndex)
                    ' the mode is part of the case
                    Assert.Equal(1, f.combo11.SelectedIndex)
-                   Assert.Equal(1, allhilfe)
+                   Assert.Equal(1, f.allhilfe)
                    Assert.Contains(file, f.Text)
 
                    Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L1R")

@@ -50,6 +50,17 @@ Public Class TodesfallversicherungTests
     End Sub
 
     <Fact>
+    Public Sub Each_open_form_computes_in_the_mode_it_was_opened_with()
+        Ui.Run(Sub()
+                   Dim f = Start("Auszahlungsbetrag einer Todesfall-/Risikoversicherung")
+                   ' another form opened beside it in mode 0
+                   Open(Of Erlebensfall)("Barwert einer Erlebensfallversicherung")
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("4.498.473,94", f.A_Betrag.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_Excel_and_Pdf_of_the_result()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Todesfall-/Risikoversicherung")

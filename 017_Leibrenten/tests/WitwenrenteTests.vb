@@ -97,7 +97,7 @@ Public Class WitwenrenteTests
                    ' ... where a pension is given, not where a capital is; capped at 500, no
                    ' pension uses up 100.000 within the term
                    f.combo11.SelectedIndex = 1
-                   Assert.Equal(5, allhilfe)
+                   Assert.Equal(5, f.allhilfe)
                    Ui.Reset()
                    f.Berechnen.PerformClick()
                    Assert.Equal("", f.TTs.Text)
@@ -137,13 +137,13 @@ Public Class WitwenrenteTests
                    Assert.Equal({0, 1}, {f.combo1.SelectedIndex, f.combo3.SelectedIndex})   ' still man, woman
 
                    f.combo11.SelectedIndex = 0
-                   Assert.Equal(2, allhilfe)
+                   Assert.Equal(2, f.allhilfe)
                    Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Eva Muster", CStr(f.Namen2.Value))
                    Assert.True(f.check1.Checked)
                    Assert.Equal(#1/1/1946#, CDate(f.Gebdatum2.Value))
                    Assert.Equal(#1/1/2017#, CDate(f.Höchstdatum.Value))
-                   Assert.Equal(4, allhilfe)
+                   Assert.Equal(4, f.allhilfe)
                    Assert.Equal("zu verrentendes Kapital", f.Label10.Text)
 
                    Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L2R")
