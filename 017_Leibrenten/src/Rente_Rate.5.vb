@@ -193,7 +193,7 @@ Partial Public Class Rente_Rate
             Gesamtzinsen.Value = hi1
             Tax.Value = hi2
             EV.Value = fg(fg.Rows.Count - 1, 24)
-            Gesamtzahlungssumme.Value = EV.Value - Anfvermögen.Value + hi1 + hi2
+            Gesamtzahlungssumme.Value = EV.Value - Anfvermögen.Value - hi1 + hi2
 
             fg(0, 3) = "Betrag"
             Combo5.SelectedIndex = 2

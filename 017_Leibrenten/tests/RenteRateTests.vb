@@ -40,6 +40,7 @@ Public Class RenteRateTests
                    Assert.Equal("-40.211,48", Ergebnis(f, "Höhe der Rente"))
                    ' interest 10.000 + 6.978,85 + 3.655,59 = 20.634,44 (3 x r - 100.000)
                    Assert.Equal("20.634,44", Ergebnis(f, "Zinsen"))
+                   Assert.Equal("-120.634,44", Ergebnis(f, "Rentenzahlungen"))   ' 3 x r
                    Assert.Equal(0.0, CDbl(f.EV.Value), 0)
                    Assert.True(f.p.Enabled)
                End Sub)
