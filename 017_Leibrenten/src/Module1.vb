@@ -8,8 +8,12 @@ Partial Module Module1
     Public AnzahlFix_Tafeln As Integer = 16
     ''' <summary>The built-in table names, filled by each form's Load from its combo5.</summary>
     Public fixcombo As New ComboBox
-    ''' <summary>The user mortality tables, one column per table (men rows 1..115, women 201..315).</summary>
-    Public StTafel_path As String = appdatapath & "\Sterbetafeln"
+    ''' <summary>The user mortality tables, one column per table (men rows 1..115, women 201..315), in the data folder.</summary>
+    Public ReadOnly Property StTafel_path As String
+        Get
+            Return appdatapath & "\Sterbetafeln"
+        End Get
+    End Property
     ''' <summary>Effective-rate method read by the linked Module3 (015_Leasing) of the Rente forms.</summary>
     Public effzart
 End Module

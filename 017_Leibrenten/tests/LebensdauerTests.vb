@@ -124,6 +124,7 @@ Public Class SterbetafelTests
                                 d.fgSt(2, 2) = 99500
                                 d.ToolStripButtonSpeichern.PerformClick()
                                 Assert.Equal("", d.TTs.Text)
+                                Assert.True(File.Exists(Path.Combine(appdatapath, "Sterbetafeln")))   ' in the data folder
                                 ' shown again from the saved file
                                 d.Combo1.SelectedIndex = 0
                                 d.Combo1.SelectedIndex = 16
