@@ -487,7 +487,7 @@ Public Class Sterbetafel_Anlegen
     End Sub
 
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
-        schließen()
+        If Len(TTs.Text) > 0 Then schließen() Else Me.Close()
 
     End Sub
 

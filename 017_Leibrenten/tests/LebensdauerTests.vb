@@ -137,6 +137,15 @@ Public Class SterbetafelTests
     End Sub
 
     <Fact>
+    Public Sub Beenden_closes_the_dialog_with_nothing_pending()
+        Ui.Run(Sub() Dialog(Sub(d)
+                                d.BeendenToolStripMenuItem.PerformClick()
+                                Assert.False(d.Visible)
+                                Assert.Empty(Ui.Messages)
+                            End Sub))
+    End Sub
+
+    <Fact>
     Public Sub Excel_export_and_import_as_a_user_table()
         Ui.Run(Sub() Dialog(Sub(d)
                                 d.Combo1.SelectedIndex = 0
