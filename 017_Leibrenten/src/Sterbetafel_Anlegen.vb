@@ -620,7 +620,7 @@ Public Class Sterbetafel_Anlegen
                 fgSt_Formatieren()
 
                 For i = 1 To fgSt.Rows.Count - 1
-                    fgSt.Item(i, 0) = i
+                    fgSt.Item(i, 0) = i - 1
                 Next
                 ' Imported values go through the same check as a manual save and are written only
                 ' if they pass.

@@ -165,6 +165,7 @@ Public Class SterbetafelTests
                                 d.ToolStripButton1.PerformClick()
                                 Assert.StartsWith("Es muss eine Excel 97-2003- Arbeitsmappe importiert werden.", Ui.Messages.Single())
                                 Assert.Equal(16, d.Combo1.SelectedIndex)
+                                Assert.Equal({0, 115}, {CInt(d.fgSt(1, 0)), CInt(d.fgSt(116, 0))})   ' ages 0 to 115
                                 Assert.Equal(81459.0, CDbl(d.fgSt(71, 2)))
                                 Assert.Equal("Sie müssen einen Namen für die Sterbetafel eingeben.", d.TTs.Text)
                                 d.Combo1.Text = "Import"
