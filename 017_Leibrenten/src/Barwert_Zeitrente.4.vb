@@ -74,7 +74,7 @@ Partial Public Class Barwert_Zeitrente
             If Ende_Datum.Value < Anfdatum.Value Then
                 Anfdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
                 Me.TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                Me.TTs.Text = "Der für die Berechnung zulässige Bewertungsstichtag kann maximal der " & enddatum & " sein."
+                Me.TTs.Text = "Der für die Berechnung zulässige Bewertungsstichtag kann maximal der " & Ende_Datum.Value & " sein."
                 Anfdatum.Focus()
                 datok = False
                 Cursor = Windows.Forms.Cursors.Default

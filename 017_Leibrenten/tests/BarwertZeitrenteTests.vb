@@ -30,6 +30,16 @@ Public Class BarwertZeitrenteTests
     End Sub
 
     <Fact>
+    Public Sub End_date_before_the_valuation_date_is_refused_by_name()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Ende_Datum.Value = #6/30/2019#
+                   f.Berechnen.PerformButtonClick()
+                   Assert.Equal("Der für die Berechnung zulässige Bewertungsstichtag kann maximal der 30.06.2019 sein.", f.TTs.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Present_value_table_steps_yearly()
         Ui.Run(Sub()
                    Dim f = Start()
