@@ -275,15 +275,41 @@ Public NotInheritable Class Ui
 
     ''' <summary>Pages a document gives, through a preview controller.</summary>
     Public Shared Function CountPages(doc As PrintDocument) As Integer
-        If doc Is Nothing Then Return 0
+        Return PageSizes(doc).Length
+    End Function
+
+    ''' <summary>The size of each page a document gives, through a preview controller (as a preview shows it).</summary>
+    Public Shared Function PageSizes(doc As PrintDocument) As Drawing.Size()
+        If doc Is Nothing Then Return {}
         Dim old = doc.PrintController
         Dim pc As New PreviewPrintController()
         doc.PrintController = pc
         Try
             doc.Print()
-            Return pc.GetPreviewPageInfo().Length
+            Return pc.GetPreviewPageInfo().Select(Function(p) p.Image.Size).ToArray()
         Finally
             doc.PrintController = old
         End Try
+    End Function
+
+    ''' <summary>
+    ''' The text (pdftotext) of a PDF that the default printer (stubs/printer.sh: cups-pdf, into ~/PDF)
+    ''' wrote since the time given and that holds the text looked for; waits up to 60 s for it, else
+    ''' Nothing. The queue may be shared: every PDF written since is read.
+    ''' </summary>
+    Public Shared Function Printed(since As Date, text As String) As String
+        Dim folder = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim bis = Date.Now.AddSeconds(60)
+        Do
+            For Each file In If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "*.pdf"), {})
+                If IO.File.GetLastWriteTime(file) < since Then Continue For
+                Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim t = p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+                If t.Contains(text) Then Return t
+            Next
+            If Date.Now > bis Then Return Nothing
+            Thread.Sleep(500)
+        Loop
     End Function
 End Class
