@@ -82,17 +82,23 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Print_shows_the_print_dialog_with_the_inputs()
+    Public Sub Print_prints_the_inputs_and_the_tax_on_the_printer_of_the_print_dialog()
+        Dim since = Date.Now
         Ui.Run(Sub()
                    Dim f = Start()
                    Eingabe(f, "2016", "50000")
                    f.Berechnen.PerformClick()
+                   Ui.PrintAnswer = DialogResult.OK
                    f.p.PerformClick()
                    Assert.Single(Ui.Dialogs)
                    Assert.Empty(Ui.Messages)
                    ' the input rows are hidden again after printing
                    Assert.Equal(0, f.fg.Rows(2).Height)
                End Sub)
+        Dim text = Ui.Printed(since, "Einkommensteuerrechner")
+        Assert.NotNull(text)
+        Assert.Contains("zu versteuerndes Einkommen", text)
+        Assert.Contains("12.636,00 €", text)
     End Sub
 
     <Fact>

@@ -170,8 +170,13 @@ Public Class Form1Tests
                    f.p.PerformButtonClick()
                    f.HerleitungBilanzansatzToolStripMenuItem.PerformClick()
                    Assert.Equal({"EK-02 - /Körperschaftsteuerguthaben-Bilanzierung ", "EK-02 - /Körperschaftsteuerguthaben-Bilanzierung "}, Ui.Dialogs.ToArray())
-                   Assert.True(Ui.PreviewPages.All(Function(n) n >= 1))
                    Assert.Empty(Ui.Messages)
+                   ' both print in landscape, as the code sets them: the previews' pages lie, and each
+                   ' grid's columns fit one page within its margins
+                   Assert.Equal({1, 1}, Ui.PreviewPages.ToArray())
+                   For Each grid In {f.fgE, f.fg}
+                       Assert.All(Ui.PageSizes(grid.PrintParameters.PrintDocument), Sub(s) Assert.True(s.Width > s.Height, s.ToString()))
+                   Next
                End Sub)
     End Sub
 

@@ -52,6 +52,34 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Printer_button_of_the_preview_prints_the_table()
+        Dim since = Date.Now
+        Dim pressed As Boolean
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Combo1.SelectedIndex = 0
+                   f.Wert.Text = "100000"
+                   Dim dlg = f.fg.PrintParameters.PrintPreviewDialog
+                   ' the preview's printer button: the first button of Mono's tool bar
+                   Dim press As EventHandler = Sub()
+                                                   Dim bar = dlg.Controls.OfType(Of ToolBar)().Single()
+                                                   GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))})
+                                                   pressed = True
+                                               End Sub
+                   AddHandler dlg.Shown, press
+                   f.P.PerformClick()
+                   RemoveHandler dlg.Shown, press
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+        Assert.True(pressed)
+        Dim text = Ui.Printed(since, "Gebührenrechnung - Verbindliche Auskunft")
+        Assert.NotNull(text)
+        ' the table's last row: 3.536 € at 500.000 €
+        Assert.Contains("500.000,00", text)
+        Assert.Contains("3.536,00", text)
+    End Sub
+
+    <Fact>
     Public Sub Excel_export_writes_the_table_rows()
         Ui.Run(Sub()
                    Dim f = Start()

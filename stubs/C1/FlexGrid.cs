@@ -539,7 +539,7 @@ namespace C1.Win.C1FlexGrid
         public string Header { get; set; } = "";
         public string Footer { get; set; } = "";
         public PrintDocument PrintDocument => _doc ?? (_doc = NewDocument());
-        public PrintPreviewDialog PrintPreviewDialog => _preview ?? (_preview = new PrintPreviewDialog { Document = PrintDocument, Width = 800, Height = 600 });
+        public PrintPreviewDialog PrintPreviewDialog => _preview ?? (_preview = NewPreview());
         public PageSettings DefaultPageSettings => PrintDocument.DefaultPageSettings;
         public int PageCount { get; private set; }
         public int PageNumber { get; private set; }
@@ -549,9 +549,28 @@ namespace C1.Win.C1FlexGrid
         private PrintDocument NewDocument()
         {
             var d = new PrintDocument();
-            d.BeginPrint += (s, e) => { _row = -1; _colStart = 0; PageNumber = 0; PageCount = CountPages(d.DefaultPageSettings); };
+            d.BeginPrint += (s, e) => { _row = -1; _colStart = 0; PageNumber = 0; PageCount = CountPages(Turned((PageSettings)d.DefaultPageSettings.Clone())); };
+            d.QueryPageSettings += (s, e) => Turned(e.PageSettings);
             d.PrintPage += PrintPage;
             return d;
+        }
+
+        // Mono's preview draws each page upright on its paper as given: a landscape page is given as
+        // turned paper (the printer's sheet still turns by the document's DefaultPageSettings).
+        private static PageSettings Turned(PageSettings p)
+        {
+            if (p.Landscape) { p.PaperSize = new PaperSize(p.PaperSize.PaperName, p.PaperSize.Height, p.PaperSize.Width); p.Landscape = false; }
+            return p;
+        }
+
+        // Mono's dialog only writes "do print here" for its printer button (tag 0): here it prints the
+        // document, through a standard controller (the preview leaves its own in the document).
+        private PrintPreviewDialog NewPreview()
+        {
+            var p = new PrintPreviewDialog { Document = PrintDocument, Width = 800, Height = 600 };
+            foreach (var bar in p.Controls.OfType<ToolBar>())
+                bar.ButtonClick += (s, e) => { if (Equals(e.Button.Tag, 0)) { p.Document.PrintController = new StandardPrintController(); p.Document.Print(); } };
+            return p;
         }
 
         private int[] PrintRows() => Enumerable.Range(Grid.Rows.Fixed, Math.Max(0, Grid.Rows.Count - Grid.Rows.Fixed)).Where(r => Grid.Rows[r].Visible).ToArray();
@@ -583,11 +602,12 @@ namespace C1.Win.C1FlexGrid
             return rowsPages * blocks.Count;
         }
 
+        // On this Mono the page bounds already leave the margins out.
         private RectangleF Area(PageSettings ps)
         {
-            var b = ps.Bounds; var m = ps.Margins;
+            var b = ps.Bounds;
             float headerH = HeaderFont.GetHeight() * 2 + 4, footerH = FooterFont.GetHeight() * 2 + 4;
-            return new RectangleF(m.Left, m.Top + headerH, b.Width - m.Left - m.Right, b.Height - m.Top - m.Bottom - headerH - footerH);
+            return new RectangleF(b.Left, b.Top + headerH, b.Width, b.Height - headerH - footerH);
         }
 
         private void PrintPage(object sender, PrintPageEventArgs e)
@@ -596,6 +616,10 @@ namespace C1.Win.C1FlexGrid
             if (_colBlocks == null || _row < 0) { _colBlocks = ColumnBlocks(area.Width); _row = 0; _colStart = 0; }
             PageNumber++;
             var g = e.Graphics;
+            // On this Mono's printer graphics text counts in points whatever the page unit (so a text
+            // in a layout rectangle, clipped to it, prints nothing): the page is drawn in points, scaled
+            // to the hundredths of an inch the layout counts in.
+            if (!((PrintDocument)sender).PrintController.IsPreview) { g.PageUnit = GraphicsUnit.Point; g.ScaleTransform(0.72f, 0.72f); }
             var rows = PrintRows();
             var block = _colBlocks[_colStart];
             float y = area.Top;
@@ -619,9 +643,9 @@ namespace C1.Win.C1FlexGrid
 
         private void DrawHeaderFooter(Graphics g, PageSettings ps, RectangleF area)
         {
-            var m = ps.Margins; var b = ps.Bounds;
-            var top = new RectangleF(m.Left, m.Top, area.Width, HeaderFont.GetHeight() * 2);
-            var bottom = new RectangleF(m.Left, b.Height - m.Bottom - FooterFont.GetHeight() * 2, area.Width, FooterFont.GetHeight() * 2);
+            var b = ps.Bounds;
+            var top = new RectangleF(b.Left, b.Top, area.Width, HeaderFont.GetHeight() * 2);
+            var bottom = new RectangleF(b.Left, b.Bottom - FooterFont.GetHeight() * 2, area.Width, FooterFont.GetHeight() * 2);
             DrawParts(g, Fill(Header), HeaderFont, top);
             DrawParts(g, Fill(Footer), FooterFont, bottom);
         }
