@@ -101,6 +101,7 @@ Public Class VorschauTests
     <Fact>
     Public Sub Preview_window_shows_the_pages()
         Ui.Run(Sub()
+                   Ui.Reset()
                    Rechnen()
                    Dim v As New Druckvorschau
                    v.anzeigen(fgÜ, fgKE, New C1FlexGrid, 1, 1)
@@ -108,6 +109,14 @@ Public Class VorschauTests
                    Ui.Pump()
                    Assert.Equal("Vorschau", v.Text)
                    Assert.Equal(2, v.Form2.PreviewPane.PageCount)
+                   ' the designer's ZoomMode Custom shows the first page at its size: its white left
+                   ' margin in the page view, no GDI+ error box
+                   Dim pane = v.Form2.PreviewPane
+                   Using bmp As New Drawing.Bitmap(pane.Width, pane.Height)
+                       pane.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, bmp.Width, bmp.Height))
+                       Assert.Equal(Drawing.Color.White.ToArgb(), bmp.GetPixel(bmp.Width \ 10, bmp.Height \ 2).ToArgb())
+                   End Using
+                   Assert.Empty(Ui.Messages)
                    v.Close()
                End Sub)
     End Sub

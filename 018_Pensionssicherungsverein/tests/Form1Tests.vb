@@ -154,4 +154,41 @@ Public Class Form1Tests
                    Assert.Contains("Seite 1 / 1", text)
                End Sub)
     End Sub
+
+    ' Share of white pixels in what the preview's page view shows (its page).
+    Private Shared Function Weiß(pane As Control) As Double
+        Using bmp As New Bitmap(pane.Width, pane.Height)
+            pane.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+            Dim n = 0
+            For x = 0 To bmp.Width - 1 Step 8
+                For y = 0 To bmp.Height - 1 Step 8
+                    If bmp.GetPixel(x, y).ToArgb() = Color.White.ToArgb() Then n += 1
+                Next
+            Next
+            Return n / (((bmp.Width + 7) \ 8) * ((bmp.Height + 7) \ 8))
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Print_in_the_preview_prints_the_table_and_keeps_the_page_shown()
+        Dim since = Date.Now
+        Ui.Run(Sub()
+                   Dim f = Start("100", "31.12.")
+                   f.Berechnen.PerformClick()
+                   Ui.PrintAnswer = DialogResult.OK
+                   Ui.Shows(Of Druckvorschau)(AddressOf f.p.PerformClick, Sub(d)
+                                                                              Dim pane = d.Form2.PreviewPane
+                                                                              Dim vorher = Weiß(pane)
+                                                                              Assert.True(vorher > 0.2)
+                                                                              d.Form2.ToolBars.File.Print.PerformClick()
+                                                                              Ui.Pump()
+                                                                              Assert.Equal(vorher, Weiß(pane))
+                                                                          End Sub, Sub(d) d.Close())
+                   Assert.Single(Ui.Dialogs)
+               End Sub)
+        Dim text = Ui.Printed(since, "Beiträge zu Pensionssicherungsvereinen")
+        Assert.NotNull(text)
+        Assert.Contains("1.045,96", text)
+        Assert.Contains("Seite 1 / 1", text)
+    End Sub
 End Class

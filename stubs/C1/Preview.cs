@@ -344,7 +344,7 @@ namespace C1.C1Preview
             PrintDocument.QueryPageSettings += (s, e) => e.PageSettings.Landscape = PageLayout.PageSettings.Landscape;
             PrintDocument.PrintPage += (s, e) =>
             {
-                if (_printed.Count > 0) Draw(e.Graphics, _printed[_next]);
+                if (_printed.Count > 0) Draw(e.Graphics, _printed[_next], !PrintDocument.PrintController.IsPreview);
                 _next++;
                 e.HasMorePages = _next < _printed.Count;
             };
@@ -375,11 +375,14 @@ namespace C1.C1Preview
             DocumentChanged?.Invoke(this, EventArgs.Empty);
         }
 
-        internal static void Draw(Graphics g, C1Page page)
+        internal static void Draw(Graphics g, C1Page page, bool printer)
         {
-            // drawn in device pixels: Mono's graphics mis-place text in point units
-            g.PageUnit = GraphicsUnit.Pixel;
-            float kx = g.DpiX / 72f, ky = g.DpiY / 72f;
+            // drawn in device pixels: Mono's graphics mis-place text in point units; its printer graphics
+            // count text in points whatever the page unit, so there the page is drawn in points scaled
+            // to the 1/96 inch of the preview's pixels
+            g.PageUnit = printer ? GraphicsUnit.Point : GraphicsUnit.Pixel;
+            if (printer) g.ScaleTransform(0.75f, 0.75f);
+            float kx = printer ? 96 / 72f : g.DpiX / 72f, ky = printer ? 96 / 72f : g.DpiY / 72f;
             foreach (var op in page.Ops)
             {
                 if (op.Line != null)
@@ -614,7 +617,8 @@ namespace C1.Win.C1Preview
     public class C1PreviewPane : PrintPreviewControl, ISupportInitialize
     {
         private C1PrintDocument _doc;
-        public C1PreviewPane() { AutoZoom = true; Columns = 1; Rows = 1; }
+        // the zoom starts at 1 (Mono's starts at 0, which ZoomMode Custom would show as a 0 x 0 page)
+        public C1PreviewPane() { Zoom = 1; AutoZoom = true; Columns = 1; Rows = 1; }
         public new C1PrintDocument Document
         {
             get => _doc;
@@ -728,11 +732,13 @@ namespace C1.Win.C1Preview
         }
         private void Zoom(double factor) => PreviewPane.ZoomFactor = PreviewPane.Zoom * factor;
 
+        // through a standard print controller: the page view leaves its own preview controller in the
+        // document, which would print into it and drop the pages shown
         private void Print()
         {
             var doc = PreviewPane.Document; if (doc == null) return;
             using (var d = new PrintDialog { Document = doc.PrintDocument, UseEXDialog = true })
-                if (d.ShowDialog(this) == DialogResult.OK) doc.PrintDocument.Print();
+                if (d.ShowDialog(this) == DialogResult.OK) { doc.PrintDocument.PrintController = new StandardPrintController(); doc.PrintDocument.Print(); }
         }
 
         private void Export()
