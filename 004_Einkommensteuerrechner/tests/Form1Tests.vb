@@ -96,7 +96,6 @@ Public Class Form1Tests
                    Assert.Equal(0, f.fg.Rows(2).Height)
                End Sub)
         Dim text = Ui.Printed(since, "Einkommensteuerrechner")
-        Assert.NotNull(text)
         Assert.Contains("zu versteuerndes Einkommen", text)
         Assert.Contains("12.636,00 €", text)
     End Sub

@@ -73,7 +73,6 @@ Public Class Form1Tests
                End Sub)
         Assert.True(pressed)
         Dim text = Ui.Printed(since, "Gebührenrechnung - Verbindliche Auskunft")
-        Assert.NotNull(text)
         ' the table's last row: 3.536 € at 500.000 €
         Assert.Contains("500.000,00", text)
         Assert.Contains("3.536,00", text)

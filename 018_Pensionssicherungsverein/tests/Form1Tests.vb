@@ -187,7 +187,6 @@ Public Class Form1Tests
                    Assert.Single(Ui.Dialogs)
                End Sub)
         Dim text = Ui.Printed(since, "Beiträge zu Pensionssicherungsvereinen")
-        Assert.NotNull(text)
         Assert.Contains("1.045,96", text)
         Assert.Contains("Seite 1 / 1", text)
     End Sub

@@ -295,7 +295,7 @@ Public NotInheritable Class Ui
     ''' <summary>
     ''' The text (pdftotext) of a PDF that the default printer (stubs/printer.sh: cups-pdf, into ~/PDF)
     ''' wrote since the time given and that holds the text looked for; waits up to 60 s for it, else
-    ''' Nothing. The queue may be shared: every PDF written since is read.
+    ''' gives "". The queue may be shared: every PDF written since is read.
     ''' </summary>
     Public Shared Function Printed(since As Date, text As String) As String
         Dim folder = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
@@ -308,7 +308,7 @@ Public NotInheritable Class Ui
                 p.WaitForExit()
                 If t.Contains(text) Then Return t
             Next
-            If Date.Now > bis Then Return Nothing
+            If Date.Now > bis Then Return ""
             Thread.Sleep(500)
         Loop
     End Function
