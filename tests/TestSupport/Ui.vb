@@ -293,7 +293,7 @@ Public NotInheritable Class Ui
     End Function
 
     ''' <summary>
-    ''' The text (pdftotext) of a PDF that the default printer (stubs/printer.sh: cups-pdf, into ~/PDF)
+    ''' The text (PdfText) of a PDF that the default printer (stubs/printer.sh: cups-pdf, into ~/PDF)
     ''' wrote since the time given and that holds the text looked for; waits up to 60 s for it, else
     ''' gives "". The queue may be shared: every PDF written since is read.
     ''' </summary>
@@ -303,13 +303,39 @@ Public NotInheritable Class Ui
         Do
             For Each file In If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "*.pdf"), {})
                 If IO.File.GetLastWriteTime(file) < since Then Continue For
-                Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Dim t = p.StandardOutput.ReadToEnd()
-                p.WaitForExit()
+                Dim t = PdfText(file)
                 If t.Contains(text) Then Return t
             Next
             If Date.Now > bis Then Return ""
             Thread.Sleep(500)
         Loop
+    End Function
+
+    ''' <summary>
+    ''' The text a printed PDF shows: the strings of the text operators (Tj, TJ) in its compressed
+    ''' streams, one line per operator. The printer's PDF keeps the Windows-1252 codes of the text.
+    ''' </summary>
+    Private Shared Function PdfText(file As String) As String
+        Dim data = IO.File.ReadAllBytes(file)
+        Dim latin = Text.Encoding.GetEncoding(28591)
+        Dim sb As New Text.StringBuilder
+        For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(latin.GetString(data), "stream\r?\n")
+            Dim start = m.Index + m.Length + 2 ' after the zlib header
+            Dim t As String
+            Try
+                Using r As New IO.StreamReader(New IO.Compression.DeflateStream(New IO.MemoryStream(data, start, data.Length - start), IO.Compression.CompressionMode.Decompress), latin)
+                    t = r.ReadToEnd()
+                End Using
+            Catch
+                Continue For
+            End Try
+            For Each op As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(t, "\[(.*?)\]\s*TJ|\((?:\\.|[^\\)])*\)\s*Tj")
+                For Each str As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(op.Value, "\(((?:\\.|[^\\)])*)\)")
+                    sb.Append(Text.RegularExpressions.Regex.Replace(str.Groups(1).Value, "\\([0-7]{1,3}|.)", Function(e) If(Char.IsDigit(e.Groups(1).Value(0)), ChrW(Convert.ToInt32(e.Groups(1).Value, 8)).ToString(), e.Groups(1).Value)))
+                Next
+                sb.AppendLine()
+            Next
+        Next
+        Return Text.Encoding.GetEncoding(1252).GetString(latin.GetBytes(sb.ToString()))
     End Function
 End Class
