@@ -80,6 +80,8 @@ Public Class Form1Tests
                    f.Combo2.SelectedIndex = 1
                    f.fgK(2, 3) = 2.5
                    f.Notiz.Text = "Notiz 1"
+                   ' a due date without its amount: the saved grid keeps its empty amount column
+                   f.fgF(1, 1) = #12/31/2029#
                    Ui.Files.Enqueue(datei)
                    f.SpeichernUnterToolStripMenuItem1.PerformClick()
                    Assert.True(File.Exists(datei))
@@ -93,6 +95,8 @@ Public Class Form1Tests
                    Assert.Equal(1, f.Combo2.SelectedIndex)
                    Assert.Equal(2.5, CDbl(f.fgK(2, 3)))
                    Assert.Equal("Notiz 1", f.Notiz.Text)
+                   Assert.Equal(#12/31/2029#, CDate(f.fgF(1, 1)))
+                   Assert.Equal(datei, f.TTs.Text)
                    f.Berechnen.PerformClick()
                    f.p.PerformClick()
                    Assert.Single(Ui.PreviewPages)

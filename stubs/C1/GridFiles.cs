@@ -101,9 +101,9 @@ namespace C1.Win.C1FlexGrid
                 foreach (int c in cols)
                 {
                     var v = g.GetData(r, c);
+                    var cell = xr.CreateCell(ci); // every cell, empty ones too: the sheet keeps the grid's rows and columns
                     if (v != null)
                     {
-                        var cell = xr.CreateCell(ci);
                         string nf = g.FormatOf(r, c);
                         switch (v)
                         {
