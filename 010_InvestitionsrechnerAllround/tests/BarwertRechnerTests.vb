@@ -203,6 +203,21 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
+    Public Sub Vorgang_typed_into_its_cell_fills_the_template_defaults()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' the first key opens the cell's editable list, the others go to it; the next cell commits it
+                   f.fgB.Select(1, 2)
+                   Ui.Type(f.fgB, "A")
+                   Ui.Type(f.fgB.Editor, "nschaffungskosten")
+                   f.fgB.Select(1, 3)
+                   Assert.Equal("Anschaffungskosten", f.fgB(1, 2))
+                   ' the line of "Allgemeine Investitionen": Einmalig, a payment, 0 % GuV
+                   Assert.Equal({"Einmalig", "True", "0"}, {CStr(f.fgB(1, 4)), CStr(f.fgB(1, 7)), CStr(f.fgB(1, 8))})
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Template_editor_edits_a_table_and_deletes_one()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -1196,12 +1196,12 @@ namespace C1.Win.C1FlexGrid
         {
             base.OnKeyPress(e);
             if (e.Handled || char.IsControl(e.KeyChar) || _row < Rows.Fixed || _col < Cols.Fixed) return;
-            if (StartEditing(_row, _col) && _editor is TextBox tb)
+            if (StartEditing(_row, _col) && (_editor is TextBox || _editor is ComboBox cb && cb.DropDownStyle == ComboBoxStyle.DropDown))
             {
                 var ka = new KeyPressEditEventArgs(_row, _col, e.KeyChar);
                 OnKeyPressEdit(ka);
-                if (!ka.Handled) { tb.Text = ka.KeyChar.ToString(); tb.SelectionStart = tb.Text.Length; }
-                else tb.Text = "";
+                _editor.Text = ka.Handled ? "" : ka.KeyChar.ToString();
+                if (_editor is TextBox tb) tb.SelectionStart = tb.Text.Length; else ((ComboBox)_editor).SelectionStart = _editor.Text.Length;
             }
             e.Handled = true;
         }
