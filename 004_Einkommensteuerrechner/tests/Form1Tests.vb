@@ -125,9 +125,9 @@ Public Class Form1Tests
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fg.Rows.Fixed)
                    Dim back = Ui.ReadExcel(file)
-                   Dim texte = Enumerable.Range(0, back.Rows.Count).Select(Function(r) CStr(back(r, 1))).ToList()
+                   Dim texte = Enumerable.Range(0, back.Rows.Count).Select(Function(r) CStr(back(r, 0))).ToList()
                    Assert.Contains("zu versteuerndes Einkommen", texte)
-                   Assert.Equal("12.636,00 €", CStr(back(texte.LastIndexOf("Einkommensteuer"), 2)))
+                   Assert.Equal("12.636,00 €", CStr(back(texte.LastIndexOf("Einkommensteuer"), 1)))
                End Sub)
     End Sub
 

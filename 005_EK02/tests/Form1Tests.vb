@@ -203,8 +203,8 @@ Public Class Form1Tests
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Dim back = Ui.ReadExcel(file)
                    Assert.Equal(13, back.Rows.Count)
-                   Assert.Equal("Bilanzsansatz", back(0, 2))
-                   Assert.Equal(57158.76, CDbl(back(1, 2)), 2)
+                   Assert.Equal("Bilanzsansatz", back(0, 1))
+                   Assert.Equal(57158.76, CDbl(back(1, 1)), 2)
                End Sub)
     End Sub
 

@@ -60,8 +60,8 @@ Public Class Form1Tests
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fg2.Rows.Fixed)
                    Dim back = Ui.ReadExcel(xls)
-                   Assert.Equal("Unternehmenswert", back(23, 0))
-                   Assert.Equal(CDbl(f.fg2(23, 1)), CDbl(back(23, 1)), 2)
+                   ' the fixed label column is not written (no IncludeFixedCells): the figures start in column A
+                   Assert.Equal(CDbl(f.fg2(23, 1)), CDbl(back(23, 0)), 2)
                End Sub)
     End Sub
 

@@ -89,9 +89,9 @@ Public Class Form1Tests
                    Assert.Equal(1, f.fg.Rows.Fixed)
                    Dim back = Ui.ReadExcel(file)
                    Assert.Equal(f.fg.Rows.Count, back.Rows.Count)
-                   Assert.Equal("Gebühr  €", back(0, 2))
+                   Assert.Equal("Gebühr  €", back(0, 1))
                    Dim last = f.fg.Rows.Count - 1
-                   Assert.Equal(CDbl(f.fg(last, 2)), back(last, 2))
+                   Assert.Equal(CDbl(f.fg(last, 2)), back(last, 1))
                End Sub)
     End Sub
 

@@ -325,10 +325,9 @@ Public Class BarwertRechnerTests
                    ' Mono hands no document to the desktop's opener (README): the export's own message
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fgEff.Rows.Fixed)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
-                   Assert.Equal("kum. Barwert", back(0, 9))
-                   Assert.Equal(140.31, Math.Round(CDbl(back(3, 9)), 2))
+                   Dim back = Ui.ReadExcel(file)
+                   Assert.Equal("kum. Barwert", back(0, 8))
+                   Assert.Equal(140.31, Math.Round(CDbl(back(3, 8)), 2))
                End Sub)
     End Sub
 

@@ -85,8 +85,8 @@ Public Class Form1Tests
                                     Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                                     Assert.Equal(1, d.fg5.Rows.Fixed)
                                     Dim back = Ui.ReadExcel(xls)
-                                    Assert.Equal("Investitonsabzugsbetrag § 7g(1)", back(18, 0))
-                                    Assert.Equal(-20000.0, back(18, 1))
+                                    ' the fixed label column is not written (no IncludeFixedCells): the figures start in column A
+                                    Assert.Equal(-20000.0, back(18, 0))
 
                                     Ui.Reset()
                                     d.Export.PerformClick()

@@ -149,8 +149,8 @@ Public Class Form1Tests
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Assert.Equal(1, f.fgR.Rows.Fixed)
                    Dim back = Ui.ReadExcel(file)
-                   Assert.Equal("Höhe der Zuwendung", back(4, 1))
-                   Assert.Equal(2410.0, back(5, 2))
+                   Assert.Equal("Höhe der Zuwendung", back(4, 0))
+                   Assert.Equal(2410.0, back(5, 1))
                End Sub)
     End Sub
 

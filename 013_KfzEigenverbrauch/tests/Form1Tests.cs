@@ -189,7 +189,7 @@ public class Form1Tests
             // Mono hands no document to the desktop's opener (README): the program's own message
             Assert.StartsWith("Fehler: ", f.TTs.Text);
             var back = Ui.ReadExcel(ergebnis);
-            Assert.Equal(3600.0, back[2, 2]);                            // 1 % × 30.000 × 12
+            Assert.Equal(3600.0, back[1, 2]);                            // 1 % × 30.000 × 12 (the fixed header row is not written)
             f.EingabedatenToolStripMenuItem1.PerformClick();
             back.LoadExcel(eingabe);
             Assert.Equal("30000 €", back[2, 2]);

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Leasing
 
 ''' <summary>Leasing_Kurzform, Leasing_Detail and Leasing_Rate, opened as the launcher's default instances.</summary>
@@ -71,9 +70,7 @@ Public Class KurzformDetailRateTests
                    Assert.Equal(48, CInt(f.Ratenzahl.Value))
                    KurzInput(f)
                    Dim xls = Form1Tests.DruckenExportieren(f.p, f.ToolStripExcel, f.PDF_Export)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
-                   Assert.Equal("Betrag", back(0, 3))
+                   Assert.Equal("Betrag", Ui.ReadExcel(xls)(0, 2))
                    IO.File.Delete(file)
                End Sub)
     End Sub

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports C1.Win.C1FlexGrid
 Imports Leasing
 
 ''' <summary>RAP_Leasing and Mindestrabatt, opened as the launcher's default instances.</summary>
@@ -109,10 +108,9 @@ Public Class RapMindestrabattTests
                    f.PDF_Export.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the exports' own messages
                    Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
-                   Assert.Equal("Auflösung", back(0, 3))
-                   Assert.Equal(240.0, CDbl(back(1, 3)))
+                   Dim back = Ui.ReadExcel(xls)
+                   Assert.Equal("Auflösung", back(0, 2))
+                   Assert.Equal(240.0, CDbl(back(1, 2)))
                    Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
                End Sub)
     End Sub
@@ -190,9 +188,7 @@ Public Class RapMindestrabattTests
                    MrInput(f)
                    f.Combo5.SelectedIndex = 2
                    Dim xls = Form1Tests.DruckenExportieren(f.p, f.ToolStripExcel, f.PDF_Export)
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(xls)
-                   Assert.Equal(f.fg_B.Rows.Count, back.Rows.Count)
+                   Assert.Equal(f.fg_B.Rows.Count, Ui.ReadExcel(xls).Rows.Count)
                    IO.File.Delete(file) : IO.File.Delete(Path.Combine(Path.GetDirectoryName(file), "Kredit_HMRBmr"))
                End Sub)
     End Sub

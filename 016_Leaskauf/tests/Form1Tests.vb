@@ -342,7 +342,7 @@ Public Class Form1Tests
                                  ' Mono hands no document to the desktop's opener (README): the program's own message
                                  Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                                  Dim back = Ui.ReadExcel(xls)
-                                 Assert.Contains("Vorteil Leasing", Enumerable.Range(0, back.Rows.Count).Select(Function(r) CStr(back(r, 1))))
+                                 Assert.Contains("Vorteil Leasing", Enumerable.Range(0, back.Rows.Count).Select(Function(r) CStr(back(r, 0))))
                                  Ui.Reset()
                                  Using OhneUeberschrift()
                                      d.PDF_Export.PerformClick()

@@ -84,7 +84,7 @@ Public Class BarwertZeitrenteFileTests
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Assert.Equal(3, Überschriften)
                    Dim back = Ui.ReadExcel(xls)
-                   Assert.Equal("Bewertungsstichtag", CStr(back(1, 1)))
+                   Assert.Equal("Bewertungsstichtag", CStr(back(1, 0)))
                End Sub)
     End Sub
 

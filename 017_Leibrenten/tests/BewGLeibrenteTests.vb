@@ -80,7 +80,7 @@ Public Class BewGLeibrenteTests
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
-                   Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 1)))
+                   Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 0)))
                End Sub)
     End Sub
 End Class

@@ -158,15 +158,24 @@ Public Class SterbetafelTests
                                 Dim back = Ui.ReadExcel(xls)
                                 Assert.Equal(70.0, CDbl(back(71, 0)))
                                 Assert.Equal(81459.0, CDbl(back(71, 2)))
+                                ' the sheet as the import's notice asks for it: men in column A, women in column B, no headings, age 0 first
+                                Dim tafel = Ui.TestFile("Import.xls")
+                                Dim wb As New C1.C1Excel.C1XLBook()
+                                For r = 1 To back.Rows.Count - 1
+                                    wb.Sheets(0)(r - 1, 0).Value = back(r, 1)
+                                    wb.Sheets(0)(r - 1, 1).Value = back(r, 2)
+                                Next
+                                wb.Save(tafel)
                                 ' the import (its notice answered OK) fills a new slot, which asks for a name
                                 Ui.Messages.Clear()
                                 Ui.Answer = DialogResult.OK
-                                Ui.Files.Enqueue(xls)
+                                Ui.Files.Enqueue(tafel)
                                 d.ToolStripButton1.PerformClick()
                                 Assert.StartsWith("Es muss eine Excel 97-2003- Arbeitsmappe importiert werden.", Ui.Messages.Single())
                                 Assert.Equal(16, d.Combo1.SelectedIndex)
                                 Assert.Equal({0, 115}, {CInt(d.fgSt(1, 0)), CInt(d.fgSt(116, 0))})   ' ages 0 to 115
-                                Assert.Equal(81459.0, CDbl(d.fgSt(71, 2)))
+                                Assert.Equal({100000.0, 100000.0}, {CDbl(d.fgSt(1, 1)), CDbl(d.fgSt(1, 2))})
+                                Assert.Equal({CDbl(back(71, 1)), 81459.0}, {CDbl(d.fgSt(71, 1)), CDbl(d.fgSt(71, 2))})
                                 Assert.Equal("Sie müssen einen Namen für die Sterbetafel eingeben.", d.TTs.Text)
                                 d.Combo1.Text = "Import"
                                 d.ToolStripButtonSpeichern.PerformClick()
@@ -192,11 +201,11 @@ Public Class SterbetafelTests
                             End Sub))
     End Sub
 
-    ''' <summary>Survivors at an age in the shipped G_Tafel_M.xls: row 1 birth years, row age + 2.</summary>
+    ''' <summary>Survivors at an age in the shipped G_Tafel_M.xls: row 0 birth years, row age + 1.</summary>
     Private Shared Function GTafel(jahr As Integer, alter As Integer) As Double
         Dim g = Ui.ReadExcel(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "G_Tafel_M.xls"))
-        For c = 2 To g.Cols.Count - 1
-            If CInt(g(1, c)) = jahr Then Return CDbl(g(alter + 2, c))
+        For c = 1 To g.Cols.Count - 1
+            If CInt(g(0, c)) = jahr Then Return CDbl(g(alter + 1, c))
         Next
         Return -1
     End Function

@@ -154,7 +154,7 @@ Public Class LeibrenteTests
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.Equal(2, Ui.PreviewPages.Count)
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export, f.BerechnungstableauToolStripMenuItem2)
-                   Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 1)))
+                   Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 0)))
                End Sub)
     End Sub
 

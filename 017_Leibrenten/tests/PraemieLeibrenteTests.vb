@@ -132,8 +132,8 @@ Public Class PraemieLeibrenteTests
                    Assert.All(Ui.PreviewPages, Sub(n) Assert.True(n >= 1))
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Dim back = Ui.ReadExcel(xls)
-                   Assert.Equal("Prämie einer Leibrentenversicherung", CStr(back(0, 1)).Trim())
-                   Assert.Equal("923,03 €", CStr(back(back.Rows.Count - 1, 2)))
+                   Assert.Equal("Prämie einer Leibrentenversicherung", CStr(back(0, 0)).Trim())
+                   Assert.Equal("923,03 €", CStr(back(back.Rows.Count - 1, 1)))
                End Sub)
     End Sub
 

@@ -134,10 +134,10 @@ Public Class PraemieTodesfallFileTests
                    Assert.True(Ui.PreviewPages.All(Function(n) n >= 1))
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Dim back = Ui.ReadExcel(xls)
-                   Assert.Equal("Prämie einer Todesfall-/Risikoversicherung ", CStr(back(0, 1)))
+                   Assert.Equal("Prämie einer Todesfall-/Risikoversicherung ", CStr(back(0, 0)))
                    Dim letzte = back.Rows.Count - 1
-                   Assert.Equal("Prämie incl. Inkassokosten", CStr(back(letzte, 1)))
-                   Assert.Equal("403,75 €", CStr(back(letzte, 2)))
+                   Assert.Equal("Prämie incl. Inkassokosten", CStr(back(letzte, 0)))
+                   Assert.Equal("403,75 €", CStr(back(letzte, 1)))
                    Assert.Equal(4, Überschriften)
                End Sub)
     End Sub

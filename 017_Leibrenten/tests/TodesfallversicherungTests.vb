@@ -74,7 +74,7 @@ Public Class TodesfallversicherungTests
                    Assert.Equal("Print", Ui.Dialogs.Last())
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export)
                    Dim x = Ui.ReadExcel(xls)
-                   Assert.Equal("Barwert einer Todesfall-/Risikoversicherung", CStr(x(0, 1)).Trim())
+                   Assert.Equal("Barwert einer Todesfall-/Risikoversicherung", CStr(x(0, 0)).Trim())
                End Sub)
     End Sub
 

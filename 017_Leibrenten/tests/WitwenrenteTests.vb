@@ -119,7 +119,7 @@ Public Class WitwenrenteTests
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export, f.BerechnungstableauToolStripMenuItem2)
-                   Assert.Equal("Barwert einer Witwenrente", CStr(Ui.ReadExcel(xls)(0, 1)))
+                   Assert.Equal("Barwert einer Witwenrente", CStr(Ui.ReadExcel(xls)(0, 0)))
                End Sub)
     End Sub
 

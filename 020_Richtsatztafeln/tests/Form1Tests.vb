@@ -287,7 +287,7 @@ Public Class Form1Tests
                    ' Mono hands no document to the desktop's opener (README): the program's own message
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
                    Dim back = Ui.ReadExcel(xls)
-                   Assert.Equal("Wirtschaftlicher Umsatz", back(4, 2))
+                   Assert.Equal("Wirtschaftlicher Umsatz", back(4, 1))
                    Assert.Equal(1, f.fg6.Rows.Fixed)
                    Ui.Reset()
                    Headline("")

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports C1.Win.C1FlexGrid
 Imports StBRechnungen
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -295,12 +294,11 @@ Public Class Form3Tests
                    f.ToolStripExcel.PerformClick()
                    ' Mono hands no document to the desktop's opener (README): the program's own message
                    Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
-                   Dim back As New C1FlexGrid()
-                   back.LoadExcel(file)
+                   Dim back = Ui.ReadExcel(file)
                    ' the export grid is the invoice one row down: header in row 1, item in row 2
-                   Assert.Equal("Tätigkeit", back(1, 9))
-                   Assert.Equal(178.5, N(back(2, 14)), 2)
-                   Assert.Equal(212.415, N(back(29, 14)), 3)
+                   Assert.Equal("Tätigkeit", back(1, 8))
+                   Assert.Equal(178.5, N(back(2, 13)), 2)
+                   Assert.Equal(212.415, N(back(29, 13)), 3)
                End Sub)
     End Sub
 

@@ -88,8 +88,8 @@ Public Class Form1Tests
                                     Assert.Equal({"Fehler: Access denied", "Es ist bereits eine Datei mit gleichem Namen geöffnet !"}, Ui.Messages.ToArray())
                                 End Sub)
                    Dim back = Ui.ReadExcel(xls)
-                   Assert.Equal("Vorst.-Korrektur", back(0, 9))
-                   Assert.Equal(-80.0, CDbl(back(25, 9)))
+                   Assert.Equal("Vorst.-Korrektur", back(0, 8))
+                   Assert.Equal(-80.0, CDbl(back(25, 8)))
                    Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
                    ' the Drucken menu of Form1 previews the same table
                    Ui.PreviewPages.Clear()

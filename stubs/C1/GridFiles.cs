@@ -1,6 +1,7 @@
 // Stand-in for the ComponentOne grid's file support: text (comma or tab separated), .xls through NPOI,
 // and the stand-in's own binary and XML formats. A grid is saved whole (every row and column, fixed
-// ones included) and loading gives it back in the same shape.
+// ones included) and loading gives it back in the same shape; in an .xls sheet the fixed cells take part
+// only with FileFlags.IncludeFixedCells, else the sheet holds the grid's scrollable cells.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -26,11 +27,15 @@ namespace C1.Win.C1FlexGrid
             return v == null ? "" : Convert.ToString(v, CultureInfo.CurrentCulture);
         }
 
-        private static void Resize(C1FlexGrid g, int rows, int cols)
+        // the first row and column an .xls sheet holds: the fixed cells only with IncludeFixedCells
+        private static int FirstRow(C1FlexGrid g, FileFlags f) => (f & FileFlags.IncludeFixedCells) != 0 ? 0 : g.Rows.Fixed;
+        private static int FirstCol(C1FlexGrid g, FileFlags f) => (f & FileFlags.IncludeFixedCells) != 0 ? 0 : g.Cols.Fixed;
+
+        private static void Resize(C1FlexGrid g, int rows, int cols, int r0 = 0, int c0 = 0)
         {
             g.Rows.Count = Math.Max(rows, g.Rows.Fixed);
             g.Cols.Count = Math.Max(cols, g.Cols.Fixed);
-            g.Clear(ClearFlags.Content);
+            if (g.Rows.Count > r0 && g.Cols.Count > c0) g.Clear(ClearFlags.Content, r0, c0, g.Rows.Count - 1, g.Cols.Count - 1);
         }
 
         // ---- text
@@ -91,9 +96,9 @@ namespace C1.Win.C1FlexGrid
                 if (!styles.TryGetValue(nf, out var st)) { st = wb.CreateCellStyle(); st.DataFormat = fmt.GetFormat(nf); styles[nf] = st; }
                 return st;
             }
-            int ri = 0;
-            var cols = ColsOf(g, f).ToArray();
-            foreach (int r in RowsOf(g, f))
+            int ri = 0, r0 = FirstRow(g, f), c0 = FirstCol(g, f);
+            var cols = ColsOf(g, f).Where(c => c >= c0).ToArray();
+            foreach (int r in RowsOf(g, f).Where(r => r >= r0))
             {
                 var xr = sh.CreateRow(ri);
                 if (g.Rows[r].Height == 0) xr.ZeroHeight = true; // a hidden row (height 0) stays hidden
@@ -123,7 +128,7 @@ namespace C1.Win.C1FlexGrid
             for (int i = 0; i < cols.Length; i++) sh.SetColumnWidth(i, Math.Min(255 * 256, Math.Max(1, g.Cols[cols[i]].WidthDisplay) * 256 / 7));
             if ((f & FileFlags.SaveMergedRanges) != 0)
                 foreach (CellRange m in g.MergedRanges)
-                    if (!m.IsSingleCell) sh.AddMergedRegion(new CellRangeAddress(m.TopRow, m.BottomRow, m.LeftCol, m.RightCol));
+                    if (!m.IsSingleCell && m.TopRow >= r0 && m.LeftCol >= c0) sh.AddMergedRegion(new CellRangeAddress(m.TopRow - r0, m.BottomRow - r0, m.LeftCol - c0, m.RightCol - c0));
             using (var fs = new FileStream(file, FileMode.Create, FileAccess.Write)) wb.Write(fs);
         }
 
@@ -135,17 +140,18 @@ namespace C1.Win.C1FlexGrid
             int rows = sh.LastRowNum + 1, cols = 0;
             if (sh.PhysicalNumberOfRows == 0) rows = 0;
             for (int r = 0; r < rows; r++) { var xr = sh.GetRow(r); if (xr != null) cols = Math.Max(cols, xr.LastCellNum); }
-            Resize(g, rows, cols);
+            int r0 = FirstRow(g, f), c0 = FirstCol(g, f);
+            Resize(g, rows + r0, cols + c0, r0, c0);
             for (int r = 0; r < rows; r++)
             {
                 var xr = sh.GetRow(r);
                 if (xr == null) continue;
-                if (xr.ZeroHeight) g.Rows[r].Height = 0; else if (g.Rows[r].Height == 0) g.Rows[r].Height = -1;
+                if (xr.ZeroHeight) g.Rows[r + r0].Height = 0; else if (g.Rows[r + r0].Height == 0) g.Rows[r + r0].Height = -1;
                 for (int c = 0; c < xr.LastCellNum; c++)
                 {
                     var cell = xr.GetCell(c);
                     var v = CellValue(cell);
-                    if (v != null) g.SetData(r, c, v);
+                    if (v != null) g.SetData(r + r0, c + c0, v);
                 }
             }
         }

@@ -209,7 +209,7 @@ Public NotInheritable Class Ui
     ''' <summary>The grid of an .xls file a job wrote, read back. Call inside Run.</summary>
     Public Shared Function ReadExcel(file As String) As C1.Win.C1FlexGrid.C1FlexGrid
         Dim back As New C1.Win.C1FlexGrid.C1FlexGrid()
-        back.LoadExcel(file)
+        back.LoadExcel(file, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
         Return back
     End Function
 
