@@ -68,7 +68,9 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Start()
                    f.r2.Checked = True
-                   f.EK02.Text = "1000000"
+                   ' typed: the box's MaxLength of 3 binds no number box
+                   f.EK02.Clear()
+                   Ui.Type(f.EK02, "1000000")
                    f.Berechnen.PerformClick()
                    ' 11 balance dates 31.12.2007 to 31.12.2017
                    Assert.Equal(12, f.fgE.Rows.Count)

@@ -13,7 +13,8 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Start()
                    f.Combo1.SelectedIndex = 0
-                   f.Wert.Text = "750000"
+                   ' typed: the box's MaxLength of 3 binds no number box
+                   Ui.Type(f.Wert, "750000")
                    ' GKG table from 01.08.2013: 3.536 € at 500.000, +180 € per 50.000 above
                    Assert.Equal("4.436,00 €", f.Label3.Text)
                    Assert.True(f.GroupBox3.Visible)

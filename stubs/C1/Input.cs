@@ -75,6 +75,7 @@ namespace C1.Win.C1Input
         private Type _dataType = typeof(string);
         private FormatTypeEnum _formatType = FormatTypeEnum.DefaultFormat;
         private bool _formatting;
+        private int _maxLength = 32767;
 
         public C1TextBox()
         {
@@ -86,7 +87,9 @@ namespace C1.Win.C1Input
             PreValidation = new PreValidation();
         }
 
-        public Type DataType { get => _dataType; set => _dataType = value ?? typeof(string); }
+        public Type DataType { get => _dataType; set { _dataType = value ?? typeof(string); MaxLength = _maxLength; } }
+        // the limit binds text (string) boxes only: the designers give number boxes MaxLength 3 or 8, which amounts outgrow
+        public override int MaxLength { get => _maxLength; set { _maxLength = value; base.MaxLength = _dataType == typeof(string) ? value : 32767; } }
         public FormatTypeEnum FormatType { get => _formatType; set => _formatType = value; }
         public string CustomFormat { get; set; } = "";
         public FormatInfo DisplayFormat { get; }
