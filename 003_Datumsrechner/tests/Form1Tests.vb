@@ -305,6 +305,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Year_box_of_the_retention_periods_takes_no_letter()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 3
+                   f.JahrV.Value = 2026
+                   f.JahrV.SelectAll()
+                   Ui.Type(f.JahrV, "x")
+                   Assert.Equal("2026", f.JahrV.Text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Year_calendar_with_tax_dates_chosen_and_saved()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -215,6 +215,16 @@ namespace C1.Win.C1Input
             ValueChanged?.Invoke(this, e);
         }
 
+        protected override void OnKeyPress(KeyPressEventArgs e)
+        {
+            // with NumericInput a number box takes digits, the decimal separator, the sign and control keys only
+            var tc = Type.GetTypeCode(_dataType);
+            char c = e.KeyChar;
+            if (NumericInput && tc >= TypeCode.SByte && tc <= TypeCode.Decimal && !char.IsDigit(c) && !char.IsControl(c) && c != '-' && c != '+'
+                && c.ToString() != CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) e.Handled = true;
+            base.OnKeyPress(e);
+        }
+
         protected override void OnLeave(EventArgs e)
         {
             // as the real control, the value is shown in its display format once the box loses focus
