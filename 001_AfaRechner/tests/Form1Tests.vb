@@ -135,6 +135,27 @@ Partial Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Impossible_purchase_date_keeps_its_box_when_another_is_clicked()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.ToolStripButtonNeu.PerformClick()
+                   f.AD_Datum.Focus()
+                   f.AD_Datum.SelectAll()
+                   Ui.Type(f.AD_Datum, "15.03.202410000")
+                   ' a click on the cost box: focus first, then validation, as Mono does it
+                   f.AK.Focus()
+                   Ui.Pump()
+                   Assert.Equal({"15.03.202410000 ist kein gültiges Datum."}, Ui.Messages.ToArray())
+                   Assert.True(f.AD_Datum.Focused)
+                   Ui.Type(f.AD_Datum, "15.03.2024")
+                   f.AK.Focus()
+                   Ui.Pump()
+                   Assert.True(f.AK.Focused)
+                   Assert.Single(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Degressive_rate_is_capped_by_the_year_of_acquisition()
         Ui.Run(Sub()
                    Dim f = Start()

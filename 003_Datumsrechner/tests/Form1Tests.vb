@@ -71,6 +71,27 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Appeal_deadline_date_box_keeps_the_focus_until_its_date_is_valid()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 0
+                   f.combo7.SelectedIndex = 0
+                   f.ZustDat.Value = Nothing
+                   Ui.Type(f.ZustDat, "31.02.2024")
+                   Ui.Press(f.ZustDat, Keys.Tab)
+                   Assert.Equal({"31.02.2024 ist kein gültiges Datum."}, Ui.Messages.ToArray())
+                   Assert.True(f.ZustDat.Focused)
+                   ' the date, selected, is typed anew
+                   Ui.Type(f.ZustDat, "04.03.2024")
+                   Ui.Press(f.ZustDat, Keys.Tab)
+                   Assert.False(f.ZustDat.Focused)
+                   f.Button3.PerformClick()
+                   Assert.Equal("08.04.2024", f.FE_Datum.Text)
+                   Assert.Single(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Maternity_protection_and_parental_leave()
         Ui.Run(Sub()
                    Dim f = Start()

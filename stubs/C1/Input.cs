@@ -76,6 +76,7 @@ namespace C1.Win.C1Input
         private FormatTypeEnum _formatType = FormatTypeEnum.DefaultFormat;
         private bool _formatting;
         private int _maxLength = 32767;
+        private bool _refused;
 
         public C1TextBox()
         {
@@ -211,6 +212,7 @@ namespace C1.Win.C1Input
 
         protected override void OnTextChanged(EventArgs e)
         {
+            _refused = false;
             base.OnTextChanged(e);
             ValueChanged?.Invoke(this, e);
         }
@@ -236,6 +238,24 @@ namespace C1.Win.C1Input
             }
             base.OnLeave(e);
         }
+
+        protected override void OnValidating(CancelEventArgs e)
+        {
+            // a date or number box whose text is no value of its type says so (once per text: Mono validates a click twice) and keeps the focus
+            if (!ParseContent(out _))
+            {
+                e.Cancel = true;
+                if (!_refused) MessageBox.Show(Text + (_dataType == typeof(DateTime) ? " ist kein gültiges Datum." : " ist keine gültige Zahl."), ErrorInfo.ErrorMessageCaption);
+                _refused = true;
+                Focus();
+                SelectAll();
+            }
+            base.OnValidating(e);
+        }
+
+        // meanwhile the program sees the box neither lose nor regain the focus (a click elsewhere takes it before Validating)
+        protected override void OnLostFocus(EventArgs e) { if (ParseContent(out _)) base.OnLostFocus(e); }
+        protected override void OnGotFocus(EventArgs e) { if (ParseContent(out _)) base.OnGotFocus(e); }
 
         public void UpdateValueWithCurrentText() { }
         public bool ParseContent(out object value) { value = Value; return !(value is string) || _dataType == typeof(string); }
