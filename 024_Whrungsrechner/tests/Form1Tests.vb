@@ -28,7 +28,7 @@ Public Class Form1Tests
     Implements IClassFixture(Of RatesServer)
 
     Private Shared ReadOnly Dir As String = Ui.AppData("FennoLio")
-    Private Const USD = 1, JPY = 2, GBP = 7
+    Private Const USD = 1, JPY = 2, CZK = 4, GBP = 7, PLN = 11
 
     ''' <summary>The program's form as it starts, with the served rates downloaded once.</summary>
     Private Shared Function Start() As Form1
@@ -85,6 +85,24 @@ Public Class Form1Tests
                    f.Button1.PerformClick()
                    Assert.Equal(GBP, f.combo1.SelectedIndex)
                    Assert.Equal(USD, f.combo2.SelectedIndex)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Every_listed_currency_has_served_rates()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' 31.12.2024: 1 EUR = 1,0389 USD = 25,185 CZK = 4,275 PLN
+                   Calc(f, f.rb1, "31.12.2024", USD, CZK, "250")
+                   Assert.Equal(250 * 25.185 / 1.0389, CDbl(f.fg(1, 4)), 8)
+                   Calc(f, f.rb1, "31.12.2024", USD, PLN, "250")
+                   Assert.Equal(250 * 4.275 / 1.0389, CDbl(f.fg(1, 4)), 8)
+                   ' 31.12.2010 quoted every currency of the lists, EEK, LTL and LVL included
+                   For i = 1 To f.combo2.Items.Count - 1
+                       Calc(f, f.rb1, "31.12.2010", 0, i)
+                       Assert.True(CDbl(f.fg(2, 4)) > 0, CStr(f.combo2.Items(i)))
+                   Next
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub

@@ -4,7 +4,8 @@ here: a loopback HTTP server that serves eurofxref-hist.xml (the gesmes envelope
 time/currency/rate elements, newest day first) and eurofxref-hist.zip (holding eurofxref-hist.csv)
 from the rates file beside it, eurofxref-hist.csv in the ECB's own CSV format (its '#' lines, which
 say what the file is, are left out of what is served). The rates in it are ECB euro reference rates
-as published (the last fixing of each year 2018-2024).
+(the last fixing of each year 2018-2024 and of 2010) for every currency 024's lists offer, N/A where
+the ECB quoted none that day; a day's XML block lists only the currencies quoted that day.
 Usage: python3 ratesserver.py [port]   (default 8024; serves http://127.0.0.1:<port>/)"""
 import csv, http.server, io, os, sys, zipfile
 
