@@ -270,7 +270,8 @@ Public NotInheritable Class Ui
         Dim box = AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
         Dim ok = AllControls(f).OfType(Of Button)().First(Function(b) {"Open", "Save", "Öffnen", "Speichern"}.Contains(b.Text.Replace("&", "")))
         box.Text = file
-        ok.PerformClick()
+        ' clicked after this tick: a message box the dialog shows then (a missing folder, say) is closed by the next tick
+        f.BeginInvoke(New Action(AddressOf ok.PerformClick))
     End Sub
 
     ''' <summary>Pages a document gives, through a preview controller.</summary>
