@@ -805,6 +805,8 @@ Public Class form3
     Private Sub B1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B1.TextChanged
         ' In manual mode every edit of B1 recalculates the totals at once.
         If Check1.Checked = False Then
+            ' B1's Value follows its text only once the box is left; an emptied box keeps its last value
+            If Len(B1.Text) > 0 Then B1.UpdateValueWithCurrentText()
             rechnungsbetrag()
         End If
     End Sub
