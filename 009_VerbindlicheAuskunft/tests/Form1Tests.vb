@@ -80,6 +80,24 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Printed_pages_after_the_first_keep_its_scale()
+        Dim scales As New List(Of Single)
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' the fee table of the old law: two pages
+                   f.Combo1.SelectedIndex = 2
+                   Dim doc = f.fg.PrintParameters.PrintDocument
+                   ' the scale each page goes to the printer at, read after the grid drew it
+                   Dim seen As Drawing.Printing.PrintPageEventHandler = Sub(s, e) If Not doc.PrintController.IsPreview Then scales.Add(e.Graphics.Transform.Elements(0))
+                   AddHandler doc.PrintPage, seen
+                   Ui.PrintFromPreview(f.fg.PrintParameters.PrintPreviewDialog, AddressOf f.P.PerformClick)
+                   RemoveHandler doc.PrintPage, seen
+               End Sub)
+        Assert.Equal(2, scales.Count)
+        Assert.Equal(scales(0), scales(1))
+    End Sub
+
+    <Fact>
     Public Sub Excel_export_writes_the_table_rows()
         Ui.Run(Sub()
                    Dim f = Start()

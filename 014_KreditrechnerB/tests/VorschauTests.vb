@@ -23,6 +23,17 @@ Public Class VorschauTests
         Return String.Join(vbLf, v.doc.Pages.Select(Function(p) p.Text)).Split(ChrW(10))
     End Function
 
+    ' The preview window of the schedule by date, shown.
+    Private Function Gezeigt() As Druckvorschau
+        Ui.Reset()
+        Rechnen()
+        Dim v As New Druckvorschau
+        v.anzeigen(fgÜ, fgKE, New C1FlexGrid, 1, 1)
+        v.Show()
+        Ui.Pump()
+        Return v
+    End Function
+
     ' The cells printed after the first cell holding text.
     Private Shared Function Nach(zeilen As String(), text As String, anzahl As Integer) As String()
         Return zeilen.Skip(Array.IndexOf(zeilen, text)).Take(anzahl + 1).ToArray()
@@ -99,14 +110,25 @@ Public Class VorschauTests
     End Sub
 
     <Fact>
+    Public Sub Printed_pages_after_the_first_keep_its_scale()
+        Dim scales As New List(Of Single)
+        Ui.Run(Sub()
+                   Dim v = Gezeigt()
+                   ' the scale each page goes to the printer at, read after the page was drawn
+                   Dim doc = CType(GetType(C1.C1Preview.C1PrintDocument).GetField("PrintDocument", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(v.doc), Drawing.Printing.PrintDocument)
+                   AddHandler doc.PrintPage, Sub(s, e) If Not doc.PrintController.IsPreview Then scales.Add(e.Graphics.Transform.Elements(0))
+                   Ui.PrintAnswer = DialogResult.OK
+                   v.Form2.ToolBars.File.Print.PerformClick()
+                   v.Close()
+               End Sub)
+        Assert.Equal(2, scales.Count)
+        Assert.Equal(scales(0), scales(1))
+    End Sub
+
+    <Fact>
     Public Sub Preview_window_shows_the_pages()
         Ui.Run(Sub()
-                   Ui.Reset()
-                   Rechnen()
-                   Dim v As New Druckvorschau
-                   v.anzeigen(fgÜ, fgKE, New C1FlexGrid, 1, 1)
-                   v.Show()
-                   Ui.Pump()
+                   Dim v = Gezeigt()
                    Assert.Equal("Vorschau", v.Text)
                    Assert.Equal(2, v.Form2.PreviewPane.PageCount)
                    ' the designer's ZoomMode Custom shows the first page at its size: its white left

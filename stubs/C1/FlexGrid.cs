@@ -618,8 +618,8 @@ namespace C1.Win.C1FlexGrid
             var g = e.Graphics;
             // On this Mono's printer graphics text counts in points whatever the page unit (so a text
             // in a layout rectangle, clipped to it, prints nothing): the page is drawn in points, scaled
-            // to the hundredths of an inch the layout counts in.
-            if (!((PrintDocument)sender).PrintController.IsPreview) { g.PageUnit = GraphicsUnit.Point; g.ScaleTransform(0.72f, 0.72f); }
+            // to the hundredths of an inch the layout counts in (anew on each page: one graphics serves them all).
+            if (!((PrintDocument)sender).PrintController.IsPreview) { g.PageUnit = GraphicsUnit.Point; g.ResetTransform(); g.ScaleTransform(0.72f, 0.72f); }
             var rows = PrintRows();
             var block = _colBlocks[_colStart];
             float y = area.Top;

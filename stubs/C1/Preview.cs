@@ -379,9 +379,9 @@ namespace C1.C1Preview
         {
             // drawn in device pixels: Mono's graphics mis-place text in point units; its printer graphics
             // count text in points whatever the page unit, so there the page is drawn in points scaled
-            // to the 1/96 inch of the preview's pixels
+            // to the 1/96 inch of the preview's pixels (anew on each page: one graphics serves them all)
             g.PageUnit = printer ? GraphicsUnit.Point : GraphicsUnit.Pixel;
-            if (printer) g.ScaleTransform(0.75f, 0.75f);
+            if (printer) { g.ResetTransform(); g.ScaleTransform(0.75f, 0.75f); }
             float kx = printer ? 96 / 72f : g.DpiX / 72f, ky = printer ? 96 / 72f : g.DpiY / 72f;
             foreach (var op in page.Ops)
             {

@@ -274,6 +274,20 @@ Public NotInheritable Class Ui
         f.BeginInvoke(New Action(AddressOf ok.PerformClick))
     End Sub
 
+    ''' <summary>
+    ''' Runs click; the print preview dialog it shows has its printer button (the first button of
+    ''' Mono's tool bar) pressed as it shows. Call inside Run.
+    ''' </summary>
+    Public Shared Sub PrintFromPreview(dlg As PrintPreviewDialog, click As Action)
+        Dim press As EventHandler = Sub()
+                                        Dim bar = dlg.Controls.OfType(Of ToolBar)().Single()
+                                        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))})
+                                    End Sub
+        AddHandler dlg.Shown, press
+        click()
+        RemoveHandler dlg.Shown, press
+    End Sub
+
     ''' <summary>Pages a document gives, through a preview controller.</summary>
     Public Shared Function CountPages(doc As PrintDocument) As Integer
         Return PageSizes(doc).Length
