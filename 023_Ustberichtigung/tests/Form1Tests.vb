@@ -99,6 +99,23 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Monthly_table_prints_every_page_in_landscape()
+        Dim since = Date.Now
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Change(f, 1, "01.01.2016", 0, "60")
+                   Calculate(f, Sub(d) Assert.Equal(3, Reports(d).Length))
+                   Ui.PrintFromPreview(fgL.PrintParameters.PrintPreviewDialog, AddressOf f.DruckenToolStripMenuItem.PerformClick)
+               End Sub)
+        Dim pdf As String = Nothing
+        Ui.Printed(since, "USt-Erklärung 2018", pdf)
+        ' the 72 rows on three landscape pages, as the code sets them; none turned upright
+        Dim raw = File.ReadAllText(pdf, Text.Encoding.GetEncoding(28591))
+        Assert.Equal(3, Text.RegularExpressions.Regex.Matches(raw, "/MediaBox \[0 0 841 595\]").Count)
+        Assert.DoesNotContain("/Rotate 90", raw)
+    End Sub
+
+    <Fact>
     Public Sub Job3_save_new_and_open_a_USK_case()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -556,11 +556,20 @@ namespace C1.Win.C1FlexGrid
         }
 
         // Mono's preview draws each page upright on its paper as given: a landscape page is given as
-        // turned paper (the printer's sheet still turns by the document's DefaultPageSettings).
+        // turned paper (and so is the printer's, see Print).
         private static PageSettings Turned(PageSettings p)
         {
             if (p.Landscape) { p.PaperSize = new PaperSize(p.PaperSize.PaperName, p.PaperSize.Height, p.PaperSize.Width); p.Landscape = false; }
             return p;
+        }
+
+        // Mono prints a landscape document on turned paper and asks CUPS for landscape as well, which
+        // turns every page after the first once more: the printer is given the turned paper, upright.
+        internal static void Print(PrintDocument d)
+        {
+            var ps = d.DefaultPageSettings;
+            d.DefaultPageSettings = Turned((PageSettings)ps.Clone());
+            try { d.Print(); } finally { d.DefaultPageSettings = ps; }
         }
 
         // Mono's dialog only writes "do print here" for its printer button (tag 0): here it prints the
@@ -569,7 +578,7 @@ namespace C1.Win.C1FlexGrid
         {
             var p = new PrintPreviewDialog { Document = PrintDocument, Width = 800, Height = 600 };
             foreach (var bar in p.Controls.OfType<ToolBar>())
-                bar.ButtonClick += (s, e) => { if (Equals(e.Button.Tag, 0)) { p.Document.PrintController = new StandardPrintController(); p.Document.Print(); } };
+                bar.ButtonClick += (s, e) => { if (Equals(e.Button.Tag, 0)) { p.Document.PrintController = new StandardPrintController(); Print(p.Document); } };
             return p;
         }
 
@@ -1514,7 +1523,7 @@ namespace C1.Win.C1FlexGrid
             }
             if ((flags & PrintGridFlags.ShowPrintDialog) != 0)
                 using (var pd = new PrintDialog { Document = doc, UseEXDialog = true }) if (pd.ShowDialog(FindForm()) != DialogResult.OK) return false;
-            doc.Print();
+            GridPrinter.Print(doc);
             return true;
         }
     }

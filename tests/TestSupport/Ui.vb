@@ -310,16 +310,16 @@ Public NotInheritable Class Ui
     ''' <summary>
     ''' The text (PdfText) of a PDF that the default printer (stubs/printer.sh: cups-pdf, into ~/PDF)
     ''' wrote since the time given and that holds the text looked for; waits up to 60 s for it, else
-    ''' gives "". The queue may be shared: every PDF written since is read.
+    ''' gives "". The queue may be shared: every PDF written since is read. pdf is given its path.
     ''' </summary>
-    Public Shared Function Printed(since As Date, text As String) As String
+    Public Shared Function Printed(since As Date, text As String, Optional ByRef pdf As String = Nothing) As String
         Dim folder = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim bis = Date.Now.AddSeconds(60)
         Do
             For Each file In If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "*.pdf"), {})
                 If IO.File.GetLastWriteTime(file) < since Then Continue For
                 Dim t = PdfText(file)
-                If t.Contains(text) Then Return t
+                If t.Contains(text) Then pdf = file : Return t
             Next
             If Date.Now > bis Then Return ""
             Thread.Sleep(500)
