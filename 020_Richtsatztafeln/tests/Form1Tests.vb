@@ -275,6 +275,26 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Print_puts_every_header_line_on_paper()
+        Dim since = Date.Now
+        Dim klasse As String = Nothing
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabC.SelectedIndex = 0
+                   f.Mandant.Text = "Muster GmbH"
+                   klasse = f.Combo2.Text
+                   Headline("Prüfung 2012")
+                   Ui.PrintAnswer = DialogResult.OK
+                   f.p.PerformClick()
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+        ' the four header lines: headline, tab, client and class
+        Dim text = Ui.Printed(since, "Prüfung 2012")
+        Assert.Contains("Muster GmbH", text)
+        Assert.Contains(klasse, text)
+    End Sub
+
+    <Fact>
     Public Sub Excel_and_pdf_exports_write_their_files()
         Ui.Run(Sub()
                    Dim f = Start()
