@@ -65,13 +65,7 @@ Partial Public Class Form1Tests
                    Dim f = Start()
                    Dim r = Bestand(f)
                    Klick(f.fg, r(0))
-                   Dim datei = appdatapath & "\Anlagenkartei.xls"
-                   File.Delete(datei)
-                   Berechne(Of AnlagenkarteiAbfrage)(f, 1, Sub(d)
-                                                            d.rA1.Checked = True
-                                                            d.rb2.Checked = True : d.Combo1.SelectedIndex = 1
-                                                            d.OK_Button.PerformClick()
-                                                        End Sub)
+                   Dim datei = KarteiExcel(f)
                    ' 2.500 € over 60 months from 01/2009: 500 € a year; disposal on 30.06.2011 after 6 months (250 €) at 1.250 €
                    Dim ab = Zeilen(datei, "Vollabgang").Single()
                    Betrag(1500, ab(4)) : Betrag(1250, ab(6)) : Betrag(250, ab(8)) : Betrag(0, ab(11))
@@ -176,6 +170,49 @@ Partial Public Class Form1Tests
                    Assert.True(Ui.PreviewPages(0) >= 1)
                End Sub)
     End Sub
+
+    ''' <summary>Clicks cell (r, c) of a grid with the left mouse button, as a user does.</summary>
+    Private Shared Sub Maus(g As C1FlexGrid, r As Integer, c As Integer)
+        Dim x = Enumerable.Range(0, c).Sum(Function(i) g.Cols(i).WidthDisplay) + g.Cols(c).WidthDisplay \ 2
+        Dim y = Enumerable.Range(0, r).Sum(Function(i) g.Rows(i).HeightDisplay) + g.Rows(r).HeightDisplay \ 2
+        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        For Each m In {&H201, &H202}
+            wndProc.Invoke(g, {Message.Create(g.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(y << 16 Or x))})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Manual_afa_ticked_by_a_click_replaces_the_normal_afa_of_its_year()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' 10.01.2024, linear over 48 months; the trial makes the cost 2.500 €
+                   NeuesAnlagegut(f, "Server", "10.01.2024", 48)
+                   f.TabA.SelectedIndex = 4
+                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.TabA, {EventArgs.Empty})
+                   f.fgMAFA(1, 1) = 300
+                   ' the Boolean column's empty cell, ticked by a click
+                   Maus(f.fgMAFA, 1, 3)
+                   Assert.Equal(True, f.fgMAFA(1, 3))
+                   Klick(f.fg, Speichern(f, "Server"))
+                   Dim datei = KarteiExcel(f)
+                   ' 300 € in 2024 instead of 625 €, then the rest down to the memo value of 1 €
+                   Dim st = Zeilen(datei, "Bilanzstichtag")
+                   Assert.Equal({300.0, 733.0, 733.0, 733.0}, st.Select(Function(z) CDbl(z(8))).ToArray())
+                   Betrag(1, st(3)(11))
+               End Sub)
+    End Sub
+
+    ''' <summary>Berechnen: the Anlagekartei of the active card to Excel; returns the file written.</summary>
+    Private Shared Function KarteiExcel(f As Form1) As String
+        Dim datei = appdatapath & "\Anlagenkartei.xls"
+        File.Delete(datei)
+        Berechne(Of AnlagenkarteiAbfrage)(f, 1, Sub(d)
+                                                 d.rA1.Checked = True
+                                                 d.rb2.Checked = True : d.Combo1.SelectedIndex = 1
+                                                 d.OK_Button.PerformClick()
+                                             End Sub)
+        Return datei
+    End Function
 
     ''' <summary>Berechnen: picks report rb (1 Kartei, 2 Spiegel, 3 Verzeichnis) and runs act on its dialog T.</summary>
     Private Shared Sub Berechne(Of T As Form)(f As Form1, rb As Integer, act As Action(Of T))

@@ -1082,10 +1082,10 @@ namespace C1.Win.C1FlexGrid
                 var v = GetData(mr.TopRow, mr.LeftCol);
                 var img = GetCellImage(row, c);
                 if (img != null) g.DrawImage(img, rc.X + 1, rc.Y + 1, Math.Min(img.Width, rc.Width - 2), Math.Min(img.Height, rc.Height - 2));
-                if (v is bool bv && row >= Rows.Fixed)
+                if (IsCheck(mr.TopRow, mr.LeftCol) && row >= Rows.Fixed)
                 {
                     var cb = new Rectangle((int)(rc.X + (rc.Width - 13) / 2), (int)(rc.Y + (rc.Height - 13) / 2), 13, 13);
-                    ControlPaint.DrawCheckBox(g, cb, bv ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+                    ControlPaint.DrawCheckBox(g, cb, Equals(v, true) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
                 }
                 else if (text.Length > 0)
                 {
@@ -1167,14 +1167,14 @@ namespace C1.Win.C1FlexGrid
             {
                 if ((ModifierKeys & Keys.Shift) != 0) { _rowSel = h.Row; _colSel = h.Column; Invalidate(); OnSelChange(EventArgs.Empty); }
                 else Select(h.Row, h.Column);
-                if (GetData(h.Row, h.Column) is bool && CanEdit(h.Row, h.Column)) ToggleCheck(h.Row, h.Column);
+                if (IsCheck(h.Row, h.Column) && CanEdit(h.Row, h.Column)) ToggleCheck(h.Row, h.Column);
             }
             base.OnMouseDown(e);
         }
         protected override void OnDoubleClick(EventArgs e)
         {
             base.OnDoubleClick(e);
-            if (_row >= Rows.Fixed && _col >= Cols.Fixed && !(GetData(_row, _col) is bool)) StartEditing(_row, _col);
+            if (_row >= Rows.Fixed && _col >= Cols.Fixed && !IsCheck(_row, _col)) StartEditing(_row, _col);
         }
         protected override bool IsInputKey(Keys keyData)
         {
@@ -1194,7 +1194,7 @@ namespace C1.Win.C1FlexGrid
                 case Keys.Enter: MoveAfterEdit(KeyActionEnter); e.Handled = true; break;
                 case Keys.Tab: if (KeyActionTab != KeyActionEnum.None) { MoveAfterEdit(KeyActionTab); e.Handled = true; } break;
                 case Keys.F2: StartEditing(_row, _col); e.Handled = true; break;
-                case Keys.Space: if (_row >= 0 && _col >= 0 && GetData(_row, _col) is bool && CanEdit(_row, _col)) { ToggleCheck(_row, _col); e.Handled = true; } break;
+                case Keys.Space: if (_row >= 0 && _col >= 0 && IsCheck(_row, _col) && CanEdit(_row, _col)) { ToggleCheck(_row, _col); e.Handled = e.SuppressKeyPress = true; } break;
                 case Keys.Delete:
                     if (CanEdit(_row, _col))
                     {
@@ -1229,12 +1229,15 @@ namespace C1.Win.C1FlexGrid
             }
         }
 
+        // A check box: a Boolean value, or any cell of a Boolean column (empty ones unticked).
+        private bool IsCheck(int row, int col) => GetData(row, col) is bool || DataTypeOf(row, col) == typeof(bool);
+
         private bool CanEdit(int row, int col) => AllowEditing && row >= Rows.Fixed && col >= Cols.Fixed && row < Rows.Count && col < Cols.Count && Cols[col].AllowEditing && Rows[row].AllowEditing;
 
         private void ToggleCheck(int row, int col)
         {
             var be = new RowColEventArgs(row, col); OnBeforeEdit(be); if (be.Cancel) return;
-            SetData(row, col, !(bool)GetData(row, col));
+            SetData(row, col, !Equals(GetData(row, col), true));
             OnAfterEdit(new RowColEventArgs(row, col));
         }
 
