@@ -339,6 +339,29 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Year_typed_into_the_retention_periods_counts_once_the_box_is_left()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 3
+                   f.rb1.Checked = True
+                   f.JahrV.Value = 2026
+                   f.JahrV.Focus()
+                   f.JahrV.SelectAll()
+                   Ui.Type(f.JahrV, "2020")
+                   Ui.Press(f.JahrV, Keys.Tab)
+                   Assert.Equal(2030, CInt(f.fg(Row(f.fg, 0, "Bücher"), 2)))
+                   ' emptied, then typed anew
+                   f.JahrV.Focus()
+                   f.JahrV.SelectAll()
+                   Ui.Press(f.JahrV, Keys.Back)
+                   Ui.Type(f.JahrV, "2021")
+                   Ui.Press(f.JahrV, Keys.Tab)
+                   Assert.Equal(2031, CInt(f.fg(Row(f.fg, 0, "Bücher"), 2)))
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Year_calendar_with_tax_dates_chosen_and_saved()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -58,6 +58,24 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Date_typed_into_the_emptied_date_box_sets_the_law()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Erbdatum.Value = #6/15/2008#
+                   f.Erbdatum.Focus()
+                   f.Erbdatum.SelectAll()
+                   Ui.Press(f.Erbdatum, Keys.Back)
+                   Ui.Type(f.Erbdatum, "15.03.2010")
+                   Ui.Press(f.Erbdatum, Keys.Tab)
+                   f.SV1.Value = 100000
+                   f.Berechnen.PerformClick()
+                   Assert.Equal({Trial}, Ui.Messages.ToArray())
+                   ' new law: § 16 (1) Nr. 5 n.F. 20.000 €
+                   Assert.Equal(20000D, CDec(f.fgE(37, 2)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Wrong_share_or_tab_stops_with_the_programs_hint()
         Ui.Run(Sub()
                    Dim f = Start()

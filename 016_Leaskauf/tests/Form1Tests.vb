@@ -93,6 +93,25 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Typed_purchase_date_and_own_funds_count_once_their_box_is_left()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.AK_Datum.Focus()
+                   f.AK_Datum.SelectAll()
+                   Ui.Type(f.AK_Datum, "01.03.2025")
+                   Ui.Press(f.AK_Datum, Keys.Tab)
+                   Assert.Equal(#4/1/2025#, CDate(f.Zahlungsdatum.Value))
+                   f.Eigenkapital.Focus()
+                   f.Eigenkapital.SelectAll()
+                   Ui.Press(f.Eigenkapital, Keys.Back)
+                   Ui.Type(f.Eigenkapital, "20000")
+                   Ui.Press(f.Eigenkapital, Keys.Tab)
+                   Assert.Equal("20.000,00", f.Eigenkapital.Text)
+                   Assert.Equal("", f.TTs.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Lease_versus_purchase_by_loan_gives_present_values_and_tables()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -105,6 +105,20 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub Postage_typed_into_the_emptied_box_gives_the_totals_at_once()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.B1.Focus()
+                   f.B1.SelectAll()
+                   Ui.Press(f.B1, Keys.Back)
+                   Ui.Type(f.B1, "20")
+                   Assert.Equal(20, N(f.fgRe(25, 14)), 2)
+                   Assert.Equal(23.8, N(f.B4.Value), 2)
+                   Assert.Equal("", f.TTS.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Items_are_edited_moved_and_deleted_within_24_rows()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -77,6 +77,10 @@ namespace C1.Win.C1Input
         private bool _formatting;
         private int _maxLength = 32767;
         private bool _refused;
+        // as in the real control, the value is taken from the text when the box is validated (left, Enter), when the
+        // program sets Value or Text and on UpdateValueWithCurrentText; its own TextChanged handlers read that value
+        private object _value = "";
+        private bool _inTextChanged;
 
         public C1TextBox()
         {
@@ -88,7 +92,7 @@ namespace C1.Win.C1Input
             PreValidation = new PreValidation();
         }
 
-        public Type DataType { get => _dataType; set { _dataType = value ?? typeof(string); MaxLength = _maxLength; } }
+        public Type DataType { get => _dataType; set { _dataType = value ?? typeof(string); MaxLength = _maxLength; _value = TextValue(Text); } }
         // the limit binds text (string) boxes only: the designers give number boxes MaxLength 3 or 8, which amounts outgrow
         public override int MaxLength { get => _maxLength; set { _maxLength = value; base.MaxLength = _dataType == typeof(string) ? value : 32767; } }
         public FormatTypeEnum FormatType { get => _formatType; set => _formatType = value; }
@@ -140,14 +144,9 @@ namespace C1.Win.C1Input
 
         public object Value
         {
-            get
-            {
-                string t = Text.Trim();
-                // an empty text box of type String gives "" unless EmptyAsNull asks for DBNull, as in the real control
-                if (t.Length == 0 && !EmptyAsNull && _dataType == typeof(string)) return "";
-                if (t.Length == 0 || (NullText.Length > 0 && t == NullText)) return DBNull.Value;
-                return Parse(t, _dataType);
-            }
+            // while the box raises its own TextChanged, the value taken last; any other read (a toolbar command while the box
+            // has the focus) takes the current text
+            get => _inTextChanged ? _value : TextValue(Text);
             set
             {
                 if (value == null || value is DBNull) { SetText(""); return; }
@@ -160,6 +159,27 @@ namespace C1.Win.C1Input
                 }
                 SetText(Format(v, ActiveFormat));
             }
+        }
+
+        private object TextValue(string text)
+        {
+            string t = text.Trim();
+            // an empty text box of type String gives "" unless EmptyAsNull asks for DBNull, as in the real control
+            if (t.Length == 0 && !EmptyAsNull && _dataType == typeof(string)) return "";
+            if (t.Length == 0 || (NullText.Length > 0 && t == NullText)) return DBNull.Value;
+            return Parse(t, _dataType);
+        }
+
+        public override string Text
+        {
+            get => base.Text;
+            set { object old = _value; _value = TextValue(value ?? ""); base.Text = value; if (!Equals(old, _value)) ValueChanged?.Invoke(this, EventArgs.Empty); }
+        }
+
+        private void TakeValue()
+        {
+            object v = TextValue(Text);
+            if ((!(v is string) || _dataType == typeof(string)) && !Equals(v, _value)) { _value = v; ValueChanged?.Invoke(this, EventArgs.Empty); }
         }
 
         private void SetText(string t)
@@ -213,8 +233,15 @@ namespace C1.Win.C1Input
         protected override void OnTextChanged(EventArgs e)
         {
             _refused = false;
-            base.OnTextChanged(e);
-            ValueChanged?.Invoke(this, e);
+            bool was = _inTextChanged;
+            _inTextChanged = true;
+            try { base.OnTextChanged(e); } finally { _inTextChanged = was; }
+        }
+
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            if (e.KeyCode == Keys.Enter) TakeValue();
+            base.OnKeyDown(e);
         }
 
         protected override void OnKeyPress(KeyPressEventArgs e)
@@ -251,13 +278,14 @@ namespace C1.Win.C1Input
                 SelectAll();
             }
             base.OnValidating(e);
+            if (!e.Cancel) TakeValue();
         }
 
         // meanwhile the program sees the box neither lose nor regain the focus (a click elsewhere takes it before Validating)
         protected override void OnLostFocus(EventArgs e) { if (ParseContent(out _)) base.OnLostFocus(e); }
         protected override void OnGotFocus(EventArgs e) { if (ParseContent(out _)) base.OnGotFocus(e); }
 
-        public void UpdateValueWithCurrentText() { }
+        public void UpdateValueWithCurrentText() => TakeValue();
         public bool ParseContent(out object value) { value = Value; return !(value is string) || _dataType == typeof(string); }
         public void BeginInit() { }
         public void EndInit() { }
