@@ -334,8 +334,8 @@ Partial Public Class Form1
         End If
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' This removes the last character of the control that has focus.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' This removes the last character of the focused text box, as End and Backspace do.
+        Dim feld = TryCast(ActiveControl, TextBoxBase)
+        If feld IsNot Nothing AndAlso feld.TextLength > 0 Then feld.Select(feld.TextLength - 1, 1) : feld.SelectedText = ""
     End Sub
 End Class

@@ -175,6 +175,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Undo_by_menu_and_Ctrl_Z_takes_back_the_last_character_typed()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Zinsvortrag.Text = ""
+                   Ui.Type(f.Zinsvortrag, "700000")
+                   f.RückgängigToolStripMenuItem.PerformClick()
+                   Assert.Equal("70000", f.Zinsvortrag.Text)
+                   Shortcut(f, Keys.Control Or Keys.Z)
+                   Assert.Equal("7000", f.Zinsvortrag.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Exemption_limit_of_3_million_counts_the_interest_carry_forward()
         Ui.Run(Sub()
                    Dim f = Start()
