@@ -314,9 +314,7 @@ Partial Public Class Form1
             ' first fully empty row. As in the credit table, z is reset only once, so each row is
             ' judged on its own only while the rows above it were complete.
             sortiergrid(fgKKost, 1)
-            ' This assumes the grid has at least 50 rows. A missing row index raises an exception,
-            ' and the Catch block turns it into a message box.
-            For i = 1 To 49
+            For i = 1 To fgKKost.Rows.Count - 1
                 ' Prüfen, dass die erste Kostenrate lückenlos eingeben wurde
                 If fgKKost(i, 1) = "" Then z = z + 1
                 If fgKKost(i, 2) = "" Then z = z + 1
@@ -505,10 +503,10 @@ Partial Public Class Form1
             End If
             ' Prüfen, dass alle Zeilen der Leasingkosten Alle Werte oder keinen Wert enthalten
             z = 0
-            ' This is the same sort and scan as for the credit cost table, with the same 49-row
-            ' assumption and the same columns 1, 2, 3 and 5.
+            ' This is the same sort and scan as for the credit cost table, with the same columns 1,
+            ' 2, 3 and 5.
             sortiergrid(fgLKost, 1)
-            For i = 1 To 49
+            For i = 1 To fgLKost.Rows.Count - 1
 
                 If fgLKost(i, 1) = "" Then z = z + 1
                 If fgLKost(i, 2) = "" Then z = z + 1

@@ -218,6 +218,24 @@ Public Class Form1Tests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Every_row_of_both_cost_grids_takes_a_cost()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   ' all 9 rows of each grid: 119 € gross (100 € net) once on 01.01.2020
+                   For i = 1 To 9
+                       f.fgKKost(i, 1) = "01.01.2020" : f.fgKKost(i, 2) = "119" : f.fgKKost(i, 3) = "Einmalig" : f.fgKKost(i, 5) = "Brutto"
+                       f.fgLKost(i, 1) = "01.01.2020" : f.fgLKost(i, 2) = "119" : f.fgLKost(i, 3) = "Einmalig" : f.fgLKost(i, 5) = "Brutto"
+                   Next
+                   Rechne(f, Sub(d)
+                                 Dim v = Tabelle(d, 0)
+                                 Assert.Equal(900.0, CDbl(v(5, 2)), 4)
+                                 Assert.Equal(900.0, CDbl(v(6, 5)), 4)
+                             End Sub)
+               End Sub)
+    End Sub
+
     ''' <summary>Income tax 2016 by § 32a EStG (basic table) plus 5,5 % solidarity surcharge.</summary>
     Private Shared Function EStMitSoli2016(zvE As Double) As Double
         Dim x = Math.Floor(zvE), st As Double
