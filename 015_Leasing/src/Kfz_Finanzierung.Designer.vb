@@ -1800,7 +1800,7 @@ Partial Class Kfz_Finanzierung
         Me.Combo5.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Combo5.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Combo5.FormattingEnabled = True
-        Me.Combo5.Items.AddRange(New Object() {"Zahlungsreihe Händlerkredit", "Effektivzinssatzherleitung Händlerkredit", "Zahlungsreihe Bankkredit", "Effektivzinssatzherleitung Bankkredit", "Eingaben und Ergebnis"})
+        Me.Combo5.Items.AddRange(New Object() {"Zahlungsreihe Händlerkredit", "Effektivzinssatzherleitung Händlerkredit", "Zahlungsreihe Bankkredit", "Effektivzinssatzherleitung Bankkredit", "Zahlungsreihe Differenz", "Effektivzinssatzherleitung Differenz", "Eingaben und Ergebnis"})
         Me.Combo5.Location = New System.Drawing.Point(156, 13)
         Me.Combo5.Name = "Combo5"
         Me.Combo5.Size = New System.Drawing.Size(277, 21)

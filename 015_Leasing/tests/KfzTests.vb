@@ -54,6 +54,25 @@ Public Class KfzTests
                End Sub)
     End Sub
 
+    ''' <summary>The result list shows each view's grid in the result box (6, 40); the summary is exported.</summary>
+    <Fact>
+    Public Sub Result_list_offers_the_difference_views_and_the_summary()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.Berechnen.PerformClick()
+                   Dim zeigt = Function(ansicht As String) As C1FlexGrid
+                                   f.Combo5.SelectedIndex = f.Combo5.Items.IndexOf(ansicht)
+                                   Return {f.fg_H, f.fg_EffH, f.fg_B, f.fg_EFFB, f.fg_D, f.fg_EffD, f.fgG}.Single(Function(g) g.Location = New Drawing.Point(6, 40))
+                               End Function
+                   Assert.Equal(7, f.Combo5.Items.Count)
+                   Assert.Same(f.fg_D, zeigt("Zahlungsreihe Differenz"))
+                   Assert.Same(f.fg_EffD, zeigt("Effektivzinssatzherleitung Differenz"))
+                   Assert.Same(f.fgG, zeigt("Eingaben und Ergebnis"))
+                   Dim xls = Form1Tests.DruckenExportieren(f.p, f.ToolStripExcel, f.PDF_Export)
+                   Assert.Equal("Kaufpreis Autohändler", Ui.ReadExcel(xls)(2, 0))
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' Types rate rows (from, to, rate) into a rate grid, each cell key by key through the grid
     ''' and its editor; selecting the next cell commits it.
