@@ -674,12 +674,13 @@ Partial Public Class Prämie_Leibrente
     ''' <summary>
     ''' Writes the premium payments into Matrixb and returns their present value at Stichtag: from
     ''' P_Datum1 every Combo7 months up to the day before the first annuity payment, while the
-    ''' insured person (with check1 one of the two) is alive.
+    ''' insured person (with check1 one of the two) is alive. Without a deferral (no premium date
+    ''' before the first annuity payment) one premium on that payment's date buys the annuity.
     ''' </summary>
     Private Function Prämienbarwert(ByVal Rate As Double) As Double
         Dim kum As Double
         L_Zahlungsreihe(Matrixb, kum, check1.Checked, False, True, False, False, False, False, False, Gebdatum1.Value, Gebdatum2.Value, 0, 0,
-                        Stichtag.Value, Zins.Value, P_Datum1.Value, Mindestdatum.Value, DateAdd(DateInterval.Day, -1, CDate(Datum1.Value)),
+                        Stichtag.Value, Zins.Value, P_Datum1.Value, Mindestdatum.Value, DateAdd(DateInterval.Day, If(CDate(P_Datum1.Value) < CDate(Datum1.Value), -1, 0), CDate(Datum1.Value)),
                         Combo7.SelectedIndex, 0, 0, Rate, 0, 0, 0, 0, 0, 0, P1, P2)
         Return kum
     End Function

@@ -90,6 +90,25 @@ Public Class PraemieLeibrenteTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' No deferral: the annuity starts with the insurance on 01.01.2020, one premium that day buys it.
+    '''   annuity   1000 + 1000 * 82439/83767 / 1,1 = 1.894,68; costs A 100, C1 37,89, B 10 once
+    '''   premium   the sum 2.042,57, / (1 - 5 %) = 2.150,08 incl. collection costs
+    ''' </summary>
+    <Fact>
+    Public Sub Without_deferral_one_premium_on_the_annuity_start_buys_it()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Datum1.Value = #1/1/2020#
+                   f.Höchstdatum.Value = #1/1/2021#
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("1.894,68", f.L_Barwert.Text)
+                   Assert.Equal("2.042,57", f.PZ_Wert.Text)
+                   Assert.Equal("2.042,57", f.Summe_Barwerte.Text)
+                   Assert.Equal("2.150,08", f.P_Wert.Text)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Inputs_that_do_not_fit_stop_the_calculation()
         Ui.Run(Sub()
