@@ -16,10 +16,10 @@ Partial Public Class Form1
 
         Try
             fgV.Clear()
-            ' The grid is sized to 65 rows while filling and trimmed to the last left-column row
-            ' at the end; any write past row 64 throws, and the catch then leaves all 65 rows with
-            ' partial content.
-            fgV.Rows.Count = 65
+            ' The grid is sized to 100 rows while filling (with every cost and special-depreciation
+            ' row filled, the left column takes about 75) and trimmed to the last left-column row
+            ' at the end.
+            fgV.Rows.Count = 100
             fgV.Cols.Count = 7
             ' Column 0 and row 0 get zero size so the grid's fixed header areas stay invisible.
             fgV.Cols(0).Width = 0

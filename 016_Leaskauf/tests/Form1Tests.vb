@@ -233,6 +233,8 @@ Public Class Form1Tests
                                  Assert.Equal(900.0, CDbl(v(5, 2)), 4)
                                  Assert.Equal(900.0, CDbl(v(6, 5)), 4)
                              End Sub)
+                   ' the summary holds every cost row and its last rows
+                   Assert.Equal("", f.TTs.Text)
                End Sub)
     End Sub
 
