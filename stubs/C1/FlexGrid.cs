@@ -615,7 +615,7 @@ namespace C1.Win.C1FlexGrid
         private RectangleF Area(PageSettings ps)
         {
             var b = ps.Bounds;
-            float headerH = HeaderFont.GetHeight() * Lines(Header) + 4, footerH = FooterFont.GetHeight() * Lines(Footer) + 4;
+            float headerH = HeaderHeight + 4, footerH = FooterHeight + 4;
             return new RectangleF(b.Left, b.Top + headerH, b.Width, b.Height - headerH - footerH);
         }
 
@@ -653,14 +653,16 @@ namespace C1.Win.C1FlexGrid
         private void DrawHeaderFooter(Graphics g, PageSettings ps, RectangleF area)
         {
             var b = ps.Bounds;
-            var top = new RectangleF(b.Left, b.Top, area.Width, HeaderFont.GetHeight() * Lines(Header));
-            var bottom = new RectangleF(b.Left, b.Bottom - FooterFont.GetHeight() * Lines(Footer), area.Width, FooterFont.GetHeight() * Lines(Footer));
+            var top = new RectangleF(b.Left, b.Top, area.Width, HeaderHeight);
+            var bottom = new RectangleF(b.Left, b.Bottom - FooterHeight, area.Width, FooterHeight);
             DrawParts(g, Fill(Header), HeaderFont, top);
             DrawParts(g, Fill(Footer), FooterFont, bottom);
         }
 
         // Lines a header or footer takes: two, or as many as a part of it has.
         private static int Lines(string s) => Math.Max(2, (s ?? "").Replace("\r\n", "\n").Split('\t').Max(t => t.Split('\r', '\n').Length));
+        private float HeaderHeight => HeaderFont.GetHeight() * Lines(Header);
+        private float FooterHeight => FooterFont.GetHeight() * Lines(Footer);
 
         // Header and footer: "left\tcenter\tright"; a text without tabs is centred.
         private static void DrawParts(Graphics g, string text, Font f, RectangleF rc)

@@ -179,7 +179,7 @@ namespace C1.Win.C1Input
         private void TakeValue()
         {
             object v = TextValue(Text);
-            if ((!(v is string) || _dataType == typeof(string)) && !Equals(v, _value)) { _value = v; ValueChanged?.Invoke(this, EventArgs.Empty); }
+            if (IsValue(v) && !Equals(v, _value)) { _value = v; ValueChanged?.Invoke(this, EventArgs.Empty); }
         }
 
         private void SetText(string t)
@@ -286,7 +286,9 @@ namespace C1.Win.C1Input
         protected override void OnGotFocus(EventArgs e) { if (ParseContent(out _)) base.OnGotFocus(e); }
 
         public void UpdateValueWithCurrentText() => TakeValue();
-        public bool ParseContent(out object value) { value = Value; return !(value is string) || _dataType == typeof(string); }
+        public bool ParseContent(out object value) { value = Value; return IsValue(value); }
+        // a parsed text is a value of the box's type unless it stayed a string in a date or number box
+        private bool IsValue(object v) => !(v is string) || _dataType == typeof(string);
         public void BeginInit() { }
         public void EndInit() { }
     }
