@@ -175,10 +175,7 @@ Partial Public Class Form1Tests
     Private Shared Sub Maus(g As C1FlexGrid, r As Integer, c As Integer)
         Dim x = Enumerable.Range(0, c).Sum(Function(i) g.Cols(i).WidthDisplay) + g.Cols(c).WidthDisplay \ 2
         Dim y = Enumerable.Range(0, r).Sum(Function(i) g.Rows(i).HeightDisplay) + g.Rows(r).HeightDisplay \ 2
-        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        For Each m In {&H201, &H202}
-            wndProc.Invoke(g, {Message.Create(g.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(y << 16 Or x))})
-        Next
+        Ui.Click(g, x, y)
     End Sub
 
     <Fact>

@@ -92,8 +92,6 @@ Public Class SolverTests
                End Sub)
     End Sub
 
-    Private Shared ReadOnly WndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-
     ''' <summary>
     ''' The control a mouse at the middle of c hits (the topmost visible one there), or Nothing
     ''' where c does not lie wholly inside each container's client area up to the form.
@@ -115,10 +113,7 @@ Public Class SolverTests
 
     ''' <summary>A left mouse click at the control's middle, through its own message handling.</summary>
     Private Shared Sub Klick(c As Control)
-        Dim mitte As New IntPtr((c.Height \ 2) << 16 Or (c.Width \ 2))
-        WndProc.Invoke(c, {Message.Create(c.Handle, &H201, New IntPtr(1), mitte)})
-        WndProc.Invoke(c, {Message.Create(c.Handle, &H202, IntPtr.Zero, mitte)})
-        Ui.Pump()
+        Ui.Click(c, c.Width \ 2, c.Height \ 2)
     End Sub
 
     ''' <summary>

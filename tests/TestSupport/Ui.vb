@@ -168,6 +168,14 @@ Public NotInheritable Class Ui
         Pump()
     End Sub
 
+    ''' <summary>A left mouse click at (x, y) of the control, through its own message handling. Call inside Run.</summary>
+    Public Shared Sub Click(c As Control, x As Integer, y As Integer)
+        For Each m In {&H201, &H202}
+            WndProc.Invoke(c, {Message.Create(c.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(y << 16 Or x))})
+        Next
+        Pump()
+    End Sub
+
     Private Shared Sub Send(c As Control, msg As Integer, w As Integer)
         Dim m = Message.Create(c.Handle, msg, New IntPtr(w), IntPtr.Zero)
         If c.PreProcessMessage(m) Then Return
