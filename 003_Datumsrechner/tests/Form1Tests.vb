@@ -350,14 +350,18 @@ Public Class Form1Tests
                    Ui.Type(f.JahrV, "2020")
                    Ui.Press(f.JahrV, Keys.Tab)
                    Assert.Equal(2030, CInt(f.fg(Row(f.fg, 0, "Bücher"), 2)))
-                   ' emptied, then typed anew
+                   ' emptied and left: refused as no number, the focus kept, the table unchanged; then typed anew
                    f.JahrV.Focus()
                    f.JahrV.SelectAll()
                    Ui.Press(f.JahrV, Keys.Back)
+                   Ui.Press(f.JahrV, Keys.Tab)
+                   Assert.Equal({" ist keine gültige Zahl."}, Ui.Messages.ToArray())
+                   Assert.True(f.JahrV.Focused)
+                   Assert.Equal(2030, CInt(f.fg(Row(f.fg, 0, "Bücher"), 2)))
                    Ui.Type(f.JahrV, "2021")
                    Ui.Press(f.JahrV, Keys.Tab)
                    Assert.Equal(2031, CInt(f.fg(Row(f.fg, 0, "Bücher"), 2)))
-                   Assert.Empty(Ui.Messages)
+                   Assert.Single(Ui.Messages)
                End Sub)
     End Sub
 

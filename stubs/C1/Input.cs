@@ -287,8 +287,9 @@ namespace C1.Win.C1Input
 
         public void UpdateValueWithCurrentText() => TakeValue();
         public bool ParseContent(out object value) { value = Value; return IsValue(value); }
-        // a parsed text is a value of the box's type unless it stayed a string in a date or number box
-        private bool IsValue(object v) => !(v is string) || _dataType == typeof(string);
+        // a parsed text is a value of the box's type unless it stayed a string in a date or number box; as in the real
+        // control, an emptied box gives DBNull only with EmptyAsNull or while it never held a value
+        private bool IsValue(object v) => v is DBNull ? EmptyAsNull || _value is DBNull || Text.Trim().Length > 0 : !(v is string) || _dataType == typeof(string);
         public void BeginInit() { }
         public void EndInit() { }
     }
