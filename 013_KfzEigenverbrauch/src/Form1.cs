@@ -356,8 +356,8 @@ namespace Kfz_Eigenverbrauch
         }
 
         /// <summary>
-        /// Yes saves and lets the form close, and No ends the application. Only Cancel sets
-        /// e.Cancel, so it is the one answer that keeps the form open.
+        /// Yes saves and lets the form close only if the save succeeds, and No ends the
+        /// application. Cancel, or a Yes whose save is cancelled or fails, keeps the form open.
         /// </summary>
         private void Form1_formclosing(object sender, FormClosingEventArgs e)
         {
@@ -378,6 +378,7 @@ namespace Kfz_Eigenverbrauch
                 else if (Operators.ConditionalCompareObjectEqual(a, MsgBoxResult.Yes, false))
                 {
                     speichern();
+                    e.Cancel = datenänderung;
                 }
             }
         }
@@ -484,25 +485,23 @@ namespace Kfz_Eigenverbrauch
                         TTs.Text = Dateiname;
 
                         BLP.Value = EG[1, 2];
-                        // ToByte accepts only 0 to 255. A stored index of -1, meaning no
-                        // selection, throws here, and the catch block stops the remaining fields
-                        // from loading.
-                        combo1.SelectedIndex = Conversions.ToByte(EG[2, 2]);
+                        // ToInteger also accepts a stored index of -1, meaning no selection.
+                        combo1.SelectedIndex = Conversions.ToInteger(EG[2, 2]);
                         N_Tage.Value = EG[3, 2];
                         Entfernung.Value = EG[4, 2];
-                        combo2.SelectedIndex = Conversions.ToByte(EG[5, 2]);
+                        combo2.SelectedIndex = Conversions.ToInteger(EG[5, 2]);
                         Kosten_mVSt.Value = EG[6, 2];
                         Kosten_oVSt.Value = EG[7, 2];
                         Afa.Value = EG[8, 2];
-                        combo3.SelectedIndex = Conversions.ToByte(EG[9, 2]);
+                        combo3.SelectedIndex = Conversions.ToInteger(EG[9, 2]);
 
                         km_Betrieb.Value = EG[10, 2];
                         km_Privat.Value = EG[11, 2];
                         km_Wohnung.Value = EG[12, 2];
                         USt_Proz.Value = EG[13, 2];
 
-                        combo4.SelectedIndex = Conversions.ToByte(EG[14, 2]);
-                        combo6.SelectedIndex = Conversions.ToByte(EG[15, 2]);
+                        combo4.SelectedIndex = Conversions.ToInteger(EG[14, 2]);
+                        combo6.SelectedIndex = Conversions.ToInteger(EG[15, 2]);
 
                         AK_Datum.Value = EG[16, 2];
                         AK.Value = EG[17, 2];
@@ -510,8 +509,8 @@ namespace Kfz_Eigenverbrauch
                         CheckBox1.Checked = Conversions.ToBoolean(EG[19, 2]);
 
                         Vorst_AK.Value = EG[20, 2];
-                        Combo9.SelectedIndex = Conversions.ToByte(EG[21, 2]);
-                        Combo10.SelectedIndex = Conversions.ToByte(EG[22, 2]);
+                        Combo9.SelectedIndex = Conversions.ToInteger(EG[21, 2]);
+                        Combo10.SelectedIndex = Conversions.ToInteger(EG[22, 2]);
                         // A file without a value in row 23 falls back to 80 for USt_pauschal.
                         if (Operators.ConditionalCompareObjectNotEqual(EG[23, 2], null, false))
                         {
@@ -776,6 +775,7 @@ namespace Kfz_Eigenverbrauch
             if (datenänderung == true && Interaction.MsgBox("Möchten Sie Ihre Eingaben vorher speichern ?", MsgBoxStyle.YesNo, "Speichern") == MsgBoxResult.Yes)
             {
                 speichern();
+                abbruch = datenänderung;
             }
 
             if (abbruch == false)

@@ -150,6 +150,11 @@ public class Form1Tests
             Assert.True(f.Visible);
             Assert.StartsWith("Nicht gespeicherte Daten gehen beim Beenden", Ui.Messages.Single());
 
+            Ui.Answers.Enqueue(DialogResult.Yes);                       // Yes, then the save dialog cancelled
+            f.BeendenToolStripMenuItem.PerformClick();
+            Assert.True(f.Visible);
+            Assert.False(File.Exists(Datei));
+
             Ui.Answers.Enqueue(DialogResult.Yes);
             Ui.Files.Enqueue(Datei);
             f.BeendenToolStripMenuItem.PerformClick();
