@@ -85,7 +85,7 @@ Public Class Form1
 
     Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Änderungscheck()
-
+        e.Cancel = datenänderung
     End Sub
 
     Private Sub Eingabedaten()
@@ -313,7 +313,7 @@ Public Class Form1
                     datenänderung = False   'Zurücksetzen, sonst immer Nachfrage beim Beenden des Programmes!
                 ElseIf antwort = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then Exit Sub
+                    If datok = False Or datenänderung Then Exit Sub
                     datenänderung = False   'Zurücksetzen, sonst immer Nachfrage beim Beenden des Programmes!
                     ' Close raises FormClosing, which calls this method again; because
                     ' datenänderung is already False, the second pass does not prompt.

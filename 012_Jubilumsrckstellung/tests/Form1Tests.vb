@@ -173,6 +173,18 @@ Public Class Form1Tests
                    f.BeendenToolStripMenuItem.PerformClick()
                    Ui.Pump()
                    Assert.True(f.IsDisposed)
+                   ' with a change, Yes and a cancelled save dialog keep it open
+                   f = Start()
+                   f.Betrag.Focus()
+                   f.Betrag.Text = "5000"
+                   f.J_Jahre.Focus()
+                   Ui.Answer = DialogResult.Yes
+                   f.BeendenToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.True(f.Visible)
+                   Ui.Answer = DialogResult.No
+                   f.Close()
+                   Assert.True(f.IsDisposed)
                End Sub)
     End Sub
 End Class

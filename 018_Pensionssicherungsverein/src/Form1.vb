@@ -48,7 +48,8 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_formclosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' No ends the program at once with End; Yes saves and then lets the closing continue.
+        ' No ends the program at once with End; Yes saves and then lets the closing continue,
+        ' unless the save dialog was cancelled.
         x = MsgBox("Nicht gespeicherte Daten gehen beim Beenden des Programms verloren." + Chr(13) + Chr(13) + "Möchten Sie Ihre Daten speichern ?", MsgBoxStyle.YesNoCancel, "Beenden")
         If x = MsgBoxResult.Cancel Then
             e.Cancel = True
@@ -56,6 +57,7 @@ Public Class Form1
             End
         ElseIf x = MsgBoxResult.Yes Then
             Call speichern()
+            If Dateiname = "" Then e.Cancel = True
         End If
     End Sub
 
@@ -407,6 +409,7 @@ Public Class Form1
             End
         ElseIf x = MsgBoxResult.Yes Then
             Call speichern()
+            If Dateiname = "" Then Exit Sub
         End If
         End
     End Sub

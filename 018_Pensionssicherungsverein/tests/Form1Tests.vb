@@ -131,6 +131,10 @@ Public Class Form1Tests
                    Assert.Equal(2, Ui.Messages.Count)
                    Assert.All(Ui.Messages, Sub(m) Assert.Contains("Möchten Sie Ihre Daten speichern ?", m))
                    Assert.True(f.Visible)
+                   ' Yes, then the save dialog cancelled
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Assert.True(f.Visible)
                End Sub)
     End Sub
 

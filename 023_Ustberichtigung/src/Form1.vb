@@ -174,7 +174,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Cancel keeps the form open. No ends the program at once without saving. Yes saves and the
-    ''' close then continues.
+    ''' close then continues, unless its save dialog is cancelled.
     ''' </summary>
     Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim mmb As Microsoft.VisualBasic.MsgBoxResult
@@ -188,6 +188,11 @@ Public Class Form1
                     End
                 ElseIf mmb = MsgBoxResult.Yes Then
                     Call speichern()
+                    If dateiname = "" Then
+                        ' Eingabedaten cleared the flag before the dialog was cancelled
+                        e.Cancel = True
+                        datenänderung = True
+                    End If
                 End If
             End If
         Catch ex As Exception

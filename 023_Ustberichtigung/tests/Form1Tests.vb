@@ -125,6 +125,17 @@ Public Class Form1Tests
                    f.Combo1.SelectedIndex = 1
                    f.QE.Text = "Lager"
                    Change(f, 1, "15.03.2017", 0, "40")
+                   ' closing with a change: Yes, then the save dialog cancelled, keeps the case
+                   f.ND.Focus()
+                   f.ND.Text = "48"
+                   f.QE.Focus()
+                   For Each attempt In {1, 2}
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       f.Close()
+                       Assert.True(f.Visible)
+                   Next
+                   Assert.Equal(2, Ui.Messages.Count)
+                   Ui.Messages.Clear()
                    Ui.Files.Enqueue(file)
                    f.SpeichernUnterToolStripMenuItem1.PerformClick()
                    Assert.True(IO.File.Exists(file))

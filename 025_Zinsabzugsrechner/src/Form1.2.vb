@@ -177,6 +177,7 @@ Partial Public Class Form1
                 Me.Close()
             ElseIf reply = MsgBoxResult.Yes Then
                 Call speichern()
+                If Dateiname = "" Then e.Cancel = True
             End If
         End If
     End Sub
@@ -201,6 +202,7 @@ Partial Public Class Form1
                     Exit Sub
                 ElseIf reply = MsgBoxResult.Yes Then
                     Call speichern()
+                    If Dateiname = "" Then Exit Sub
                     ' Resetting the flag after saving lets the following Close pass through
                     ' Form1_formclosing without a second prompt.
                     datenänderung = False
