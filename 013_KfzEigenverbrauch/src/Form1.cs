@@ -304,8 +304,7 @@ namespace Kfz_Eigenverbrauch
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
-                TTs.Text = "Fehler: " + err.Message;
+                TTs.Text = "Fehler: " + ex.Message;
 
                 ProjectData.ClearProjectError();
             }
@@ -347,8 +346,7 @@ namespace Kfz_Eigenverbrauch
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
-                TTs.Text = "Fehler: " + err.Message;
+                TTs.Text = "Fehler: " + ex.Message;
 
                 ProjectData.ClearProjectError();
             }
@@ -432,8 +430,7 @@ namespace Kfz_Eigenverbrauch
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
-                TTs.Text = "Fehler: " + err.Message;
+                TTs.Text = "Fehler: " + ex.Message;
 
                 ProjectData.ClearProjectError();
             }
@@ -539,8 +536,7 @@ namespace Kfz_Eigenverbrauch
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
-                TTs.Text = "Fehler: " + err.Message;
+                TTs.Text = "Fehler: " + ex.Message;
 
                 ProjectData.ClearProjectError();
             }
