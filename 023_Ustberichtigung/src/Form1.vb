@@ -52,7 +52,6 @@ Public Class Form1
                 EG.Item(i + j, 2) = fg.Item(i, 2)
                 EG.Item(i + j, 3) = fg.Item(i, 3)
             Next
-            datenänderung = False
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
@@ -144,6 +143,7 @@ Public Class Form1
                 ' back alike.
                 Me.EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 dateiname = SaveFileDialog1.FileName
+                datenänderung = False
                 OpenFileDialog1.FileName = dateiname
                 Me.Text = toolname & Programmname & "     " & dateiname
             End If
@@ -162,6 +162,7 @@ Public Class Form1
                 Call Eingabedaten()
                 SaveFileDialog1.FileName = dateiname
                 Me.EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                datenänderung = False
             Else
                 SaveFileDialog1.FileName = ""
                 Call speichernunter()
@@ -188,11 +189,7 @@ Public Class Form1
                     End
                 ElseIf mmb = MsgBoxResult.Yes Then
                     Call speichern()
-                    If dateiname = "" Then
-                        ' Eingabedaten cleared the flag before the dialog was cancelled
-                        e.Cancel = True
-                        datenänderung = True
-                    End If
+                    e.Cancel = datenänderung
                 End If
             End If
         Catch ex As Exception
