@@ -142,12 +142,8 @@ Module AN_Spiegel
                 ' mz starts on header row 3 and mz2 on the first data row of fg_Sp. Merge_Modul
                 ' moves mz down before anything is written.
                 Dim mz As Integer = 3, mz2 As Integer = 1
-                ' Only indices 8 and up are set to 0 here. Lower entries keep whatever the last
-                ' closing total row left in them.
-                For i As Integer = 5 To .Cols.Count - 1
-                    If i = 5 Then
-                        i = 8
-                    End If
+                ' Every index from 4 upwards is set to 0 here before the first asset is added.
+                For i As Integer = 4 To .Cols.Count - 1
                     ZwiSumme_1(i) = 0
                     ZwiSumme_2(i) = 0
                     ZwiSumme_3(i) = 0
@@ -177,7 +173,7 @@ Module AN_Spiegel
                             ' row, whose group this subtotal closes.
                             .Item(mz, 3) = "       " & "Summe" & " # " & fg_Sp.Item(mz2 - 1, 19)
                         End If
-                        For i As Integer = 4 To .Cols.Count - 1
+                        For i As Integer = Startspalte To .Cols.Count - 1
                             .Item(mz, i) = ZwiSumme_3(i)
                             ZwiSumme_3(i) = 0
                             range = .GetCellRange(mz, Startspalte, mz, .Cols.Count - 1)
@@ -186,7 +182,7 @@ Module AN_Spiegel
                         If AnlagenspiegelAbfrage.check4.Checked = False Then
                             mz += 1
                             .Item(mz, 3) = "Summe"
-                            For i As Integer = 4 To .Cols.Count - 1
+                            For i As Integer = Startspalte To .Cols.Count - 1
                                 .Item(mz, i) = ZwiSumme_2(i)
                                 ZwiSumme_2(i) = 0
                                 range = .GetCellRange(mz, Startspalte, mz, .Cols.Count - 1)
@@ -195,7 +191,7 @@ Module AN_Spiegel
                             mz += 1
 
                             .Item(mz, 3) = "Summe"
-                            For i As Integer = 4 To .Cols.Count - 1
+                            For i As Integer = Startspalte To .Cols.Count - 1
                                 .Item(mz, i) = ZwiSumme_1(i)
                                 ZwiSumme_1(i) = 0
                                 range = .GetCellRange(mz, Startspalte, mz, .Cols.Count - 1)
@@ -206,7 +202,7 @@ Module AN_Spiegel
                         mz += 2
 
                         .Item(mz, 3) = "Gesamtsumme"
-                        For i As Integer = 4 To .Cols.Count - 1
+                        For i As Integer = Startspalte To .Cols.Count - 1
                             .Item(mz, i) = ZwiSumme_4(i)
                             ZwiSumme_4(i) = 0
                         Next
