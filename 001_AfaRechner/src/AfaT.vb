@@ -118,13 +118,14 @@ Public Class AfaT
     Private Sub Zeilenänderung()
         Try
             ' Transfer is offered only when the main form's group box is enabled and visible and
-            ' the row has a useful life. An indexing error leaves the button state unchanged.
+            ' the row has a useful life. An indexing error disables the button.
             If Übernahme And fgZ.Item(fgZ.Row, 2) <> "" Then
                 Button1.Enabled = True
             Else
                 Button1.Enabled = False
             End If
         Catch
+            Button1.Enabled = False
         End Try
     End Sub
 
@@ -151,9 +152,9 @@ Public Class AfaT
         Dim Pfad As String
         fg.LoadExcel("afaTabellen.xls")
         fgZ.LoadExcel("afa.xls")
-        Pfad = System.IO.Path.GetFullPath("afaTabellen")
+        Pfad = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "afaTabellen")
         fg.SaveGrid(Pfad, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
-        Pfad = System.IO.Path.GetFullPath("afa")
+        Pfad = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "afa")
         fgZ.SaveGrid(Pfad, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
         fg.WriteXml("AF_XML")
