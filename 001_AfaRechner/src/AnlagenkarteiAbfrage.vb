@@ -34,6 +34,7 @@ Public Class AnlagenkarteiAbfrage
             ExportCheck()
             ' The form stays open so the user can fill in the missing account.
             If datok = False Then
+                OKButton = False
                 Exit Sub
             End If
             ' SaKo fields hold Double values, but MaxLength 4 keeps them inside the Short range,
