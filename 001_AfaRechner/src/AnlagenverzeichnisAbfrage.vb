@@ -62,10 +62,10 @@ Public Class AnlagenverzeichnisAbfrage
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        OKButton = True
         export()
         ' On invalid input the dialog stays open for correction.
         If Not datok Then Exit Sub
+        OKButton = True
         Berechnen_Index3 = W_Jahr.Value
         ' Output code: 1 = printer, 2 = PDF file (first list entry), 3 = Excel.
         If rb1.Checked = True Then
