@@ -58,8 +58,9 @@ Public Class Firma
             GroupBox3.Enabled = False
         End If
         Try
-            ' If loading the Excel file fails, only the width is set, and the grid keeps its
-            ' design-time rows.
+            ' If an existing company file can't be read, the error is shown and the dialog closes, so
+            ' the grid's design-time rows never overwrite it. Without a file, the first company is
+            ' entered on the design-time grid.
             fgFirma.LoadGrid(Firma_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
             ' Only the name column stays visible. The other columns keep their data but have zero
             ' width.
@@ -71,8 +72,13 @@ Public Class Firma
             fgFirma(0, 1) = "Firma"
 
             fgFirma.Width() = 405
-        Catch
+        Catch ex As Exception
             fgFirma.Width() = 405
+            If System.IO.File.Exists(Firma_Speicherort) Then
+                MsgBox("Die Firmendatei konnte nicht gelesen werden." & Chr(13) & ex.Message, , "Firma")
+                Me.Close()
+                Exit Sub
+            End If
         End Try
         ' New mode skips the list and opens the empty edit panel at once.
         If FirmaAufruf = 1 Then neu()
