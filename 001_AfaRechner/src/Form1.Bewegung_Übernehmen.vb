@@ -74,8 +74,7 @@ Partial Public Class Form1
                             fgBew(n, 2) = "01.01." & BewJahr.Text
                             ' When the year gives a date before AD_Datum, AD_Datum's date is
                             ' stored instead. For example, year 2010 with AD_Datum 15.03.2012
-                            ' stores 15.03.2012. The edit path below stores 1 January without this
-                            ' comparison.
+                            ' stores 15.03.2012. The edit path below makes the same comparison.
                             If CDate(fgBew(n, 2)) < AD_Datum.Value Then fgBew(n, 2) = AD_Datum.Value
                             fgBew(n, 3) = BewBetrag_D.Text
                             fgBew(n, 4) = BewBeschreibung_C.Text
@@ -97,6 +96,7 @@ Partial Public Class Form1
                     End If
                     fgBew(fgBew.Row, 1) = ListBox1.Text
                     fgBew(fgBew.Row, 2) = "01.01." & BewJahr.Text
+                    If CDate(fgBew(fgBew.Row, 2)) < AD_Datum.Value Then fgBew(fgBew.Row, 2) = AD_Datum.Value
                     fgBew(fgBew.Row, 3) = BewBetrag_D.Text
                     fgBew(fgBew.Row, 4) = BewBeschreibung_C.Text
                     fgBew(fgBew.Row, 5) = ListBox1.SelectedIndex
