@@ -110,7 +110,7 @@ Partial Public Class Form1
                             Button5.Enabled = False
                             Exit Sub
                         End If
-                    ElseIf rabo7.Checked And check2.Checked And CDate(tb.Text) < CDate(Umb_Datum.Text) Then
+                    ElseIf rabo7.Checked AndAlso check2.Checked AndAlso CDate(tb.Text) < CDate(Umb_Datum.Text) Then
                         TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
                         TTs.Text = "Das Datum darf nicht vor dem Übernahmedatum liegen."
                         Button2.Enabled = False
@@ -186,7 +186,7 @@ Partial Public Class Form1
             Dim r As Double = CDbl(fgSAfa(0, e.Col))
 
 
-            If Len(r) >= 4 Then
+            If Len(CStr(fgSAfa(0, e.Col))) >= 4 Then
                 If r <= Spjahr Then
                     MsgBox("Unzulässige Eingabe. Das Jahr ist wegen 'Jahresabschluss' gesperrt.:" + Chr(13) +
                            "Das Wirtschaftjahr ist gesperrt (Jahresabschluss ist schon erfolgt.)" +
@@ -241,10 +241,12 @@ Partial Public Class Form1
                 If r <= Spjahr Then
                     ' Inverting the cell again reverses the toggle the click made on a locked
                     ' year's row.
-                    If fgMAFA(fgMAFA.Row, fgMAFA.Col) = True Then
-                        fgMAFA(fgMAFA.Row, fgMAFA.Col) = False
-                    Else
-                        fgMAFA(fgMAFA.Row, fgMAFA.Col) = True
+                    If TypeOf fgMAFA(fgMAFA.Row, fgMAFA.Col) Is Boolean Then
+                        If fgMAFA(fgMAFA.Row, fgMAFA.Col) = True Then
+                            fgMAFA(fgMAFA.Row, fgMAFA.Col) = False
+                        Else
+                            fgMAFA(fgMAFA.Row, fgMAFA.Col) = True
+                        End If
                     End If
 
                     MsgBox("Unzulässige Eingabe. Das Jahr ist wegen 'Jahresabschluss' gesperrt.:" + Chr(13) +
@@ -331,16 +333,16 @@ Partial Public Class Form1
 
             ElseIf frage = MsgBoxResult.Yes Then
                 Speich()
-                ' A failed save (datok False) cancels the close, so unsaved data stays on screen.
-                If datok = False Then e.Cancel = True
-                datenänderung = False
+                ' A failed check or save cancels the close, so unsaved data stays on screen. Speich
+                ' clears datenänderung only after a successful save.
+                If datok = False OrElse datenänderung Then e.Cancel = True
             End If
 
         End If
     End Sub
     ''' <summary>
-    ''' With no pending changes the program ends at once. Cancel or a failed save returns without
-    ''' ending.
+    ''' With no pending changes the program ends at once, and after a successful save. Cancel or a
+    ''' failed save returns without ending.
     ''' </summary>
     Private Sub beenden()
         ToolStrip1.Focus()
@@ -355,8 +357,8 @@ Partial Public Class Form1
 
             ElseIf frage = MsgBoxResult.Yes Then
                 Speich()
-                If datok = False Then Exit Sub
-                datenänderung = False
+                If datok = False OrElse datenänderung Then Exit Sub
+                End
             End If
         Else
             End
