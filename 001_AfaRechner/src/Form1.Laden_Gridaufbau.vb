@@ -237,7 +237,7 @@ Partial Public Class Form1
             If e.Col = 1 Or e.Col = 5 Then
                 e.Handled = True
                 e.KeyChar = Chr(0)
-                fgBew(e.Row, 3) = 0 ' da ansonsten der RowChange stoppt
+                If IsNothing(fgBew(e.Row, 3)) OrElse fgBew(e.Row, 3).ToString() = "" Then fgBew(e.Row, 3) = 0 ' da ansonsten der RowChange stoppt
             ElseIf e.Col = 3 Then       ' Einschränkung für Vollabgang:
                 ' For a full disposal ("Vollabgang"), column 3 cannot be edited.
                 If fgBew(e.Row, 1) = "Vollabgang" Then
