@@ -109,7 +109,7 @@ Partial Public Class Form1
         If e.Col = 3 Then
             Try
                 If fgBew(e.Row, 1) = "Teilabgang (in % AHK)" Then
-                    If (fgBew(fgBew.Row, 3) > 100) Then
+                    If (fgBew(fgBew.Row, 3) > 100) OrElse (fgBew(fgBew.Row, 3) <= 0) Then
                         fgBew(fgBew.Row, 3) = 0
                         Me.TTs.BackColor = Color.FromArgb(255, 160, 122)
                         Me.TTs.Text = "Es handelt sich um eine Eingabe in % - Die Eingabe muss > 0% und <= 100% sein."
