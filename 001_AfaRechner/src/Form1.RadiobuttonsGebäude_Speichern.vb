@@ -125,6 +125,8 @@ Partial Public Class Form1
 
 #Region "Speicherfunktion"
 
+    Private speichernFehlgeschlagen As Boolean
+
     ''' <summary>
     ''' Validation sets datok. Saving goes to a new row when Speicherart is 0 and otherwise
     ''' overwrites aktiveZeile.
@@ -135,13 +137,14 @@ Partial Public Class Form1
         If datok = False Then Exit Sub
         fg.Focus()
 
+        speichernFehlgeschlagen = False
         If Speicherart = 0 Then
             speichernNeu()
         Else
             SpeichernBearbeiten()
         End If
-        ' Both save routines catch their own errors, so this reset also runs after a failed save.
-        datenänderung = False
+        ' Both save routines catch their own errors and report them through speichernFehlgeschlagen.
+        If speichernFehlgeschlagen = False Then datenänderung = False
         DEAktiv()
     End Sub
 
@@ -291,6 +294,7 @@ Partial Public Class Form1
             DEAktiv()
 
         Catch ex As Exception
+            speichernFehlgeschlagen = True
             MsgBox("Fehler: " & ex.Message)
         End Try
 
@@ -407,6 +411,7 @@ Partial Public Class Form1
             leeren()
             DEAktiv()
         Catch Ex As Exception
+            speichernFehlgeschlagen = True
             MsgBox("Fehler: " & Ex.Message)
         End Try
 
