@@ -152,7 +152,15 @@ Partial Public Class Form1
         KoStelle.Value = fg(aktiveZeile, 11)
         Memo.Value = fg(aktiveZeile, 12)
 
-        Combo5.SelectedIndex = fg(aktiveZeile, 20)
+        Try
+            Combo5.SelectedIndex = fg(aktiveZeile, 20)
+        Catch
+            Try
+                Combo5.SelectedIndex = 0
+            Catch
+                Combo5.SelectedIndex = -1
+            End Try
+        End Try
 
         ' An empty column 17 selects rb1, and "1" to "7" select rb2 to rb8. Any other value leaves
         ' the radio buttons as they were.
