@@ -347,9 +347,10 @@ Partial Public Class Form1
         ' from Info_AK.
         If fgSAfa.Row = 1 And fgSAfa.Col > 0 Then
             Try
-                ' Each year's rate is compared with the maximum on its own; a rate above it is
-                ' reset to 0 and the cell turned red.
-                If fgSAfa.Item(fgSAfa.Row, fgSAfa.Col) > (Info_maxSAtz.Value) Then
+                ' Each year's rate and the total of all years are compared with the maximum; a rate
+                ' that exceeds it is reset to 0 and the cell turned red.
+                Safa_Summe()
+                If fgSAfa.Item(fgSAfa.Row, fgSAfa.Col) > (Info_maxSAtz.Value) OrElse fgSAfa.Item(1, fgSAfa.Cols.Count - 1) > (Info_maxSAtz.Value) Then
                     fgSAfa.Item(fgSAfa.Row, fgSAfa.Col) = 0
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Der maximale Gesamt-Sonder-Afa-Satz beträgt nur " & Info_maxSAtz.Text & " %"
@@ -384,10 +385,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Safa_Summe()
-        Dim y As Single = 0
-        Dim z As Single = 0
+        Dim y As Decimal = 0
+        Dim z As Decimal = 0
         ' Stopping at Cols.Count - 2 keeps the totals column out of its own sum; the sums are kept
-        ' as Single.
+        ' as Decimal.
         For j = 1 To fgSAfa.Cols.Count - 2
             y = y + fgSAfa.Item(1, j)
             z = z + fgSAfa.Item(2, j)
