@@ -315,7 +315,7 @@ Public Class GebäudeAfa
             leeren()
 
         Catch
-
+            MsgBox("Die Datei konnte nicht gespeichert werden.", MsgBoxStyle.Exclamation, "löschen")
         End Try
 
 
@@ -362,7 +362,7 @@ Public Class GebäudeAfa
     Private Sub datcheck()
         datenok = True
 
-        If AfaSatz.Text = "" Then
+        If AfaSatz.Text = "" OrElse (combo1.SelectedIndex = 0 AndAlso AfaSatz.Value <= 0) Then
             TTs.BackColor = Color.FromArgb(255, 160, 122)
             TTs.Text = "Der Wert muss > 0 sein !"
             AfaSatz.BackColor = Color.FromArgb(255, 160, 122)
