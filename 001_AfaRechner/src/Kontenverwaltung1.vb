@@ -31,10 +31,16 @@ Public Class Kontenverwaltung1
         yellow1.BackColor = Color.LightYellow
 
         ' If no file exists yet for this company, the grids keep their designer row counts (100
-        ' and 17). The headers and styles below are still applied.
+        ' and 17). The headers and styles below are still applied. An accounts file that exists
+        ' but can't be read disables Speichern, so it is not overwritten.
         Try
             Changeindex = 0
+            ToolStripButtonSpeichern.Enabled = True
             fgKonten.LoadGrid(Konten_Speicherort + CStr(firmenindex), C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+        Catch
+            If System.IO.File.Exists(Konten_Speicherort + CStr(firmenindex)) Then ToolStripButtonSpeichern.Enabled = False
+        End Try
+        Try
             fgBilanz.LoadGrid(Bilanz_Speicherort + CStr(firmenindex), C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
         Catch
         End Try
