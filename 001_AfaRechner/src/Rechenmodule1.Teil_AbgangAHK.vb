@@ -116,11 +116,13 @@ Partial Module Rechenmodule1
             Next
             ' The sum over earlier rows plus the previous column 12 is the divisor for the share
             ' on the next line. Example: column 36 = 1,000, column 4 = 200, sum = 10,000 gives a
-            ' share of 20, column 33 = 180 and column 36 = 980. A zero sum gives no finite share.
+            ' share of 20, column 33 = 180 and column 36 = 980. A zero sum gives a share of 0.
             kum_Inv_alt = kum_Inv_alt + fg_K.Item(zeile - 1, 12)
             ' Löschung der Luftbuchungen
             ' nur kum.: zusätzliche Afa Jahr
-            anteiliger_degrAfa = fg_K.Item(zeile, 36) * fg_K.Item(zeile, 4) / (kum_Inv_alt)  ' BWN
+            If kum_Inv_alt <> 0 Then
+                anteiliger_degrAfa = fg_K.Item(zeile, 36) * fg_K.Item(zeile, 4) / (kum_Inv_alt)  ' BWN
+            End If
             ' BWN: über Afa-Abgangsjahr
             fg_K.Item(zeile, 33) = fg_K.Item(zeile, 4) - anteiliger_degrAfa
 
