@@ -361,7 +361,7 @@ Partial Module Rechenmodule1
                 Try
                     TmpDat = fg_Bew(i, 2)
                 Catch
-                    TmpDat = Nothing
+                    Exit Do
                 End Try
 
                 ' Row 0 is skipped. Reading stops at the first row with no valid date in column 2
