@@ -153,7 +153,8 @@ Public Class Standort1
             Me.fgStO.Rows.Count = Me.fgStO.Rows.Count - 1
             Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
             leeren()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -196,6 +197,8 @@ Public Class Standort1
             End If
         Else
             Me.TTs.Text = ""
+            Me.TTs.BackColor = Color.Empty
+            Me.Standort.BackColor = Color.Empty
         End If
     End Sub
 End Class
