@@ -59,7 +59,7 @@ Module modul
                     Form1.ToolTip1.InitialDelay = 0
                     Form1.ToolTip1.ReshowDelay = 0
 
-                    Firma.ToolTip1.Active = True
+                    Firma.ToolTip1.Active = False
                     Firma.ToolTip1.AutomaticDelay = 0
                     Firma.ToolTip1.AutoPopDelay = 0
                     Firma.ToolTip1.InitialDelay = 0
