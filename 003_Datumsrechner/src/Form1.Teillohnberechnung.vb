@@ -213,13 +213,13 @@ Partial Public Class Form1
             ' Letzten Tag im Monat ausrechnen
             Monatsende = DateSerial(Year(StDatc.Value), Month(StDatc.Value) + 1, 0)
 
-            ' Wenn Endet auf Monatsletzten Tag und keine Kürzungstage dann 30
+            ' Wenn Endet auf Monatsletzten Tag und keine Kürzungstage dann alle Tage des Monats
             If (Tage_Gesamt = Monatsende.Day) And (Kürzungstage = 0) Then
-                Tage_Gesamt = 30
+                Tage_Gesamt = Monatsende.Day
             End If
 
-            ' The divisor comes from the real month length, not from Tage_Gesamt, so the
-            ' replacement by 30 above does not affect it.
+            ' The divisor comes from the real month length, so a complete month with no
+            ' deductions pays the full amount.
             Tage_im_Monat = Monatsende.Day
 
             'Berechnung: 
@@ -263,8 +263,7 @@ Partial Public Class Form1
             Dim Wochentage_Ausgefallen As Integer                   ' Anzurechnende Arbeitsstunden
 
             ' Only combo14 index 0 computes anything. Any other selection leaves the four counts
-            ' and this result at 0. Those zeros still go into TTX_Text below, while TTx keeps its
-            ' earlier text.
+            ' and this result at 0, and TTx and TTX_Text keep their earlier text.
             Dim Arbeitszeitpro_T_8stel As Double
 
             ' BasisMethode um die Zahl der Arbeitstage(Arbeitsstunden) den Zahl der (abzurechnenden) Fehltage(Fehlstunden) auszurechnen
@@ -288,15 +287,16 @@ Partial Public Class Form1
                 TTx.Text = TTx.Text & vbCr & vbCr & "zu b)= Die Tage im Teillohnzahlungszeitraum, an denen gearbeitet wurde"
                 TTx.Text = TTx.Text & vbCr & "zuzüglich der Fehltage, die auf einem Feiertag liegen, an dem sonst gem. Arbeitszeitprofil gearbeitet werden müsste"
 
-            End If
 
-            'Anzeige im Textfeld für späteren Ausdruck
-            TTX_Text(1) = "a) Arbeitstage / Arbeitsstunden des Gesamtmonats gem. Arbeitszeitprofil ohne Kürzung von Feiertagen : " & Wochentage_Arbeitszeitprofil & " Tage / " & Wochentage_of_Monat & " Std "
-            TTX_Text(2) = "b) Anzurechnende Arbeitstage / Arbeitsstunden : " & Tage_Anzurechnen & " Tage/ " & Wochentage_Ausgefallen & " Std "
-            TTX_Text(3) = "c) Gehalt = " & Betrag.Text & " x (" & Wochentage_Ausgefallen & " / " & Wochentage_of_Monat & ") = " & Arbeitszeitpro_T_8stel & " €"
-            TTX_Text(4) = ""
-            TTX_Text(5) = "zu b)= Die Tage im Teillohnzahlungszeitraum, an denen gearbeitet wurde"
-            TTX_Text(6) = "zuzüglich der Fehltage, die auf einem Feiertag liegen, an dem sonst gem. Arbeitszeitprofil gearbeitet werden müsste"
+                'Anzeige im Textfeld für späteren Ausdruck
+                TTX_Text(1) = "a) Arbeitstage / Arbeitsstunden des Gesamtmonats gem. Arbeitszeitprofil ohne Kürzung von Feiertagen : " & Wochentage_Arbeitszeitprofil & " Tage / " & Wochentage_of_Monat & " Std "
+                TTX_Text(2) = "b) Anzurechnende Arbeitstage / Arbeitsstunden : " & Tage_Anzurechnen & " Tage/ " & Wochentage_Ausgefallen & " Std "
+                TTX_Text(3) = "c) Gehalt = " & Betrag.Text & " x (" & Wochentage_Ausgefallen & " / " & Wochentage_of_Monat & ") = " & Arbeitszeitpro_T_8stel & " €"
+                TTX_Text(4) = ""
+                TTX_Text(5) = "zu b)= Die Tage im Teillohnzahlungszeitraum, an denen gearbeitet wurde"
+                TTX_Text(6) = "zuzüglich der Fehltage, die auf einem Feiertag liegen, an dem sonst gem. Arbeitszeitprofil gearbeitet werden müsste"
+
+            End If
 
 
         Catch ex As Exception
