@@ -85,7 +85,8 @@ Partial Public Class Form1
                 Helpfile = My.Application.Info.DirectoryPath & "\Impressum_SyvibexSoft.chm"
             End If
             System.Diagnostics.Process.Start(Helpfile)
-        Catch
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
@@ -154,7 +155,11 @@ Partial Public Class Form1
             Me.Cursor = Cursors.Default
             fga.Rows.Fixed = 0
             fga.Cols.Fixed = 0
-        Catch
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            fga.Rows.Fixed = 0
+            fga.Cols.Fixed = 0
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
