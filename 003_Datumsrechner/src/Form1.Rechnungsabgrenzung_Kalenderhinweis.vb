@@ -101,8 +101,8 @@ Partial Public Class Form1
             Else
                 sub_Kalenderoperationen.runden(fgT(j, 3), 2)
             End If
-            ' kb_wert carries the unrounded running balance, so rounding differences build up in
-            ' it.
+            ' kb_wert carries the running balance; when the balance is rounded it is reset to the
+            ' rounded value.
             kb_wert = kb_wert - fgT(j, 3)
             fgT(j, 4) = kb_wert 'Kapital negativ
             If combo18.SelectedIndex = 2 Then
@@ -132,6 +132,7 @@ Partial Public Class Form1
                 End Select
                 ' Whatever the balance was rounded down by is added to this row's installment.
                 fgT(j, 3) = fgT(j, 3) + kb_wert - fgT(j, 4)
+                kb_wert = fgT(j, 4)
             Else
                 fgT(j, 4) = kb_wert
                 sub_Kalenderoperationen.runden(fgT(j, 4), 2)
