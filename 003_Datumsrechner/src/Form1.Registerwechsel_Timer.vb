@@ -59,8 +59,10 @@ Partial Public Class Form1
             fga.Cols.Count = fgÜ.Cols.Count
             fga.Cols.Fixed = 0 : fga.Rows.Fixed = 0
 
-            ' This also clears the fixed rows and columns of the source grid, so every source cell
-            ' is copied as ordinary data.
+            ' This also clears the fixed rows and columns of the source grid for the copy, so every
+            ' source cell is copied as ordinary data. They are restored after the copy.
+            Dim fixedCols As Integer = fgÜ.Cols.Fixed
+            Dim fixedRows As Integer = fgÜ.Rows.Fixed
             fgÜ.Cols.Fixed = 0 : fgÜ.Rows.Fixed = 0
 
             For i = 0 To fgÜ.Cols.Count - 1
@@ -72,6 +74,7 @@ Partial Public Class Form1
                     fga.Item(i, j) = fgÜ.Item(i, j)
                 Next
             Next
+            fgÜ.Cols.Fixed = fixedCols : fgÜ.Rows.Fixed = fixedRows
 
             ' Grids with fewer than three columns keep their alignment.
             If fga.Cols.Count > 2 Then
