@@ -77,11 +77,11 @@ Partial Public Class Form1
                 ' Clear runs only after the date was computed successfully, so a failed
                 ' calculation keeps the old summary.
                 .Clear()
-                .Rows.Count = 8
+                .Rows.Count = 9
                 .Cols.Count = 3
 
                 ' Row 0 and column 0 are hidden by zero size. Row 1 stays blank as a spacer, and
-                ' rows 2 to 7 hold label and value pairs in columns 1 and 2.
+                ' rows 2 to 8 hold label and value pairs in columns 1 and 2.
                 .Rows(0).Height = 0
                 .Cols(0).Width = 0
                 .Cols(1).Width = 270
@@ -95,12 +95,14 @@ Partial Public Class Form1
                 .Item(3, 2) = combo10.Text
                 .Item(4, 1) = Label18.Text
                 .Item(4, 2) = TagW.Text
-                .Item(5, 1) = Label30.Text
-                .Item(5, 2) = MonateW.Text
-                .Item(6, 1) = label59.Text
-                .Item(6, 2) = JahreW.Text
-                .Item(7, 1) = Label21.Text
-                .Item(7, 2) = Wochentag & "  " & Ergebnisdatum.Text
+                .Item(5, 1) = Label28.Text
+                .Item(5, 2) = WochenW.Text
+                .Item(6, 1) = Label30.Text
+                .Item(6, 2) = MonateW.Text
+                .Item(7, 1) = label59.Text
+                .Item(7, 2) = JahreW.Text
+                .Item(8, 1) = Label21.Text
+                .Item(8, 2) = Wochentag & "  " & Ergebnisdatum.Text
             End With
         Catch ex As Exception
             ' Catches unparseable start text and results outside the Date range, among others.
