@@ -292,15 +292,16 @@ Partial Public Class Form1
             Dim D_Beg As Date, D_Ende As Date
             D_Beg = DateSerial(Year(BegDat), Month(BegDat), 1)
             D_Ende = DateSerial(Year(BegDat), Month(BegDat) + 1, 0)
-            ' Each day a row covers counts once per row if it lies in BegDat's month and inside
-            ' BegDat..Enddat, so overlapping rows count a shared day twice. Column 2 must not
+            ' Each day a row covers counts once if it lies in BegDat's month and inside
+            ' BegDat..Enddat, so a day shared by overlapping rows is counted only once. Column 2 must not
             ' precede column 1.
             For i = 1 To fgstilg.Rows.Count - 1
                 If IsDate(fgstilg.Item(i, 1)) = True And IsDate(fgstilg.Item(i, 2)) = True Then
                     D1 = DateAdd("d", -1, fgstilg.Item(i, 1))
                     Do
                         D1 = DateAdd("d", 1, D1)
-                        If Month(D1) = BegDat.Month And Year(D1) = BegDat.Year And D1 >= BegDat And D1 <= Enddat Then
+                        If Month(D1) = BegDat.Month And Year(D1) = BegDat.Year And D1 >= BegDat And D1 <= Enddat AndAlso Not Tage(D1.Day) Then
+                            Tage(D1.Day) = True
                             Kürzungstage = Kürzungstage + 1
                         End If
                     Loop Until D1 = CDate(fgstilg.Item(i, 2))
