@@ -51,16 +51,16 @@ Module Module2
 
         Datumwandler(Str(D_dat2), Str(M_dat2), Str(Y_dat2), dat2Test)
 
-        ' The year is read from characters 7 to 10 of the trimmed input, which fits the tt.mm.jjjj
-        ' layout. IsDate on 29.02 of that year tests for a leap year.
-        Test29_02_1 = "29.02." & Trim(Mid(dat1Test, 7, 4))
+        ' The year is taken from the parsed date as four digits.
+        ' IsDate on 29.02 of that year tests for a leap year.
+        Test29_02_1 = "29.02." & Trim(Str(Y_dat1))
         If IsDate(Test29_02_1) Then
             Sch_29_02_1 = 1
         Else
             Sch_29_02_1 = 0
         End If
 
-        Test29_02_2 = "29.02." & Trim(Mid(dat2Test, 7, 4))
+        Test29_02_2 = "29.02." & Trim(Str(Y_dat2))
         If IsDate(Test29_02_2) Then
             Sch_29_02_2 = 1
         Else
