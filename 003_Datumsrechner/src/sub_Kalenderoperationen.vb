@@ -142,7 +142,7 @@ Module sub_Kalenderoperationen
             If FeB(Bundesland, 3) = 2 Then Feiertag.Item(t, 4) = "K"
         End If
         'Reformationstag 31.10.
-        If FeB(Bundesland, 4) = 1 Or (Bundesland = 8 And Jahr = 2017) Then
+        If FeB(Bundesland, 4) = 1 Or Jahr = 2017 Then
             t += 1
             Feiertag.Item(t, 1) = "Reformationstag"
             Feiertag.Item(t, 2) = DateSerial(Year(CDate(Iddat)), 10, 31)
@@ -408,7 +408,7 @@ Module sub_Kalenderoperationen
             i = 2
             Do
                 UrDat = UrDat + 1
-                Feiertag.Item(UrDat, 1) = "Gewerbesteuer-VZ " & nmat
+                Feiertag.Item(UrDat, 1) = "Gewerbesteuer-VZ "
                 ' Dates 15.02., 15.05., 15.08. and 15.11.
                 Feiertag.Item(UrDat, 2) = DateSerial(Year(CDate(Iddat)), i, 15)
                 Meldefristen_Endgültig(Jahr, Feiertag, UrDat)
@@ -423,7 +423,7 @@ Module sub_Kalenderoperationen
             i = 3
             Do
                 UrDat = UrDat + 1
-                Feiertag.Item(UrDat, 1) = "Körperschaftsteuer-VZ " & nmat
+                Feiertag.Item(UrDat, 1) = "Körperschaftsteuer-VZ "
                 ' Dates 10.03., 10.06., 10.09. and 10.12.
                 Feiertag.Item(UrDat, 2) = DateSerial(Year(CDate(Iddat)), i, 10)
                 Meldefristen_Endgültig(Jahr, Feiertag, UrDat)
@@ -438,7 +438,7 @@ Module sub_Kalenderoperationen
             i = 3
             Do
                 UrDat = UrDat + 1
-                Feiertag.Item(UrDat, 1) = "Einkommensteuer-VZ " & nmat
+                Feiertag.Item(UrDat, 1) = "Einkommensteuer-VZ "
                 Feiertag.Item(UrDat, 2) = DateSerial(Year(CDate(Iddat)), i, 10)
                 Meldefristen_Endgültig(Jahr, Feiertag, UrDat)
                 Schonfrist(Jahr, Feiertag, UrDat)
