@@ -111,13 +111,13 @@ Partial Public Class Form1
                     Me.Close()
                 ElseIf a = MsgBoxResult.Yes Then
                     speichern()
-                    ' abbruch is set only by speichernunter, when the Save As dialog is cancelled.
-                    ' Closing is then stopped so unsaved input is not lost.
+                    ' abbruch is set when the Save As dialog is cancelled or writing the file fails.
+                    ' Closing is then stopped and the flag kept, so unsaved input is not lost.
                     If abbruch = True Then
                         e.Cancel = True
+                    Else
+                        datenänderung = False
                     End If
-
-                    datenänderung = False
                 End If
             End If
         Catch ex As Exception
@@ -137,10 +137,12 @@ Partial Public Class Form1
                     datenänderung = False
                 ElseIf a = MsgBoxResult.Yes Then
                     speichern()
-                    datenänderung = False
-                    ' Closing after saving raises FormClosing, which does not prompt again because
-                    ' the flag is already cleared.
-                    Me.Close()
+                    If abbruch = False Then
+                        datenänderung = False
+                        ' Closing after saving raises FormClosing, which does not prompt again because
+                        ' the flag is already cleared.
+                        Me.Close()
+                    End If
                 End If
 
             End If
@@ -198,9 +200,9 @@ Partial Public Class Form1
                 ' The VisibleOnly flag matches SaveGrid, so row and column positions are the same
                 ' when the file is read back.
                 EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Binary, C1.Win.C1FlexGrid.FileFlags.VisibleOnly)
-                ' Dateiname is set before the fields are read. If a conversion below fails, the
-                ' Catch shows fehlertext, and the fields filled so far stay changed.
-                Dateiname = OpenFileDialog1.FileName
+                ' Dateiname is set after the fields are read. If a conversion below fails, the
+                ' Catch shows fehlertext and drops the file name, and the fields filled so far
+                ' stay changed, so the next save asks for a name.
                 'Eingabedaten
 
                 combo1.SelectedIndex = CType(EG(1, 2), Byte)
@@ -223,11 +225,13 @@ Partial Public Class Form1
                 ' calculation.
                 fg.Visible = False
 
+                Dateiname = OpenFileDialog1.FileName
                 ' Any change flagged while the fields were filled is cleared, so a freshly opened
                 ' file counts as unsaved-free.
                 datenänderung = False
             End If
         Catch
+            Dateiname = ""
             TTs.Text = fehlertext
 
         End Try
@@ -253,6 +257,7 @@ Partial Public Class Form1
                 Exit Sub
             End If
         Catch
+            abbruch = True
             TTs.Text = fehlertext
 
         End Try
@@ -267,12 +272,14 @@ Partial Public Class Form1
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Binary, C1.Win.C1FlexGrid.FileFlags.VisibleOnly)
+                abbruch = False
             Else
                 ' This is cleared so the Save As dialog does not suggest the last used name.
                 SaveFileDialog1.FileName = ""
                 speichernunter()
             End If
         Catch
+            abbruch = True
             TTs.Text = fehlertext
 
         End Try
