@@ -205,6 +205,9 @@ Partial Public Class Form1
             End If
             xz = xz + 2
             merk = xz
+            For i = 0 To fg.Rows.Count - 1
+                fg.Rows(i).Height = -1
+            Next
             ' The input echo rows 0 to merk − 1 stay in the grid but get height 0, so only the
             ' results from row merk onward are visible.
             For i = 0 To merk - 1
