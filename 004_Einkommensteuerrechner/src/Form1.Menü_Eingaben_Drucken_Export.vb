@@ -267,7 +267,7 @@ Partial Public Class Form1
 
             ' Empty boxes become 0 before CDbl. A difference from wertalt sets datenänderung and
             ' hides fg, so an outdated result is not shown. Non-numeric text makes CDbl throw; the
-            ' exception is swallowed and the flag is left as it was.
+            ' texts are then compared as strings instead.
             tb = sender
             If tb.Text = "" Then
                 tb.Text = 0.ToString
@@ -278,7 +278,10 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
-
+            If CStr(wertalt) <> tb.Text Then
+                datenänderung = True
+                fg.Visible = False
+            End If
         End Try
     End Sub
 
@@ -296,7 +299,10 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
-
+            If CStr(wertalt) <> tb.Text Then
+                datenänderung = True
+                fg.Visible = False
+            End If
         End Try
     End Sub
 
@@ -403,12 +409,12 @@ Partial Public Class Form1
             Dim exporty As New FlexPdfCreator(fg, docname, Dateiname, False)
             exporty.Save(0)
 
-            ' The cursor reset and the hiding of rows run only if everything above succeeded.
-            Me.Cursor = Cursors.Default
-            Eingaben_Anzeigen(False)             'Ausblenden
-
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
+        Finally
+            ' The cursor reset and the hiding of rows run whether or not the export succeeded.
+            Me.Cursor = Cursors.Default
+            Eingaben_Anzeigen(False)             'Ausblenden
         End Try
     End Sub
 
