@@ -46,11 +46,11 @@ Module Module2
     ''' </summary>
     Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
 
-        Dim Teiler As Double = 10 ^ Kommastellen            '=100
-        zahl = zahl * Teiler          'z.B. 1377,856*100 = 137786
-        zahl = zahl + 0.5             'z.B. 137786+0,5 = 137786,5
-        zahl = Int(zahl)   'Int = nur ganze Zahlen, daher: = 137786
-        zahl = zahl / Teiler          '=1377,86
+        Dim Teiler As Decimal = CDec(10 ^ Kommastellen)            '=100
+        Dim wert As Decimal = CDec(zahl) * Teiler          'z.B. 1377,856*100 = 137786
+        wert = wert + 0.5D             'z.B. 137786+0,5 = 137786,5
+        wert = Int(wert)   'Int = nur ganze Zahlen, daher: = 137786
+        zahl = CDbl(wert / Teiler)          '=1377,86
 
     End Sub
 #End Region
