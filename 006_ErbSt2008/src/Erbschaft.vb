@@ -100,6 +100,7 @@ Module Erbschaft
         Else
             Steuer = Erg(4, 4)
         End If
+        If Steuer < 0 Then Steuer = 0
         Exit Sub
 Ende:
     End Sub
@@ -227,6 +228,7 @@ Ende:
         Else
             Steuer = Erg(4, 4)
         End If
+        If Steuer < 0 Then Steuer = 0
         Exit Sub
 Ende:
     End Sub
