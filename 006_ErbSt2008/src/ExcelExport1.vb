@@ -26,7 +26,7 @@ Module ExcelExport1
 
                 notsaved = False
                 fg.SaveExcel(Speicherort & ".xls", FileFlags.SaveMergedRanges)
-            Catch ex As Exception
+            Catch ex As Exception When System.IO.File.Exists(Speicherort & ".xls")
                 notsaved = True
                 Dateizähler = Dateizähler + 1
                 Speicherort = Excel_Speicherort & "_" & Dateizähler
