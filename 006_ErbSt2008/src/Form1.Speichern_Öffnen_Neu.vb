@@ -72,6 +72,7 @@ Partial Public Class Form1
             End If
 
         Catch
+            abbruch = True
             TTs.Text = fehlertext
         End Try
 
@@ -96,7 +97,7 @@ Partial Public Class Form1
                 abbruch = True
             End If
         Catch
-
+            abbruch = True
             TTs.Text = fehlertext
         End Try
 
@@ -169,7 +170,9 @@ Partial Public Class Form1
             End If
 
         Catch
-
+            Dateiname = ""
+            Me.Text = "Erbschaftsteuer-Rechner " & Programmname
+            datenänderung = True
             TTs.Text = fehlertext
         End Try
         ' Runs whether or not a file was opened. The form sees key presses before the focused
@@ -267,9 +270,10 @@ Partial Public Class Form1
                 ElseIf frage = vbNo Then
                     End
                 ElseIf frage = MsgBoxResult.Yes Then
+                    abbruch = False
                     speichern()
-                    ' Set when the Save As dialog was cancelled; the form stays open so the data
-                    ' is not lost.
+                    ' Set when the Save As dialog was cancelled or saving failed; the form stays
+                    ' open so the data is not lost.
                     If abbruch = True Then
                         e.Cancel = True
                     End If
