@@ -188,7 +188,7 @@ Partial Public Class Form1
             ' Formatänderung
             Dim ft1, ft2 As C1.Win.C1FlexGrid.CellRange
             ft1 = fgE.GetCellRange(43, 2, 43, 2)
-            ft1.Style = fgE.Styles("Text")
+            ft1.Style = fgE.Styles("Texte")
             Dim ft11 As C1.Win.C1FlexGrid.CellRange
             ft11 = fgE.GetCellRange(43, 5, 43, 5)
             ft11.Style = fgE.Styles("Texte")
