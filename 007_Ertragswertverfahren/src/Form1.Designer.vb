@@ -675,7 +675,7 @@ Partial Class Form1
         Me.Kaufjahr.EmptyAsNull = True
         Me.Kaufjahr.ErrorInfo.ShowErrorMessage = False
         Me.Kaufjahr.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Kaufjahr.FormatType = C1.Win.C1Input.FormatTypeEnum.PercentNoSign
+        Me.Kaufjahr.FormatType = C1.Win.C1Input.FormatTypeEnum.[Integer]
         Me.Kaufjahr.Location = New System.Drawing.Point(192, 14)
         Me.Kaufjahr.MaxLength = 4
         Me.Kaufjahr.Name = "Kaufjahr"
