@@ -350,7 +350,7 @@ Public Class Form1
 
     ''' <summary>
     ''' With no file name yet this falls through to speichernunter, which sets abbruch. A save to a
-    ''' known file leaves abbruch unchanged.
+    ''' known file clears abbruch, or sets it if the save fails.
     ''' </summary>
     Private Sub speichern()
         Try
@@ -360,6 +360,7 @@ Public Class Form1
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
                 datenänderung = False
+                abbruch = False
 
             Else
                 SaveFileDialog1.FileName = ""
@@ -368,6 +369,7 @@ Public Class Form1
         Catch
 
             TTs.Text = fehlertext
+            abbruch = True
             Beep()
         End Try
         
@@ -433,10 +435,19 @@ Public Class Form1
 
     ''' <summary>
     ''' Starts a new unsaved case. Rows 2-6 and 18 get default rates in every column, the correction
-    ''' rows get 0, and label and spacer rows are blanked. Every fg2 cell is set to 0.
+    ''' rows get 0, and label and spacer rows are blanked. Every fg2 cell is set to 0. Unsaved
+    ''' changes are offered for saving first; Cancel or a failed save keeps the case.
     ''' </summary>
     Private Sub neu()
 
+        If datenänderung = True Then
+            Dim eingabe As Object = MsgBox("Nicht gespeicherte Daten gehen verloren." & vbCr & vbCr & "Möchten Sie Ihre Daten speichern ?", MsgBoxStyle.YesNoCancel, "Neu")
+            If eingabe = MsgBoxResult.Cancel Then Exit Sub
+            If eingabe = MsgBoxResult.Yes Then
+                speichern()
+                If abbruch = True Then Exit Sub
+            End If
+        End If
         Try
             GroupBox1.Focus()
             Me.Text = "Ertragswertverfahren (Kurzform)" + Programmname
@@ -560,8 +571,8 @@ Public Class Form1
         End Try
     End Sub
     ''' <summary>
-    ''' Checks only the visible columns, which are the planning years plus the perpetuity. Only the
-    ''' year check sets mistake; a grid value out of range marks its cell and stops the check.
+    ''' Checks only the visible columns, which are the planning years plus the perpetuity. Every
+    ''' failed check sets mistake; a grid value out of range also marks its cell and stops the check.
     ''' </summary>
     Private Sub Datcheck()
         Try
@@ -592,6 +603,7 @@ Public Class Form1
                         ' clean pass and on the next key typed in fg1.
                         fg1.Styles.Focus.BackColor = Color.OrangeRed
 
+                        mistake = True
                         TTs.Text = "Die Angaben in Prozent müssen kleiner als 100% sein"
                         Beep()
                         Exit Sub
@@ -608,6 +620,7 @@ Public Class Form1
                         fg1.Select(i, j, i, j)
                         fg1.Styles.Focus.BackColor = Color.OrangeRed
 
+                        mistake = True
                         TTs.Text = "Hebesätze bewegen sich i.d.R. zwischen 200 und 500"
                         Beep()
                         Exit Sub
@@ -709,6 +722,7 @@ Public Class Form1
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
 
 
