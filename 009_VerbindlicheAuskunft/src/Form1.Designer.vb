@@ -245,7 +245,7 @@ Partial Class Form1
         Me.Wert.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Wert.FormatType = CType(6, C1.Win.C1Input.FormatTypeEnum)
         Me.Wert.Location = New System.Drawing.Point(128, 22)
-        Me.Wert.MaxLength = 3
+        Me.Wert.MaxLength = 0
         Me.Wert.Name = "Wert"
         Me.Wert.NumericInputKeys = CType(232, C1.Win.C1Input.NumericInputKeyFlags)
         Me.Wert.Size = New System.Drawing.Size(85, 21)
