@@ -45,7 +45,7 @@ Public Class Form1
             Combo1.SelectedIndex = 0
             obergrenz = 500000
             GroupBox3.Visible = False
-            tabelle()
+            tabelle_2013()
 
             ' Info ausblenden
             TSL.Text = ""
@@ -600,6 +600,7 @@ Public Class Form1
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
