@@ -116,7 +116,7 @@ Partial Public Class BarwertRechner
                     datenänderung = True
                     ' Keeps inhalt in step with the keys typed so the leading-zero rule works, and
                     ' Backspace shortens it.
-                    zahl(inhalt, e.KeyChar)
+                    If e.KeyChar <> ChrW(0) Then zahl(inhalt, e.KeyChar)
                 Catch exp As Exception
                     TTs.Text = "Fehler: " & exp.Message
                 End Try
