@@ -58,7 +58,7 @@ Partial Public Class BarwertRechner
 
             fgB.Width = 335
             For i = 1 To fgB.Rows.Count - 1
-                fgB(i, 3) = "Einmalig"
+                fgB(i, 4) = "Einmalig"
             Next i
 
             fgB.Select(0, 0, 0, 0)
@@ -144,9 +144,9 @@ Partial Public Class BarwertRechner
             End If
 
         Catch ex As Exception
-            ' Any error while loading only clears the status text. The rest of the setup after the
+            ' Any error while loading is shown in the status text. The rest of the setup after the
             ' failing step is skipped.
-            TTs.Text = ""
+            TTs.Text = "Fehler: " + ex.Message
         End Try
 
     End Sub
