@@ -194,8 +194,11 @@ Partial Public Class BarwertRechner
                 ' with FileGetObject in öffnen. File number 1 must not already be open, or
                 ' FileOpen throws.
                 FileOpen(1, Feldname_dateinpfad_Notiz, OpenMode.Random)
-                FilePutObject(1, Notiz.Text, 1)
-                FileClose(1)
+                Try
+                    FilePutObject(1, Notiz.Text, 1)
+                Finally
+                    FileClose(1)
+                End Try
             Else
                 SaveFileDialog1.FileName = ""
                 speichernunter()
@@ -253,8 +256,11 @@ Partial Public Class BarwertRechner
 
                 Feldname_dateinpfad_Notiz = Datei_Dir & "\Investitionsrechner_Notiz_" & Dateiname_1
                 FileOpen(1, Feldname_dateinpfad_Notiz, OpenMode.Random)
-                FilePutObject(1, Notiz.Text, 1)
-                FileClose(1)
+                Try
+                    FilePutObject(1, Notiz.Text, 1)
+                Finally
+                    FileClose(1)
+                End Try
 
             Else
                 ' Cancelling the dialog leaves Dateiname and the files unchanged and sets abbruch.
@@ -288,9 +294,9 @@ Partial Public Class BarwertRechner
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 A = OpenFileDialog1.FileName
-                ' Takes the last four characters of the path. The comparison with ".BWR" is exact,
-                ' so the extension's letter case must match.
-                A = Mid(A, Len(A) - 3, 4)
+                ' Takes the last four characters of the path. The comparison with ".BWR" ignores
+                ' the extension's letter case.
+                A = UCase(Mid(A, Len(A) - 3, 4))
 
                 If A <> ".BWR" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .BWR sind zulässig."
@@ -336,6 +342,7 @@ Partial Public Class BarwertRechner
                     FileGetObject(1, Notiz.Value, 1)
                     FileClose(1)
                 Catch
+                    FileClose(1)
                 End Try
 
                 ' These rows were filled by Eingabedaten before saving, so they can only be read
