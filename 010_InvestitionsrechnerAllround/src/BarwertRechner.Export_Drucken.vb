@@ -137,7 +137,7 @@ Partial Public Class BarwertRechner
                 End If
 
                 ' Two fixed columns are only for this export; the grid's normal state is one,
-                ' restored below together with the cursor. Any new exit path must do both.
+                ' restored in Finally together with the cursor, also when the export fails.
                 fgGuV.Cols.Fixed = 2
                 fgGuV.Select(0, 0, 0, 0)
                 Me.Cursor = Cursors.WaitCursor
@@ -157,10 +157,10 @@ Partial Public Class BarwertRechner
                 Next
                 Dim dlg As New FlexPdfCreatorSpaltenbrecher(fgGuV, 6, Extra_Headline)
                 dlg.Save(1)
+            Finally
                 fgGuV.Cols.Fixed = 1
                 fgGuV.Select(0, 0, 0, 0)
                 Me.Cursor = Cursors.Default
-            Catch
             End Try
 
         Catch ex As Exception
