@@ -149,9 +149,10 @@ Partial Public Class BarwertRechner
                     Me.Close()
                 ElseIf AA = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then
-                        ' A failed save cancels this close.
+                    If datok = False Or datenänderung = True Then
+                        ' A failed or cancelled save leaves datenänderung set and cancels this close.
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -603,8 +604,8 @@ Partial Public Class BarwertRechner
 
             sortiergrid_Zahl(fgKöst, 1)
 
-            ' This grid also sets the icon of tab 1, based only on its own first row.
-            If Len(fgKöst.Item(1, 1)) > 0 Then
+            ' This grid also sets the icon of tab 1, based on its own first row and that of fgEst.
+            If Len(fgKöst.Item(1, 1)) > 0 OrElse Len(fgEst.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 TabA.TabPages(1).ImageIndex = -1
