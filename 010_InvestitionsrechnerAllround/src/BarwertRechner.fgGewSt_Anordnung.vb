@@ -4,11 +4,12 @@ Partial Public Class BarwertRechner
 #Region "diverse Grid-Behandlungen / Enter behandeln"
 
     Private Sub fgGewSt_cellleave(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgGewSt.LeaveCell
+        Dim jahr As Integer
         Try
-            ' Only column 1 holds years, and an empty cell is not checked. Years below 2002 are
-            ' cleared.
+            ' Only column 1 holds years, and an empty cell is not checked. Years below 2002 and
+            ' entries that are not whole numbers are cleared.
             If fgGewSt.Col = 1 AndAlso fgGewSt(fgGewSt.Row, fgGewSt.Col) <> "" Then
-                If Not CInt(fgGewSt(fgGewSt.Row, fgGewSt.Col)) >= 2002 Then
+                If Not Integer.TryParse(CStr(fgGewSt(fgGewSt.Row, fgGewSt.Col)), jahr) OrElse Not jahr >= 2002 Then
                     ' Brings tab 1 to the front so the user sees the cleared cell and the message.
                     TabA.SelectedIndex = 1
                     fgGewSt(fgGewSt.Row, fgGewSt.Col) = ""
