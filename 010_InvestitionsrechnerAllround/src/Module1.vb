@@ -46,11 +46,11 @@ Module Module1
 
             ' Empty cells in a loaded file get the same defaults as the Catch block, so rows 1, 20
             ' and 21 end up filled on both paths.
-            If fgVW(1, 1) = "" Then fgVW(1, 1) = 3
+            If Convert.ToString(fgVW(1, 1)) = "" Then fgVW(1, 1) = 3
 
-            If fgVW(20, 1) = "" Then fgVW(20, 1) = 3
+            If Convert.ToString(fgVW(20, 1)) = "" Then fgVW(20, 1) = 3
 
-            If fgVW(21, 1) = "" Then fgVW(21, 1) = 10
+            If Convert.ToString(fgVW(21, 1)) = "" Then fgVW(21, 1) = 10
 
         Catch
 
