@@ -47,7 +47,7 @@ Module Module5
             Next
 
         Catch
-
+            Throw
         End Try
 
 
