@@ -266,7 +266,8 @@ Public Class Standort1
     End Sub
 
     ''' <summary>
-    ''' Only an empty table name is rejected.
+    ''' An empty table name, a name that cannot be part of a file name, and for a new table a
+    ''' name already in the list are rejected.
     ''' </summary>
     Private Sub datcheck()
         DatenOK = True
@@ -286,6 +287,17 @@ Public Class Standort1
             End If
         Else
             TTs.Text = ""
+            Me.Standort.BackColor = Color.Empty
+            For j = 1 To fgStO.Rows.Count - 1
+                If Speicherart = 1 And String.Compare(CStr(fgStO(j, 1)), Standort.Text, True) = 0 Then DatenOK = False
+            Next
+            If Standort.Text.IndexOfAny(System.IO.Path.GetInvalidFileNameChars()) >= 0 Then DatenOK = False
+            If DatenOK = False Then
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte geben Sie einen anderen Namen für die Tabelle ein."
+                Me.Standort.BackColor = Color.FromArgb(255, 160, 122)
+                Standort.Focus()
+            End If
         End If
     End Sub
     Public Sub fgC_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgC.KeyDown
