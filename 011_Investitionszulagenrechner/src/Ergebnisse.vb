@@ -116,9 +116,10 @@ Public Class Ergebnisse
                 fg5.Rows(46).Height = 20
                 fg5.Rows(47).Height = 20
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
         End Try
-        ' Runs even if the code above failed, because the empty Catch swallows every error.
+        ' Runs even if the code above failed, because the Catch handles every error.
         fg5.Select(fg5.Rows.Count - 1, 0, 0, 0)
     End Sub
     Private Sub Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Export.Click
@@ -162,6 +163,7 @@ Public Class Ergebnisse
             exporter.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
