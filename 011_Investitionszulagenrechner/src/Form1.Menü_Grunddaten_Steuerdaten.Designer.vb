@@ -698,7 +698,7 @@ Partial Class Form1
         Me.AKIst.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.AKIst.FormatType = CType(6, C1.Win.C1Input.FormatTypeEnum)
         Me.AKIst.Location = New System.Drawing.Point(196, 47)
-        Me.AKIst.MaxLength = 3
+        Me.AKIst.MaxLength = 0
         Me.AKIst.Name = "AKIst"
         Me.AKIst.NumericInputKeys = CType(232, C1.Win.C1Input.NumericInputKeyFlags)
         Me.AKIst.Size = New System.Drawing.Size(103, 21)
@@ -805,7 +805,7 @@ Partial Class Form1
         Me.RLSumme.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.RLSumme.FormatType = CType(6, C1.Win.C1Input.FormatTypeEnum)
         Me.RLSumme.Location = New System.Drawing.Point(198, 101)
-        Me.RLSumme.MaxLength = 3
+        Me.RLSumme.MaxLength = 0
         Me.RLSumme.Name = "RLSumme"
         Me.RLSumme.NumericInputKeys = CType(232, C1.Win.C1Input.NumericInputKeyFlags)
         Me.RLSumme.Size = New System.Drawing.Size(85, 21)
@@ -867,7 +867,7 @@ Partial Class Form1
         Me.AKPlan.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.AKPlan.FormatType = CType(6, C1.Win.C1Input.FormatTypeEnum)
         Me.AKPlan.Location = New System.Drawing.Point(198, 47)
-        Me.AKPlan.MaxLength = 3
+        Me.AKPlan.MaxLength = 0
         Me.AKPlan.Name = "AKPlan"
         Me.AKPlan.NumericInputKeys = CType(232, C1.Win.C1Input.NumericInputKeyFlags)
         Me.AKPlan.Size = New System.Drawing.Size(103, 21)
