@@ -97,12 +97,13 @@ Partial Public Class Form1
                 Me.Text = "Investitionsabzugsbetragsrechner - 7g EStG " & Programmname & "     " & dateiname
                 TTs.Text = dateiname
                 datenänderung = False
-                ' abbruch tells the exit handler whether the save dialog was cancelled.
+                ' abbruch tells the exit handler whether the save dialog was cancelled or the save failed.
                 abbruch = False
             Else
                 abbruch = True
             End If
         Catch
+            abbruch = True
             TTs.Text = fehlertext
             Beep()
         End Try
@@ -120,12 +121,14 @@ Partial Public Class Form1
                 SaveFileDialog1.FileName = dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
                 datenänderung = False
+                abbruch = False
             Else
                 SaveFileDialog1.FileName = ""
                 speichernunter()
             End If
 
         Catch
+            abbruch = True
             TTs.Text = fehlertext
             Beep()
         End Try
@@ -478,6 +481,7 @@ Partial Public Class Form1
             madm.Erganzeigen(fg3, Anzahljahre, Combo1.SelectedIndex)
 
             madm.ShowDialog()
+            madm.Dispose()
             Me.Cursor = Cursors.Default
 
         Catch
