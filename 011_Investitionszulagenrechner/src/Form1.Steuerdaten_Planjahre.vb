@@ -40,6 +40,7 @@ Partial Public Class Form1
                 ' Row 1 accepts only digits, comma, Delete and Backspace.
                 If e.KeyChar <> "," And e.KeyChar <> "0" And e.KeyChar <> "1" And e.KeyChar <> "2" And e.KeyChar <> "3" And e.KeyChar <> "4" And e.KeyChar <> "5" And e.KeyChar <> "6" And e.KeyChar <> "7" And e.KeyChar <> "8" And e.KeyChar <> "9" And e.KeyChar <> Chr(127) And e.KeyChar <> Chr(8) Then
                     e.Handled = True
+                    Exit Sub
                 ElseIf e.KeyChar = "," Then '--> nur ein komma ist zulässig
                     ' A comma may not be the first character, and only one comma is allowed.
                     If Len(inhalt) = 0 Then '--> ensteht das komma als erste stelle, soll das ignoriert werden.
@@ -60,6 +61,7 @@ Partial Public Class Form1
                 ' Rows 2 and 3 also accept a minus, but only as the first character.
                 If e.KeyChar <> "," And e.KeyChar <> "0" And e.KeyChar <> "1" And e.KeyChar <> "2" And e.KeyChar <> "3" And e.KeyChar <> "4" And e.KeyChar <> "5" And e.KeyChar <> "6" And e.KeyChar <> "7" And e.KeyChar <> "8" And e.KeyChar <> "9" And e.KeyChar <> Chr(127) And e.KeyChar <> Chr(8) And e.KeyChar <> "-" Then
                     e.Handled = True
+                    Exit Sub
                 ElseIf e.KeyChar = "-" Then '--> ein minus soll nur als erstes zeichen vorkomme
                     If Len(inhalt) <> 0 Then
                         e.Handled = True
