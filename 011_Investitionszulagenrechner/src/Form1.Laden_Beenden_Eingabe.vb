@@ -281,13 +281,11 @@ weiter1:
 
     Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) _
        Handles RLSumme.Leave, SAfaProz.Leave, ND.Leave, InvProz.Leave, Planjahr.Leave, AKPlan.Leave, zins.Leave, _
-       AKIst.Leave, Anschaffungsdatum.Leave, Bescheidmonate.Leave, DiZins.Leave
-
-        tb = CType(sender, TextBox)
+       AKIst.Leave, ADatum.Leave, Bescheidmonate.Leave, DiZins.Leave
 
         ' A text differing from wertalt marks the data as changed. It also resets Vorteil to "--"
-        ' so a result from the old inputs is not shown.
-        If wertalt <> tb.Text Then
+        ' so a result from the old inputs is not shown. ADatum is a MaskedTextBox, not a TextBox.
+        If wertalt <> CType(sender, Control).Text Then
             datenänderung = True
             Vorteil.Text = "--"
         End If
