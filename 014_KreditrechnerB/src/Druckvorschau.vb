@@ -16,10 +16,12 @@ Public Class Druckvorschau
     Public Sub anzeigen(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal fgK As C1.Win.C1FlexGrid.C1FlexGrid, ByVal fgvw As C1.Win.C1FlexGrid.C1FlexGrid, ByVal rechenart As Integer, ByVal tabellenart As Integer)
         Dim text5beschreibung As New C1.C1Preview.RenderParagraph()
         Dim fontZ As New Font(text5beschreibung.Style.Font, FontStyle.Bold)
+        text5beschreibung.Style.Font = fontZ
         text5beschreibung.Content.AddText("Zusammenfassung :" + Chr(13) + Chr(13))
 
         Dim text6beschreibung As New C1.C1Preview.RenderParagraph()
         Dim fontz2 As New Font(text6beschreibung.Style.Font, FontStyle.Bold)
+        text6beschreibung.Style.Font = fontz2
         text6beschreibung.Content.AddText(Chr(13) + Chr(13) + "Zahlungsreihe :" + Chr(13) + Chr(13))
 
         Dim text7beschreibung As New C1.C1Preview.RenderParagraph()
