@@ -176,7 +176,7 @@ Module Barwertmodul1
             ist = CDate(fg.GetData(i, 1))
             ' Moves the payment's day and month into the start year so tageran2 is its offset
             ' within the year from the start date.
-            ist = CDate(Trim(ist.Day & "." & ist.Month & "." & startdat.Year))
+            ist = CDate(Trim(Math.Min(ist.Day, Date.DaysInMonth(startdat.Year, ist.Month)) & "." & ist.Month & "." & startdat.Year))
             ZinstagePANGV(ist, startdat, tageran2)
             tageran2 = tageran2 - Fix(tageran2 / 360) * 360
             If tageran2 < 0 Then tageran2 = 360 + tageran2
