@@ -75,13 +75,14 @@ Partial Public Class Kfz_Finanzierung
                 TTs.Text = Dateiname
                 datenänderung = False
                 ' Callers read abbruch to learn whether the save went through. A cancelled dialog
-                ' sets it to True, and an exception leaves it unchanged.
+                ' sets it to True, and so does an exception.
                 abbruch = False
             Else
                 abbruch = True
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
+            abbruch = True
         End Try
     End Sub
     Private Sub speichern()
@@ -127,7 +128,7 @@ Partial Public Class Kfz_Finanzierung
                 ' Mid is 1-based, so starting at Len - 3 takes the last four characters. For
                 ' "a.KvB" (length 5), Mid(s, 2, 4) gives ".KvB".
                 Erweiterung = Mid(Erweiterung, Len(Erweiterung) - 3, 4)
-                If Erweiterung <> ".KvB" Then
+                If LCase(Erweiterung) <> ".kvb" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .KvB sind zulässig."
                     ' The tinted background marks the rejected file. The Else branch resets it on
                     ' the next accepted file.
