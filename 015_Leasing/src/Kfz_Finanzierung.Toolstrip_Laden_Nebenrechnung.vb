@@ -19,10 +19,9 @@ Partial Public Class Kfz_Finanzierung
                     datenänderung = False
                 ElseIf Antwort = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then Exit Sub
-                    datenänderung = False
-                    ' This branch is reached only after a successful save, and it closes the form.
-                    Close()
+                    ' speichern clears datenänderung only when the file was written; a failed or
+                    ' cancelled save leaves it True, and the caller then neither clears nor closes.
+                    If datenänderung = True Then Exit Sub
                 End If
             End If
         Catch ex As Exception
@@ -60,11 +59,13 @@ Partial Public Class Kfz_Finanzierung
 
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
@@ -90,6 +91,7 @@ Partial Public Class Kfz_Finanzierung
 
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         Close()
     End Sub
 
@@ -239,8 +241,6 @@ Partial Public Class Kfz_Finanzierung
                 ToolTip1.ReshowDelay = 100
             ElseIf fgVW(12, 1) = 2 Then
                 ToolTip1.Active = False
-                ' The outcome of the save is read from datok. If it is False the routine stops
-                ' with datenänderung still True, so the prompt comes up again next time.
                 ToolTip1.AutomaticDelay = 0
                 ToolTip1.AutoPopDelay = 0
                 ToolTip1.InitialDelay = 0
