@@ -81,7 +81,7 @@ Partial Public Class Kfz_Finanzierung
                     If cnt = 3 Or cnt = 0 Then
                         r = fgH.GetCellRange(i, 1, i, fgH.Cols.Count - 1)
                         r.Style = fgH.Styles("White")
-                        Exit For
+                        Continue For
                     Else
                         r = fgH.GetCellRange(i, 1, i, fgH.Cols.Count - 1)
                         r.Style = fgH.Styles("red")
@@ -190,7 +190,7 @@ Partial Public Class Kfz_Finanzierung
                     If cnt = 3 Or cnt = 0 Then
                         r = fgB.GetCellRange(i, 1, i, fgB.Cols.Count - 1)
                         r.Style = fgH.Styles("White")
-                        Exit For
+                        Continue For
                     Else
                         r = fgB.GetCellRange(i, 1, i, fgB.Cols.Count - 1)
                         r.Style = fgH.Styles("red")
