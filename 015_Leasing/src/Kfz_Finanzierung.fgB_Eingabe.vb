@@ -42,6 +42,8 @@ Partial Public Class Kfz_Finanzierung
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" _
                   Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8)) Then
                     e.Handled = True
+                    e.KeyChar = ""
+                    Exit Sub
 
                 ElseIf e.KeyChar = "," Then
 
