@@ -148,12 +148,15 @@ Partial Public Class Kfz_Finanzierung
                             letzterate = hi1
                             Raten1to99 = kreditsumme - (Ratenzahl.Value - 1) * hi1
                             Call runden(Raten1to99, 2)
-                            ' If rounding pushes the balancing instalment below zero, datok is
-                            ' cleared and the status text explains why.
+                            ' If rounding pushes the balancing instalment below zero, the status
+                            ' text explains why, the results are hidden and nothing is built.
                             If Raten1to99 < 0 Then
                                 datok = False
                                 TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                                 TTs.Text = "Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ."
+                                Me.Cursor = Cursors.Default
+                                Call ausblenden()
+                                Exit Sub
                             End If
 
                         Case 2
