@@ -309,10 +309,10 @@ Partial Public Class Kfz_Finanzierung
                     ' Clear wipes the summary from the last call before the rows are refilled from
                     ' row 1.
                     fgG.Clear()
-                    ' Thirty rows are allocated before filling. When both sides use fixed
-                    ' instalments, the last write lands on row 29, so every row is used. Each
+                    ' Thirty rows plus one per rate table row are allocated before filling. When
+                    ' both sides use fixed instalments, the last write lands on row 29. Each
                     ' filled row of the rate table adds one more.
-                    fgG.Rows.Count = 30
+                    fgG.Rows.Count = 30 + fgH.Rows.Count + fgB.Rows.Count
 
 
                     ' Row 0 is the header, which is hidden at the end, so data starts at row 1.
