@@ -191,9 +191,11 @@ Partial Public Class Leasing_Anschaffungswert
                     Me.Close()
                 ElseIf dr3 = MsgBoxResult.Yes Then
                     speichern()
-                    ' If saving did not succeed, closing is cancelled.
-                    If datok = False Then
+                    ' If saving did not succeed, datenänderung is still set and closing is
+                    ' cancelled.
+                    If datenänderung = True Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
