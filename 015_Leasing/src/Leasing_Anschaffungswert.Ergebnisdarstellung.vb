@@ -273,9 +273,9 @@ Partial Public Class Leasing_Anschaffungswert
                 Call effzinsglobal(fg, Combo1.SelectedIndex, fgEff, effektivzins, existiert)
                 ' The rate is shown with five decimals and a trailing " %".
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
-                ' The view is redrawn here only when Combo5 is on index 3. Other views keep their
-                ' content until Combo5 changes.
-                If Combo5.SelectedIndex = 3 Then
+                ' The view is redrawn here only when Combo5 is on index 1, 2 or 3. Other views keep
+                ' their content until Combo5 changes.
+                If Combo5.SelectedIndex = 1 Or Combo5.SelectedIndex = 2 Or Combo5.SelectedIndex = 3 Then
                     Call ergebnisdarstellung()
                 End If
             End If
