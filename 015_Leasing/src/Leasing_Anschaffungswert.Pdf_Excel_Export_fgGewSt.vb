@@ -238,7 +238,7 @@ Partial Public Class Leasing_Anschaffungswert
             End If
 
             '       --> Zeile 3 (Vergleichsname)
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 Kopfzeile = "&L" + Kopfzeile + Chr(13) + fgVW(2, 1)
             End If
 
