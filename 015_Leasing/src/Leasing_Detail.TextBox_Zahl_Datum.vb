@@ -15,9 +15,10 @@ Partial Public Class Leasing_Detail
             ' A cleared field becomes "0" so CDbl below does not fail on empty text.
             If tb.Text = "" Then tb.Text = 0
             ' Compared as numbers, not text, so a reformatted but equal value such as "01000"
-            ' against "1000" does not count as a change. CDbl throws on non-numeric text; the
-            ' catch then shows the message and leaves datenänderung unchanged.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            ' against "1000" does not count as a change. A field that was empty on entry counts
+            ' as 0. CDbl throws on non-numeric text; the catch then shows the message and leaves
+            ' datenänderung unchanged.
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 ausblenden()
             End If
@@ -34,7 +35,7 @@ Partial Public Class Leasing_Detail
             tb = DirectCast(sender, System.Windows.Forms.TextBox)
             If tb.Text = "" Then tb.Text = 0
             If Notiz.Text = "0" Then Notiz.Text = ""
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 ausblenden()
             End If
