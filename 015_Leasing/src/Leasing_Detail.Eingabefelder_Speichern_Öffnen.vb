@@ -162,8 +162,9 @@ Partial Public Class Leasing_Detail
                     Me.Close()
                 ElseIf J = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then
+                    If datenänderung = True Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -335,9 +336,9 @@ Partial Public Class Leasing_Detail
 
                 Dim p = OpenFileDialog1.FileName
                 p = Mid(p, Len(p) - 3, 4)
-                ' The case-sensitive compare of the last four characters rejects a file named with
-                ' a lowercase .lrd.
-                If p <> ".LRD" Then
+                ' The last four characters are compared without regard to case, so a file named
+                ' with a lowercase .lrd is accepted.
+                If UCase(p) <> ".LRD" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRD sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
