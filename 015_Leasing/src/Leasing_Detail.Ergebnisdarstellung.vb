@@ -309,9 +309,9 @@ Partial Public Class Leasing_Detail
                 Barwertmodul1.effzinsglobal(fg, CByte(Combo1.SelectedIndex), fgEff, effektivzins, Module1.existiert)
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
 
-                ' Only view index 3 is redrawn here. Views 1 and 5 copy from fgEff or fgEffnSt
-                ' only when ergebnisdarstellung runs again.
-                If Combo5.SelectedIndex = 3 Then
+                ' Views 1, 2 and 3 are redrawn here; view 1 copies the new fgEff. View 5 copies
+                ' fgEffnSt, which only Berechnen recalculates, so it keeps its content.
+                If Combo5.SelectedIndex >= 1 AndAlso Combo5.SelectedIndex <= 3 Then
                     ergebnisdarstellung()
                 End If
             End If
