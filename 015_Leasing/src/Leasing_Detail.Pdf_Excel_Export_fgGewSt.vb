@@ -196,9 +196,9 @@ Partial Public Class Leasing_Detail
             If Trim(Extra_Headline) <> "" Then
                 Kopfzeile = "&L" & Extra_Headline
             End If
-            ' This header line is controlled by flag 15, while the PDF header uses flag 17 for the
+            ' This header line is controlled by flag 17, the same flag the PDF header uses for the
             ' same text.
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 Kopfzeile = ("&L" + Kopfzeile + Chr(13)) + fgVW(2, 1)
             End If
 
