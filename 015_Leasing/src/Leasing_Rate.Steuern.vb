@@ -51,12 +51,12 @@ Partial Public Class Leasing_Rate
             ' Sorts numerically on the year column. After the sort, any filled row comes before
             ' the empty rows, so row 1 shows whether the grid has any entry.
             sortiergrid_Zahl(fgGewSt, 1)
-            If Len(fgGewSt(1, 1)) > 0 Then
+            If Len(fgGewSt(1, 1)) > 0 Or Len(fgEst(1, 1)) > 0 Or Len(fgKöst(1, 1)) > 0 Then
                 ' Wenn Zeile 1 leer ist, gibt es keinen Eintrag
                 TabA.TabPages(1).ImageIndex = 0
             Else
-                ' All three grids set the icon of the same tab page, so it reflects whichever grid
-                ' lost focus last.
+                ' All three grids set the icon of the same tab page, so it reflects whether any
+                ' of the three grids holds an entry.
                 TabA.TabPages(1).ImageIndex = -1
             End If
 
@@ -189,7 +189,7 @@ Partial Public Class Leasing_Rate
             inhalt = ""
 
             sortiergrid_Zahl(fgEst, 1)
-            If Len(fgEst(1, 1)) > 0 Then
+            If Len(fgGewSt(1, 1)) > 0 Or Len(fgEst(1, 1)) > 0 Or Len(fgKöst(1, 1)) > 0 Then
                 ' Wenn Zeile 1 leer ist, gibt es keinen Eintrag
 
                 TabA.TabPages(1).ImageIndex = 0
@@ -307,7 +307,7 @@ Partial Public Class Leasing_Rate
             inhalt = ""
 
             sortiergrid_Zahl(fgKöst, 1)
-            If Len(fgKöst(1, 1)) > 0 Then
+            If Len(fgGewSt(1, 1)) > 0 Or Len(fgEst(1, 1)) > 0 Or Len(fgKöst(1, 1)) > 0 Then
                 ' Wenn Zeile 1 leer ist, gibt es keinen Eintrag
 
                 TabA.TabPages(1).ImageIndex = 0
