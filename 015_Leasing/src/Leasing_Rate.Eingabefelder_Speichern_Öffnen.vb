@@ -173,6 +173,7 @@ Partial Public Class Leasing_Rate
                     ' the form stays open.
                     If datok = False Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -238,12 +239,14 @@ Partial Public Class Leasing_Rate
                 abbruch = True
             End If
         Catch ex As Exception
+            datok = False
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
 
     Private Sub speichern()
         Try
+            datok = True
             If Dateiname <> "" Then
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
@@ -263,8 +266,10 @@ Partial Public Class Leasing_Rate
                 ' name.
                 SaveFileDialog1.FileName = ""
                 speichernunter()
+                If abbruch = True Then datok = False
             End If
         Catch ex As Exception
+            datok = False
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
@@ -323,7 +328,7 @@ Partial Public Class Leasing_Rate
                 ' Takes the last four characters of the path. Only ".LRR" written exactly like
                 ' this is accepted.
                 dat = Mid(dat, Len(dat) - 3, 4)
-                If dat <> ".LRR" Then
+                If UCase(dat) <> ".LRR" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRR sind zulässig."
                     TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     Exit Sub
