@@ -199,10 +199,10 @@ Partial Public Class Leasing_Rate
                 Kopfzeile = "&L" + Extra_Headline
             End If
 
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 ' Prepends "&L" again, so the header starts with a left-section code whether or
-                ' not a headline was set. The second-settings line is gated by flag row 15, the
-                ' same flag the footer uses.
+                ' not a headline was set. The second-settings line is gated by flag row 17, the
+                ' same flag the PDF header uses.
                 Kopfzeile = "&L" + Kopfzeile + ControlChars.Cr + fgVW(2, 1)
             End If
             If Convert.ToString(fgVW(3, 1)) <> "" Then
