@@ -148,8 +148,8 @@ Partial Public Class Leasing_Restwert
                     datenänderung = False : Me.Close()
                 ElseIf meldung = MsgBoxResult.Yes Then
                     speichern()
-                    ' A failed save cancels the close and keeps the form open.
-                    If datok = False Then e.Cancel = True
+                    ' A failed or cancelled save cancels the close and keeps the form open.
+                    If datok = False OrElse datenänderung = True Then e.Cancel = True : Exit Sub
                     datenänderung = False : Me.Close()
                 End If
             End If
@@ -313,7 +313,7 @@ Partial Public Class Leasing_Restwert
                 ' This takes the last four characters of the path. For example, "a.LRW" (length 5)
                 ' gives Mid from position 2, which is ".LRW".
                 dateityp = Mid(dateityp, Len(dateityp) - 3, 4)
-                If dateityp <> ".LRW" Then
+                If UCase(dateityp) <> ".LRW" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRW sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
