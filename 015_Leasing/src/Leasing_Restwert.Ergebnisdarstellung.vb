@@ -280,9 +280,9 @@ Partial Public Class Leasing_Restwert
                 ' Shown with five decimals and a percent sign, e.g. 4.5 becomes "4,50000 %" under
                 ' a German culture.
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
-                ' The display is rebuilt here only while Combo5 is on index 3. Other views keep
+                ' The display is rebuilt here only while Combo5 is on index 1 or 3. Other views keep
                 ' their grid contents until Combo5 changes.
-                If Combo5.SelectedIndex = 3 Then
+                If Combo5.SelectedIndex = 3 Or Combo5.SelectedIndex = 1 Then
                     ergebnisdarstellung()
                 End If
 
