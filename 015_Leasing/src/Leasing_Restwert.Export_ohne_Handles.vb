@@ -47,6 +47,9 @@ Partial Public Class Leasing_Restwert
             Dim r, c As Integer
             Dim RowCount, ColCount As Integer
 
+            ' Kopf- und Fußzeilen bestimmen
+            ToolStripExcel_Click(sender, e)
+
             ' Indices 0 to 2 all export fg. Any index outside 0 to 4, including -1, exports
             ' nothing.
             If Combo5.SelectedIndex < 3 Then
@@ -71,8 +74,8 @@ Partial Public Class Leasing_Restwert
 
                 ' create the PDF
                 Dim pdfc As FlexPdfCreator
-                ' This uses the header and footer last built in ToolStripExcel_Click, which are
-                ' not rebuilt here.
+                ' This uses the header and footer built in ToolStripExcel_Click at the start of
+                ' this export.
                 pdfc = New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
                 pdfc.Save(1)
 
