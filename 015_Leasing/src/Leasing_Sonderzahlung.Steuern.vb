@@ -36,16 +36,16 @@ Partial Public Class Leasing_Sonderzahlung
     End Sub
 
     ''' <summary>
-    ''' The grid is sorted by column 1 on leaving. The tab icon then depends only on row 1.
+    ''' The grid is sorted by column 1 on leaving. The tab icon then depends on row 1 of the three grids.
     ''' </summary>
     Private Sub fgGewSt_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgGewSt.LostFocus
         Try
             KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgGewSt, 1)
-            ' All three grids set the icon of the same tab from their own row 1. The grid left
-            ' last decides the icon.
-            If Len(fgGewSt.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
+            ' All three grids set the icon of the same tab. The icon is shown when row 1 of any
+            ' of them holds data.
+            If Len(fgGewSt.Item(1, 1)) > 0 OrElse Len(fgEst.Item(1, 1)) > 0 OrElse Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
         End Try
@@ -181,7 +181,7 @@ Partial Public Class Leasing_Sonderzahlung
             KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgEst, 1)
-            If Len(fgEst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
+            If Len(fgGewSt.Item(1, 1)) > 0 OrElse Len(fgEst.Item(1, 1)) > 0 OrElse Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
         End Try
@@ -299,7 +299,7 @@ Partial Public Class Leasing_Sonderzahlung
             KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgKöst, 1)
-            If Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
+            If Len(fgGewSt.Item(1, 1)) > 0 OrElse Len(fgEst.Item(1, 1)) > 0 OrElse Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
         End Try
