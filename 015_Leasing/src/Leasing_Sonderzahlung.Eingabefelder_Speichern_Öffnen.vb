@@ -155,8 +155,9 @@ Partial Public Class Leasing_Sonderzahlung
                             speichern()
                             ' If saving did not succeed, closing is cancelled so the data is not
                             ' lost.
-                            If datok = False Then
+                            If datok = False Or datenänderung = True Then
                                 e.Cancel = True
+                                Exit Sub
                             End If
                             datenänderung = False
                             Me.Close()
@@ -386,11 +387,15 @@ Partial Public Class Leasing_Sonderzahlung
                     Dat_Leasing_EstF = (Verzeichnis & "\Leasing_EstF_" & LRS_ohne_endung)
                     Dat_Leasing_KöstF = (Verzeichnis & "\Leasing_KöstF_" & LRS_ohne_endung)
 
-                    ' A missing companion file throws here. The exception is caught below, and the
+                    ' A missing companion file throws here. The exception is caught right here, and the
                     ' tables loaded so far stay as they are.
-                    fgGewSt.LoadGrid(Dat_Leasing_GewStF, FileFormatEnum.TextComma, FileFlags.VisibleOnly, System.Text.Encoding.Default)
-                    fgEst.LoadGrid(Dat_Leasing_EstF, FileFormatEnum.TextComma, FileFlags.VisibleOnly, System.Text.Encoding.Default)
-                    fgKöst.LoadGrid(Dat_Leasing_KöstF, FileFormatEnum.TextComma, FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                    Try
+                        fgGewSt.LoadGrid(Dat_Leasing_GewStF, FileFormatEnum.TextComma, FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                        fgEst.LoadGrid(Dat_Leasing_EstF, FileFormatEnum.TextComma, FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                        fgKöst.LoadGrid(Dat_Leasing_KöstF, FileFormatEnum.TextComma, FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                    Catch ex As Exception
+                        TTs.Text = "Fehler: " & ex.Message
+                    End Try
 
                     ' This recomputes the last rate date, and with check3 the residual-value date,
                     ' from the loaded inputs.
