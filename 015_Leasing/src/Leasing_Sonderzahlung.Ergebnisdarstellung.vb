@@ -333,9 +333,9 @@ Partial Public Class Leasing_Sonderzahlung
                 ' Shown with five decimals and a trailing " %".
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
 
-                ' Only Combo5 index 3 is redrawn here. Other views keep their current content
+                ' Only Combo5 index 1 and 3 are redrawn here. Other views keep their current content
                 ' until Combo5 changes.
-                If Combo5.SelectedIndex = 3 Then
+                If Combo5.SelectedIndex = 1 Or Combo5.SelectedIndex = 3 Then
                     ergebnisdarstellung()
                 End If
 
