@@ -315,10 +315,8 @@ Partial Public Class Leasing_Sonderzahlung
         End Try
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' The keys go to the focused control. They delete its last character rather than undoing
-        ' the last action.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
 
     End Sub
 
