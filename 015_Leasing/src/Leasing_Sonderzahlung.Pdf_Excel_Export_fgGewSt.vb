@@ -201,7 +201,7 @@ Partial Public Class Leasing_Sonderzahlung
             If Trim(Extra_Headline) <> "" Then
                 Kopfzeile = "&L" + Extra_Headline
             End If
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 Kopfzeile = "&L" + Kopfzeile + vbCr + fgVW(2, 1)
             End If
             If Convert.ToString(fgVW(3, 1)) <> "" Then
