@@ -74,6 +74,7 @@ Partial Public Class Mindestrabatt
     Private Sub speichern()
         Try
             If Dateiname <> "" Then
+                TabA.Focus()
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
@@ -104,7 +105,7 @@ Partial Public Class Mindestrabatt
                 Dim a As Object : a = OpenFileDialog1.FileName
                 ' This takes the last four characters of the path, so Plan.AMB gives .AMB.
                 a = Mid(CStr(a), Len(a) - 3, 4)
-                If a <> ".AMB" Then
+                If UCase(CStr(a)) <> ".AMB" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .AMB sind zulässig."
                     ' The status line turns a warning colour for a rejected file, and a valid open
                     ' resets it.
@@ -121,18 +122,17 @@ Partial Public Class Mindestrabatt
                 AK.Value = EG(1, 2)
                 Anzahlung.Value = EG(2, 2)
                 Kreditbedarf.Value = EG(3, 2)
-                ' CByte throws for a stored -1 (no selection) or anything over 255. The Catch then
-                ' shows the error, and every field after this one keeps its old value.
-                Combo1.SelectedIndex = CByte(EG(4, 2))
+                ' A stored -1 means no selection and is restored as such.
+                Combo1.SelectedIndex = CInt(EG(4, 2))
                 Ratenzahl.Value = EG(5, 2)
-                Combo2.SelectedIndex = CByte(EG(6, 2))
-                combo3.SelectedIndex = CByte(EG(7, 2))
+                Combo2.SelectedIndex = CInt(EG(6, 2))
+                combo3.SelectedIndex = CInt(EG(7, 2))
                 zins.Value = EG(8, 2)
                 BebGeb.Value = EG(9, 2)
-                Combo4.SelectedIndex = CByte(EG(10, 2))
-                Combo6.SelectedIndex = CByte(EG(11, 2))
-                Combo7.SelectedIndex = CByte(EG(12, 2))
-                Combo8.SelectedIndex = CByte(EG(13, 2))
+                Combo4.SelectedIndex = CInt(EG(10, 2))
+                Combo6.SelectedIndex = CInt(EG(11, 2))
+                Combo7.SelectedIndex = CInt(EG(12, 2))
+                Combo8.SelectedIndex = CInt(EG(13, 2))
                 EziB.Value = EG(24, 2)
                 Notiz.Value = EG(30, 2)
                 ' Data that has just been loaded counts as unchanged.
