@@ -49,9 +49,9 @@ Partial Public Class Mindestrabatt
 
 #Region "Änderungscheck"
     ''' <summary>
-    ''' Yes saves first. If saving fails (datok False), the flag stays set and the method returns.
-    ''' After a successful save the form is closed. No clears the flag so the caller can go on and
-    ''' discard the input.
+    ''' Yes saves first. If saving fails (datok False) or is cancelled, the flag stays set and the
+    ''' method returns. After a successful save the flag is cleared. No clears the flag so the
+    ''' caller can go on and discard the input.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -68,9 +68,8 @@ Partial Public Class Mindestrabatt
                     Exit Sub
                 ElseIf dateicheck = vbYes Then
                     speichern()
-                    If datok = False Then Exit Sub
+                    If datok = False Or datenänderung = True Then Exit Sub
                     datenänderung = False
-                    Close()
                 End If
             End If
         Catch ex As Exception
@@ -115,11 +114,13 @@ Partial Public Class Mindestrabatt
 
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
