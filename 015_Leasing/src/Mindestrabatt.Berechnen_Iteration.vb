@@ -163,7 +163,7 @@ Partial Public Class Mindestrabatt
                         ' 476 here and 475 in the round-down cases; the first (cases 1, 2) or last
                         ' (cases 3, 4) instalment absorbs the difference and must not turn
                         ' negative.
-                        hi1 = lg1 * (Fix(Rate / lg1) + 1)
+                        hi1 = lg1 * Ceiling(Rate / lg1)
                         r2 = hi1
                         r3 = hi1
                         r1 = GesamtEZahlung - (Ratenzahl.Value - 1) * hi1
@@ -185,7 +185,7 @@ Partial Public Class Mindestrabatt
                             TTs.Text = "Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ."
                         End If
                     Case 3
-                        hi1 = lg1 * (Fix(Rate / lg1) + 1)
+                        hi1 = lg1 * Ceiling(Rate / lg1)
                         r1 = hi1
                         r2 = hi1
                         r3 = GesamtEZahlung - (Ratenzahl.Value - 1) * hi1
@@ -207,6 +207,11 @@ Partial Public Class Mindestrabatt
                             TTs.Text = "Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ."
                         End If
                 End Select
+                If datok = False Then
+                    Me.Cursor = Cursors.Default
+                    ausblenden()
+                    Exit Sub
+                End If
                 Zahlungsreihe(fg_H, datum_1, -AK.Value, "Anschaffungskosten", 1, 1, 1, 1, 0.0, 0.0, 0.0, 0.0, CStr(datum_1), ZZbasis, False, extrazeile, 1, 1, 0)
                 extrazeile = fg_H.Rows.Count
                 Zahlungsreihe(fg_H, datum_1, Anzahlung.Value, "Anzahlung", 1, 1, 1, 1, 0.0, 0.0, 0.0, 0.0, CStr(datum_1), ZZbasis, False, extrazeile, 2, 1, 0)
