@@ -279,7 +279,7 @@ Partial Public Class Mindestrabatt
 
                     fgG.Cols(2).TextAlign = TextAlignEnum.RightCenter
 
-                    fgG.Height = fgH.Height
+                    fgG.Height = fg_H.Height
 
                     fgG.Width = 445
                     ' Trims the 30 rows down to the filled ones. The last j += 1 leaves one empty
