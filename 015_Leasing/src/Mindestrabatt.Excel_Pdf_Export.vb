@@ -62,7 +62,7 @@ Partial Public Class Mindestrabatt
 
             End If
 
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 ' "&L" is put in front again here, so the header starts with the left-section code
                 ' even when no extra headline was given.
                 Kopfzeile = "&L" + Kopfzeile + Chr(13) + fgVW(2, 1)
@@ -173,8 +173,8 @@ Partial Public Class Mindestrabatt
 
             End If
 
-            ' The PDF header tests fgVW(17, 1) before adding fgVW(2, 1), while the Excel header
-            ' tests fgVW(15, 1).
+            ' The PDF header tests fgVW(17, 1) before adding fgVW(2, 1), as the Excel header
+            ' does.
             If Convert.ToString(fgVW(17, 1)) <> "" Then
                 Kopfzeile = Kopfzeile + Chr(13) + fgVW(2, 1)
 
