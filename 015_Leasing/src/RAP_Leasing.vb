@@ -100,6 +100,10 @@ Public Class RAP_Leasing
     Private Sub Bilanzstichtag_prüfen()
         Try
             Dim strdatum As String
+            If Bilstichtag.Text <> Convert.ToString(wertalt) Then
+                datenänderung = True
+                Ausblenden()
+            End If
             ' Day 15 exists in every month, so IsDate tests only the month and year typed into the
             ' mask.
             strdatum = Trim("15." & Bilstichtag.Text)
@@ -190,10 +194,10 @@ Public Class RAP_Leasing
             OpenFileDialog1.Filter = "(*.RLS)|*.RLS"
             If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 strdateityp = OpenFileDialog1.FileName
-                ' The last four characters of the path must equal ".RLS" before the grid is
-                ' loaded.
+                ' The last four characters of the path must equal ".RLS", in any letter case,
+                ' before the grid is loaded.
                 strdateityp = Mid(strdateityp, Len(strdateityp) - 3, 4)
-                If strdateityp <> ".RLS" Then
+                If UCase(strdateityp) <> ".RLS" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .RLS sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                 Else
@@ -203,9 +207,8 @@ Public Class RAP_Leasing
                     Me.Text = toolname & "     " & Dateiname
                     TTs.Text = Dateiname
                     Sz.Value = EG(1, 2)
-                    ' CByte accepts only 0–255. A larger stored count throws here, the catch
-                    ' reports it in the status bar, and the fields after it keep their old values.
-                    Ratenzahl.Value = CByte(EG(2, 2))
+                    ' The stored count is converted to Short, the type of Ratenzahl.
+                    Ratenzahl.Value = CShort(EG(2, 2))
                     Combo2.SelectedIndex = CByte(EG(3, 2))
                     Bilstichtag.Text = EG(4, 2)
                     Combo1.SelectedIndex = CByte(EG(5, 2))
@@ -249,6 +252,7 @@ Public Class RAP_Leasing
     End Sub
 
     Private Sub Bilstichtag_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bilstichtag.GotFocus
+        wertalt = Bilstichtag.Text
         Bilstichtag.SelectAll()
     End Sub
     Private Sub ToolStripButtonSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSpeichern.Click
@@ -297,11 +301,13 @@ Public Class RAP_Leasing
     End Sub
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
@@ -322,8 +328,9 @@ Public Class RAP_Leasing
                     Me.Close()
                 ElseIf antwort = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then
+                    If datenänderung = True Then
                         e.Cancel = True
+                        Exit Sub
                     End If
 
                     datenänderung = False
@@ -347,12 +354,11 @@ Public Class RAP_Leasing
                     datenänderung = False
                 ElseIf antwort = MsgBoxResult.Yes Then 'Datei speichern
                     speichern()
-                    If datok = False Then
+                    If datenänderung = True Then
                         Exit Sub
                     End If
 
                     datenänderung = False
-                    Me.Close()
                 End If
 
             End If
@@ -458,7 +464,7 @@ Public Class RAP_Leasing
             ' the date, &P the page number and &N the page count.
             Fußzeile = Fußzeile + vbCr + "&D" + "&R" + "Seite: " + "&P" + "/" + "&N"
             Kopfzeile = ""
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 Kopfzeile = "&L" + fgVW(2, 1)
             End If
             If Convert.ToString(fgVW(3, 1)) <> "" Then
