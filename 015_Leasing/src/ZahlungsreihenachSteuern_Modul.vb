@@ -28,7 +28,7 @@ Module ZahlungsreihenachSteuern_Modul
                 ListZeile = Zeile + (fg.Rows.Count - 1) '(neue Gesamtlistezeile(n))
                 fgnST(ListZeile, 1) = Trim("31.12." & fgSteu(Zeile, 1)) 'Spalte 1: Namensdatum
                 fgnST(ListZeile, 3) = -fgSteu(Zeile, 12) 'Spalte 3: überwiesene Steuer
-                fgnST(ListZeile, 5) = -fgSteu(Zeile, 1) 'Spalte 5: auf welches Jahr bezogen
+                fgnST(ListZeile, 5) = fgSteu(Zeile, 1) 'Spalte 5: auf welches Jahr bezogen
                 ' Present value equals the paid tax, without discounting.
                 fgnST(ListZeile, 4) = -fgSteu(Zeile, 12) 'Spalte 4: Barwert von Spalte 3
                 fgnST(ListZeile, 7) = "Steuererstattung" 'Spalte 7: Beschreibung
