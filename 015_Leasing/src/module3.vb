@@ -47,9 +47,9 @@ Module Module3
             fg(zeile + startzeile, 7) = Beschreibung
             fg(zeile + startzeile, 8) = Beschreibung
 
-            ' Zero values were replaced above, so only anzahl = 1 with Stufen = 1 stops after the
-            ' first row here, whatever Enddatum says.
-            If (anzahl = 1 And (Stufen = 1 Or Stufen = 0)) Or (anzahl = 0 And Len(Enddatum) < 5) Then
+            ' Zero values were replaced above, so anzahl = 1 with Stufen = 1 stops after the first
+            ' row here, as does an empty or zero count without a valid Enddatum.
+            If (anzahl = 1 And (Stufen = 1 Or Stufen = 0)) Or (anzahl = 99999999 And IsDate(Enddatum) = False) Then
                 fg.Rows.Count = zeile + startzeile + 1
                 Exit Sub
             End If
@@ -326,7 +326,7 @@ Schleife:
             If IsDate(Enddatum) = True Then
                 If Datum1 > Enddatum Then
                     ' Keeps only the rows that lie before the intended first row.
-                    fg.Rows.Count = startzeile
+                    fg.Rows.Count = startzeile + 1
                     Exit Sub
                 End If
             End If
@@ -446,6 +446,7 @@ Schleife:
         End If
 
         If zeile <> anzahl Then GoTo Schleife
+        fg.Rows.Count = zeile + startzeile + 1
 
     End Sub
 
@@ -901,6 +902,7 @@ Schleife5:
                 Do
                     terminalt = DateAdd(DateInterval.Day, 1, terminalt)
                 Loop While DatePart(DateInterval.Month, terminalt2, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) = DatePart(DateInterval.Month, terminalt, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                terminalt = DateAdd(DateInterval.Day, -1, terminalt)
             Loop While fg(1, 1) >= terminalt
         End If
         ' Interest rows (Kennung 2) are appended after the last row and run up to the last row's
