@@ -42,6 +42,8 @@ Public Class DegrAfaForm
             ElseIf e.Col = 1 Then
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8)) Then
                     e.Handled = True
+                    e.KeyChar = Chr(0)
+                    Exit Sub
                 ElseIf e.KeyChar = "," Then   'ein Komma erlauben
                     If Len(inhalt) = 0 Then
                         e.Handled = True
@@ -120,13 +122,16 @@ Public Class DegrAfaForm
     Private Sub DegrAfa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim i, j As Integer
-            If geba Then
-                Dim ic As New Icon(appdatapath & "\prideno2.ico")
-                Icon = ic
-            Else
-                Dim ic As New Icon(appdatapath & "\ALLEVIO.ico")
-                Icon = ic
-            End If
+            Try
+                If geba Then
+                    Dim ic As New Icon(appdatapath & "\prideno2.ico")
+                    Icon = ic
+                Else
+                    Dim ic As New Icon(appdatapath & "\ALLEVIO.ico")
+                    Icon = ic
+                End If
+            Catch
+            End Try
 
             'Zeilenbeschriftung AfA-Stufen
             For i = 1 To fgAfaStufen.Rows.Count - 1
@@ -201,7 +206,9 @@ Public Class DegrAfaForm
             Else
                 Datenübergeben()
             End If
-        Catch
+        Catch ex As Exception
+            e.Cancel = True
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
