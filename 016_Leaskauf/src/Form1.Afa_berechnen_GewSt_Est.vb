@@ -112,7 +112,7 @@ Partial Public Class Form1
             ' that remainder, so column 7 reaches exactly 0 and the loop ends.
             While fgAfa.Item(i, 7) <> 0
                 i = i + 1
-                If fgAfa.Rows.Count <= i - 10 Then
+                If fgAfa.Rows.Count <= i Then
                     fgAfa.Rows.Count = i + 50
                 End If
 
