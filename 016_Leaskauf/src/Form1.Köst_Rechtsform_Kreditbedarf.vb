@@ -258,7 +258,7 @@ Partial Public Class Form1
             End If
             If Disagio.Text = "" Then Disagio.Text = 0
             If zins.Text = "" Then zins.Text = 0
-            If RadioButton1.Checked = True And Tzins.Text = "" Then
+            If RadioButton1.Checked = True And Tzins.Value = 0 Then
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Bitte geben Sie den anfänglichen Tilgungssatz in % ein"
                 Tzins.BackColor = Color.FromArgb(255, 160, 122)
