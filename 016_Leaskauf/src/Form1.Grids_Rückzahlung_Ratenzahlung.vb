@@ -267,7 +267,7 @@ Partial Public Class Form1
             For i = 1 To 2 Step 1
                 fgLRate.Item(zeile, i) = ""
             Next
-            With fgLRate.GetCellRange(fgLRate.Row, 1, fgLRate.Row, fgLRate.Cols.Count - 1)
+            With fgLRate.GetCellRange(zeile, 1, zeile, fgLRate.Cols.Count - 1)
                 .Style = fgLRate.Styles("white")
             End With
             sortiergrid(fgLRate, 1)
@@ -385,7 +385,7 @@ Partial Public Class Form1
             For i = 1 To 5 Step 1
                 fgLKost.Item(zeile, i) = ""
             Next
-            With fgLKost.GetCellRange(fgLKost.Row, 1, fgLKost.Row, fgLKost.Cols.Count - 1)
+            With fgLKost.GetCellRange(zeile, 1, zeile, fgLKost.Cols.Count - 1)
                 .Style = fgLKost.Styles("white")
             End With
             sortiergrid(fgLKost, 1)
