@@ -89,7 +89,7 @@ Partial Public Class Form1
                 fgKKost(zeile, i) = ""
             Next
             'Setzen in Standartfarbe
-            With fgKKost.GetCellRange(fgKKost.Row, 1, fgKKost.Row, fgKKost.Cols.Count - 1)
+            With fgKKost.GetCellRange(zeile, 1, zeile, fgKKost.Cols.Count - 1)
                 .Style = fgKKost.Styles("white")
             End With
             sortiergrid(fgKKost, 1)
@@ -202,20 +202,20 @@ Partial Public Class Form1
             If e.Col = 1 Then
                 'DATTUM PRÜFEN UND IN RICHTIGES FORMAT BRINGEN
                 Try
-                    If Len(fgKKost(fgKKost.Row, fgKKost.Col)) > 0 Then
-                        loctoParseExact = Date.ParseExact(fgKKost(fgKKost.Row, fgKKost.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
-                        fgKKost(fgKKost.Row, fgKKost.Col) = CStr(loctoParseExact)
+                    If Len(fgKKost(e.Row, e.Col)) > 0 Then
+                        loctoParseExact = Date.ParseExact(fgKKost(e.Row, e.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
+                        fgKKost(e.Row, e.Col) = CStr(loctoParseExact)
                         TTs.Text = ""
                         TTs.BackColor = System.Drawing.Color.Empty
-                        With fgKKost.GetCellRange(fgKKost.Row, fgKKost.Col, fgKKost.Row, fgKKost.Col)
+                        With fgKKost.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                             .Style = fgKKost.Styles("white")
                         End With
                     End If
                 Catch
-                    fgKKost(fgKKost.Row, e.Col) = ""
+                    fgKKost(e.Row, e.Col) = ""
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                    With fgKKost.GetCellRange(fgKKost.Row, e.Col, fgKKost.Row, e.Col)
+                    With fgKKost.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                         .Style = fgKKost.Styles("red")
                     End With
 
@@ -265,7 +265,7 @@ Partial Public Class Form1
                 fgSteuSatz(zeile, i) = ""
             Next
             'Setzen in Standartfarbe
-            With fgSteuSatz.GetCellRange(fgSteuSatz.Row, 1, fgSteuSatz.Row, fgSteuSatz.Cols.Count - 1)
+            With fgSteuSatz.GetCellRange(zeile, 1, zeile, fgSteuSatz.Cols.Count - 1)
                 .Style = fgSteuSatz.Styles("white")
             End With
             ' This grid is sorted with sortiergrid_Zahl, the other grids with sortiergrid.
@@ -416,7 +416,7 @@ Partial Public Class Form1
                 fgSAfa(zeile, i) = ""
             Next
             'Setzen in Standartfarbe
-            With fgSAfa.GetCellRange(fgSAfa.Row, 1, fgSAfa.Row, fgSAfa.Cols.Count - 1)
+            With fgSAfa.GetCellRange(zeile, 1, zeile, fgSAfa.Cols.Count - 1)
                 .Style = fgSAfa.Styles("white")
             End With
             sortiergrid(fgSAfa, 1)
