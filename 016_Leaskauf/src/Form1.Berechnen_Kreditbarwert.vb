@@ -232,10 +232,12 @@ Partial Public Class Form1
             Call Ergebnisform.datenübernahme(fgÜ, fgD, fgBW, fgRAP, fgAfa, fgKBW, fgGuV_K, fgV, fgLBW, fgLJahr, fgMietBW, fgKBWL, fgÜL, fgDL, fgLAfa, fgBWL, fgSchAfa, fgBWGV, fgGuV_L, fgRAPL, Dateiname)
 
             Ergebnisform.ShowDialog()
+            Ergebnisform.Dispose()
 
         Catch ex As Exception
             ' Errors end the run at the failing step and are only shown in the status text; no
             ' results window opens.
+            Me.Cursor = Cursors.Default
             TTs.Text = "Fehler: " + ex.Message
         End Try
 
