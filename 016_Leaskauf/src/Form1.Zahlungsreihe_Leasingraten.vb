@@ -119,6 +119,7 @@ Partial Public Class Form1
                 fgLJahr.Item(1, 1) = Year(CDate(fgLRate.Item(1, 1)))
                 fgLJahr.Item(1, 2) = fgLBW.Item(1, 3)
                 fgLJahr.Item(1, 3) = anr
+                fgLJahr.Item(1, 4) = fgLJahr.Item(1, 2) - fgLJahr.Item(1, 3)
             End If
             j = 1
             For i = 2 To fgLBW.Rows.Count - 1
@@ -133,9 +134,9 @@ Partial Public Class Form1
                     fgLJahr.Item(j, 1) = Year(CDate(fgLBW.Item(i, 1)))
                     fgLJahr.Item(j, 2) = fgLBW.Item(i, 3)
                     fgLJahr.Item(j, 3) = anr
-                    ' Column 4 of a new year is only set here when it is the last schedule row.
-                    ' Otherwise it is set when the next row of the same year is added.
-                    If i = fgLBW.Rows.Count - 1 Then fgLJahr.Item(j, 4) = fgLJahr.Item(j, 2) - fgLJahr.Item(j, 3)
+                    ' Column 4 of a new year is set here and updated when the next row of the same
+                    ' year is added.
+                    fgLJahr.Item(j, 4) = fgLJahr.Item(j, 2) - fgLJahr.Item(j, 3)
                 End If
 
             Next
@@ -203,13 +204,13 @@ Partial Public Class Form1
                     If fgLJahr.Item(i, 1) = Year(CDate(AK_Datum.Value)) Then
                         von_datum = CDate(AK_Datum.Value)
                     Else
-                        ' The dd.MM.yyyy string is parsed with the current culture.
-                        von_datum = CDate("01.01." & CStr(fgLJahr.Item(i, 1)))
+                        ' The start is 1 January of the row's year.
+                        von_datum = New Date(CInt(fgLJahr.Item(i, 1)), 1, 1)
                     End If
                     If fgLJahr.Item(i, 1) = Year(Kaufdatum_L) Then
                         bis_datum = Kaufdatum_L
                     Else
-                        bis_datum = CDate("31.12." & CStr(fgLJahr.Item(i, 1)))
+                        bis_datum = New Date(CInt(fgLJahr.Item(i, 1)), 12, 31)
                         ' The end moves to 1 January of the following year so the span covers the
                         ' whole year.
                         bis_datum = DateAdd(DateInterval.Day, 1, bis_datum)
