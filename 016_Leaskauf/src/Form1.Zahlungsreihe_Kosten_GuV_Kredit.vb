@@ -98,8 +98,8 @@ Partial Public Class Form1
             fgKJahr(0, 1) = "Jahr"
             fgKJahr(0, 2) = "Betrag"
 
-            If Len(fgKKost(1, 2)) > 0 And IsDate(fgKKost(1, 1)) = True Then
-                fgKJahr(1, 1) = Year(fgKKost(1, 1))
+            If fgKZ.Rows.Count > 1 AndAlso IsDate(fgKZ(1, 1)) = True Then
+                fgKJahr(1, 1) = Year(fgKZ(1, 1))
                 fgKJahr(1, 2) = fgKZ(1, 3)
 
             End If
