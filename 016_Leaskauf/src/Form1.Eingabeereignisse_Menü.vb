@@ -101,10 +101,11 @@ Partial Public Class Form1
 
     Private Sub Combo9_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo9.SelectedIndexChanged
         Try
-            ' While combo11 is at index 2, Combo12 keeps following Combo9.
+            ' While combo11 is at index 2, Combo12 and Combo24 keep following Combo9.
             If combo11.SelectedIndex = 2 Then
 
                 Combo12.SelectedIndex = Combo9.SelectedIndex
+                Combo24.SelectedIndex = Combo9.SelectedIndex
 
             End If
 
