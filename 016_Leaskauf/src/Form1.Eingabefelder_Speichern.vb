@@ -60,7 +60,6 @@ Partial Public Class Form1
     Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Kreditdatum.LostFocus, Zahlungsdatum.LostFocus, Tilgungsdatum.LostFocus, Kautionsdate.LostFocus, AK_Datum.LostFocus, InvZulDat.LostFocus, Zinsdatum.LostFocus, Sz_Datum.LostFocus
         Try
             tb = sender
-            If tb.Text = "" Then tb.Text = 0
             If wertalt <> tb.Text Then
                 datenänderung = True
                 ausblenden()
@@ -146,9 +145,12 @@ Partial Public Class Form1
                     Me.Close()
                 ElseIf wert = MsgBoxResult.Yes Then
                     speichern()
-                    ' If the save did not set datok, closing is cancelled and the user stays on
-                    ' the form.
-                    If datok = False Then e.Cancel = True
+                    ' A save that failed or was not confirmed leaves datenänderung set; closing is
+                    ' then cancelled and the user stays on the form.
+                    If datenänderung = True Then
+                        e.Cancel = True
+                        Exit Sub
+                    End If
                     datenänderung = False
                     Me.Close()
                 End If
