@@ -25,7 +25,7 @@ Partial Class Form1
         Me.Rate.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Rate.FormatType = CType(6, C1.Win.C1Input.FormatTypeEnum)
         Me.Rate.Location = New System.Drawing.Point(92, 71)
-        Me.Rate.MaxLength = 3
+        Me.Rate.MaxLength = 8
         Me.Rate.Name = "Rate"
         Me.Rate.NumericInputKeys = CType((((C1.Win.C1Input.NumericInputKeyFlags.F9 Or C1.Win.C1Input.NumericInputKeyFlags.Plus) _
                     Or C1.Win.C1Input.NumericInputKeyFlags.[Decimal]) _
