@@ -25,7 +25,7 @@ Partial Public Class Form1
                 ' Takes the last four characters of the path, e.g. "C:\a\Haus.LKV" has length 13,
                 ' so Mid starts at 10 and returns ".LKV".
                 test = Mid(test, Len(test) - 3, 4)
-                If test <> ".LKV" Then
+                If UCase(test) <> ".LKV" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LKV sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
@@ -241,6 +241,7 @@ Partial Public Class Form1
             öffnenstart = False
 
         Catch ex As Exception
+            öffnenstart = False
             TTs.Text = "Fehler: " & ex.Message
         End Try
         Me.KeyPreview = True
