@@ -44,6 +44,7 @@ Partial Public Class Form1
             If Disagio.Text = "" Then Disagio.Value = 0
             If Disagio_L.Text = "" Then Disagio_L.Value = 0
             If Eigenkapital.Text = "" Then Eigenkapital.Value = 0
+            If Einmalkaution.Text = "" Then Einmalkaution.Value = 0
             If GrErSt.Text = "" Then GrErSt.Value = 0
             If GrErSt_L.Text = "" Then GrErSt_L.Value = 0
             If InvZulage.Text = "" Then InvZulage.Value = 0
