@@ -30,7 +30,7 @@ Partial Public Class Barwert_Zeitrente
             ' the placeholder text.
             If Notiz.Text = "0" Then Notiz.Text = "Notiz:"
 
-            If CDbl(wertalt) = CDbl(tb.Text) Then
+            If (tb Is Notiz AndAlso wertalt = tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(wertalt) = CDbl(tb.Text)) Then
             Else
                 datenänderung = True
                 Ausblenden()
@@ -135,7 +135,7 @@ Partial Public Class Barwert_Zeitrente
     ''' On the second tab KeyPreview is off, so keys reach the focused control there before the form
     ''' sees them.
     ''' </summary>
-    Private Sub tabA_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabA.Click      ' Registerwechsel
+    Private Sub tabA_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabA.Click, TabA.SelectedIndexChanged      ' Registerwechsel
         Try
             KeyPreview = True
             If TabA.SelectedIndex = 1 Then KeyPreview = False   ' Tastaturkontrolle nicht auf Formular wenn 2. Register
@@ -178,6 +178,7 @@ Partial Public Class Barwert_Zeitrente
                     ' screen.
                     If datok = False Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -251,6 +252,8 @@ Partial Public Class Barwert_Zeitrente
 
     Private Sub speichern()
         Try
+            ' datok tells the callers whether the save went through; the Catch clears it.
+            datok = True
 
             ' With a known file name the file is overwritten without a dialog; otherwise this
             ' behaves like speichernunter.
@@ -275,6 +278,7 @@ Partial Public Class Barwert_Zeitrente
                 speichernunter()
             End If
         Catch ex As Exception
+            datok = False
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
