@@ -42,10 +42,10 @@ Partial Public Class Barwert_Zeitrente
             If dgv = DialogResult.OK Then
 
                 Dim Prüfstring As Object = OpenFileDialog1.FileName
-                ' The last four characters of the path must be exactly ".BZR"; the dialog filter
+                ' The last four characters of the path must be ".BZR" in any letter case; the dialog filter
                 ' alone does not stop a typed name with another extension.
                 Prüfstring = Mid(CStr(Prüfstring), Len(Prüfstring) - 3, 4)
-                If Prüfstring <> ".BZR" Then
+                If UCase(CStr(Prüfstring)) <> ".BZR" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .BZR sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
@@ -59,9 +59,6 @@ Partial Public Class Barwert_Zeitrente
                 ' The file holds the EG grid itself. Each input sits in column 2 at the same row
                 ' that Eingabedaten writes, so the rows here and there must stay in step.
                 EG.LoadGrid(OpenFileDialog1.FileName, p, q)
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname & Programmname & "     " & Dateiname
-                TTs.Text = Dateiname
                 TabA.SelectedIndex = 0
 
                 Anfdatum.Text = EG(2, 2)
@@ -88,6 +85,9 @@ Partial Public Class Barwert_Zeitrente
                 Zins.Value = EG(17, 2)
                 Ende_Datum.Text = EG(20, 2)
                 Notiz.Value = EG(30, 2)
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
 
                 ' This is cleared only after every control has been filled, so the freshly loaded
                 ' state counts as unchanged.
