@@ -172,9 +172,9 @@ Partial Public Class Barwert_Zeitrente
             Dim r1 As CellRange = fg.GetCellRange(fg.Rows.Count - 1, 8, fg.Rows.Count - 1, 8)
             r1.Style = fg.Styles("yellow")
 
-            ' This is the value at the last Stichtag computed. Without the yearly table, that is
-            ' the valuation date.
-            Barwert.Value = Bar_wert
+            ' This is the value at the valuation date, kept in the first row of the yearly
+            ' table.
+            Barwert.Value = fgT(1, 2)
             Call einblenden()
             fg.Row = fg.Rows.Count - 1
             Cursor = Windows.Forms.Cursors.Default
