@@ -91,6 +91,7 @@ Partial Public Class BewGLeibrente
             End If
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
         End Try
 
