@@ -191,6 +191,9 @@ Partial Public Class BewGLeibrente
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then
+            Exit Sub
+        End If
         ' leeren clears datenänderung and Dateiname, so the check for unsaved changes must come
         ' first.
         leeren()
@@ -209,14 +212,14 @@ Partial Public Class BewGLeibrente
                     datenänderung = False
                 ElseIf result = vbYes Then
                     speichern()
-                    ' If the save did not go through, return here with datenänderung still True.
-                    ' The caller goes on regardless.
-                    If datok = False Then
+                    ' speichern sets no flag, but Dateiname stays empty when the Save As dialog was
+                    ' cancelled or its save failed: then return with datenänderung still True.
+                    ' The caller can read the flag to decide whether to go on.
+                    If Dateiname = "" Then
                         Exit Sub
                     End If
                     datenänderung = False
-                    ' A successful save clears the flag and closes the form.
-                    Me.Close()
+                    ' A successful save clears the flag.
                 End If
             End If
         Catch ex As Exception
@@ -528,6 +531,9 @@ Partial Public Class BewGLeibrente
     Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
 
         Änderungscheck()
+        If datenänderung = True Then
+            Exit Sub
+        End If
 
         leeren()
 
