@@ -130,6 +130,13 @@ Partial Public Class BewGLeibrente
 
             ' Bewertungsstichtag darf nicht kleiner sein als Geburtsdatum1
             Dim Datum As Date
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Datum = CDate(Stichtag.Value)
 
             ' Equal dates pass, so a beneficiary born on the valuation date is accepted.
@@ -233,8 +240,8 @@ Partial Public Class BewGLeibrente
                 Anzahl.BackColor = Color.Empty
             End If
             ' A limit on the number of dynamisation steps needs at least one step. This is only
-            ' checked when check2 and check7 are both ticked.
-            If check2.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
+            ' checked when check4 and check7 are both ticked.
+            If check4.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
