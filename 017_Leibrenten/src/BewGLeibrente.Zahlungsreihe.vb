@@ -55,6 +55,8 @@ Partial Public Class BewGLeibrente
             dat5 = CDate(Stichtag.Value)
             If check2.Checked = True And IsDate(Mindestdatum.Value) = True Then
                 dat23 = CDate(Mindestdatum.Value)
+            Else
+                dat23 = Date.MinValue
             End If
 
             ' Höchsteintrittsalter einer Person finden
