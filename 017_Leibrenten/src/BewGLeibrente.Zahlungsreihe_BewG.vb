@@ -179,8 +179,8 @@ Partial Public Class BewGLeibrente
                 End If
 
                 If check3.Checked = True Then
-                    Module1.AufschubundLaufbeginn(1, Stichtag.Value, datumBeginn, Abstand, Höchstdatum.Value, kons_sterbetaf, Änderung)
-                    Module1.ZinstagePANGV(Stichtag.Value, Änderung, Tage)
+                    Module1.AufschubundLaufbeginn(1, datumA9, datumBeginn, Abstand, Höchstdatum.Value, kons_sterbetaf, Änderung)
+                    Module1.ZinstagePANGV(datumA9, Änderung, Tage)
                     ' Adding 1 counts the final day. The days are then split on a 360/30 basis, so
                     ' 400 days become 1 year, 1 month and 10 days.
                     Tage = Tage + 1
@@ -192,8 +192,8 @@ Partial Public Class BewGLeibrente
                 End If
 
                 If check2.Checked = True Then
-                    Module1.AufschubundLaufbeginn(1, Stichtag.Value, datumBeginn, Abstand, Mindestdatum.Value, kons_sterbetaf, Änderung)
-                    Module1.ZinstagePANGV(Stichtag.Value, Änderung, Tage)
+                    Module1.AufschubundLaufbeginn(1, datumA9, datumBeginn, Abstand, Mindestdatum.Value, kons_sterbetaf, Änderung)
+                    Module1.ZinstagePANGV(datumA9, Änderung, Tage)
                     Tage = Tage + 1
 
                     Jahr6 = Fix(Tage / 360)
