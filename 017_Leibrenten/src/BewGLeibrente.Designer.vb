@@ -868,7 +868,7 @@ Partial Class BewGLeibrente
         Me.Bew_JAHR.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Bew_JAHR.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Bew_JAHR.Location = New System.Drawing.Point(146, 19)
-        Me.Bew_JAHR.MaxLength = 3
+        Me.Bew_JAHR.MaxLength = 4
         Me.Bew_JAHR.Name = "Bew_JAHR"
         Me.Bew_JAHR.NumericInputKeys = CType((((C1.Win.C1Input.NumericInputKeyFlags.F9 Or C1.Win.C1Input.NumericInputKeyFlags.Minus) Or C1.Win.C1Input.NumericInputKeyFlags.Plus) Or C1.Win.C1Input.NumericInputKeyFlags.X), C1.Win.C1Input.NumericInputKeyFlags)
         Me.Bew_JAHR.Size = New System.Drawing.Size(48, 21)
@@ -1147,7 +1147,7 @@ Partial Class BewGLeibrente
         Me.GebJahr.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GebJahr.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GebJahr.Location = New System.Drawing.Point(328, 46)
-        Me.GebJahr.MaxLength = 3
+        Me.GebJahr.MaxLength = 4
         Me.GebJahr.Name = "GebJahr"
         Me.GebJahr.NumericInputKeys = CType((((C1.Win.C1Input.NumericInputKeyFlags.F9 Or C1.Win.C1Input.NumericInputKeyFlags.Minus) Or C1.Win.C1Input.NumericInputKeyFlags.Plus) Or C1.Win.C1Input.NumericInputKeyFlags.X), C1.Win.C1Input.NumericInputKeyFlags)
         Me.GebJahr.Size = New System.Drawing.Size(48, 21)
