@@ -173,6 +173,7 @@ Partial Public Class BewGZeitrente
 
     Private Sub NeuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung Then Exit Sub
         leeren()
     End Sub
 
@@ -442,6 +443,7 @@ Partial Public Class BewGZeitrente
 
     Private Sub ToolStripButtonNeu_Click(sender As Object, e As EventArgs) Handles ToolStripButtonNeu.Click
         Call Änderungscheck()
+        If datenänderung Then Exit Sub
         Call leeren()
     End Sub
 
@@ -507,6 +509,7 @@ Partial Public Class BewGZeitrente
                     Maxsparrate.Focus()
                     Exit Sub
                 End If
+                Maxsparrate.BackColor = Color.Empty
             Else
                 Maxsparrate.BackColor = Color.Empty
             End If
