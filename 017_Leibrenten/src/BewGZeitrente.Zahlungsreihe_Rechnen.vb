@@ -89,7 +89,7 @@ Partial Public Class BewGZeitrente
 
                 ' Cuts the grid to the rows written, because the fixed 30 rows would otherwise
                 ' show blank lines.
-                fgG.Rows.Count = i + 1
+                fgG.Rows.Count = i
                 ' Starts at 1 so the title row keeps its default height.
                 For i = 1 To fgG.Rows.Count - 1
                     fgG.Rows(i).Height = 40
@@ -239,6 +239,9 @@ Partial Public Class BewGZeitrente
                 Next
             Loop While Datum <= letztesDatum
             '==========================================================================================================================================
+            ' The result is the value at the valuation date, the table's first row, not the last
+            ' year's.
+            Barwert_Ergebnis = fgT(1, 2)
 
             fgT.Rows.Count = zeile + 1
 
