@@ -256,7 +256,7 @@ Partial Public Class BewGZeitrente
 
             ' Accepts a result only within 0.2 % of the target, e.g. a target of 100,000 allows a
             ' residual of up to 200.
-            If Math.Abs(Ko2) > Betrag.Value / 500 Then
+            If Not (Math.Abs(Ko2) <= Betrag.Value / 500) Or Double.IsNaN(Leibrentenbetrag) Then
                 prompt = "Es wurde keine Lösung gefunden. Prüfen Sie die Eingabedaten."
                 reply = MsgBox(prompt, , "OK")
                 Exit Sub
