@@ -66,6 +66,7 @@ Partial Public Class BewGZeitrente
             pdf.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -164,6 +165,7 @@ Partial Public Class BewGZeitrente
         ' wertalt is one snapshot shared by all fields. It relies on only one field having focus
         ' at a time and on GotFocus running before Leave and LostFocus.
         wertalt = tb.Text
+        If tb.Text = "" Then : wertalt = 0 : End If
     End Sub
     Private Sub TextBox_Leave_Text(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
