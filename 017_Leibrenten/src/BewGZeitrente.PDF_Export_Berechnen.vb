@@ -97,6 +97,7 @@ Partial Public Class BewGZeitrente
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
         End Try
     End Sub
