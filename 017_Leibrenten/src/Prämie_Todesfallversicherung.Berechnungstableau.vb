@@ -81,6 +81,7 @@ Partial Public Class Prämie_Todesfallversicherung
             FPdf.Save(1)
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
