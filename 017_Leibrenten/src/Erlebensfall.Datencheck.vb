@@ -103,6 +103,13 @@ Partial Public Class Erlebensfall
                 Gebdatum1.BackColor = Color.Empty
             End If
 
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Dim d1 As Date
             d1 = Stichtag.Value
             Dim vergleich1 As Date
@@ -206,8 +213,8 @@ Partial Public Class Erlebensfall
             Else
                 Anzahl.BackColor = Color.Empty
             End If
-            ' DynAnz is required only when both check2 and check7 are set.
-            If check2.Checked And check7.Checked And DynAnz.Value = 0 Then
+            ' DynAnz is required only when both check4 and check7 are set.
+            If check4.Checked And check7.Checked And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
@@ -466,7 +473,7 @@ Partial Public Class Erlebensfall
                 fgG(i, 2) = A_Betrag.Text & " " & W1.Text
                 i += 1
                 ' The preallocated 30 rows are cut back to the rows actually used.
-                .Rows.Count = i + 1
+                .Rows.Count = i
 
                 ' Row 0 keeps its default height, and only the data rows are enlarged.
                 For i = 1 To .Rows.Count - 1
