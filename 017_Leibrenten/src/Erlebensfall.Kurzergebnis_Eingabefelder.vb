@@ -250,6 +250,7 @@ Partial Public Class Erlebensfall
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -333,8 +334,8 @@ Partial Public Class Erlebensfall
             End If
             ' The values are compared as numbers, not text. With a comma decimal separator, "2"
             ' and "2,00" compare equal and no change is flagged. If the field was empty on entry,
-            ' CDbl(wertalt) throws, so that edit is never flagged.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            ' the old value counts as 0.
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -354,7 +355,7 @@ Partial Public Class Erlebensfall
             If tb.Text = "" Then
                 tb.Text = 0
             End If
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
