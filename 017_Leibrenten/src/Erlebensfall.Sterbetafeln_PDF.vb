@@ -125,6 +125,7 @@ Partial Class Erlebensfall
             fm1.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
 
             fm1.ShowDialog()
+            fm1.Dispose()
 
             ' ShowDialog blocks, so the list is rebuilt only after the dialog closes and picks up
             ' any tables saved there.
@@ -132,7 +133,8 @@ Partial Class Erlebensfall
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
             Return
         End Try
 
