@@ -29,7 +29,7 @@ SichernExcel:
 
             fg.SaveExcel(Speicherort & ".xls", C1.Win.C1FlexGrid.FileFlags.SaveMergedRanges)
 
-        Catch
+        Catch When System.IO.File.Exists(Speicherort & ".xls")
 
             Nummer += 1
 
