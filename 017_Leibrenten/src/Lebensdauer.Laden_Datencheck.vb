@@ -268,6 +268,14 @@ Partial Public Class Lebensdauer
                 Gebdatum1.BackColor = System.Drawing.Color.Empty
             End If
 
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = System.Drawing.Color.FromArgb(255, 160, 122) 'LightSalmon()
+
+                TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122) 'LightSalmon()
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Dim ST As Date = Stichtag.Value
             Dim GebD2 As Date = Gebdatum1.Value
             ' A birth date equal to the valuation date passes; only a later one is rejected.
