@@ -70,7 +70,6 @@ label286:
             ' DateAdd alone would let a month-end clamp carry over, e.g. 31.01. -> 28.02. ->
             ' 28.03. Rebuilding from Tagwert brings the 31st back in months that have it.
             Hidat1 = DateAdd("m", 1, Hidat1)
-            If Hidat1 > enddatum Then GoTo label287
             ' Mid takes the ".MM.YYYY" part of the date text, which relies on the current culture
             ' writing dates as dd.MM.yyyy.
             Hilfswert = Tagwert & Mid(Hidat1, 3, 8)
@@ -87,6 +86,7 @@ label286:
             End While
 
             Hidat1 = CDate(Hilfswert)
+            If Hidat1 > enddatum Then GoTo label287
             MatrixB(datensatz, 1) = Hidat1
             sterbetafelBerechnungen(Stichtag.Value, Gebdatum1.Value, MatrixB(datensatz, 1), MatrixB(datensatz, 6), Al2, lx1, lx2, SuPx, P1)
             MatrixB(datensatz, 6) = Al2
@@ -98,7 +98,7 @@ label286:
             MatrixB(datensatz, 11) = kumBarwert
             GoTo label286
 label287:
-            MatrixB.Rows.Count = datensatz + 1
+            MatrixB.Rows.Count = datensatz
             a1 = kumBarwert
             runden(a1, 3)
             Mon.Value = a1
