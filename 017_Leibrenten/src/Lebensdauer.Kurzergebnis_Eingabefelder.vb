@@ -200,6 +200,7 @@ Partial Public Class Lebensdauer
 
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -257,6 +258,7 @@ Partial Public Class Lebensdauer
             If tb.Text = "" Then
                 tb.Text = 0
             End If
+            If Convert.ToString(wertalt) = "" Then wertalt = 0
             If CDbl(wertalt) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
@@ -274,6 +276,7 @@ Partial Public Class Lebensdauer
             If tb.Text = "" Then
                 tb.Text = 0
             End If
+            If Convert.ToString(wertalt) = "" Then wertalt = 0
             If CDbl(wertalt) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
@@ -401,6 +404,8 @@ Partial Public Class Lebensdauer
             combo5_aufbauen()
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
