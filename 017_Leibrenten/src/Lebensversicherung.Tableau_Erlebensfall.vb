@@ -92,7 +92,7 @@ Partial Public Class Lebensversicherung
             ' Tabs split the footer into left, centre and right parts, so the date prints left and
             ' the page numbers right. PrintGrid fills {0} with the page number and {1} with the
             ' page count.
-            MatrixB.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
+            MatrixB.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
