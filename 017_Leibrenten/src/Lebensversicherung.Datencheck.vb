@@ -104,6 +104,14 @@ Partial Public Class Lebensversicherung
                 Gebdatum1.BackColor = Nothing
             End If
 
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
+
             Dim d As Date
             Dim e As Date
             d = Stichtag.Value
@@ -207,8 +215,8 @@ Partial Public Class Lebensversicherung
             End If
 
 
-            ' A stage count of 0 is rejected only when both check2 and check7 are set.
-            If check2.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
+            ' A stage count of 0 is rejected only when both check4 and check7 are set.
+            If check4.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
