@@ -5,6 +5,7 @@ Partial Public Class Lebensversicherung
         Dim wert2 As Integer
         Dim Ende As Integer
         Dim updat As Integer
+        Dim Ankertag As Integer
 
         Try
             ' da1 is the later of Datum1 and Stichtag. Payments dated before it are shown with
@@ -103,7 +104,7 @@ Partial Public Class Lebensversicherung
             Matrix(1, 15) = 1 - Matrix(1, 10)
 
             Matrix(1, 16) =
-            Matrix(1, 2) * Matrix(10, 1) +
+            Matrix(1, 2) * Matrix(1, 10) +
             Matrix(1, 5) * Matrix(1, 15)
 
             ' Str and Val both use a period as the decimal separator, so the percent value
@@ -127,6 +128,7 @@ Partial Public Class Lebensversicherung
             kumBarwert = Matrix(1, 19)
 
             Hidat1 = Trim(Kuda & Year(Stichtag.Value))
+            Ankertag = Hidat1.Day
 
             ' Steps from the anchor date in abst-month intervals until Stichtag is reached, for at
             ' most abst steps.
@@ -143,12 +145,12 @@ Partial Public Class Lebensversicherung
 
             datensatz = 1
 
-            If Hidat1.Day >= 10 Then
-                Tagwert = Hidat1.Day
+            If Ankertag >= 10 Then
+                Tagwert = Ankertag
             Else
                 ' The day is padded to two digits so that Mid(..., 3, 8) below takes exactly the
                 ' text after the day.
-                Tagwert = Trim("0" + CStr(Hidat1.Day))
+                Tagwert = Trim("0" + CStr(Ankertag))
             End If
 
             anz = 0
