@@ -79,16 +79,18 @@ Partial Public Class Lebensversicherung
                 .Landscape = True
             End With
 
-            Matrix.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
+            Matrix.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
+    Private Zoom_Originalbreiten As Integer()
+
     ''' <summary>
     ''' Fak_zoom records the current scale and is either 1 or 0.6. The 0.6 case shrinks the font and
-    ''' column widths, and the else branch divides by the same factor to undo it. A column of 100
-    ''' becomes 60 and then 60 / 0.6 = 100 again.
+    ''' column widths, and the else branch restores the widths saved before shrinking. A column of 100
+    ''' becomes 60 and then 100 again.
     ''' </summary>
     Private Sub Table_Zoom()              ' der Header kann aufgrund der eingestellten PagingMode nicht angepasst werden
         Try
@@ -97,7 +99,9 @@ Partial Public Class Lebensversicherung
                 ' pt and the factor stays 1.
                 If check1.Checked Then
                     Matrix.Font = New Font("Arial", 5.5!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                    ReDim Zoom_Originalbreiten(Matrix.Cols.Count - 1)
                     For i = 1 To Matrix.Cols.Count - 1
+                        Zoom_Originalbreiten(i) = Matrix.Cols(i).Width
                         Matrix.Cols(i).Width = 0.6 * Matrix.Cols(i).Width
                     Next i
                     Fak_zoom = 0.6
@@ -112,8 +116,13 @@ Partial Public Class Lebensversicherung
                 'zunächst die Schriftgröße wieder auf Printmode = 8.25 zurücksetzen
                 Matrix.Font = New Font("Arial", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                 For i = 1 To Matrix.Cols.Count - 1
-                    Matrix.Cols(i).Width = 1 / Fak_zoom * Matrix.Cols(i).Width
+                    If Zoom_Originalbreiten IsNot Nothing AndAlso i < Zoom_Originalbreiten.Length Then
+                        Matrix.Cols(i).Width = Zoom_Originalbreiten(i)
+                    Else
+                        Matrix.Cols(i).Width = 1 / Fak_zoom * Matrix.Cols(i).Width
+                    End If
                 Next i
+                Zoom_Originalbreiten = Nothing
                 Fak_zoom = 1
             End If
 
@@ -223,6 +232,7 @@ Partial Public Class Lebensversicherung
             vPdf.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
 
@@ -353,7 +363,6 @@ Partial Public Class Lebensversicherung
     Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum1.LostFocus, Gebdatum2.LostFocus, Datum1.LostFocus, Mindestdatum.LostFocus, Höchstdatum.LostFocus, Auszdatum.LostFocus
         Try
             tb = CType(sender, TextBox)
-            If tb.Text = "" Then tb.Text = 0
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()
@@ -414,7 +423,8 @@ Partial Public Class Lebensversicherung
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub
 End Class
