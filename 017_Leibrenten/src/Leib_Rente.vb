@@ -339,7 +339,7 @@ Matrix.Cols.Count = 20
                     Matrix.Item(j, 3) = 0
                     Matrix.Item(j, 4) = 0
                     Matrix.Item(j, 5) = 0
-                    abbruch = True
+                    If Not (check2 = True And aktuelledat <= mindestdatum6) Then abbruch = True
                 End If
 
                 ' Inside the minimum term all four state columns get the amount, overriding the
@@ -465,7 +465,7 @@ Matrix.Cols.Count = 20
 
         Catch ex As Exception
 
-            Exit Sub
+            Throw
 
         End Try
 
