@@ -99,6 +99,8 @@ HeadlinePlus:
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
+        Finally
+            Cursor = Cursors.Default
         End Try
 
 
