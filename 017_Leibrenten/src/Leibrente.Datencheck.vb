@@ -131,6 +131,13 @@ Partial Public Class Leibrente
             End If
             ' 2018.04.19
             'Test auf Gültigkeit des Bewertungsdatums 
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Dim Startdat As Date = Stichtag.Value
             Dim Geburtsdat As Date = Gebdatum1.Value
             ' A birth date on the valuation date itself is accepted. Only a later birth date is
@@ -236,9 +243,9 @@ Partial Public Class Leibrente
                 Anzahl.BackColor = Color.Empty
             End If
 
-            ' A limit on the number of dynamisation steps applies only when check2 and check7 are
+            ' A limit on the number of dynamisation steps applies only when check4 and check7 are
             ' both ticked.
-            If check2.Checked And check7.Checked And DynAnz.Value = 0 Then
+            If check4.Checked And check7.Checked And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
