@@ -119,6 +119,7 @@ Partial Public Class Leibrente
                         fgQ(datensatz, 19) = fgQ(datensatz - 1, 19) + fgQ(datensatz, 18)
                     Loop
                     Ialt = Ialt + 1
+                    If Ialt >= fgT.Rows.Count Then fgT.Rows.Count = Ialt + 1
                     fgT(Ialt, 1) = sDate1
                     fgT(Ialt, 2) = fgQ(fgQ.Rows.Count - 1, 19)
                     ' Amortization is the drop in present value since the previous anniversary.
@@ -145,7 +146,7 @@ Partial Public Class Leibrente
                 ' toward the coming year.
                 If Not Einbeziehen And CType(fgQ(y, 1), Date) = sDate Then ' Fälligkeitstag wurde nach Vorsicht berechnet! Bedeutet: Fälligkeitstag = Stichtag bei der Barwertberechnung
                     sumAbzInt = 0
-                ElseIf CType(fgQ(y, 1), Date) <= sDate1 Then
+                ElseIf z = y And CType(fgQ(y, 1), Date) <= sDate1 Then
                     sumAbzInt = sumAbzInt + fgQ(y, 2)
                 End If
             Next z
