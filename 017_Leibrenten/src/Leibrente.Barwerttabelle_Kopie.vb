@@ -10,7 +10,7 @@ Partial Public Class Leibrente
 
 
     Private Sub Barwerttabelle_Kopie(ByVal fgQ As C1FlexGrid)
-        ' Any exception ends the build with no message and leaves fgT filled only up to the
+        ' Any exception ends the build with a message and leaves fgT filled only up to the
         ' failing row.
         Try
             Dim datum As Date = Stichtag.Value
@@ -164,6 +164,7 @@ Partial Public Class Leibrente
 
 
                     zeileT += 1
+                    If zeileT >= fgT.Rows.Count Then fgT.Rows.Count = zeileT + 1
                     fgT(zeileT, 1) = stichtagPlusJahr
                     fgT(zeileT, 2) = fgQ(fgQ.Rows.Count - 1, 19)
                     ' The principal repaid is the drop in present value from the previous
@@ -183,16 +184,17 @@ Partial Public Class Leibrente
                     ' A gap of several years therefore yields one table row per year.
                     If CDate(fgQ(z, 1)) >= stichtagPlusJahr Then z = z - 1
                 End If  'if fgQ(z,1) >= stichtagPlusJahr
-                ' y keeps the row number from before the decrement above, so a revisited row is
-                ' not counted twice.
-                If CDate(fgQ(y, 1)) <= stichtagPlusJahr Then 'zur Summierung in fgT
+                ' y keeps the row number from before the decrement above; a revisited row is
+                ' counted once, on its last pass, when z equals y.
+                If z = y AndAlso CDate(fgQ(y, 1)) <= stichtagPlusJahr Then 'zur Summierung in fgT
                     summe += fgQ(y, 2)
                 End If
             Next z
 
             ' Drops the rows that were sized but not filled.
             fgT.Rows.Count = zeileT + 1
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
