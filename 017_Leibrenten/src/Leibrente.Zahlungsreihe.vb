@@ -30,7 +30,7 @@ Partial Public Class Leibrente
             Matrix(0, 19) = "kum. Barwert"
             dat3 = Gebdatum1.Value
             dat5 = Stichtag.Value
-            If check2.Checked And IsDate(Mindestdatum.Value) Then dat23 = Mindestdatum.Value
+            If check2.Checked And IsDate(Mindestdatum.Value) Then dat23 = Mindestdatum.Value Else dat23 = Date.MinValue
             Dim d1 As Object = DateDiff("m", dat3, dat5)
             Dim n As Integer = Int(d1 / 12)
             Dim d2 As Object = Nothing
