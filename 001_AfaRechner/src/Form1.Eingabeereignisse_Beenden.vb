@@ -212,7 +212,7 @@ Partial Public Class Form1
     Public Sub fgMafa_KeyPressEdit(sender As Object, e As KeyPressEditEventArgs) Handles fgMAFA.KeyPressEdit
         Try
             Dim r As Double = CDbl(fgMAFA(e.Row, 0))
-            If Len(r) >= 4 Then
+            If Len(CStr(fgMAFA(e.Row, 0))) >= 4 Then
                 If r <= Spjahr Then
                     MsgBox("Unzulässige Eingabe. Das Jahr ist wegen 'Jahresabschluss' gesperrt.:" + Chr(13) +
                            "Das Wirtschaftjahr ist gesperrt (Jahresabschluss ist schon erfolgt.)" +
@@ -237,7 +237,7 @@ Partial Public Class Form1
     Public Sub fgMafa_Mouseclick(sender As Object, e As MouseEventArgs) Handles fgMAFA.MouseClick
         Try
             Dim r As Double = CDbl(fgMAFA(fgMAFA.Row, 0))
-            If Len(r) >= 4 Then
+            If Len(CStr(fgMAFA(fgMAFA.Row, 0))) >= 4 Then
                 If r <= Spjahr Then
                     ' Inverting the cell again reverses the toggle the click made on a locked
                     ' year's row.
@@ -265,7 +265,7 @@ Partial Public Class Form1
     Public Sub fgLafa_KeyPressEdit(sender As Object, e As KeyPressEditEventArgs) Handles fgLAfa.KeyPressEdit
         Try
             Dim r As Double = CDbl(fgLAfa(e.Row, 0))
-            If Len(r) >= 4 Then
+            If Len(CStr(fgLAfa(e.Row, 0))) >= 4 Then
                 If r <= Spjahr Then
                     MsgBox("Unzulässige Eingabe. Das Jahr ist wegen 'Jahresabschluss' gesperrt.:" + Chr(13) +
                            "Das Wirtschaftjahr ist gesperrt (Jahresabschluss ist schon erfolgt.)" +
