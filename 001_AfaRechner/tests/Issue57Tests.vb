@@ -1,0 +1,30 @@
+Imports Afa_Rechner
+
+Partial Public Class Form1Tests
+
+    <Fact>
+    Public Sub Click_in_a_locked_year_keeps_the_manual_afa_amount()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim sperren = Sub(jahr As String)
+                                     AmDialog(Of Firma)(Sub(d)
+                                                            Klick(d.fgFirma, 1)
+                                                            d.SperrJahr.Text = jahr
+                                                            d.ToolStripButtonSpeichern.PerformClick()
+                                                        End Sub)
+                                     f.SpeichernUnterToolStripMenuItem1.PerformClick() : Fertig()
+                                 End Sub
+                   NeuesAnlagegut(f, "Drucker", "10.01.2024", 48)
+                   f.TabA.SelectedIndex = 4
+                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.TabA, {EventArgs.Empty})
+                   f.fgMAFA(1, 1) = 300
+                   sperren("2024")
+                   ' the amount cell of the locked year 2024
+                   Maus(f.fgMAFA, 1, 1)
+                   Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Unzulässige Eingabe. Das Jahr ist wegen 'Jahresabschluss' gesperrt"))
+                   Assert.Equal(300.0, CDbl(f.fgMAFA(1, 1)))
+                   sperren("0")
+                   Speichern(f, "Drucker")
+               End Sub)
+    End Sub
+End Class
