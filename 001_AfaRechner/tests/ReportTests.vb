@@ -88,6 +88,13 @@ Partial Public Class Form1Tests
                    Dim karten = Enumerable.Range(1, f.fg.Rows.Count - 1).Count(Function(i) CStr(f.fg(i, 2)) <> "")
                    Assert.Equal(karten, Ui.PreviewPages.Count)
                    Assert.All(Ui.PreviewPages, Sub(p) Assert.True(p >= 1))
+                   ' OK with an account missing, then the window closed: nothing is calculated
+                   Ui.Reset()
+                   Berechne(Of AnlagenkarteiAbfrage)(f, 1, Sub(d)
+                                                            d.rA3.Checked = True : d.SaKo2.Text = ""
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub)
+                   Assert.Empty(Ui.PreviewPages)
                End Sub)
     End Sub
 
@@ -168,6 +175,9 @@ Partial Public Class Form1Tests
                    jahr("2011", 0)
                    Assert.Equal(1, Ui.PreviewPages.Count)
                    Assert.True(Ui.PreviewPages(0) >= 1)
+                   ' OK with a wrong year, then the window closed: nothing is calculated
+                   jahr("11", 0)
+                   Assert.Equal(1, Ui.PreviewPages.Count)
                End Sub)
     End Sub
 
