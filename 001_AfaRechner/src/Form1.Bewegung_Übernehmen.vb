@@ -375,9 +375,9 @@ Partial Public Class Form1
             End If
         End If
         ' The message names the upper limit of 100. That limit is enforced in
-        ' BewBetrag_C_TextChanged, so only zero is caught here.
+        ' BewBetrag_C_TextChanged, so only zero and negative rates are caught here.
         If Rab3.Checked Then
-            If BewBetrag_C.Value = 0 Then
+            If BewBetrag_C.Value <= 0 Then
                 TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                 TTs.Text = "Bitte geben Sie einen Betrag <= 100 ein."
                 BewBetrag_C.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
