@@ -27,4 +27,24 @@ Partial Public Class Form1Tests
                    Speichern(f, "Drucker")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Partial_disposal_of_a_negative_percentage_is_refused()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   NeuesAnlagegut(f, "Stapler", "10.01.2024", 60)
+                   f.TabA.SelectedIndex = 5
+                   f.ListBox1.SelectedIndex = 5
+                   f.Rab3.Checked = True
+                   f.BewDate_B.Value = CDate("01.06.2024")
+                   f.BewBetrag_C.Value = -10
+                   f.Button2.PerformClick()
+                   Assert.Equal("Bitte geben Sie einen Betrag <= 100 ein.", f.TTs.Text)
+                   Assert.Equal("", f.fgBew(1, 1) & "")
+                   f.BewBetrag_C.Value = 10
+                   f.Button2.PerformClick()
+                   Assert.Equal("Teilabgang (in % AHK)", CStr(f.fgBew(1, 1)))
+                   Speichern(f, "Stapler")
+               End Sub)
+    End Sub
 End Class
