@@ -135,6 +135,14 @@ Partial Public Class Form1Tests
                                                          End Sub)
                    Assert.Equal(1, Ui.PreviewPages.Count)
                    Assert.True(Ui.PreviewPages(0) >= 1)
+                   ' layout 2 after earlier runs: the total rows leave date, afa type and months empty
+                   File.Delete(datei)
+                   Berechne(Of AnlagenspiegelAbfrage)(f, 2, Sub(d)
+                                                             d.W_Jahr.Text = "2011" : d.rA2.Checked = True
+                                                             d.rb2.Checked = True : d.combo1.SelectedIndex = 1
+                                                             d.OK_Button.PerformClick()
+                                                         End Sub)
+                   Assert.Equal({"", "", ""}, Zeilen(datei, "Gesamtsumme")(0).Skip(4).Take(3).Select(Function(x) x & "").ToArray())
                    ' a year before any asset has none
                    Berechne(Of AnlagenspiegelAbfrage)(f, 2, Sub(d)
                                                              d.W_Jahr.Text = "2000"
