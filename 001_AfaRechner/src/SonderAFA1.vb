@@ -213,6 +213,7 @@ Public Class SonderAFA1
             fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, CType(8, FileFlags), System.Text.Encoding.Default)
             leeren()
         Catch
+            MsgBox("Die Datei konnte nicht gespeichert werden.", MsgBoxStyle.Exclamation, "löschen")
         End Try
     End Sub
 
