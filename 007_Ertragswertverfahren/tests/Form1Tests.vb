@@ -7,7 +7,12 @@ Public Class Form1Tests
 
     ''' <summary>The program's form after its start (trial mode), with a new case: 2014, GmbH, 3 plan years.</summary>
     Private Shared Function Start() As Form1
-        Return Ui.Fresh(Of Form1)(Sub(f) f.NeuToolStripMenuItem.PerformClick())
+        ' New asks before it drops the last test's changes: No
+        Return Ui.Fresh(Of Form1)(Sub(f)
+                                      Ui.Answer = DialogResult.No
+                                      f.NeuToolStripMenuItem.PerformClick()
+                                      Ui.Reset()
+                                  End Sub)
     End Function
 
     <Fact>
@@ -160,14 +165,15 @@ Public Class Form1Tests
                    Assert.Equal(Drawing.Color.LightSalmon, f.Kaufjahr.BackColor)
                    Assert.Empty(Ui.Messages)
                    Assert.Equal("--", f.UWert.Text)
-                   ' A grid value out of range only marks its cell: the valuation still runs
+                   ' A grid value out of range marks its cell and stops the valuation
                    f.Kaufjahr.Value = 2014
                    f.fg1(6, 2) = "1000"
                    f.Berechnen.PerformClick()
                    Assert.Equal("Hebesätze bewegen sich i.d.R. zwischen 200 und 500", f.TTs.Text)
                    Assert.Equal(2, f.fg1.Col)
                    Assert.Equal(Drawing.Color.OrangeRed, f.fg1.Styles.Focus.BackColor)
-                   Assert.Single(Ui.Messages)
+                   Assert.Empty(Ui.Messages)
+                   Assert.Equal("--", f.UWert.Text)
                End Sub)
     End Sub
 
