@@ -312,7 +312,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Writes the case to a file the user chooses. abbruch tells callers whether the dialog was
-    ''' cancelled.
+    ''' cancelled or the save failed.
     ''' </summary>
     Private Sub speichernunter()
         Try
@@ -334,6 +334,7 @@ Public Class Form1
 
             End If
         Catch
+            abbruch = True
             TTs.Text = fehlertext
             Beep()
 
