@@ -13,12 +13,25 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim f = Start()
                    f.Combo1.SelectedIndex = 0
-                   ' typed: the box's MaxLength of 3 binds no number box
+                   ' typed
                    Ui.Type(f.Wert, "750000")
                    ' GKG table from 01.08.2013: 3.536 € at 500.000, +180 € per 50.000 above
                    Assert.Equal("4.436,00 €", f.Label3.Text)
                    Assert.True(f.GroupBox3.Visible)
                    Assert.Equal("Werte über 500.000 werden rechnerisch ermittelt.", f.TSL.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Start_shows_the_table_of_the_period_it_selects()
+        Ui.Run(Sub()
+                   Dim f As New Form1()
+                   f.Show()
+                   Ui.Pump()
+                   Assert.Equal(0, f.Combo1.SelectedIndex)
+                   ' the table from 01.08.2013 starts at 500 €, the older one at 300 €
+                   Assert.Equal(500, CDbl(f.fg(1, 1)))
+                   f.Dispose()
                End Sub)
     End Sub
 
