@@ -427,12 +427,37 @@ Public Class BarwertRechnerTests
         Ui.Run(Sub()
                    Dim f = Start()
                    Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "suite-tests-010")).FullName
-                   Dim file = Path.Combine(dir, "alt.bwr")
+                   Dim file = Path.Combine(dir, "alt.txt")
                    IO.File.WriteAllText(file, "")
                    Ui.Files.Enqueue(file)
                    f.ÖffnenToolStripMenuItem.PerformClick()
                    Assert.Equal("Kein zulässiger Dateityp. Nur Dateien mit der Endung .BWR sind zulässig.", f.TTs.Text)
                    IO.File.Delete(file)
+                   ' the extension's letter case does not matter
+                   file = Path.Combine(dir, "klein.bwr")
+                   Investment(f)
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("01.01.2021", f.fgB(1, 1))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Closing_after_a_failed_save_keeps_the_form_open()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.fgB.Select(1, 3)
+                   GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.fgB, {New KeyPressEventArgs("5"c)})
+                   f.fgB.FinishEditing()
+                   ' Yes to the save prompt; the chosen folder does not exist
+                   Ui.Files.Enqueue(Path.Combine(Path.GetTempPath(), "suite-tests-010-none", "x.BWR"))
+                   f.Close()
+                   Assert.StartsWith("Fehler", f.TTs.Text)
+                   Assert.False(f.IsDisposed)
+                   Assert.True(f.Visible)
                End Sub)
     End Sub
 End Class
