@@ -185,7 +185,8 @@ Partial Public Class BarwertRechner
                 End If
                 If AA = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then
+                    ' A failed or cancelled save leaves datenänderung set and stops here.
+                    If datok = False Or datenänderung = True Then
                         Exit Sub
                     End If
                     datenänderung = False
