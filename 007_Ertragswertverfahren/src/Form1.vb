@@ -1029,6 +1029,7 @@ Public Class Form1
                 Exit Sub
             End If
             ' Any accepted key marks the case as changed and shows "--" for the company value.
+            If e.Handled Then Exit Sub
             datenänderung = True
 
             zahl(inhalt, e.KeyChar)
@@ -1133,6 +1134,7 @@ Public Class Form1
                 e.KeyChar = ""
                 Exit Sub
             End If
+            If e.Handled Then Exit Sub
             datenänderung = True
 
             zahl(inhalt, e.KeyChar)
