@@ -312,8 +312,8 @@ Partial Public Class BarwertRechner
 
             End If
 
-            ' The data is marked as changed for every key that reaches this line. In columns 2
-            ' and 3 this includes keys that were only flagged as Handled above.
+            ' A refused key ends here; every other key marks the data as changed.
+            If e.Handled Then Exit Sub
             datenänderung = True
 
             zahl(inhalt, e.KeyChar)
@@ -523,6 +523,7 @@ Partial Public Class BarwertRechner
 
             End If
 
+            If e.Handled Then Exit Sub
             datenänderung = True
 
             zahl(inhalt, e.KeyChar)
@@ -717,6 +718,7 @@ Partial Public Class BarwertRechner
 
             End If
 
+            If e.Handled Then Exit Sub
             datenänderung = True
 
             zahl(inhalt, e.KeyChar)
