@@ -203,6 +203,24 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
+    Public Sub New_template_table_under_a_name_in_the_list_is_refused()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   WhenShown(Of Standort1)(Sub(d)
+                                               d.ToolStripButtonNeu.PerformClick()
+                                               d.Standort.Text = "Vermietung und Verpachtung"
+                                               d.fgC(1, 1) = "Leasingrate"
+                                               d.ToolStripButtonSpeichern.PerformClick()
+                                               d.Close()
+                                           End Sub)
+                   f.Button1.PerformClick()
+                   Assert.Equal({"Allgemeine Investitionen", "Vermietung und Verpachtung"}, f.combo1.Items.Cast(Of String)().ToArray())
+                   f.combo1.SelectedItem = "Vermietung und Verpachtung"
+                   Assert.Contains("|Mieteinnahmen|", f.fgB.Cols(2).ComboList)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Vorgang_typed_into_its_cell_fills_the_template_defaults()
         Ui.Run(Sub()
                    Dim f = Start()
