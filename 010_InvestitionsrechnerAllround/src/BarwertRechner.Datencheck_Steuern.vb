@@ -332,9 +332,9 @@ Partial Public Class BarwertRechner
         Try
             If fgEst.Col = 1 Then
                 If fgEst.Item(fgEst.Row, fgEst.Col) <> "" Then
-                    ' Years before 2002 are cleared and reported, because tax data is only
-                    ' supported from 2002 onward.
-                    If CInt(fgEst.Item(fgEst.Row, fgEst.Col)) < 2002 Then
+                    ' Years before 2002 and entries that are no number are cleared and reported,
+                    ' because tax data is only supported from 2002 onward.
+                    If Not IsNumeric(fgEst.Item(fgEst.Row, fgEst.Col)) OrElse CInt(fgEst.Item(fgEst.Row, fgEst.Col)) < 2002 Then
                         TabA.SelectedIndex = 1
                         fgEst.Item(fgEst.Row, fgEst.Col) = ""
 
@@ -539,8 +539,8 @@ Partial Public Class BarwertRechner
         Try
             If fgKöst.Col = 1 Then
                 If fgKöst.Item(fgKöst.Row, fgKöst.Col) <> "" Then
-                    ' The same 2002 lower bound applies to the corporate tax years.
-                    If CInt(fgKöst.Item(fgKöst.Row, fgKöst.Col)) < 2002 Then
+                    ' The same 2002 lower bound, and the same check for a number, applies to the corporate tax years.
+                    If Not IsNumeric(fgKöst.Item(fgKöst.Row, fgKöst.Col)) OrElse CInt(fgKöst.Item(fgKöst.Row, fgKöst.Col)) < 2002 Then
                         TabA.SelectedIndex = 1
                         fgKöst.Item(fgKöst.Row, fgKöst.Col) = ""
 
