@@ -119,8 +119,8 @@ Public Class Form1
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 'Dateityp checken
                 temp = OpenFileDialog1.FileName
-                ' Compares the last four characters of the path with ".JRS".
-                temp = Mid(temp, Len(temp) - 3, 4)
+                ' Compares the last four characters of the path with ".JRS", ignoring their letter case.
+                temp = UCase(Mid(temp, Len(temp) - 3, 4))
                 If temp <> ".JRS" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .JRS sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
