@@ -16,9 +16,8 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RLSumme.GotFocus, zins.GotFocus, AKPlan.GotFocus, Anschaffungsdatum.GotFocus, InvProz.GotFocus, SAfaProz.GotFocus, Planjahr.GotFocus, DiZins.GotFocus, ND.GotFocus, Bescheidmonate.GotFocus, AKIst.GotFocus
-        tb = sender
-        wertalt = tb.Text
+    Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RLSumme.GotFocus, zins.GotFocus, AKPlan.GotFocus, ADatum.GotFocus, InvProz.GotFocus, SAfaProz.GotFocus, Planjahr.GotFocus, DiZins.GotFocus, ND.GotFocus, Bescheidmonate.GotFocus, AKIst.GotFocus
+        wertalt = CType(sender, Control).Text
     End Sub
     Private Sub combo_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo2.GotFocus, combo3.GotFocus, Combo1.GotFocus
         tk = sender
