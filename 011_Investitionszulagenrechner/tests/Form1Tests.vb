@@ -135,6 +135,21 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Editing_the_purchase_date_marks_the_result_outdated()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Calculate(f, Sub(d)
+                                End Sub)
+                   Assert.NotEqual("--", f.Vorteil.Text)
+                   f.ADatum.Focus()
+                   f.ADatum.Text = "01.02.2016"
+                   f.ND.Focus()
+                   Ui.Pump()
+                   Assert.Equal("--", f.Vorteil.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Input_checks_stop_at_the_first_wrong_field()
         Ui.Run(Sub()
                    Dim f = Start()
