@@ -320,6 +320,8 @@ Partial Public Class Kfz_Finanzierung
             ElseIf e.Col = 3 Then
                 If e.KeyChar <> ","c And e.KeyChar <> "0"c And e.KeyChar <> "1"c And e.KeyChar <> "2"c And e.KeyChar <> "3"c And e.KeyChar <> "4"c And e.KeyChar <> "5"c And e.KeyChar <> "6"c And e.KeyChar <> "7"c And e.KeyChar <> "8"c And e.KeyChar <> "9"c And e.KeyChar <> Chr(127) And e.KeyChar <> Chr(8) Then
                     e.Handled = True
+                    e.KeyChar = ""
+                    Exit Sub
                 ElseIf e.KeyChar = ","c Then
                     ' A comma is refused as the first character of the value.
                     If Len(inhalt) = 0 Then
