@@ -186,7 +186,9 @@ Partial Public Class Kfz_Finanzierung
                                 datok = False
                                 TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                                 TTs.Text = "Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ."
-
+                                Me.Cursor = Cursors.Default
+                                Call ausblenden()
+                                Exit Sub
                             End If
 
                         Case 4
@@ -340,6 +342,9 @@ Partial Public Class Kfz_Finanzierung
                                 datok = False
                                 TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                                 TTs.Text = "Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ."
+                                Me.Cursor = Cursors.Default
+                                Call ausblenden()
+                                Exit Sub
                             End If
 
                         Case 2
@@ -365,6 +370,9 @@ Partial Public Class Kfz_Finanzierung
                                 datok = False
                                 TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                                 TTs.Text = "Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ."
+                                Me.Cursor = Cursors.Default
+                                Call ausblenden()
+                                Exit Sub
                             End If
 
                         Case 4
