@@ -142,7 +142,7 @@ Partial Public Class Leasing_Kurzform
                 ' Five decimals plus a percent sign, e.g. 4.5 becomes "4.50000 %", with the
                 ' separators of the current culture.
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
-                If Combo5.SelectedIndex = 1 Then ergebnisdarstellung()
+                If Combo5.SelectedIndex = 1 Or Combo5.SelectedIndex = 2 Then ergebnisdarstellung()
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
