@@ -323,7 +323,7 @@ Partial Public Class Leasing_Rate
                 ' "4.50000 %".
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
                 'dann Tabelle anzeigen, wenn das der angezeigte Tab ist
-                If Combo5.SelectedIndex = 1 Then ergebnisdarstellung()
+                If Combo5.SelectedIndex = 1 Or Combo5.SelectedIndex = 2 Then ergebnisdarstellung()
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
