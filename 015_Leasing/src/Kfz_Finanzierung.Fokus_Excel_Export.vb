@@ -140,7 +140,7 @@ Partial Public Class Kfz_Finanzierung
                 Kopfzeile = "&L" & Extra_Headline
             End If
 
-            If Convert.ToString(fgVW(15, 1)) <> "" Then
+            If Convert.ToString(fgVW(17, 1)) <> "" Then
                 Kopfzeile = ("&L" + Kopfzeile + vbCr + fgVW(2, 1))
             End If
 
