@@ -31,11 +31,11 @@ Partial Public Class Leasing_Detail
         Try
             Me.KeyPreview = True
             inhalt = "" 'beim Verlassen löschen
-            ' The grid is sorted by column 1 before row 1 is read, so the first row after sorting
-            ' sets the tab icon.
+            ' The grid is sorted by column 1 before row 1 is read; the tab icon shows while row 1
+            ' of any of the three tax grids holds an entry.
             Call Module6.sortiergrid_Zahl(fgGewSt, 1)
 
-            If Len(fgGewSt.Item(1, 1)) > 0 Then
+            If Len(fgGewSt.Item(1, 1)) > 0 Or Len(fgEst.Item(1, 1)) > 0 Or Len(fgKöst.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 ' An ImageIndex of -1 shows no icon on the tab.
@@ -153,7 +153,7 @@ Partial Public Class Leasing_Detail
             inhalt = "" 'beim Verlassen löschen
             Call Module6.sortiergrid_Zahl(fgEst, 1)
 
-            If Len(fgEst.Item(1, 1)) > 0 Then
+            If Len(fgGewSt.Item(1, 1)) > 0 Or Len(fgEst.Item(1, 1)) > 0 Or Len(fgKöst.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 TabA.TabPages(1).ImageIndex = -1
@@ -251,7 +251,7 @@ Partial Public Class Leasing_Detail
             inhalt = "" 'beim Verlassen löschen
             Call Module6.sortiergrid_Zahl(fgKöst, 1)
 
-            If Len(fgKöst.Item(1, 1)) > 0 Then
+            If Len(fgGewSt.Item(1, 1)) > 0 Or Len(fgEst.Item(1, 1)) > 0 Or Len(fgKöst.Item(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 TabA.TabPages(1).ImageIndex = -1
