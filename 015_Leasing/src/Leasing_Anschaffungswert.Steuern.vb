@@ -48,9 +48,9 @@ Partial Public Class Leasing_Anschaffungswert
             Me.KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgGewSt, 1)
-            ' All three grids set the icon of the same tab, so the grid that last lost focus
-            ' decides whether it shows. Only the first data row is checked.
-            If Len(fgGewSt.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
+            ' All three grids set the icon of the same tab; it shows while any of them holds an
+            ' entry. Only the first data row of each is checked.
+            If Len(fgGewSt.Item(1, 1)) > 0 Or Len(fgEst.Item(1, 1)) > 0 Or Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
@@ -180,7 +180,7 @@ Partial Public Class Leasing_Anschaffungswert
             Me.KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgEst, 1)
-            If Len(fgEst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
+            If Len(fgGewSt.Item(1, 1)) > 0 Or Len(fgEst.Item(1, 1)) > 0 Or Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
@@ -291,7 +291,7 @@ Partial Public Class Leasing_Anschaffungswert
             Me.KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgKöst, 1)
-            If Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
+            If Len(fgGewSt.Item(1, 1)) > 0 Or Len(fgEst.Item(1, 1)) > 0 Or Len(fgKöst.Item(1, 1)) > 0 Then TabA.TabPages(1).ImageIndex = 0 Else TabA.TabPages(1).ImageIndex = -1
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
