@@ -99,9 +99,9 @@ Partial Public Class Leasing_Kurzform
                     ' skips the prompt.
                     datenänderung = False : Me.Close()
                 ElseIf Msg = MsgBoxResult.Yes Then
-                    ' When datok is False after saving, this close is cancelled and the form stays
-                    ' open.
-                    speichern() : If datok = False Then e.Cancel = True
+                    ' When the save failed or was cancelled, datenänderung is still set; this
+                    ' close is then cancelled and the form stays open.
+                    speichern() : If datenänderung = True Then e.Cancel = True : Exit Sub
                     datenänderung = False : Me.Close()
                 End If
 
@@ -117,14 +117,14 @@ Partial Public Class Leasing_Kurzform
 
             If datenänderung = True Then
                 Dim Msg As Object
-                ' Unlike the closing prompt, this one offers no Cancel; a Yes with a successful
-                ' save also closes the form.
+                ' Unlike the closing prompt, this one offers no Cancel. speichern clears
+                ' datenänderung only when the file was written; the caller goes on to clear the
+                ' form only then.
                 Msg = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & Chr(13) & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & Chr(13) & Chr(13) & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
                 If Msg = MsgBoxResult.No Then
                     datenänderung = False : Exit Sub
                 ElseIf Msg = MsgBoxResult.Yes Then
-                    speichern() : If datok = False Then Exit Sub
-                    datenänderung = False : Me.Close()
+                    speichern()
                 End If
 
             End If
