@@ -188,10 +188,9 @@ Partial Public Class Leasing_Detail
                     datenänderung = False
                     Exit Sub
                 ElseIf J = MsgBoxResult.Yes Then
+                    ' speichern clears datenänderung only when the file was written; the caller
+                    ' goes on to clear the form only then.
                     speichern()
-                    If datok = False Then Exit Sub
-                    datenänderung = False
-                    Me.Close()
                 End If
             End If
 
