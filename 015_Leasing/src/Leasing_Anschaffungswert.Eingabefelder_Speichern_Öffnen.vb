@@ -216,16 +216,13 @@ Partial Public Class Leasing_Anschaffungswert
                 dr3 = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & vbCr & _
                           "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & vbCr & vbCr & _
                           "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
-                ' No discards the changes without closing. Yes saves and then closes the form.
+                ' No discards the changes without closing. Yes saves.
                 If dr3 = MsgBoxResult.No Then
                     datenänderung = False
                 ElseIf dr3 = MsgBoxResult.Yes Then
+                    ' speichern clears datenänderung only when the file was written; the caller
+                    ' goes on to clear the form only then.
                     speichern()
-                    If datok = False Then
-                        Exit Sub
-                    End If
-                    datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception
