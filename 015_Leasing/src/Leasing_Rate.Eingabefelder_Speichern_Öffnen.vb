@@ -194,12 +194,9 @@ Partial Public Class Leasing_Rate
                 If antwort = MsgBoxResult.No Then
                     datenänderung = False
                 ElseIf antwort = MsgBoxResult.Yes Then
+                    ' speichern clears datenänderung only when the file was written; the caller
+                    ' goes on to clear the form only then.
                     speichern()
-                    If datok = False Then
-                        Exit Sub
-                    End If
-                    datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception
