@@ -112,4 +112,42 @@ Public Class KfzTests
                    Assert.Equal(115.52, CDbl(m.Erg_Rabatt.Value), 2)
                End Sub)
     End Sub
+
+    ''' <summary>The dealer's rate table: a complete first row and a second row without its rate.</summary>
+    <Fact>
+    Public Sub Kfz_marks_a_later_rate_row_left_incomplete()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.Combo1.SelectedIndex = 0
+                   Raten(f.fgH, "1", "12", "850")
+                   f.fgH(2, 1) = "13" : f.fgH(2, 2) = "24"
+                   f.Berechnen.PerformClick()
+                   Assert.Empty(Ui.Messages)
+                   Assert.Equal("Die Zeile enthält unvollständige Eingaben", f.TTs.Text)
+                   Assert.False(f.p.Enabled)
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.NeuToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>New with typed input and Yes to saving: a cancelled save keeps the input; a save clears the form, which stays open.</summary>
+    <Fact>
+    Public Sub Kfz_New_saves_on_Yes_and_keeps_the_form_open()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.Combo1.SelectedIndex = 0
+                   Raten(f.fgH, "1", "12", "850")
+                   f.Berechnen.PerformClick()
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal(10000.0, CDbl(f.AK.Value))
+                   Dim file = Ui.TestFile("neu.KvB")
+                   Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Files.Enqueue(file)
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   Assert.True(f.Visible)
+                   Assert.Equal(0.0, CDbl(f.AK.Value))
+                   IO.File.Delete(file)
+               End Sub)
+    End Sub
 End Class
