@@ -163,6 +163,21 @@ Public Class KurzformDetailRateTests
                End Sub)
     End Sub
 
+    ''' <summary>Closing with a changed input, Yes to saving and the Save As dialog cancelled: the form stays open.</summary>
+    <Fact>
+    Public Sub Detail_stays_open_when_the_save_on_closing_is_cancelled()
+        Ui.Run(Sub()
+                   Dim f = Detail()
+                   f.AK.Focus() : f.AK.Value = 5000 : f.Sz.Focus() : Ui.Pump()
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Assert.True(f.Visible)
+                   Assert.Equal(5000.0, CDbl(f.AK.Value))
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.Close()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Rate_solves_the_rate_for_a_target_effective_rate()
         Ui.Run(Sub()
