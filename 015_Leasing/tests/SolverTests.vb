@@ -37,6 +37,21 @@ Public Class SolverTests
                End Sub)
     End Sub
 
+    ''' <summary>Closing with a changed input, Yes to saving and the Save As dialog cancelled: the form stays open.</summary>
+    <Fact>
+    Public Sub Anschaffungswert_stays_open_when_the_save_on_closing_is_cancelled()
+        Ui.Run(Sub()
+                   Dim f = Anschaffungswert()
+                   f.Sz.Focus() : f.Sz.Value = 4000 : f.Leasingrate.Focus() : Ui.Pump()
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Assert.True(f.Visible)
+                   Assert.Equal(4000.0, CDbl(f.Sz.Value))
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.Close()
+               End Sub)
+    End Sub
+
     Private Shared Function Restwert() As Leasing_Restwert
         Form1Tests.Start()
         Dim f = Ui.Show(Of Leasing_Restwert)()
