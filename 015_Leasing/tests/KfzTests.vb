@@ -113,6 +113,18 @@ Public Class KfzTests
                End Sub)
     End Sub
 
+    ''' <summary>200 rates of 50 € rounded up to 51 €: the first rate would be 10.000 − 199 × 51 = −149 €.</summary>
+    <Fact>
+    Public Sub Kfz_refuses_a_rounding_that_makes_a_rate_negative()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.Ratenzahl.Value = 200 : f.Combo4.SelectedIndex = 1
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ.", f.TTs.Text)
+                   Assert.False(f.p.Enabled)
+               End Sub)
+    End Sub
+
     ''' <summary>The dealer's rate table: a complete first row and a second row without its rate.</summary>
     <Fact>
     Public Sub Kfz_marks_a_later_rate_row_left_incomplete()
