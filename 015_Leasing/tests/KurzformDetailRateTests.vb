@@ -39,6 +39,23 @@ Public Class KurzformDetailRateTests
                End Sub)
     End Sub
 
+    ''' <summary>The effective-rate table on show, the method changed from PAngV 2000 to AIDB 360: the table shown is the new one.</summary>
+    <Fact>
+    Public Sub Kurzform_redraws_the_shown_rate_table_for_another_method()
+        Ui.Run(Sub()
+                   Dim f = Kurz()
+                   KurzInput(f)
+                   Dim tabelle = Function() String.Join("|", Enumerable.Range(0, f.fgEffzins.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, f.fgEffzins.Cols.Count).Select(Function(c) CStr(f.fgEffzins(r, c)))))
+                   f.Combo5.SelectedIndex = 1
+                   Dim pangv = tabelle()
+                   f.Combo1.SelectedIndex = 1
+                   Dim gezeigt = tabelle()
+                   f.Combo5.SelectedIndex = 0 : f.Combo5.SelectedIndex = 1
+                   Assert.NotEqual(pangv, gezeigt)
+                   Assert.Equal(tabelle(), gezeigt)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Kurzform_trial_forces_48_rates()
         Ui.Run(Sub()
