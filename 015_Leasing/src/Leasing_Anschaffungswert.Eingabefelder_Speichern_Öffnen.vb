@@ -367,12 +367,12 @@ Partial Public Class Leasing_Anschaffungswert
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim datei
                 datei = OpenFileDialog1.FileName
-                ' Compares the last four characters with ".LRA", case-sensitively. Example:
+                ' Compares the last four characters with ".LRA", regardless of case. Example:
                 ' "x.LRA" has length 5, so Mid starts at 2 and returns ".LRA". A name ending in
-                ' ".lra" is rejected.
+                ' ".lra" is accepted too.
                 datei = Mid(datei, Len(datei) - 3, 4)
 
-                If datei <> ".LRA" Then
+                If UCase(datei) <> ".LRA" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRA sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                 Else
