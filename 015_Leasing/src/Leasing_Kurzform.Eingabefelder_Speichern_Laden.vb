@@ -218,7 +218,7 @@ Partial Public Class Leasing_Kurzform
                 ' Takes the last four characters of the path. A name shorter than four characters
                 ' makes Mid throw, and the Catch reports it in the status bar.
                 s = Mid(s, Len(s) - 3, 4)
-                If s <> ".LRK" Then TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRK sind zulässig." : TTs.BackColor = Color.FromArgb(255, 160, 122) : Exit Sub
+                If UCase(s) <> ".LRK" Then TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRK sind zulässig." : TTs.BackColor = Color.FromArgb(255, 160, 122) : Exit Sub
                 TTs.BackColor = Color.Empty
                 EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
                 Dateiname = OpenFileDialog1.FileName
