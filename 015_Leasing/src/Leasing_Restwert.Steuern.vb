@@ -43,8 +43,8 @@ Partial Public Class Leasing_Restwert
             inhalt = ""
             sortiergrid_Zahl(fgGewSt, 1)
             ' Row 1 is read after sorting. All three grids set the icon of the same tab page, so
-            ' the grid that lost focus last decides it.
-            If Len(fgGewSt(1, 1)) > 0 Then
+            ' it shows whether any of the three grids holds an entry.
+            If Len(fgGewSt(1, 1)) > 0 Or Len(fgEst(1, 1)) > 0 Or Len(fgKöst(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 TabA.TabPages(1).ImageIndex = -1
@@ -163,7 +163,7 @@ Partial Public Class Leasing_Restwert
             Me.KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgEst, 1)
-            If Len(fgEst(1, 1)) > 0 Then
+            If Len(fgGewSt(1, 1)) > 0 Or Len(fgEst(1, 1)) > 0 Or Len(fgKöst(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 TabA.TabPages(1).ImageIndex = -1
@@ -273,7 +273,7 @@ Partial Public Class Leasing_Restwert
             Me.KeyPreview = True
             inhalt = ""
             sortiergrid_Zahl(fgKöst, 1)
-            If Len(fgKöst(1, 1)) > 0 Then
+            If Len(fgGewSt(1, 1)) > 0 Or Len(fgEst(1, 1)) > 0 Or Len(fgKöst(1, 1)) > 0 Then
                 TabA.TabPages(1).ImageIndex = 0
             Else
                 TabA.TabPages(1).ImageIndex = -1
