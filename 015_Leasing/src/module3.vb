@@ -206,7 +206,7 @@ Schleife:
             fg(zeile + startzeile, 8) = Beschreibung
 
 
-            If (anzahl = 1 And (Stufen = 1 Or Stufen = 0)) Or (anzahl = 0 And Len(Enddatum) < 5) Then
+            If (anzahl = 1 And (Stufen = 1 Or Stufen = 0)) Or (anzahl = 99999999 And IsDate(Enddatum) = False) Then
                 fg.Rows.Count = zeile + startzeile + 1
                 Exit Sub
             End If
