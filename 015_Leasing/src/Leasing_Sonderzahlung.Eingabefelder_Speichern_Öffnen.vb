@@ -330,10 +330,9 @@ Partial Public Class Leasing_Sonderzahlung
             OpenFileDialog1.Filter = "(*.LRS)|*.LRS"
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim f1 As Object = OpenFileDialog1.FileName
-                ' These are the last four characters of the path. The check is case-sensitive, so
-                ' ".lrs" is rejected.
+                ' These are the last four characters of the path, compared in any letter case.
                 f1 = Mid(f1, Len(f1) - 3, 4)
-                If f1 <> ".LRS" Then
+                If UCase(f1) <> ".LRS" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRS sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                 Else
