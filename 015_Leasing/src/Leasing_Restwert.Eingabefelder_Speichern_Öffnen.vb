@@ -369,9 +369,14 @@ Partial Public Class Leasing_Restwert
                 str_name1 = PFAD & "\" & "Leasing_EstD_" & DateinameOhneErweiterung
                 str_name2 = PFAD & "\" & "Leasing_KöstD_" & DateinameOhneErweiterung
 
-                Me.fgGewSt.LoadGrid(VZ_GewSt, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.VisibleOnly, System.Text.Encoding.Default)
-                Me.fgEst.LoadGrid(str_name1, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.VisibleOnly, System.Text.Encoding.Default)
-                Me.fgKöst.LoadGrid(str_name2, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                ' A missing companion file is reported, and the steps below still run.
+                Try
+                    Me.fgGewSt.LoadGrid(VZ_GewSt, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                    Me.fgEst.LoadGrid(str_name1, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                    Me.fgKöst.LoadGrid(str_name2, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.VisibleOnly, System.Text.Encoding.Default)
+                Catch ex As Exception
+                    TTs.Text = ("Fehler: " & ex.Message)
+                End Try
 
                 ' Run after all values are set, so the last instalment date reflects the loaded
                 ' instalments and period.
