@@ -203,11 +203,13 @@ Partial Public Class Leasing_Restwert
 
     Private Sub ToolStripButtonNeu_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 

@@ -159,7 +159,7 @@ Partial Public Class Leasing_Restwert
 
     End Sub
     ''' <summary>
-    ''' Asks only Yes/No. After a successful save it closes the form, and No just drops the changes.
+    ''' Asks only Yes/No. A successful save clears the flag, and No just drops the changes.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -173,9 +173,8 @@ Partial Public Class Leasing_Restwert
                 If meldung = MsgBoxResult.No Then datenänderung = False : Exit Sub
                 If meldung = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then Exit Sub
+                    If datok = False Or datenänderung = True Then Exit Sub
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception

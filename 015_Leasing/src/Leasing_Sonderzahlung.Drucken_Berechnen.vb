@@ -155,10 +155,12 @@ Partial Public Class Leasing_Sonderzahlung
 
     Private Sub ToolStripButtonNeu_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 

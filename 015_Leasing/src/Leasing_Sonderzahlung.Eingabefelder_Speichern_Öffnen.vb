@@ -186,11 +186,10 @@ Partial Public Class Leasing_Sonderzahlung
                 Else
                     If mldg = vbYes Then
                         speichern()
-                        If datok = False Then
+                        If datok = False Or datenänderung = True Then
                             Exit Sub
                         End If
                         datenänderung = False
-                        Me.Close()
                     End If
                 End If
             End If
