@@ -82,7 +82,7 @@ Public Class RapMindestrabattTests
                    Assert.Equal(1, f.Combo1.SelectedIndex)
                    Assert.Equal(3, f.Combo2.SelectedIndex)
                    Assert.Equal("05.2023", f.Bilstichtag.Text)
-                   Dim other = Ui.TestFile("alt.rls")
+                   Dim other = Ui.TestFile("alt.txt")
                    IO.File.WriteAllText(other, "")
                    Ui.Files.Enqueue(other)
                    f.ÖffnenToolStripMenuItem.PerformClick()
