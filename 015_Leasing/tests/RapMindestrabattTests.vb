@@ -115,6 +115,27 @@ Public Class RapMindestrabattTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Rap_new_after_saving_keeps_the_form_and_a_cancelled_save_keeps_it_open()
+        Ui.Run(Sub()
+                   Dim f = Rap()
+                   Dim file = Ui.TestFile("neu.RLS")
+                   f.Sz.Focus() : f.Sz.Value = 1000 : f.Ratenzahl.Focus()
+                   Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Files.Enqueue(file)
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   Assert.True(f.Visible)
+                   Assert.Equal(0.0, CDbl(f.Sz.Value))
+                   f.Sz.Focus() : f.Sz.Value = 2000 : f.Ratenzahl.Focus()
+                   Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Files.Enqueue(Nothing)
+                   f.Close()
+                   Assert.True(f.Visible)
+                   Assert.Equal(2000.0, CDbl(f.Sz.Value))
+                   Ui.Answers.Enqueue(DialogResult.No) : f.NeuToolStripMenuItem.PerformClick()
+                   IO.File.Delete(file)
+               End Sub)
+    End Sub
+
     Friend Shared Function Mr() As Mindestrabatt
         Form1Tests.Start()
         Dim f = Ui.Show(Of Mindestrabatt)()
