@@ -175,6 +175,24 @@ Public Class RapMindestrabattTests
     End Sub
 
     <Fact>
+    Public Sub Mindestrabatt_rounding_up_keeps_a_whole_euro_rate()
+        Ui.Run(Sub()
+                   Dim f = Mr()
+                   f.Combo1.SelectedIndex = 1
+                   f.AK.Value = 10000 : f.Anzahlung.Value = 0
+                   f.Ratenzahl.Value = 10 : f.combo3.SelectedIndex = 0
+                   f.zins.Value = 0 : f.BebGeb.Value = 0
+                   f.Combo4.SelectedIndex = 1
+                   f.Combo7.SelectedIndex = 0 : f.Combo8.SelectedIndex = 0
+                   f.EziB.Value = 6
+                   f.Berechnen.PerformClick()
+                   ' 10.000 / 10 = 1.000 is whole already: the first rate needs no reduction
+                   Assert.Equal(1000.0, CDbl(f.fg_H(3, 4)))
+                   Assert.Equal(1000.0, CDbl(f.fg_H(4, 4)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Mindestrabatt_trial_price_and_down_payment_rule()
         Ui.Run(Sub()
                    Dim f = Mr()
