@@ -79,6 +79,20 @@ Public Class SolverTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Restwert_rate_derivation_view_follows_a_new_method()
+        Ui.Run(Sub()
+                   Dim f = Restwert()
+                   f.Berechnen.PerformClick()
+                   f.Combo5.SelectedIndex = 1
+                   f.Combo1.SelectedIndex = 0
+                   Dim shown = Enumerable.Range(1, f.fgEffzins.Cols.Count - 1).Select(Function(j) CStr(f.fgEffzins(2, j))).ToArray()
+                   ' the view shown again must equal the one shown at once after the change to PAngV-alt
+                   f.Combo5.SelectedIndex = 0 : f.Combo5.SelectedIndex = 1
+                   Assert.Equal(Enumerable.Range(1, f.fgEffzins.Cols.Count - 1).Select(Function(j) CStr(f.fgEffzins(2, j))).ToArray(), shown)
+               End Sub)
+    End Sub
+
     Private Shared Function Sonderzahlung() As Leasing_Sonderzahlung
         Form1Tests.Start()
         Dim f = Ui.Show(Of Leasing_Sonderzahlung)()
