@@ -172,7 +172,7 @@ Partial Public Class Form1
                     datenänderung = False
                 ElseIf wert = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then Exit Sub
+                    If datok = False Or datenänderung = True Then Exit Sub
                     datenänderung = False
                     Me.Close()
                 End If
