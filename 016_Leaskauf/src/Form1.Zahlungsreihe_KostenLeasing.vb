@@ -82,8 +82,8 @@ Partial Public Class Form1
             fgKLJahr.Rows.Count = 200
             fgKLJahr(0, 1) = "Jahr"
             fgKLJahr(0, 2) = "Betrag"
-            If Len(fgLKost(1, 2)) > 0 And IsDate(fgLKost(1, 1)) Then
-                fgKLJahr(1, 1) = Year(fgLKost(1, 1))
+            If fgKZL.Rows.Count > 1 AndAlso IsDate(fgKZL(1, 1)) Then
+                fgKLJahr(1, 1) = Year(fgKZL(1, 1))
                 fgKLJahr(1, 2) = fgKZL(1, 3)
             End If
             j = 1
