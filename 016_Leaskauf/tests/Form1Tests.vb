@@ -514,4 +514,13 @@ Public Class Form1Tests
                    Assert.Equal("", f.TTs.Text)
                End Sub)
     End Sub
+    <Fact>
+    Public Sub An_empty_deposit_counts_as_none()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   f.Einmalkaution.Text = ""
+                   Rechne(f, Sub(d) Assert.Equal(0.0, CDbl(Tabelle(d, 0)(5, 5))))
+               End Sub)
+    End Sub
 End Class
