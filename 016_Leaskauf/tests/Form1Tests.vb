@@ -523,4 +523,22 @@ Public Class Form1Tests
                    Rechne(f, Sub(d) Assert.Equal(0.0, CDbl(Tabelle(d, 0)(5, 5))))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Lease_from_December_books_every_rate_as_expense()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   ' purchase and lease from 01.12.2019: the first year holds a single rate
+                   f.AK_Datum.Value = #12/1/2019# : f.Sz_Datum.Value = #12/1/2019#
+                   f.Zahlungsdatum.Value = #1/1/2020# : f.Tilgungsdatum.Value = #1/1/2020# : f.Zinsdatum.Value = #1/1/2020#
+                   f.fgLRate(1, 1) = "01.12.2019" : f.fgSteuSatz(1, 1) = "2019"
+                   Rechne(f, Sub(d)
+                                 Dim aufwand = Tabelle(d, 14)
+                                 Assert.Equal(2000 / 1.19, CDbl(aufwand(1, 4)), 2)
+                                 ' 36 rates and the special payment, net, spread over the years
+                                 Assert.Equal(36 * 2000 / 1.19 + 10000 / 1.19, Enumerable.Range(1, aufwand.Rows.Count - 1).Sum(Function(r) CDbl(aufwand(r, 6))), 1.0)
+                             End Sub)
+               End Sub)
+    End Sub
 End Class
