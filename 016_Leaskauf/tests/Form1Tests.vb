@@ -541,4 +541,21 @@ Public Class Form1Tests
                              End Sub)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Closing_stays_open_when_the_save_it_asks_for_is_cancelled()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Eigenkapital.Focus()
+                   f.Eigenkapital.SelectAll()
+                   Ui.Type(f.Eigenkapital, "5000")
+                   Ui.Press(f.Eigenkapital, Keys.Tab)
+                   ' Ja to saving; the Save As dialog is cancelled
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Ui.Pump()
+                   Assert.False(f.IsDisposed)
+                   Assert.True(f.Visible)
+               End Sub)
+    End Sub
 End Class
