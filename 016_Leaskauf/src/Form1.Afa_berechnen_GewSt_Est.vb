@@ -263,19 +263,19 @@ Partial Public Class Form1
             If löschen Then Exit Sub
 
             If e.Col = 1 Then
-                Dim lo As Int16 = Len(fgGewSt.Item(fgGewSt.Row, fgGewSt.Col))
+                Dim lo As Int16 = Len(fgGewSt.Item(e.Row, e.Col))
                 ' A year must be empty or exactly 4 characters. Anything else is wiped, marked red
                 ' and explained in the status bar.
                 If lo = 0 Or lo = 4 Then
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
-                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgGewSt.GetCellRange(fgGewSt.Row, fgGewSt.Col, fgGewSt.Row, fgGewSt.Col)
+                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgGewSt.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     cr.Style = fgGewSt.Styles("white")
                 Else
-                    fgGewSt.Item(fgGewSt.Row, e.Col) = ""
+                    fgGewSt.Item(e.Row, e.Col) = ""
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Format Jahr : YYYY"
-                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgGewSt.GetCellRange(fgGewSt.Row, e.Col, fgGewSt.Row, e.Col)
+                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgGewSt.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     cr.Style = fgGewSt.Styles("red")
                 End If
             End If
@@ -378,17 +378,17 @@ Partial Public Class Form1
             If löschen Then Exit Sub
 
             If e.Col = 1 Then
-                Dim lo As Int16 = Len(fgEst.Item(fgEst.Row, fgEst.Col))
+                Dim lo As Int16 = Len(fgEst.Item(e.Row, e.Col))
                 If lo = 0 Or lo = 4 Then
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
-                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgEst.GetCellRange(fgEst.Row, fgEst.Col, fgEst.Row, fgEst.Col)
+                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgEst.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     cr.Style = fgGewSt.Styles("white")
                 Else
-                    fgEst.Item(fgEst.Row, e.Col) = ""
+                    fgEst.Item(e.Row, e.Col) = ""
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Format Jahr : YYYY"
-                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgEst.GetCellRange(fgEst.Row, e.Col, fgEst.Row, e.Col)
+                    Dim cr As C1.Win.C1FlexGrid.CellRange = fgEst.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     cr.Style = fgGewSt.Styles("red")
                 End If
             End If

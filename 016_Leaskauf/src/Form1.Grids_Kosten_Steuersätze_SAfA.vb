@@ -16,25 +16,25 @@ Partial Public Class Form1
                 Try
                     ' An empty cell is neither parsed nor recoloured, and the status bar keeps its
                     ' last message.
-                    If Len(fgLKost(fgLKost.Row, fgLKost.Col)) > 0 Then
+                    If Len(fgLKost(e.Row, e.Col)) > 0 Then
                         ' ParseExact throws on any text outside the zulässig formats. The Catch
                         ' below then clears the cell and marks it red.
-                        loctoParseExact = Date.ParseExact(fgLKost(fgLKost.Row, fgLKost.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
+                        loctoParseExact = Date.ParseExact(fgLKost(e.Row, e.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
                         ' CStr writes the date back in the current culture's short date form, so
                         ' every accepted date ends up in one format.
-                        fgLKost(fgLKost.Row, fgLKost.Col) = CStr(loctoParseExact)
+                        fgLKost(e.Row, e.Col) = CStr(loctoParseExact)
                         TTs.Text = ""
                         TTs.BackColor = System.Drawing.Color.Empty
-                        With fgLKost.GetCellRange(fgLKost.Row, fgLKost.Col, fgLKost.Row, fgLKost.Col)
+                        With fgLKost.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                             .Style = fgLKost.Styles("white")
                         End With
                     End If
                 Catch
-                    ' The Catch uses e.Col, while the Try uses the grid's current column.
-                    fgLKost(fgLKost.Row, e.Col) = ""
+                    ' Both paths work on the changed cell e.Row, e.Col.
+                    fgLKost(e.Row, e.Col) = ""
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                    With fgLKost.GetCellRange(fgLKost.Row, e.Col, fgLKost.Row, e.Col)
+                    With fgLKost.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                         .Style = fgLKost.Styles("red")
                     End With
 
@@ -361,12 +361,12 @@ Partial Public Class Form1
             If e.Col = 1 And e.Row > 1 Then
                 ' Only a length of 0 or 4 is accepted. For example, "05" is marked red but left in
                 ' the cell. Only the Catch path clears the cell.
-                If Len(fgSteuSatz(fgSteuSatz.Row, fgSteuSatz.Col)) <> 4 And Len(fgSteuSatz(fgSteuSatz.Row, fgSteuSatz.Col)) <> 0 Then
+                If Len(fgSteuSatz(e.Row, e.Col)) <> 4 And Len(fgSteuSatz(e.Row, e.Col)) <> 0 Then
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Geben Sie das Jahr vierstellig ein (z.B. 2005)"
 
                     'Eintrag markieren
-                    With fgSteuSatz.GetCellRange(fgSteuSatz.Row, e.Col, fgSteuSatz.Row, e.Col)
+                    With fgSteuSatz.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                         .Style = fgSteuSatz.Styles("red")
                     End With
 
@@ -374,7 +374,7 @@ Partial Public Class Form1
                     TTs.Text = ""
                     TTs.BackColor = System.Drawing.Color.Empty
                     'Setzen in Standartfarbe
-                    With fgSteuSatz.GetCellRange(fgSteuSatz.Row, e.Col, fgSteuSatz.Row, e.Col)
+                    With fgSteuSatz.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                         .Style = fgSteuSatz.Styles("white")
                     End With
 
@@ -382,12 +382,12 @@ Partial Public Class Form1
             End If
 
         Catch
-            fgSteuSatz(fgSteuSatz.Row, e.Col) = ""
+            fgSteuSatz(e.Row, e.Col) = ""
             TTs.BackColor = Color.FromArgb(255, 160, 122)
             TTs.Text = "Geben Sie das Jahr vierstellig ein (z.B. 2005)"
 
             'Eintrag markieren
-            With fgSteuSatz.GetCellRange(fgSteuSatz.Row, e.Col, fgSteuSatz.Row, e.Col)
+            With fgSteuSatz.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                 .Style = fgSteuSatz.Styles("red")
             End With
 

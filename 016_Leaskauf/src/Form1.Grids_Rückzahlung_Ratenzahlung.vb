@@ -202,15 +202,15 @@ Partial Public Class Form1
         If EditorAn Then
             If e.Col = 1 Then
                 Try
-                    If Len(fgRKredit.Item(fgRKredit.Row, fgRKredit.Col)) > 0 Then
+                    If Len(fgRKredit.Item(e.Row, e.Col)) > 0 Then
                         ' Only the formats listed in zulässig are accepted, read in the current
                         ' culture. The value is written back through CStr, so every valid date
                         ' ends up in one uniform format. Empty cells are skipped.
-                        loctoParseExact = Date.ParseExact(fgRKredit.Item(fgRKredit.Row, fgRKredit.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None)
-                        fgRKredit.Item(fgRKredit.Row, fgRKredit.Col) = CStr(loctoParseExact)
+                        loctoParseExact = Date.ParseExact(fgRKredit.Item(e.Row, e.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None)
+                        fgRKredit.Item(e.Row, e.Col) = CStr(loctoParseExact)
                         TTs.Text = ""
                         TTs.BackColor = Drawing.Color.Empty
-                        With fgRKredit.GetCellRange(fgRKredit.Row, fgRKredit.Col, fgRKredit.Row, fgRKredit.Col)
+                        With fgRKredit.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                             .Style = fgRKredit.Styles("white")
                         End With
                     End If
@@ -218,10 +218,10 @@ Partial Public Class Form1
                     ' On a parse failure the cell is cleared and marked red, and the status bar
                     ' explains why. This leaves no invalid date behind for the end-date
                     ' calculation.
-                    fgRKredit.Item(fgRKredit.Row, e.Col) = ""
+                    fgRKredit.Item(e.Row, e.Col) = ""
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                    With fgRKredit.GetCellRange(fgRKredit.Row, e.Col, fgRKredit.Row, e.Col)
+                    With fgRKredit.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                         .Style = fgRKredit.Styles("red")
                     End With
                 End Try
@@ -345,21 +345,21 @@ Partial Public Class Form1
 
         If e.Col = 1 Then
             Try
-                If Len(fgLRate.Item(fgLRate.Row, fgLRate.Col)) > 0 Then
-                    loctoParseExact = Date.ParseExact(fgLRate.Item(fgLRate.Row, fgLRate.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None)
-                    fgLRate.Item(fgLRate.Row, fgLRate.Col) = CStr(loctoParseExact)
+                If Len(fgLRate.Item(e.Row, e.Col)) > 0 Then
+                    loctoParseExact = Date.ParseExact(fgLRate.Item(e.Row, e.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None)
+                    fgLRate.Item(e.Row, e.Col) = CStr(loctoParseExact)
                     TTs.Text = ""
                     TTs.BackColor = Drawing.Color.Empty
-                    With fgLRate.GetCellRange(fgLRate.Row, fgLRate.Col, fgLRate.Row, fgLRate.Col)
+                    With fgLRate.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                         .Style = fgLRate.Styles("white")
                     End With
 
                 End If
             Catch
-                fgLRate.Item(fgLRate.Row, e.Col) = ""
+                fgLRate.Item(e.Row, e.Col) = ""
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                With fgLRate.GetCellRange(fgLRate.Row, e.Col, fgLRate.Row, e.Col)
+                With fgLRate.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     .Style = fgLRate.Styles("red")
                 End With
             End Try
