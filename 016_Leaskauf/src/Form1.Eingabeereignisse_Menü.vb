@@ -237,6 +237,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             TTs.Text = "Fehler: " + ex.Message
         End Try
     End Sub
