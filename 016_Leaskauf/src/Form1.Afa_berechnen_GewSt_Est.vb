@@ -237,7 +237,7 @@ Partial Public Class Form1
             datenänderung = True
             ' KeyPressEdit only sees single keys, so inhalt rebuilds the cell text key by key for
             ' the comma check. It is cleared on LeaveCell and LostFocus.
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
@@ -361,7 +361,7 @@ Partial Public Class Form1
                 End If
             End If
             datenänderung = True
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
         End Try

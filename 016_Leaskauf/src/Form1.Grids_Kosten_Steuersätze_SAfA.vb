@@ -122,7 +122,7 @@ Partial Public Class Form1
 
             ElseIf e.Col = 2 Then
                 ' Column 2 holds an amount: digits, one comma and a leading minus. Rejected keys
-                ' here set only Handled and keep KeyChar, so zahl below still receives them.
+                ' here set only Handled and keep KeyChar; zahl below skips every handled key.
                 If Not (e.KeyChar = "-" Or e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or
                 e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or
                 e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = ChrW(127) Or
@@ -182,7 +182,7 @@ Partial Public Class Form1
             End If
 
             'zahl prüfen ob es unnötige nullstellen am anfang und negativ ist
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
@@ -330,7 +330,7 @@ Partial Public Class Form1
                 datenänderung = True
             End If
             'zahl prüfen ob es unnötige nullstellen am anfang und negativ ist
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
@@ -476,7 +476,7 @@ Partial Public Class Form1
                 datenänderung = True
             End If
             'zahl prüfen ob es unnötige nullstellen am anfang und negativ ist
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

@@ -153,7 +153,7 @@ Partial Public Class Form1
                 ausblenden()
                 datenänderung = True
             End If
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
         End Try
@@ -319,7 +319,7 @@ Partial Public Class Form1
                 ausblenden()
                 datenänderung = True
             End If
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
@@ -459,7 +459,7 @@ Partial Public Class Form1
                 ausblenden()
                 datenänderung = True
             End If
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
 
 
         Catch ex As Exception

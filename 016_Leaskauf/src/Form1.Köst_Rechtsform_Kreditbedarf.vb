@@ -50,7 +50,7 @@ Partial Public Class Form1
             ' Every key that does not leave through a refused comma gets here and sets the change
             ' flag.
             datenänderung = True
-            zahl(inhalt, e.KeyChar)
+            If Not e.Handled Then zahl(inhalt, e.KeyChar)
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
