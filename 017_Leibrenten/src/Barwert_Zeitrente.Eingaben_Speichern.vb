@@ -190,8 +190,8 @@ Partial Public Class Barwert_Zeitrente
     End Sub
 
     ''' <summary>
-    ''' Same prompt as on closing but with no Cancel: No only clears the flag, Yes closes the form
-    ''' only after a successful save.
+    ''' Same prompt as on closing but with no Cancel: No only clears the flag, Yes clears it only
+    ''' after a successful save. The callers read the flag to decide whether to go on.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -210,7 +210,6 @@ Partial Public Class Barwert_Zeitrente
                         Exit Sub
                     End If
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception

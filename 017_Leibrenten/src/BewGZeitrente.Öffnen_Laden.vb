@@ -179,7 +179,7 @@ Partial Public Class BewGZeitrente
 
     ''' <summary>
     ''' Asks before unsaved input is discarded. No drops the changes without saving. Yes saves, and
-    ''' only when the save left datok set is the form closed.
+    ''' only when the save left datok set is the flag cleared; the callers then go on.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -196,7 +196,6 @@ Partial Public Class BewGZeitrente
                         speichern()
                         If datok Then
                             datenänderung = False
-                            Me.Close()
                         Else
                             Exit Sub
                         End If

@@ -322,6 +322,7 @@ Partial Public Class Erlebensfall
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
 
         leeren()
 
@@ -331,7 +332,7 @@ Partial Public Class Erlebensfall
             ToolStrip1.Focus()
             If datenänderung = True Then
                 Dim Antwort As Object
-                ' On No the change flag is dropped and nothing is saved. On Yes the form closes
+                ' On No the change flag is dropped and nothing is saved. On Yes the flag is cleared
                 ' only if speichern sets datok; if not, it returns with the flag still set.
                 Antwort = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." _
                   + Chr(13) + "Wir empfehlen Ihnen Ihre Eingaben zu speichern." + Chr(13) + Chr(13) _
@@ -347,7 +348,6 @@ Partial Public Class Erlebensfall
                     End If
 
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception
@@ -619,6 +619,7 @@ Partial Public Class Erlebensfall
     End Sub
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
 
         leeren()
 

@@ -293,6 +293,7 @@ Partial Public Class Prämie_Erlebensfall
     ''' </summary>
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
 
     End Sub

@@ -340,7 +340,8 @@ Partial Public Class Prämie_Erlebensfall
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
 
         Änderungscheck()
-        ' leeren runs after either answer, because Änderungscheck has no way to cancel this.
+        If datenänderung = True Then Exit Sub
+        ' leeren runs after No or a successful save; unsaved input stays when the save failed.
         leeren()
     End Sub
 
@@ -376,9 +377,6 @@ Partial Public Class Prämie_Erlebensfall
                     End If
 
                     datenänderung = False
-                    ' After a successful save the whole form closes, not just the current
-                    ' contract.
-                    Me.Close()
 
 
                 End If

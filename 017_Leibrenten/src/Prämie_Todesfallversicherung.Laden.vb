@@ -384,6 +384,7 @@ Partial Public Class Prämie_Todesfallversicherung
 
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         ' Runs after Änderungscheck(), so that check still sees the current entries before they
         ' are cleared.
         leeren()

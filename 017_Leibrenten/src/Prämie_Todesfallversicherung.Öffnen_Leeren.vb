@@ -301,6 +301,7 @@ Partial Public Class Prämie_Todesfallversicherung
         ' Benutzt um neue Datei zu erstellen
 
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
@@ -326,7 +327,6 @@ Partial Public Class Prämie_Todesfallversicherung
                         Exit Sub
                     Else
                         datenänderung = False
-                        Me.Close()
                     End If
                 End If
             End If

@@ -142,7 +142,6 @@ Partial Public Class Rente_Anfangskapital
                         Exit Sub
                     End If
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception
@@ -422,6 +421,7 @@ Partial Public Class Rente_Anfangskapital
     ''' </summary>
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 #End Region

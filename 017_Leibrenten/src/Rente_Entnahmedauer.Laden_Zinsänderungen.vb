@@ -309,6 +309,7 @@ Partial Public Class Rente_Entnahmedauer
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         ' Leeren
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click

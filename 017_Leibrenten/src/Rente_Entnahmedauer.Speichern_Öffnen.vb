@@ -119,7 +119,6 @@ Partial Public Class Rente_Entnahmedauer
                         Exit Sub
                     Else
                         datenänderung = False
-                        Me.Close()
                     End If
                 End If
             End If
@@ -385,6 +384,7 @@ Partial Public Class Rente_Entnahmedauer
 
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 

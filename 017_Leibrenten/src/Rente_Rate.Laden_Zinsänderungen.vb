@@ -322,6 +322,7 @@ Partial Public Class Rente_Rate
     End Sub
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Call Änderungscheck()
+        If datenänderung = True Then Exit Sub
         Call leeren()
     End Sub
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click

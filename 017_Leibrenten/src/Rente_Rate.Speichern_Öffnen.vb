@@ -92,7 +92,6 @@ Partial Public Class Rente_Rate
                         Exit Sub
                     End If
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception
@@ -354,7 +353,8 @@ Partial Public Class Rente_Rate
     End Sub
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
-        ' Runs whatever the answer in Änderungscheck, so unsaved input is discarded after No.
+        If datenänderung = True Then Exit Sub
+        ' Runs after No or a successful save in Änderungscheck, so unsaved input is discarded after No.
         leeren()
     End Sub
 End Class

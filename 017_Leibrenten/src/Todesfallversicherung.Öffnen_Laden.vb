@@ -271,6 +271,7 @@ Partial Public Class Todesfallversicherung
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
@@ -282,7 +283,7 @@ Partial Public Class Todesfallversicherung
             ToolStrip1.Focus()
 
             If datenänderung Then
-                ' Yes saves first. The form then closes only if the save set datok, and otherwise
+                ' Yes saves first. The flag is then cleared only if the save set datok, and otherwise
                 ' nothing else happens here.
                 Dim val As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & vbCr & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & vbCr & vbCr & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
                 If val = vbNo Then
@@ -291,7 +292,6 @@ Partial Public Class Todesfallversicherung
                     speichern()
                     If datok = False Then Exit Sub
                     datenänderung = False
-                    Close()
                 End If
             End If
         Catch ex As Exception
@@ -581,6 +581,7 @@ Partial Public Class Todesfallversicherung
 
     Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 End Class
