@@ -60,6 +60,16 @@ Public Class BewGZeitrenteTests
                    Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.Datum1.BackColor)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Present_value_table_keeps_the_valuation_dates_value()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
+                   f.BarwerttabelleToolStripMenuItem.PerformClick()
+                   Assert.Equal(30972.0, CDbl(f.fgT(1, 2)), 2)
+                   Assert.Equal("30.972,00", f.L_Barwert.Text)
+               End Sub)
+    End Sub
 End Class
 
 
