@@ -83,4 +83,31 @@ Public Class BewGLeibrenteTests
                    Assert.Equal("Barwert einer Leibrente", CStr(Ui.ReadExcel(xls)(0, 0)))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Dynamisation_with_a_step_limit_needs_a_step()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.check4.Checked = True
+                   f.Anzahl.Value = 12
+                   f.check7.Checked = True
+                   f.DynAnz.Value = 0
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith("Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen", f.TTs.Text)
+                   Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.DynAnz.BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Present_value_table_counts_the_maximum_term_from_each_date()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.check3.Checked = True
+                   f.Höchstdatum.Value = #12/31/2025#
+                   f.BarwerttabelleToolStripMenuItem.PerformClick()
+                   ' Anlage 9a caps the life factor: 10 years left on 01.01.2016 (7,745), 9 on 01.01.2017 (7,143)
+                   Assert.Equal(92940.0, CDbl(f.fgT(1, 2)), 2)
+                   Assert.Equal(85716.0, CDbl(f.fgT(2, 2)), 2)
+               End Sub)
+    End Sub
 End Class
