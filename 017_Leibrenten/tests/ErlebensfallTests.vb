@@ -54,7 +54,7 @@ Public Class ErlebensfallTests
                    ' the short result goes to the print dialog (Cancel), the tableau to the preview
                    f.p.PerformButtonClick()
                    Assert.Equal({"Print"}, Ui.Dialogs.ToArray())
-                   Assert.Equal("25.974,25 €", CStr(f.fgG(f.fgG.Rows.Count - 3, 2)))
+                   Assert.Equal("25.974,25 €", CStr(f.fgG(f.fgG.Rows.Count - 2, 2)))
                    f.BerechnungstableauErlebensfallversicherungToolStripMenuItem2.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
                    Dim xls = Export(".xls")
@@ -149,6 +149,17 @@ Public Class ErlebensfallTests
                    Assert.Equal(New Date(jahr + 10, 1, 1), CDate(f.Auszdatum.Value))
                    ' the same ages and years as above, from 1 January
                    Assert.Equal("25.974,25", f.L_Barwert2.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_missing_valuation_date_is_named()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Erlebensfallversicherung")
+                   f.Stichtag.Text = ""
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet.", f.TTs.Text)
+                   Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.Stichtag.BackColor)
                End Sub)
     End Sub
 End Class
