@@ -183,9 +183,9 @@ Partial Public Class Prämie_Todesfallversicherung
                 Anzahl.BackColor = Color.Empty
             End If
 
-            ' The number of adjustment steps only matters when a limit (check2) and check7 are
-            ' both ticked.
-            If check2.Checked And check7.Checked And DynAnz.Value = 0 Then
+            ' The number of adjustment steps only matters when dynamisation (check4) and check7
+            ' are both ticked.
+            If check4.Checked And check7.Checked And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "

@@ -197,8 +197,8 @@ Partial Public Class Todesfallversicherung
                     Anzahl.BackColor = Color.Empty
                 End If
 
-                ' DynAnz is tested only when check2 and check7 are both set.
-                If check2.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
+                ' DynAnz is tested only when check4 and check7 are both set.
+                If check4.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
                     DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
