@@ -815,7 +815,7 @@ Partial Class Todesfallversicherung
         Me.GebJahr.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GebJahr.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GebJahr.Location = New System.Drawing.Point(377, 46)
-        Me.GebJahr.MaxLength = 3
+        Me.GebJahr.MaxLength = 4
         Me.GebJahr.Name = "GebJahr"
         Me.GebJahr.NumericInputKeys = (((C1.Win.C1Input.NumericInputKeyFlags.F9 Or C1.Win.C1Input.NumericInputKeyFlags.Minus) _
                     Or C1.Win.C1Input.NumericInputKeyFlags.Plus) _
