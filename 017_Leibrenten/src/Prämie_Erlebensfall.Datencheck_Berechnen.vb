@@ -87,8 +87,13 @@ Partial Public Class Prämie_Erlebensfall
             End If
 
 
-            ' Stichtag is converted here before its own IsDate check further down. If it holds no
-            ' date, CDate throws, the Catch shows the message and datok stays False.
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             d1 = CDate(Stichtag.Value)
             d2 = CDate(Gebdatum1.Value)
             ' A birth date on the valuation date itself is accepted; only later dates are

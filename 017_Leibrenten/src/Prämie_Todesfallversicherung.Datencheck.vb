@@ -83,6 +83,13 @@ Partial Public Class Prämie_Todesfallversicherung
             Else
                 Gebdatum1.BackColor = Color.Empty
             End If
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Datum = Stichtag.Value
             Datum2 = Gebdatum1.Value
             ' A birth date on the due date itself is accepted. Only a later date is rejected.
