@@ -155,7 +155,7 @@ Partial Public Class BewGLeibrente
 
 
                 i = i + 1
-                .Rows.Count = i + 1
+                .Rows.Count = i
 
                 ' Starts at 1 so the title row keeps its default height.
                 For Me.i = 1 To .Rows.Count - 1

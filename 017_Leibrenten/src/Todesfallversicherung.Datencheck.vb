@@ -460,8 +460,8 @@ Partial Public Class Todesfallversicherung
 
                 i = i + 1
                 ' After the increment, i points one past the result row. With i = 16, the grid
-                ' keeps 17 rows (0 to 16), and the last one stays empty.
-                .Rows.Count = i + 1
+                ' keeps 16 rows (0 to 15), the result row last.
+                .Rows.Count = i
 
                 ' Row 0, the title row, keeps its default height. Only rows from 1 on are set to
                 ' 40.
