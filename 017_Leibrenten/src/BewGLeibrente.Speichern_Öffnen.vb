@@ -122,7 +122,7 @@ Partial Public Class BewGLeibrente
                 ' length 11, so it reads from position 8 and gives ".L1R". The dialog filter alone
                 ' does not stop a typed name with another ending.
                 Dateityp = Mid(Dateityp, Len(Dateityp) - 3, 4)
-                If Dateityp <> vergleichname Then
+                If UCase(Dateityp) <> vergleichname Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & vergleichname & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub

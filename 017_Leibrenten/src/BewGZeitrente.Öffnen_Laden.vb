@@ -20,10 +20,10 @@ Partial Public Class BewGZeitrente
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim i
                 i = OpenFileDialog1.FileName
-                ' Takes the last four characters of the path. The comparison is case-sensitive, so
-                ' a file ending in ".z1r" is rejected.
+                ' Takes the last four characters of the path. The comparison ignores the letter
+                ' case, so a file ending in ".z1r" is accepted.
                 i = Mid(i, Len(i) - 3, 4)
-                If i <> ".Z1R" Then
+                If UCase(i) <> ".Z1R" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .Z1R sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub

@@ -39,7 +39,7 @@ Partial Public Class Erlebensfall
                 ' Takes the last four characters of the path, e.g. "C:\x\a.L7R" has length 10, so
                 ' Mid starts at 7 and yields ".L7R".
                 hilf = Mid(hilf, Len(hilf) - 3, 4)
-                If Not hilf = endung Then
+                If Not UCase(hilf) = endung Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " _
                      + endung + "sind zulässig."
                     TTs.BackColor = Drawing.Color.FromArgb(255, 160, 122)

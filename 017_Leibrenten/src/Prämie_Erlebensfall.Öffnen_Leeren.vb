@@ -34,8 +34,8 @@ Partial Public Class Prämie_Erlebensfall
                 endung = Mid(endung, Len(endung) - 3, 4) '''letzte 4 Zeichen werden abgeschnitten
 
                 ' The filter only preselects the listing; a typed name can still have another
-                ' extension. The comparison is exact, so the case must match ".L7R" as well.
-                If endung <> ext Then
+                ' extension. The comparison ignores the letter case.
+                If UCase(endung) <> ext Then
 
 
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " + ext + "sind zulässig."

@@ -32,8 +32,8 @@ Partial Public Class Prämie_Todesfallversicherung
                 ' "C:\Daten\Plan.L5R" has 17 characters, so Mid starts at 14 and yields ".L5R".
                 ' Any other ending is rejected before the grid is touched.
                 Endung = Mid(Endung, Len(Endung) - 3, 4)
-                ' The comparison is against ".L5R" exactly as written in test.
-                If Endung <> test Then
+                ' The comparison is against ".L5R" in any letter case.
+                If UCase(Endung) <> test Then
 
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & test & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)

@@ -266,7 +266,7 @@ Partial Public Class Rente_Anfangskapital
                 ' Mid with start Len-3 and length 4 gives the last four characters. For "Plan.ZRA"
                 ' that is ".ZRA".
                 a = Mid(a, Len(a) - 3, 4)        ' Die letzten 4 Zeichen werden für die Prüfung benötigt
-                If a <> ".ZRA" Then         ' Der Dateityp ist falsch
+                If UCase(a) <> ".ZRA" Then         ' Der Dateityp ist falsch
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .ZRA sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)       'LightSalmon   Farbe festgelegt
                     Exit Sub

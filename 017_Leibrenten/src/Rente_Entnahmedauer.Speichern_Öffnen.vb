@@ -234,7 +234,7 @@ Partial Public Class Rente_Entnahmedauer
                 itest = Mid(itest, Len(itest) - 3, 4)
                 ' A wrong extension leaves the form untouched; the status bar shows the message in
                 ' a highlight colour until the next tab change clears it.
-                If itest <> ".ZRE" Then
+                If UCase(itest) <> ".ZRE" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .ZRE sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub

@@ -196,9 +196,9 @@ Partial Public Class Rente_Rate
             If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                 name = OpenFileDialog1.FileName
                 ' Takes the last four characters, e.g. "a.ZRB" (length 5) gives Mid(name, 2, 4) =
-                ' ".ZRB". The comparison is case-sensitive, so ".zrb" is rejected.
+                ' ".ZRB". The comparison ignores the letter case, so ".zrb" passes.
                 name = Mid(name, Len(name) - 3, 4)
-                If name <> ".ZRB" Then
+                If UCase(name) <> ".ZRB" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .ZRB sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub

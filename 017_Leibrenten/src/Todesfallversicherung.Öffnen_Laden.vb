@@ -23,7 +23,7 @@ Partial Public Class Todesfallversicherung
                 ' filter only lists such files, but a typed name can still differ.
                 endung = Mid(endung, Len(endung) - 3, 4)
 
-                If endung <> endung2 Then
+                If UCase(endung) <> endung2 Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & endung2 & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
