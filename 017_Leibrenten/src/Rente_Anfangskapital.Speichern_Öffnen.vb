@@ -114,6 +114,7 @@ Partial Public Class Rente_Anfangskapital
                     speichern()
                     If datok = False Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -192,6 +193,7 @@ Partial Public Class Rente_Anfangskapital
         Dim Pfad As String
         Dim Datei As String
         Try
+            datok = True
             ' With no file name yet, this falls back to Save As. The dialog's name is emptied so
             ' it does not suggest an old file.
             If Dateiname <> "" Then
@@ -210,6 +212,7 @@ Partial Public Class Rente_Anfangskapital
                 speichernunter()
             End If
         Catch ex As Exception
+            datok = False
             TTs.Text = "Fehler: " & ex.Message
         End Try
     End Sub

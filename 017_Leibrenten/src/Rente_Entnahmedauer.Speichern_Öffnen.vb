@@ -89,6 +89,7 @@ Partial Public Class Rente_Entnahmedauer
                     ' inputs stay on screen.
                     If datok = False Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -167,6 +168,7 @@ Partial Public Class Rente_Entnahmedauer
 
     Private Sub speichern()
         Try
+            datok = True
             ' Without a file name this behaves as "save as": the dialog name is cleared and
             ' speichernunter does the whole save, so the early exit keeps Eingabedaten and the
             ' writes below from running twice.
@@ -185,6 +187,7 @@ Partial Public Class Rente_Entnahmedauer
             fgV.SaveGrid(neuerdateiname, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
         Catch x As Exception
+            datok = False
             TTs.Text = "Fehler: " & x.Message
         End Try
 

@@ -64,6 +64,7 @@ Partial Public Class Rente_Rate
                     ' If saving leaves datok False, closing is cancelled.
                     If datok = False Then
                         e.Cancel = True
+                        Exit Sub
                     End If
                     datenänderung = False
                     Me.Close()
@@ -134,6 +135,7 @@ Partial Public Class Rente_Rate
     End Sub
     Private Sub speichern()
         Try
+            datok = True
             ' Without a file name yet, the Save As dialog is shown instead.
             If Dateiname <> "" Then
                 Eingabedaten()
@@ -154,6 +156,7 @@ Partial Public Class Rente_Rate
                 speichernunter()
             End If
         Catch ex As Exception
+            datok = False
             TTs.Text = "Fehler: " + ex.Message
         End Try
     End Sub
