@@ -239,6 +239,7 @@ Partial Public Class BewGLeibrente
             c.Save(0)
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message, MsgBoxStyle.OkOnly)
         End Try
     End Sub
@@ -421,11 +422,14 @@ Partial Public Class BewGLeibrente
             merk = combo5.SelectedIndex
             Sta.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value) 'Combolist der Sterbetafeln füllen
             Sta.ShowDialog()
+            Sta.Dispose()
             ' Rebuilt after the dialog closes so tables created or changed there show up in the
             ' list.
             combo5_aufbauen()
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 

@@ -302,6 +302,7 @@ Partial Class Erlebensfall
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
             Exit Sub
         End Try

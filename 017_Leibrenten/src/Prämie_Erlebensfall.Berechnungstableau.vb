@@ -60,6 +60,7 @@ Partial Public Class Prämie_Erlebensfall
 
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
         End Try
     End Sub

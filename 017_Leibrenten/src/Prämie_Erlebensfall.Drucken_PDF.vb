@@ -245,6 +245,7 @@ Partial Public Class Prämie_Erlebensfall
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
 
         End Try
@@ -448,6 +449,7 @@ Partial Public Class Prämie_Erlebensfall
 
             Stafl.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
             Stafl.ShowDialog()
+            Stafl.Dispose()
             ' Rebuilt after the modal editor returns so that tables created or edited there appear
             ' in the list.
             Call combo5_aufbauen()
@@ -456,6 +458,8 @@ Partial Public Class Prämie_Erlebensfall
 
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
 
         End Try
     End Sub

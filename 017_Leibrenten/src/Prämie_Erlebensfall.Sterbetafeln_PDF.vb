@@ -218,6 +218,7 @@ Partial Public Class Prämie_Erlebensfall
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
 
         End Try
@@ -319,6 +320,7 @@ Partial Public Class Prämie_Erlebensfall
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
 
         End Try
@@ -408,6 +410,7 @@ Partial Public Class Prämie_Erlebensfall
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
 
         End Try

@@ -224,6 +224,7 @@ Partial Public Class Prämie_Todesfallversicherung
             pdf.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
 
         End Try
@@ -427,10 +428,13 @@ Partial Public Class Prämie_Todesfallversicherung
             merk = combo5.SelectedIndex
             st.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
             st.ShowDialog()
+            st.Dispose()
             ' The combo is rebuilt so tables created or changed in the dialog show up.
             combo5_aufbauen()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 

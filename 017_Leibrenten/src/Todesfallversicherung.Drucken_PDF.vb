@@ -189,6 +189,7 @@ Partial Public Class Todesfallversicherung
             pdf.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
             Exit Sub
         End Try
@@ -389,10 +390,13 @@ Partial Public Class Todesfallversicherung
             ' The index is narrowed to Short, so it must stay within its range.
             Vorlagedialog.laden(fixcombo, CType(combo5.SelectedIndex, Short), CDate(Gebdatum1.Value))
             Vorlagedialog.ShowDialog()
+            Vorlagedialog.Dispose()
             ' Rebuilt only after the modal editor has closed.
             combo5_aufbauen()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
 
         End Try
     End Sub

@@ -145,6 +145,7 @@ Partial Class Todesfallversicherung
             Me.Cursor = Cursors.Default
             Exit Sub
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -215,6 +216,7 @@ Partial Class Todesfallversicherung
             Me.Cursor = Cursors.Default
             Exit Sub
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
