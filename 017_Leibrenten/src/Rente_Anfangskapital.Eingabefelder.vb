@@ -42,7 +42,7 @@ Partial Public Class Rente_Anfangskapital
             tb = CType(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
             If Notiz.Text = "0" Then Notiz.Text = "Notiz:"
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If (tb Is Notiz AndAlso wertalt <> tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(wertalt) <> CDbl(tb.Text)) Then
                 datenänderung = True
                 Ausblenden()
             End If

@@ -56,7 +56,7 @@ Partial Public Class Rente_Rate
             End If
 
             ' wenn sich der Wert der Textbox geändert hat, Datenänderung=true
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If (tb Is Notiz AndAlso wertalt <> tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(wertalt) <> CDbl(tb.Text)) Then
 
                 datenänderung = True
                 ' Datumstabellen ausblenden und leeren
