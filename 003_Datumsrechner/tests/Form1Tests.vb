@@ -248,6 +248,25 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Prepaid_expense_with_the_balance_rounded_still_sums_to_the_amount()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 2
+                   f.combo12.SelectedIndex = 3
+                   f.Von_dat.Value = #1/15/2024#
+                   f.Bis_dat.Value = #5/15/2024#
+                   f.BetragB.Value = 1000
+                   f.combo17.SelectedIndex = 1
+                   f.combo18.SelectedIndex = 2
+                   f.combo19.SelectedIndex = 1
+                   f.Button9.PerformClick()
+                   ' 15 + 30 + 30 + 30 + 15 of 120 days; each balance rounded to 10 €, the next one starts from it
+                   Assert.Equal({880.0, 630.0, 380.0, 130.0, 0.0}, Enumerable.Range(2, 5).Select(Function(r) CDbl(f.fgT(r, 4))).ToArray())
+                   Assert.Equal({120.0, 250.0, 250.0, 250.0, 130.0}, Enumerable.Range(2, 5).Select(Function(r) CDbl(f.fgT(r, 3))).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Partial_month_pay_by_working_days_less_absence()
         Ui.Run(Sub()
                    Dim f = Start()
@@ -264,6 +283,22 @@ Public Class Form1Tests
                    ' April 2024: 22 weekdays x 8 h = 176 h; 15.–30.4.: 12 weekdays, less 3 absent = 72 h
                    Assert.Contains("9 Tage/ 72 Std", f.TTx.Text)
                    Assert.Contains("c) Gehalt = 3.000,00 x (72 / 176) = 1227,27 €", f.TTx.Text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Partial_month_pay_by_calendar_days_pays_a_whole_month_in_full()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 4
+                   f.Betrag.Value = 3000
+                   f.StDatc.Value = #2/1/2024#
+                   f.EDatc.Value = #2/29/2024#
+                   f.combo14.SelectedIndex = 2
+                   ClearAbsences(f)
+                   f.Button7.PerformClick()
+                   Assert.Contains("c) Gehalt = 3.000,00 x (1/29) x (29 - 0) = 3000 €", f.TTx.Text)
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
@@ -402,6 +437,19 @@ Public Class Form1Tests
                    Assert.Equal(1, s.Combo2.SelectedIndex)
                    again.Close()
                    again.Dispose()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Reformation_day_2017_is_a_holiday_in_every_state()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 1
+                   f.JahrK.Value = 2017
+                   f.Combo4.SelectedIndex = 1
+                   Assert.Equal(#10/31/2017#, CDate(f.Ffg(Row(f.Ffg, 1, "Reformationstag"), 2)))
+                   f.JahrK.Value = Today.Year
+                   f.Combo4.SelectedIndex = 0
                End Sub)
     End Sub
 
