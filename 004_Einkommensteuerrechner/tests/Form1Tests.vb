@@ -82,6 +82,36 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Closing_asks_again_after_the_save_dialog_was_cancelled()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Ui.Type(f.zve, "1")
+                   f.combo1.Focus()
+                   Ui.Pump()
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Ui.Files.Enqueue(Nothing)
+                   f.Close()
+                   Ui.Answers.Enqueue(DialogResult.Cancel)
+                   f.Close()
+                   Assert.Equal(2, Ui.Messages.Count)
+                   Assert.True(f.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_second_calculation_with_fewer_inputs_shows_its_tax()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Eingabe(f, "2016", "50000")
+                   f.Berechnen.PerformClick()
+                   Eingabe(f, "1998", "50000")
+                   f.Berechnen.PerformClick()
+                   Dim r = Enumerable.Range(0, f.fg.Rows.Count).Last(Function(i) CStr(f.fg(i, 1)) = "Einkommensteuer")
+                   Assert.NotEqual(0, f.fg.Rows(r).Height)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_prints_the_inputs_and_the_tax_on_the_printer_of_the_print_dialog()
         Dim since = Date.Now
         Ui.Run(Sub()
