@@ -122,6 +122,27 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Closing_with_Yes_saves_an_opened_case_and_closes_after_a_cancelled_Save_As()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = Ui.TestFile("erbst2008_schliessen.ESS")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Ui.Files.Enqueue(Nothing)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Ui.Type(f.Versorgungsbezug, "5")
+                   Ui.Press(f.Versorgungsbezug, Keys.Tab)
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Assert.Single(Ui.Messages)
+                   Assert.True(f.IsDisposed)
+                   IO.File.Delete(file)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_shows_the_preview_of_the_result()
         Ui.Run(Sub()
                    Dim f = Computed()
