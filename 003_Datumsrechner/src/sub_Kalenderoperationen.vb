@@ -684,12 +684,12 @@ Module sub_Kalenderoperationen
     ''' <remarks></remarks>
     Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
         ' Adds 0.5, then Int, so halves round toward plus infinity: 2.5 gives 3, -2.5 gives -2.
-        Dim faktor As Single
-        faktor = 10 ^ Kommastellen
-        zahl = zahl * faktor
-        zahl = zahl + 0.5
-        zahl = Int(zahl)
-        zahl = zahl / faktor
+        ' The product is taken as Decimal, so a half that a Double stores just below it still
+        ' rounds up. NaN and infinities stay as they are.
+        If Double.IsNaN(zahl) Or Double.IsInfinity(zahl) Then Exit Sub
+        Dim faktor As Decimal
+        faktor = CDec(10 ^ Kommastellen)
+        zahl = CDbl(Int(CDec(zahl) * faktor + 0.5D) / faktor)
     End Sub
     ''' <summary>
     ''' Berechnet das Osterdatum nach der gauss'schen Methode
