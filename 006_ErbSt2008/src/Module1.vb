@@ -25,14 +25,13 @@ Module Module1
     Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
 
         ' Rounds halves upward: 1.25 with one place gives 12.5 + 0.5 = 13, so 1.3. Since Int
-        ' floors, -1.25 gives -1.2.
-        Dim a As Single
+        ' floors, -1.25 gives -1.2. The product is taken as Decimal, so a half that a Double
+        ' stores just below it still rounds up. NaN and infinities stay as they are.
+        If Double.IsNaN(zahl) Or Double.IsInfinity(zahl) Then Exit Sub
+        Dim a As Decimal
         'round to closest whole number
-        a = 10 ^ Kommastellen
-        zahl = zahl * a
-        zahl = zahl + 0.5
-        zahl = Int(zahl)
-        zahl = zahl / a
+        a = CDec(10 ^ Kommastellen)
+        zahl = CDbl(Int(CDec(zahl) * a + 0.5D) / a)
 
     End Sub
 
