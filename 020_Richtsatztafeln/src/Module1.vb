@@ -154,14 +154,14 @@ Module Module1
         Dim strdat2 As String
         Dim JUL1 As Integer
         Dim JUL2 As Integer
-        ' 29.02. of a year is a valid date only in a leap year. The year is read from characters 7
-        ' to 10, so the text must be day.month.year with two-digit day and month.
-        strdat1 = "29.02." & Trim(Mid(dat1str, 7, 4))
+        ' 29.02. of a year is a valid date only in a leap year. The year is taken from the parsed
+        ' date (M1 and M2 hold the years here).
+        strdat1 = "29.02." & Trim(Str(M1))
         If IsDate(strdat1) Then
             JUL1 = 1
         Else : JUL1 = 0
         End If
-        strdat2 = "29.02." & Trim(Mid(dat2str, 7, 4))
+        strdat2 = "29.02." & Trim(Str(M2))
         If IsDate(strdat2) Then
             JUL2 = 1
         Else : JUL2 = 0
