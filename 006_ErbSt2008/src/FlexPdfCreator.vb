@@ -88,7 +88,7 @@ Public Class FlexPdfCreator
                     notsaved = False
                     pdf.Save(Speicherort & ".pdf")
 
-                Catch ex As Exception
+                Catch ex As Exception When System.IO.File.Exists(Speicherort & ".pdf")
                     notsaved = True
                     Dateizähler = Dateizähler + 1
                     Speicherort = Excel_Speicherort & "_" & Dateizähler
