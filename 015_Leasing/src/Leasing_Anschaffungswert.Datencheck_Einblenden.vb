@@ -286,12 +286,10 @@ Partial Public Class Leasing_Anschaffungswert
     End Sub
 
     ''' <summary>
-    ''' Sends End and then Backspace to the focused control. This removes the last character of the
-    ''' field rather than reverting the last change.
+    ''' Undoes the last edit of the focused field.
     ''' </summary>
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     ''' <summary>

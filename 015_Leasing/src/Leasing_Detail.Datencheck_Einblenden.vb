@@ -332,12 +332,10 @@ Partial Public Class Leasing_Detail
     End Sub
 
     ''' <summary>
-    ''' Acts through keystrokes sent to the focused control: End then Backspace removes the last
-    ''' character of its text.
+    ''' Undoes the last edit of the focused field.
     ''' </summary>
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Home then Shift+End selects the whole text of the focused field, so cut, copy and paste

@@ -33,11 +33,10 @@ Partial Public Class Leasing_Kurzform
 
     End Sub
     ''' <summary>
-    ''' This is not a real undo: End then Backspace removes the last character of the focused field.
+    ''' Undoes the last edit of the focused field.
     ''' </summary>
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
     ''' <summary>
     ''' Home followed by Shift+End selects the whole content of the focused field, so cut, copy and

@@ -300,11 +300,10 @@ Partial Public Class Leasing_Rate
     End Sub
 
     ''' <summary>
-    ''' Sends End and then Backspace to the focused control, which removes its last character.
+    ''' Undoes the last edit of the focused field.
     ''' </summary>
     Private Sub RückgängigToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     ''' <summary>
