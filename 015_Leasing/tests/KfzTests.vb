@@ -162,4 +162,17 @@ Public Class KfzTests
                    IO.File.Delete(file)
                End Sub)
     End Sub
+
+    ''' <summary>Undo (menu item with the shortcut Ctrl+Z) takes back the note typed into the focused field.</summary>
+    <Fact>
+    Public Sub Kfz_Undo_takes_back_what_was_typed()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.TabA.SelectedTab = f.TabPage3
+                   Ui.Type(f.Notiz, "ab")
+                   f.RückgängigToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal("", f.Notiz.Text)
+               End Sub)
+    End Sub
 End Class
