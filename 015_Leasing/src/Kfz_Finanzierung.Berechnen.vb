@@ -139,10 +139,9 @@ Partial Public Class Kfz_Finanzierung
 
                         Case 1
                             ' Rounds up to the next multiple of teiler (1, so whole currency
-                            ' units) and adds one step even when ratentemp is already whole, so
-                            ' 475.00 becomes 476. The first instalment takes the remainder: 11400
-                            ' - 23 × 476 = 452.
-                            hi1 = teiler * (Fix(ratentemp / teiler) + 1)
+                            ' units); a ratentemp that is already whole stays, so 475.00 stays 475
+                            ' and 475.40 becomes 476. The first instalment takes the remainder.
+                            hi1 = teiler * Math.Ceiling(ratentemp / teiler)
 
                             Raten4bis100 = hi1
                             letzterate = hi1
@@ -177,7 +176,7 @@ Partial Public Class Kfz_Finanzierung
                         Case 3
                             ' Uses the same rounding up as case 1, but the last instalment takes
                             ' the remainder.
-                            hi1 = teiler * (Fix(ratentemp / teiler) + 1)
+                            hi1 = teiler * Math.Ceiling(ratentemp / teiler)
                             Raten1to99 = hi1
                             Raten4bis100 = hi1
                             letzterate = kreditsumme - (Ratenzahl.Value - 1) * hi1
@@ -333,7 +332,7 @@ Partial Public Class Kfz_Finanzierung
                             Call runden(letzterate, 2)
 
                         Case 1
-                            hi1 = teiler * (Fix(ratentemp / teiler) + 1)
+                            hi1 = teiler * Math.Ceiling(ratentemp / teiler)
                             Raten4bis100 = hi1
                             letzterate = hi1
                             Raten1to99 = kreditsumme - (Ratenzahl_B.Value - 1) * hi1
@@ -361,7 +360,7 @@ Partial Public Class Kfz_Finanzierung
                             End If
 
                         Case 3
-                            hi1 = teiler * (Fix(ratentemp / teiler) + 1)
+                            hi1 = teiler * Math.Ceiling(ratentemp / teiler)
                             Raten1to99 = hi1
                             Raten4bis100 = hi1
                             letzterate = kreditsumme - (Ratenzahl_B.Value - 1) * hi1

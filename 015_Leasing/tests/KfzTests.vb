@@ -113,12 +113,12 @@ Public Class KfzTests
                End Sub)
     End Sub
 
-    ''' <summary>200 rates of 50 € rounded up to 51 €: the first rate would be 10.000 − 199 × 51 = −149 €.</summary>
+    ''' <summary>199 rates of 50,25 € rounded up to 51 €: the first rate would be 10.000 − 198 × 51 = −98 €.</summary>
     <Fact>
     Public Sub Kfz_refuses_a_rounding_that_makes_a_rate_negative()
         Ui.Run(Sub()
                    Dim f = Kfz()
-                   f.Ratenzahl.Value = 200 : f.Combo4.SelectedIndex = 1
+                   f.Ratenzahl.Value = 199 : f.Combo4.SelectedIndex = 1
                    f.Berechnen.PerformClick()
                    Assert.Equal("Keine zulässige Rundung der Raten. Mindestens eine Rate wird dabei negativ.", f.TTs.Text)
                    Assert.False(f.p.Enabled)
