@@ -125,6 +125,18 @@ Public Class KfzTests
                End Sub)
     End Sub
 
+    ''' <summary>Rounding up keeps a rate that is a whole euro already: the dealer's 10.000 / 10 = 1.000 with the first rate balancing, the bank's 9.540 / 12 = 795 with the last.</summary>
+    <Fact>
+    Public Sub Kfz_rounding_up_keeps_a_whole_euro_rate()
+        Ui.Run(Sub()
+                   Dim f = Kfz()
+                   f.Ratenzahl.Value = 10 : f.Combo4.SelectedIndex = 1 : f.Combo4b.SelectedIndex = 3
+                   f.Berechnen.PerformClick()
+                   Assert.Equal(1000.0, CDbl(f.fg_H(3, 4)))
+                   Assert.Equal(795.0, CDbl(f.fg_B(f.fg_B.Rows.Count - 1, 4)))
+               End Sub)
+    End Sub
+
     ''' <summary>The dealer's rate table: a complete first row and a second row without its rate.</summary>
     <Fact>
     Public Sub Kfz_marks_a_later_rate_row_left_incomplete()
