@@ -55,6 +55,8 @@ Partial Public Class Witwenrente
             'Eintritts- oder Mindestdatum
             If check2.Checked = True And IsDate(CType(Mindestdatum, C1TextBox).Value) = True Then
                 dat23 = CType(Mindestdatum, C1TextBox).Value
+            Else
+                dat23 = Date.MinValue
             End If
 
             ' DateDiff with "m" counts calendar month boundaries, not completed months.
