@@ -51,7 +51,7 @@ Partial Public Class Prämie_Leibrente
 
             dat3 = Gebdatum1.Value
             dat5 = Stichtag.Value
-            If check2.Checked = True And IsDate(Mindestdatum.Value) Then dat23 = Mindestdatum.Value
+            If check2.Checked = True And IsDate(Mindestdatum.Value) Then dat23 = Mindestdatum.Value Else dat23 = Date.MinValue
             Dim differenzMonat, differenzMonat2 As System.Object
             Dim DiffJahr2 As Integer
             Dim DiffJahr As Integer
