@@ -294,7 +294,7 @@ Partial Public Class Leibrente
         Einbeziehen = True
         ' Asks only when the first payment falls exactly on the valuation date. The table path
         ' instead uses stichtagszahlung, which compares days of the month.
-        If Stichtag.Value = Datum1.Value Then
+        If IsDate(Stichtag.Value) AndAlso Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
         End If
         ' The flag must be set before Berechnung is called. This entry always computes a single
@@ -310,7 +310,7 @@ Partial Public Class Leibrente
         Me.ProcessTabKey(True)
         EG.Focus()
         Einbeziehen = True
-        If Stichtag.Value = Datum1.Value Then
+        If IsDate(Stichtag.Value) AndAlso Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
         End If
         Barwerttabelle_rechnen = False
@@ -329,6 +329,7 @@ Partial Public Class Leibrente
         Dim t2 As Boolean = False
         Dim t As Date
         Dim tt As Date
+        If Not IsDate(Stichtag.Value) Then Exit Sub
         t = Stichtag.Value
         tt = Datum1.Value
         If t.Day = tt.Day Then
