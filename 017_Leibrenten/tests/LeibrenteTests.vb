@@ -57,6 +57,16 @@ Public Class LeibrenteTests
                    Assert.Equal(1000.0, CDbl(f.fgT(2, 2)), 2)
                    Assert.Equal(New System.Drawing.Point(6, 19), f.fgT.Location)
                    Assert.False(f.Ergbox2.Visible)
+
+                   ' a single payment two years on, on the anniversary: it counts once, in the
+                   ' year from 01.01.2018 to 01.01.2019
+                   f = Start("Barwert einer Leibrente (Versicherungsmathematisch)")
+                   f.Datum1.Value = #1/1/2018#
+                   f.Höchstdatum.Value = #1/1/2018#
+                   f.BarwerttabelleToolStripMenuItem.PerformClick()
+                   Assert.Equal({0.0, 1000.0}, {CDbl(f.fgT(3, 4)), CDbl(f.fgT(4, 4))})
+                   ' one row for each anniversary up to the last date in the tableau
+                   Assert.Equal(CDate(f.Matrix(f.Matrix.Rows.Count - 1, 1)), CDate(f.fgT(f.fgT.Rows.Count - 1, 1)))
                End Sub)
     End Sub
 
@@ -89,6 +99,16 @@ Public Class LeibrenteTests
                    f.Mindestdatum.Value = #1/1/2017#
                    f.Berechnen.PerformButtonClick()
                    Assert.Equal("1.909,09", f.L_Barwert.Text)
+
+                   ' a minimum term past the tables' end is refused; once unticked, it no longer counts
+                   f.check3.Checked = False
+                   f.Mindestdatum.Value = #1/1/2140#
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith("Die Mindestlaufzeit ist grösser als 114 Jahre.", Ui.Messages.Last())
+                   f.check2.Checked = False
+                   f.check3.Checked = True
+                   f.Berechnen.PerformButtonClick()
+                   Assert.Equal("1.873,81", f.L_Barwert.Text)
                End Sub)
     End Sub
 
@@ -137,6 +157,20 @@ Public Class LeibrenteTests
                    f.Datum1.Value = #12/1/2015#
                    f.Berechnen.PerformButtonClick()
                    Assert.StartsWith("Gefragt ist das erste Zahlungsdatum nach/ab dem Bewertungsstichtag.", f.TTs.Text)
+
+                   f.Datum1.Value = #1/1/2016#
+                   f.Stichtag.Value = Nothing
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith("Bitte das Bewertungsdatum eingeben.", f.TTs.Text)
+
+                   ' a limit of 0 dynamisation steps, without a minimum term
+                   f.Stichtag.Value = #1/1/2016#
+                   f.check4.Checked = True
+                   f.Anzahl.Value = 1
+                   f.check7.Checked = True
+                   f.DynAnz.Value = 0
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith("Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen", f.TTs.Text)
 
                End Sub)
     End Sub
