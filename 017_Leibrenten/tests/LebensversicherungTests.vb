@@ -45,6 +45,7 @@ Public Class LebensversicherungTests
                    ' the view switch shows the survival tableau
                    f.combo7.SelectedIndex = 1
                    Assert.Equal(New Drawing.Point(6, 47), f.MatrixB.Location)
+
                End Sub)
     End Sub
 
@@ -61,6 +62,22 @@ Public Class LebensversicherungTests
                    f.combo5.SelectedIndex = AnzahlFix_Tafeln - 1
                    f.Berechnen.PerformClick()
                    Assert.Equal("Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2009", f.TTs.Text)
+                   Assert.False(f.Ergbox1.Visible)
+
+                   f.Gebdatum1.Value = #12/31/1959#
+                   f.combo5.SelectedIndex = 0
+                   f.Stichtag.Value = Nothing
+                   f.Berechnen.PerformClick()
+                   Assert.StartsWith("Bitte das Bewertungsdatum eingeben.", f.TTs.Text)
+
+                   ' a limit of 0 dynamisation steps, without a minimum term
+                   f.Stichtag.Value = #12/31/2019#
+                   f.check4.Checked = True
+                   f.Anzahl.Value = 1
+                   f.check7.Checked = True
+                   f.DynAnz.Value = 0
+                   f.Berechnen.PerformClick()
+                   Assert.StartsWith("Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen", f.TTs.Text)
                    Assert.False(f.Ergbox1.Visible)
                End Sub)
     End Sub
@@ -208,6 +225,13 @@ Public Class LebensversicherungFileTests
                    Assert.True(f.check3.Checked)
                    Assert.Empty(Ui.Messages)
                    Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L7R")
+
+                   ' the ending is compared in capitals: a lower-case one opens too
+                   Dim klein = Ui.TestFile("klein.l6r")
+                   System.IO.File.Copy(file, klein, True)
+                   f.ToolStripButtonNeu.PerformClick()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, klein)
+                   Assert.Equal("Max Muster", CStr(f.Namen.Value))
                End Sub)
     End Sub
 End Class
