@@ -1196,7 +1196,7 @@ Partial Class Leibrente
         Me.GebJahr.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GebJahr.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GebJahr.Location = New System.Drawing.Point(328, 46)
-        Me.GebJahr.MaxLength = 3
+        Me.GebJahr.MaxLength = 4
         Me.GebJahr.Name = "GebJahr"
         Me.GebJahr.NumericInputKeys = CType(((C1.Win.C1Input.NumericInputKeyFlags.Numerals Or C1.Win.C1Input.NumericInputKeyFlags.Backspace) _
                     Or C1.Win.C1Input.NumericInputKeyFlags.Delete), C1.Win.C1Input.NumericInputKeyFlags)
