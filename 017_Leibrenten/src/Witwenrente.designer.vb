@@ -1163,7 +1163,7 @@ Partial Class Witwenrente
         Me.GebJahr.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GebJahr.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GebJahr.Location = New System.Drawing.Point(327, 27)
-        Me.GebJahr.MaxLength = 3
+        Me.GebJahr.MaxLength = 4
         Me.GebJahr.Name = "GebJahr"
         Me.GebJahr.NumericInputKeys = CType((((C1.Win.C1Input.NumericInputKeyFlags.F9 Or C1.Win.C1Input.NumericInputKeyFlags.Plus) _
                     Or C1.Win.C1Input.NumericInputKeyFlags.[Decimal]) _
