@@ -178,6 +178,7 @@ Partial Public Class Lebensversicherung
             Call MeinPDFC.Save(1)
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -242,6 +243,7 @@ Partial Public Class Lebensversicherung
             Call MeinPDFC.Save(1)
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
