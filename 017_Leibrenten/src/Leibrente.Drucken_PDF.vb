@@ -225,6 +225,7 @@ Partial Public Class Leibrente
             pdfCreator.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -411,7 +412,8 @@ Partial Public Class Leibrente
             combo5_aufbauen()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
