@@ -536,6 +536,13 @@ Partial Public Class Witwenrente
             End If
             ' 2018.04.19
             'Test auf Gültigkeit des Bewertungsdatums 
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Dim Startdat As Date = Stichtag.Value
             Dim Geburtsdat As Date = Gebdatum1.Value
             If (Geburtsdat > Startdat) Then
