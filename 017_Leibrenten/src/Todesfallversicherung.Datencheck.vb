@@ -103,6 +103,13 @@ Partial Public Class Todesfallversicherung
                 End If
                 ' A birth date equal to the valuation date passes. Only a later one is rejected.
                 Dim DatumA, DatumB As Date
+                If Not IsDate(Stichtag.Value) Then
+                    Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                    Stichtag.Focus()
+                    Exit Sub
+                End If
                 DatumA = CType(Stichtag.Value, Date)
                 DatumB = CType(Gebdatum1.Value, Date)
                 If DatumB > DatumA Then
