@@ -118,6 +118,13 @@ Partial Public Class Prämie_Leibrente
 
             'Check ob Gebdatum1<=Stichtag
             Dim dt0, dt1 As DateTime
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             dt0 = Stichtag.Value
             dt1 = Gebdatum1.Value
             ' A birth date equal to the valuation date passes. Only a later birth date is
