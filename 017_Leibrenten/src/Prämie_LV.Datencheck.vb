@@ -93,6 +93,13 @@ Partial Public Class Prämie_LV
                 Gebdatum1.BackColor = Color.Empty
             End If
 
+            If Not IsDate(Stichtag.Value) Then
+                Stichtag.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
+                Stichtag.Focus()
+                Exit Sub
+            End If
             Stich = Stichtag.Value
             gebd = Gebdatum1.Value
             ' A birth date equal to the valuation date is accepted. Only a later one fails.
