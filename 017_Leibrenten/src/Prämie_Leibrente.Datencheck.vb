@@ -223,7 +223,7 @@ Partial Public Class Prämie_Leibrente
                 Anzahl.BackColor = Color.Empty
             End If
             'Check ob Anzahl Dynamisierungsstufen=0, wenn Dynamisierung gewählt und Begrenzung
-            If (check2.Checked And check7.Checked) And DynAnz.Value = 0 Then
+            If (check4.Checked And check7.Checked) And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
