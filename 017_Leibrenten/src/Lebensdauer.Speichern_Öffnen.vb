@@ -144,7 +144,7 @@ Partial Public Class Lebensdauer
                 ' Takes the last four characters of the path. For "a.L8R" (length 5) it starts at
                 ' 2 and gives ".L8R".
                 richtig = Mid(richtig, Len(richtig) - 3, 4)
-                If richtig <> falsch Then
+                If UCase(CStr(richtig)) <> falsch Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & falsch & " sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                 Else
