@@ -360,7 +360,7 @@ Partial Public Class Leibrente
             If (OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK) Then
                 Dateityp = OpenFileDialog1.FileName
                 Dateityp = Mid(Dateityp, Len(Dateityp) - 3, 4)
-                If Dateityp <> vergleichname Then
+                If UCase(CStr(Dateityp)) <> vergleichname Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & vergleichname & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
