@@ -24,7 +24,7 @@ Partial Public Class Prämie_LV
                 ' The dialog filter alone does not stop a typed file name with another extension.
                 t = Mid(t, Len(t) - 3, 4)
 
-                If t <> zul Then
+                If UCase(CStr(t)) <> zul Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & zul & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
 
