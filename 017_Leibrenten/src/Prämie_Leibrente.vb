@@ -354,7 +354,7 @@ Partial Public Class Prämie_Leibrente
             Dim test As String = ".L4R"
             If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                 ' The last four characters of the path must be the form's own ending.
-                If Mid(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - 3, 4) <> test Then
+                If UCase(Mid(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - 3, 4)) <> test Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & test & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
