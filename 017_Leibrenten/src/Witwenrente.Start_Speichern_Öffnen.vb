@@ -349,7 +349,7 @@ Partial Public Class Witwenrente
             If (OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK) Then
                 Dateityp = OpenFileDialog1.FileName
                 Dateityp = Mid(Dateityp, Len(Dateityp) - 3, 4)
-                If Dateityp <> vergleichname Then
+                If UCase(CStr(Dateityp)) <> vergleichname Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & vergleichname & "sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
