@@ -57,6 +57,7 @@ Partial Public Class Prämie_LV
 
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
 
