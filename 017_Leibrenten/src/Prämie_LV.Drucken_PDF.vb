@@ -248,6 +248,7 @@ Partial Public Class Prämie_LV
 			DokOri.Save(0)
 			Me.Cursor = Cursors.Default
 		Catch ex As System.Exception
+			Me.Cursor = Cursors.Default
 			MsgBox("Fehler: " & ex.Message)
 		End Try
 	End Sub
@@ -471,7 +472,8 @@ Partial Public Class Prämie_LV
 			combo5_aufbauen()
 			Me.Cursor = Cursors.Default
 		Catch ex As System.Exception
-
+			Me.Cursor = Cursors.Default
+			MsgBox("Fehler: " & ex.Message)
 		End Try
 
 
