@@ -182,9 +182,9 @@ Partial Public Class Prämie_LV
             Next
             Dim fgPdf As New FlexPdfCreator(Me.Matrix, Kopfzeile, Fußzeile, True)
             fgPdf.Save(sw)
-            ' The cursor is reset only on success. After an exception the wait cursor stays.
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
 
@@ -274,6 +274,7 @@ Partial Public Class Prämie_LV
             fgPdf.Save(sw)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -356,6 +357,7 @@ Partial Public Class Prämie_LV
             fgPdf.Save(sw)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
 
