@@ -568,6 +568,8 @@ Partial Public Class Prämie_Leibrente
             combo5_aufbauen()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
@@ -923,6 +925,7 @@ Partial Public Class Prämie_Leibrente
             creator.Save(IIf(Quer, 1, 0))
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
