@@ -141,6 +141,7 @@ Private Sub BerechnungstableauToolStripMenuItem2_Click(ByVal sender As System.Ob
         Me.Cursor = Cursors.Default
 
     Catch ex As Exception
+        Me.Cursor = Cursors.Default
         ' Any exception while building or saving the PDF ends the export and shows its message.
         MsgBox("Fehler: " + ex.Message)
     End Try
