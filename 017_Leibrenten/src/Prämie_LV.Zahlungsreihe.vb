@@ -118,6 +118,7 @@ Partial Public Class Prämie_LV
             Matrix(1, 19) = Matrix(1, 18)
             kumBarwert = Matrix(1, 19)
             Hidat1 = Trim(Kuda & Year(CDate(Stichtag.Value)))
+            Dim Ankertag As Integer = Hidat1.Day
 
             For i = 1 To abst
                 If Hidat1 >= Stichtag.Value Then Exit For
@@ -127,10 +128,10 @@ Partial Public Class Prämie_LV
 
             datensatz = 1
 
-            If Hidat1.Day >= 10 Then
-                Tagwert = CStr(Hidat1.Day)
+            If Ankertag >= 10 Then
+                Tagwert = CStr(Ankertag)
             Else
-                Tagwert = Trim("0" & CStr(Hidat1.Day))
+                Tagwert = Trim("0" & CStr(Ankertag))
             End If
 
             anz = 0
