@@ -127,6 +127,7 @@ Partial Public Class Prämie_Todesfallversicherung
             ' reached, then goes back one period. The first pass of the loop below then lands on
             ' the first payment date.
             Hidat1 = Trim(Kuda & Year(Stichtag.Value))
+            Dim Ankertag As Integer = Hidat1.Day
             For i = 1 To abst
                 If Hidat1 >= Stichtag.Value Then Exit For
                 Hidat1 = DateAdd("m", abst, Hidat1)
@@ -134,10 +135,10 @@ Partial Public Class Prämie_Todesfallversicherung
             Hidat1 = DateAdd("m", -abst, Hidat1)
             datensatz = 1
             ' The anchor day is kept as two-digit text so that every later date can reuse it.
-            If Hidat1.Day >= 10 Then
-                Tagwert = Hidat1.Day
+            If Ankertag >= 10 Then
+                Tagwert = Ankertag
             Else
-                Tagwert = Trim("0" & Hidat1.Day)
+                Tagwert = Trim("0" & Ankertag)
             End If
             anz = 0
             Dynstufen = 0
