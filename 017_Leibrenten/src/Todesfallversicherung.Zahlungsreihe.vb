@@ -136,6 +136,7 @@ Partial Class Todesfallversicherung
             ' -------------------------------------------------------------------
             ' Berechnung des Hilfpunktes für die Auffuellung der Raten
             Hidat1 = Trim(Kuda & Year(CDate(Stichtag.Value)))
+            Dim Ankertag As Integer = Hidat1.Day
             'Schleife zur Bestimmung des ersten Hilfszahlungsdatums ab Stichtag
             For i = 1 To abst
                 ' This runs at most abst times, stepping from the Kuda date in the Stichtag year
@@ -147,12 +148,12 @@ Partial Class Todesfallversicherung
             Hidat1 = DateAdd("m", (-abst), Hidat1)
             'Festlegung des waehrend der Auffuellerei als Hilfspunkt fuer weitere Berechnungen
             datensatz = 1
-            If Hidat1.Day >= 10 Then
-                Tagwert = Hidat1.Day
+            If Ankertag >= 10 Then
+                Tagwert = Ankertag
             Else
                 ' The day is kept as two-digit text so it can be put in front of the month and
                 ' year part of the date text.
-                Tagwert = Trim("0" & Hidat1.Day)
+                Tagwert = Trim("0" & Ankertag)
             End If
             ' -------------------------------------------------------------------
             anz = 0
