@@ -102,7 +102,7 @@ Partial Public Class Prämie_LV
             Matrix(1, 12) = Matrix(1, 10)
             Matrix(1, 14) = 0
             Matrix(1, 15) = 1 - Matrix(1, 10)
-            Matrix(1, 16) = Matrix(1, 2) * Matrix(10, 1) + Matrix(1, 5) * Matrix(1, 15)
+            Matrix(1, 16) = Matrix(1, 2) * Matrix(1, 10) + Matrix(1, 5) * Matrix(1, 15)
             ' Str and Val both use a period as the decimal sign, so the percentage converts the
             ' same way under any culture. 3.5 becomes 0.035.
             zi = Val(Str(Zins.Value)) / 100
