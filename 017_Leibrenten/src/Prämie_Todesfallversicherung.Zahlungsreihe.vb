@@ -108,7 +108,7 @@ Partial Public Class Prämie_Todesfallversicherung
             ' the complement of survival.
             Matrix.Item(1, 14) = 0
             Matrix.Item(1, 15) = 1 - Matrix.Item(1, 10)
-            Matrix.Item(1, 16) = (Matrix.Item(1, 2) * Matrix.Item(10, 1)) + (Matrix.Item(1, 5) * Matrix.Item(1, 15))
+            Matrix.Item(1, 16) = (Matrix.Item(1, 2) * Matrix.Item(1, 10)) + (Matrix.Item(1, 5) * Matrix.Item(1, 15))
             'Zinstage
             zi = Val(Str$(Zins.Value)) / 100
             Call ZinstagePANGV(Stichtag.Value, Matrix.Item(1, 1), Tage)
