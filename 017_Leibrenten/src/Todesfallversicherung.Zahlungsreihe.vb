@@ -118,7 +118,7 @@ Partial Class Todesfallversicherung
             Matrix(1, 12) = Matrix(1, 10)
             Matrix(1, 14) = 0
             Matrix(1, 15) = 1 - Matrix(1, 10)
-            Matrix(1, 16) = Matrix(1, 2) * Matrix(10, 1) + Matrix(1, 5) * Matrix(1, 15)
+            Matrix(1, 16) = Matrix(1, 2) * Matrix(1, 10) + Matrix(1, 5) * Matrix(1, 15)
             ' Zins is a percentage, so 3.5 becomes 0.035.
             zi = Val(Str(Zins.Value)) / 100
             ZinstagePANGV(Stichtag.Value, Matrix(1, 1), Tage)
