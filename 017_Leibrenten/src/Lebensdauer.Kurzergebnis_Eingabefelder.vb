@@ -341,9 +341,6 @@ Partial Public Class Lebensdauer
     Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum2.LostFocus, Gebdatum1.LostFocus, Datum1.LostFocus
         Try
             tb = DirectCast(sender, TextBox)
-            If tb.Text = "" Then
-                tb.Text = 0
-            End If
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()
