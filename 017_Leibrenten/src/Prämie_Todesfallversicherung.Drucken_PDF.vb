@@ -375,9 +375,6 @@ Partial Public Class Prämie_Todesfallversicherung
         Handles Gebdatum1.LostFocus, Gebdatum2.LostFocus, Datum1.LostFocus
         Try
             tb = sender
-            If tb.Text = "" Then
-                tb.Text = 0
-            End If
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()
