@@ -12,7 +12,6 @@ Partial Public Class Rente_Anfangskapital
     Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Anfdatum.Leave, ratdatum1.Leave, Enddatum.Leave
         Try
             tb = sender
-            If tb.Text = "" Then tb.Text = 0
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()
