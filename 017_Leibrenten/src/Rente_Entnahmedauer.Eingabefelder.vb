@@ -85,7 +85,6 @@ Partial Public Class Rente_Entnahmedauer
     Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ratdatum1.Leave, Anfdatum.Leave
         Try
             tb = sender
-            If tb.Text = "" Then tb.Text = 0
 
             If wertalt <> tb.Text Then
                 datenänderung = True
