@@ -133,7 +133,7 @@ Public Class PraemieLVRuleTests
                    f.Berechnen.PerformClick()
                    ' row 1 the valuation date, row 2 the waiting date, then the quarter ends
                    ' after the valuation and waiting dates, one row every three months
-                   Assert.Equal(#3/30/2025#, CDate(f.Matrix(4, 1)))
+                   Assert.Equal(#3/31/2025#, CDate(f.Matrix(4, 1)))
                    Assert.Equal(#6/30/2025#, CDate(f.Matrix(5, 1)))
                    ' death in the first quarter (age 40,25): a quarter of the year's deaths, linear between ages
                    Assert.Equal(10000 * 0.25 * 210 / 95834, CDbl(f.Matrix(4, 16)), 6)
