@@ -46,6 +46,11 @@ Public Class LebensversicherungTests
                    f.combo7.SelectedIndex = 1
                    Assert.Equal(New Drawing.Point(6, 47), f.MatrixB.Location)
 
+                   ' quarterly: the quarter ends keep the 31st
+                   f.combo2.SelectedIndex = 1
+                   f.Berechnen.PerformClick()
+                   Assert.Equal(#3/31/2020#, CDate(f.Matrix(4, 1)))
+
                End Sub)
     End Sub
 
