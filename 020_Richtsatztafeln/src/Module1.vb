@@ -58,12 +58,12 @@ Module Module1
     ''' 1235.1, floored to 1235, so 12.35. Negative halves go up too: -0.125 gives -0.12.
     ''' </summary>
     Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
-        Dim faktor As Single
-        faktor = 10 ^ Kommastellen
-        zahl = zahl * faktor
-        zahl = zahl + 0.5
-        zahl = Int(zahl)
-        zahl = zahl / faktor
+        ' The product is taken as Decimal, so a half that a Double stores just below it still
+        ' rounds up. NaN and infinities stay as they are.
+        If Double.IsNaN(zahl) Or Double.IsInfinity(zahl) Then Exit Sub
+        Dim faktor As Decimal
+        faktor = CDec(10 ^ Kommastellen)
+        zahl = CDbl(Int(CDec(zahl) * faktor + 0.5D) / faktor)
     End Sub
     ''' <summary>
     ''' Steps forward until the month changes, then back one day. Example: 15.02.2024 becomes
