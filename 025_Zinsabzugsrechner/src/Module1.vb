@@ -52,11 +52,11 @@ Module Module1
     ''' 1.3; -1.25 gives -12, so -1.2.
     ''' </summary>
     Public Sub runden(ByRef zahl As Double, ByVal Kommastellen As Integer)
-        Dim multiplikator As Single
-        multiplikator = 10 ^ Kommastellen
-        zahl = zahl * multiplikator
-        zahl = zahl + 0.5
-        zahl = Int(zahl)
-        zahl = zahl / multiplikator
+        ' The product is taken as Decimal, so a half that a Double stores just below it still
+        ' rounds up. NaN and infinities stay as they are.
+        If Double.IsNaN(zahl) Or Double.IsInfinity(zahl) Then Exit Sub
+        Dim multiplikator As Decimal
+        multiplikator = CDec(10 ^ Kommastellen)
+        zahl = CDbl(Int(CDec(zahl) * multiplikator + 0.5D) / multiplikator)
     End Sub
 End Module
