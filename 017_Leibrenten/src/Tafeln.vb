@@ -11,25 +11,23 @@ Module Tafeln
     ''' 12345.6, then 12346.1, Int gives 12346, and the result is 12.346.
     ''' </summary>
     Sub runden2(ByRef zahl As Double, ByVal Kommastellen As Integer)
-        ' faktor and vorzeichen are Single. 10 ^ 3 = 1000 is exact in Single, so the scaling for
-        ' the 3 places used in this module adds no error of its own.
-        Dim faktor, vorzeichen As Single
+        ' faktor and vorzeichen are Decimal, and the product is taken as Decimal, so a half that a
+        ' Double stores just below it still rounds up. NaN and infinities stay as they are.
+        If Double.IsNaN(zahl) Or Double.IsInfinity(zahl) Then Exit Sub
+        Dim faktor, vorzeichen As Decimal
 
         If zahl < 0.0 Then
             vorzeichen = -1.0
         Else
             vorzeichen = 1.0
         End If
-        faktor = 10 ^ Kommastellen
-        zahl = zahl * faktor
+        faktor = CDec(10 ^ Kommastellen)
         ' vorzeichen makes the 0.5 offset follow the sign of zahl.
-        zahl = zahl + 0.5 * vorzeichen
         ' Int rounds toward negative infinity. For positive zahl this is the same as cutting off
-        ' the fraction, so the 0.5 added above decides the direction.
-        zahl = Int(zahl)
+        ' the fraction, so the 0.5 added decides the direction.
         ' zahl is ByRef, so the caller's variable is overwritten. When an Object local is passed,
         ' as h in Tabelle3, it is converted to Double and the rounded value is written back.
-        zahl = zahl / faktor
+        zahl = CDbl(Int(CDec(zahl) * faktor + 0.5D * vorzeichen) / faktor)
     End Sub
 
 
