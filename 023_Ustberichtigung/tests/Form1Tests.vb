@@ -199,6 +199,17 @@ Public Class Form1Tests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Deducted_share_rounds_a_half_cent_up()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Vorst_Gesamt.Value = 100000
+                   f.Vorst_abgezogen.Value = 1005
+                   ' 100 x 1.005 / 100.000 = 1,005 %
+                   Assert.Equal("1,01 %", f.NDProz.Text)
+               End Sub)
+    End Sub
+
     ''' <summary>Calls the calculation as Berechnen does, with amounts the trial would overwrite.</summary>
     Private Shared Sub Korrektur(f As Form1, anschaff As String, gesamt As Double, abgezogen As Double, nd As Integer, wg As Byte, va As Byte)
         Ust_Korrekturen(f.fg, CDate(anschaff), CDate(anschaff), gesamt, abgezogen, nd, wg, va, fgL)
