@@ -81,6 +81,21 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Trade_tax_share_of_uncovered_debts_rounds_a_half_up()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' as Beispiel, but drawings 130.450 (over-withdrawal 60.450, 6 % = 3.627 added back)
+                   ' and interest 15.000, so 25.000 less 5.000 on fixed assets
+                   Tippe(f, 10, 11, "130450") : Tippe(f, 15, 11, "10000") : Tippe(f, 20, 11, "60000")
+                   Tippe(f, 46, 11, "15000") : Tippe(f, 49, 11, "5000")
+                   Tippe(f, 10, 13, "40000") : Tippe(f, 20, 13, "60000") : Tippe(f, 46, 13, "10000")
+                   Gleich(3627, N(f, 54, 11))
+                   ' 100 x 16.373 / 20.000 = 81,865 %, so 81,87 % of 20.000 = 16.374 plus the 5.000
+                   Gleich(21374, N(f, 79, 10))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Cell_rules_lock_cells_and_filter_keys()
         Ui.Run(Sub()
                    Dim f = Start()
