@@ -38,6 +38,18 @@ Public Class BewGZeitrenteTests
     End Sub
 
     <Fact>
+    Public Sub Anlage_9a_factor_rounds_a_half_up()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
+                   f.Datum1.Value = #4/1/2024#
+                   f.Berechnen.PerformButtonClick()
+                   ' deferral 4/3/0: 4 years 3,602, 5 years 4,388, 3,602 + 3/12 x 0,786 = 3,7985
+                   Assert.Equal("01.04.2024", f.fgB(4, 2))
+                   Assert.Equal(3.799, CDbl(f.fgB(6, 2)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_payment_on_the_valuation_date_left_out_defers_the_start()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
