@@ -341,9 +341,8 @@ DSFTEST:
 #Region "bearbeiten"
 
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Keys go to the control that has focus. This removes the last character of its text.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
