@@ -41,10 +41,8 @@ Partial Public Class Form1
 
     '--------------------------------------------------------------rückgängig-----------
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Undo here only removes the last character: End moves the caret to the end and Backspace
-        ' deletes one character.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     '-----------------------------------Beenden des Programms--------------------------------------------
