@@ -214,10 +214,8 @@ Public Class Form1
         Me.Close()
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' These edit commands act on the focused field through keystrokes. This one deletes the
-        ' field's last character.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         SendKeys.Send("{home}")
