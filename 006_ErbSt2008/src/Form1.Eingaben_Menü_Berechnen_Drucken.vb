@@ -358,9 +358,8 @@ Partial Public Class Form1
         speichern()
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Undo only deletes the last character of the field.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
 
     End Sub
     Private Sub AusschneidenToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
