@@ -856,9 +856,8 @@ Public Class Form1
     End Sub
 
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Removes only the last character; there is no undo history.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
 
