@@ -424,8 +424,7 @@ Public Class Form1
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
         ' Rückgängig
-        System.Windows.Forms.SendKeys.Send("{end}")
-        System.Windows.Forms.SendKeys.Send("{Backspace}")
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
