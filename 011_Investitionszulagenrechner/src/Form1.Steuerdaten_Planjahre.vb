@@ -2,10 +2,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' This sends End and Backspace to whichever control has focus, so it removes that
-        ' control's last character.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     Private Sub fg2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fg2.KeyDown
