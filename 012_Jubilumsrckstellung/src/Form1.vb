@@ -329,9 +329,8 @@ Public Class Form1
 #End Region
 #Region "Bearbeiten Menü"
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        'Löschen der Mark, also des letzten Zeichens
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
 
     End Sub
 
