@@ -485,9 +485,8 @@ Partial Public Class Form1
 
     Private Sub RückgängigToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
 
-        ' This deletes only the last character of the focused field. It is not a general undo.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
 
     End Sub
 
