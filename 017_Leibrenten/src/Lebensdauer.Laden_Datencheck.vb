@@ -184,6 +184,7 @@ Partial Public Class Lebensdauer
 
     Private Sub ToolStripButtonNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
     Private Sub datencheck()

@@ -305,6 +305,7 @@ Partial Public Class Lebensdauer
     End Sub
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
     Private Sub Änderungscheck()
@@ -319,7 +320,6 @@ Partial Public Class Lebensdauer
                     ' If the save did not succeed, the flag stays set and the form stays open.
                     If datok = False Then Exit Sub
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception

@@ -234,6 +234,7 @@ Partial Public Class Leibrente
     End Sub
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click, ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
@@ -251,7 +252,6 @@ Partial Public Class Leibrente
                         Exit Sub
                     End If
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception

@@ -413,10 +413,11 @@ Partial Public Class Prämie_LV
 
     ''' <summary>
     ''' Änderungscheck is called before leeren, so it sees the form contents before they are
-    ''' cleared. leeren runs after it in every case unless it throws.
+    ''' cleared. leeren runs after No or a successful save; unsaved input stays when the save failed.
     ''' </summary>
     Private Sub ToolStripButtonNeu_Click(sender As Object, e As EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 

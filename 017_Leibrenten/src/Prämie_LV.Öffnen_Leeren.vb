@@ -225,6 +225,7 @@ Partial Public Class Prämie_LV
     End Sub
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
     Private Sub Änderungscheck()
@@ -242,8 +243,8 @@ Partial Public Class Prämie_LV
                 ElseIf antwort = vbYes Then
                     speichern()
                     ' If the save does not report success through datok, datenänderung stays True
-                    ' and the question comes again next time. On success the form is also closed.
-                    If datok = False Then Exit Sub Else datenänderung = False : Me.Close()
+                    ' and the question comes again next time; the callers then keep the inputs.
+                    If datok = False Then Exit Sub Else datenänderung = False
                 End If
             End If
 

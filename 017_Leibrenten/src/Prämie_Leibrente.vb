@@ -461,7 +461,6 @@ Partial Public Class Prämie_Leibrente
                     speichern()
                     If datok = True Then
                         datenänderung = False
-                        Me.Close()
                     End If
                 End If
             End If
@@ -507,6 +506,7 @@ Partial Public Class Prämie_Leibrente
     ''' <summary>The save prompt comes before leeren overwrites the inputs.</summary>
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click, ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 

@@ -223,6 +223,7 @@ Partial Public Class Witwenrente
     End Sub
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click, ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 
@@ -240,7 +241,6 @@ Partial Public Class Witwenrente
                         Exit Sub
                     End If
                     datenänderung = False
-                    Me.Close()
                 End If
             End If
         Catch ex As Exception
