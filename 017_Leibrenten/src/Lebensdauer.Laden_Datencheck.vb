@@ -397,9 +397,9 @@ Partial Public Class Lebensdauer
                 fgG(i, 2) = Format(JA.Value, "###,#0.0000")
                 i += 1
 
-                ' After the last increment i is 12, so the grid keeps 13 rows: rows 0 to 11 hold
-                ' data and row 12 stays empty.
-                fgG.Rows.Count = i + 1
+                ' After the last increment i is 12, so the grid keeps 12 rows: rows 0 to 11 hold
+                ' data, without an empty row below.
+                fgG.Rows.Count = i
 
                 ' Row 0 with the title keeps its default height; only the rows from 1 onward get
                 ' height 40.

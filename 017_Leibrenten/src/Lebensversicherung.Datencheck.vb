@@ -513,10 +513,10 @@ Partial Public Class Lebensversicherung
             fgG.Item(i, 2) = L_Barwert3.Text & " " & W1.Text
 
             i = i + 1
-            ' The previous step leaves i on the next free row, so i + 1 keeps one empty row below
-            ' the last entry. With every option on, the last data row is 25, i is 26 and the grid
-            ' keeps 27 rows. With no options, the last data row is 14 and the grid keeps 16 rows.
-            fgG.Rows.Count = i + 1
+            ' The previous step leaves i on the next free row, so the grid is cut there, with no
+            ' empty row below the last entry. With every option on, the last data row is 25 and the
+            ' grid keeps 26 rows. With no options, the last data row is 14 and the grid keeps 15 rows.
+            fgG.Rows.Count = i
             ' i is reused as the loop counter, so it no longer points at a free row after this
             ' loop.
             For i = 1 To fgG.Rows.Count - 1

@@ -165,8 +165,8 @@ Partial Public Class Leibrente
             fgG(i, 2) = L_Barwert.Text & " " & W1.Text
             i = i + 1
 
-            ' i already points past the result row, so one empty row remains at the end.
-            fgG.Rows.Count = i + 1
+            ' i already points past the result row, so the grid ends with the result row.
+            fgG.Rows.Count = i
             ' Row 0, the title, keeps its default height.
             For i = 1 To fgG.Rows.Count - 1
                 fgG.Rows(i).Height = 40

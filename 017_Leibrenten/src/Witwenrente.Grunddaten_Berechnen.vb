@@ -250,7 +250,7 @@ Partial Public Class Witwenrente
                 fgG(i, 2) = L_Barwert.Text & " " & W1.Text
                 i = i + 1
 
-                fgG.Rows.Count = i + 1
+                fgG.Rows.Count = i
 
                 ' The loop reuses the form field i as its counter. Row 0, the title, keeps its
                 ' default height.

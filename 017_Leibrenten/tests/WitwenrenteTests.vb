@@ -115,7 +115,7 @@ Public Class WitwenrenteTests
                    f.p.PerformButtonClick()
                    Assert.Single(Ui.Dialogs)
                    Assert.Equal("Barwert einer Witwenrente", CStr(f.fgG(0, 1)))
-                   Assert.Equal("34,59 €", CStr(f.fgG(f.fgG.Rows.Count - 2, 2)))
+                   Assert.Equal("34,59 €", CStr(f.fgG(f.fgG.Rows.Count - 1, 2)))
                    f.BerechnungstableauToolStripMenuItem1.PerformClick()
                    Assert.True(Ui.PreviewPages.Single() >= 1)
                    Dim xls = Exporte(f.ToolStripExcel, f.PDF_Export, f.BerechnungstableauToolStripMenuItem2)
