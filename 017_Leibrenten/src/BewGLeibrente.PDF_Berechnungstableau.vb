@@ -103,6 +103,7 @@ Partial Public Class BewGLeibrente
         ' This is reset on every call so an answer from an earlier run does not carry over.
         Einbeziehen = True
         Dim check As Boolean = False
+        If Not IsDate(Stichtag.Value) Then Exit Sub
         Dim datum As Date = CType(Stichtag.Value, Date)
         Dim ersteZahlung As Date = CType(Datum1.Value, Date)
         ' The same day of month counts as a payment on the valuation date. Otherwise both dates
@@ -136,7 +137,7 @@ Partial Public Class BewGLeibrente
     Private Sub BarwertZumBewertungsstichtagToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarwertZumBewertungsstichtagToolStripMenuItem.Click
         Barwerttabelle_rechnen = False
         ' Unlike the table path, only exactly equal dates lead to the question here.
-        If Stichtag.Value = Datum1.Value Then
+        If IsDate(Stichtag.Value) AndAlso Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
         End If
         rechnen()
@@ -144,7 +145,7 @@ Partial Public Class BewGLeibrente
 
     Private Sub Berechnen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.ButtonClick
         Barwerttabelle_rechnen = False
-        If Stichtag.Value = Datum1.Value Then
+        If IsDate(Stichtag.Value) AndAlso Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
         End If
         rechnen()

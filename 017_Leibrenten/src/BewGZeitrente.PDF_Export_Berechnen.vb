@@ -107,6 +107,7 @@ Partial Public Class BewGZeitrente
         Einbeziehen = True
 
         Dim Monatsanfang As Boolean = False
+        If Not IsDate(Stichtag.Value) Then Exit Sub
         Dim Datum As Date = Stichtag.Value
         Dim Datum1 As Date = Me.Datum1.Value
         ' Abfrage is shown when both dates share the day of month, or when monatsende is True
@@ -145,7 +146,7 @@ Partial Public Class BewGZeitrente
         Barwerttabelle_rechnen = False
 
         ' Unlike stichtagszahlung, this asks only when both dates are exactly equal.
-        If Stichtag.Value = Datum1.Value Then
+        If IsDate(Stichtag.Value) AndAlso Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
         End If
         rechnen()
@@ -155,7 +156,7 @@ Partial Public Class BewGZeitrente
         'Parameter, damit die Nullzeile im FlexGrid nicht aufgeführt wird
         Barwerttabelle_rechnen = False
 
-        If Stichtag.Value = Datum1.Value Then
+        If IsDate(Stichtag.Value) AndAlso Stichtag.Value = Datum1.Value Then
             Abfrage.ShowDialog()
         End If
         rechnen()
