@@ -95,6 +95,11 @@ Public Class BewGLeibrenteTests
                    f.Berechnen.PerformButtonClick()
                    Assert.StartsWith("Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen", f.TTs.Text)
                    Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.DynAnz.BackColor)
+
+                   ' an empty valuation date is named by the input check
+                   f.Stichtag.Value = Nothing
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith("Bitte das Bewertungsdatum eingeben.", f.TTs.Text)
                End Sub)
     End Sub
 

@@ -70,6 +70,11 @@ Public Class BewGZeitrenteTests
                    f.Berechnen.PerformButtonClick()
                    Assert.Equal("Gefragt ist das erste Zahlungsdatum ab/nach dem Bewertungsstichtag. Vorangegangene Zahlungstermine spielen keine Rolle.", f.TTs.Text)
                    Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.Datum1.BackColor)
+
+                   ' an empty valuation date is named by the input check
+                   f.Stichtag.Value = Nothing
+                   f.Berechnen.PerformButtonClick()
+                   Assert.StartsWith("Bitte das Bewertungsdatum eingeben.", f.TTs.Text)
                End Sub)
     End Sub
 
