@@ -372,7 +372,6 @@ Partial Public Class BewGLeibrente
     Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum2.LostFocus, Gebdatum1.LostFocus, Datum1.LostFocus, Höchstdatum.LostFocus
         Try
             tb = DirectCast(sender, TextBox)
-            If tb.Text = "" Then tb.Text = 0
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()
