@@ -398,6 +398,7 @@ Partial Public Class Lebensdauer
             merk = combo5.SelectedIndex
             StSt_resp.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
             StSt_resp.ShowDialog()
+            StSt_resp.Dispose()
             combo5_aufbauen()
             Cursor = Cursors.Default
         Catch ex As Exception

@@ -417,6 +417,7 @@ Partial Public Class Lebensversicherung
 
             neu.laden(fixcombo, CShort(combo5.SelectedIndex), CDate(Gebdatum1.Value))
             neu.ShowDialog()
+            neu.Dispose()
 
             combo5_aufbauen()
 

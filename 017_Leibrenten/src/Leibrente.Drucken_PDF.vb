@@ -409,6 +409,7 @@ Partial Public Class Leibrente
             merk = combo5.SelectedIndex
             st.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
             st.ShowDialog()
+            st.Dispose()
             combo5_aufbauen()
             Me.Cursor = Cursors.Default
         Catch ex As Exception

@@ -468,6 +468,7 @@ Partial Public Class Prämie_LV
 			merk = combo5.SelectedIndex
 			st.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
 			st.ShowDialog()
+			st.Dispose()
 
 			combo5_aufbauen()
 			Me.Cursor = Cursors.Default

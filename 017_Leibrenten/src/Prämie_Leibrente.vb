@@ -565,6 +565,7 @@ Partial Public Class Prämie_Leibrente
             merk = combo5.SelectedIndex
             st.laden(fixcombo, combo5.SelectedIndex, Gebdatum1.Value)
             st.ShowDialog()
+            st.Dispose()
             combo5_aufbauen()
             Me.Cursor = Cursors.Default
         Catch ex As Exception

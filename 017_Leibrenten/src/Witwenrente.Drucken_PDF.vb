@@ -411,6 +411,7 @@ Partial Public Class Witwenrente
 
             st.laden(fixcombo, CShort(combo5.SelectedIndex), CDate(Gebdatum1.Value))
             st.ShowDialog()
+            st.Dispose()
             combo5_aufbauen()
 
             Me.Cursor = Cursors.Default
