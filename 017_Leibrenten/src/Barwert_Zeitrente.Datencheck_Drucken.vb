@@ -148,13 +148,10 @@ Partial Public Class Barwert_Zeitrente
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Sends End and Backspace to the focused control. This removes the last character; it does not
-    ''' restore an earlier state.
-    ''' </summary>
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        System.Windows.Forms.SendKeys.Send("{end}")
-        System.Windows.Forms.SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     ''' <summary>

@@ -227,9 +227,9 @@ Partial Public Class BewGLeibrente
         End Try
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Undo is emulated by deleting the last character of the focused field.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Cut, copy and paste first select from Home to End, so they act on the whole current

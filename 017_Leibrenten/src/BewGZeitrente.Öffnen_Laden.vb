@@ -215,9 +215,9 @@ Partial Public Class BewGZeitrente
 #Region "Bearbeiten-Kopieren"
 
     Private Sub RückgängigToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Acts on the focused control: moves to the end and deletes the last character.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     Private Sub AusschneidenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AusschneidenToolStripMenuItem.Click

@@ -327,9 +327,9 @@ Partial Public Class Lebensdauer
         End Try
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Acts on the focused control: End then Backspace deletes its last character.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Home then Shift+End selects the whole line of the focused field before it is cut.

@@ -336,13 +336,10 @@ Partial Public Class Prämie_Todesfallversicherung
 
     End Sub
 
-    ''' <summary>
-    ''' Undo is emulated by moving to the end of the focused field and deleting one character. It
-    ''' only removes the last character.
-    ''' </summary>
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     ''' <summary>

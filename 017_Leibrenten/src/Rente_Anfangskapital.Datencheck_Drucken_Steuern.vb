@@ -160,9 +160,9 @@ Partial Public Class Rente_Anfangskapital
     End Sub
 
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Removes the last character of the focused control; it does not restore an earlier state.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
 

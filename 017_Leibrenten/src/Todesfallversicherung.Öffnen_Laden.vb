@@ -302,10 +302,9 @@ Partial Public Class Todesfallversicherung
     'Menu Bearbeiten
     ''
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' This removes the last character of the focused field, because SendKeys acts on whatever
-        ' control has focus.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Undoes the last edit of the focused field. Ctrl+Z is not sent, as it is this item's own
+        ' shortcut and would only call this handler again.
+        If TypeOf ActiveControl Is TextBoxBase Then CType(ActiveControl, TextBoxBase).Undo()
     End Sub
 
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AusschneidenToolStripMenuItem.Click
