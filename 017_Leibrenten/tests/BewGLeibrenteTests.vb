@@ -58,6 +58,11 @@ Public Class BewGLeibrenteTests
                    Ui.Answer = DialogResult.No   ' New: do not save again
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("", CStr(f.Namen.Value))
+                   Ui.Type(f.Namen, "Max Muster")
+                   Ui.Answer = DialogResult.Yes   ' New: save, but the Save As dialog is cancelled
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.Equal("Max Muster", CStr(f.Namen.Value))
+                   Ui.Reset()
                    Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Erika Muster", CStr(f.Namen.Value))
                    Assert.Equal(#1/1/1946#, CDate(f.Gebdatum1.Value))
