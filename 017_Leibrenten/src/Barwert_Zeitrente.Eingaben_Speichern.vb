@@ -191,7 +191,7 @@ Partial Public Class Barwert_Zeitrente
 
     ''' <summary>
     ''' Same prompt as on closing but with no Cancel: No only clears the flag, Yes clears it only
-    ''' after a successful save. The callers read the flag to decide whether to go on.
+    ''' after a successful save (not after a cancelled Save As). The callers read the flag to decide whether to go on.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -206,7 +206,8 @@ Partial Public Class Barwert_Zeitrente
 
                 ElseIf meldung = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then
+                    ' A cancelled Save As leaves Dateiname empty and datok set.
+                    If datok = False Or Dateiname = "" Then
                         Exit Sub
                     End If
                     datenänderung = False

@@ -179,7 +179,8 @@ Partial Public Class BewGZeitrente
 
     ''' <summary>
     ''' Asks before unsaved input is discarded. No drops the changes without saving. Yes saves, and
-    ''' only when the save left datok set is the flag cleared; the callers then go on.
+    ''' the flag is cleared only when the case has a file name, which a cancelled or failed Save As
+    ''' leaves empty; the callers go on only when the flag is cleared.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -194,7 +195,7 @@ Partial Public Class BewGZeitrente
                         Exit Sub
                     Case MsgBoxResult.Yes
                         speichern()
-                        If datok Then
+                        If Dateiname <> "" Then
                             datenänderung = False
                         Else
                             Exit Sub

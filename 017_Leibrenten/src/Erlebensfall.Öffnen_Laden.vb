@@ -333,7 +333,8 @@ Partial Public Class Erlebensfall
             If datenänderung = True Then
                 Dim Antwort As Object
                 ' On No the change flag is dropped and nothing is saved. On Yes the flag is cleared
-                ' only if speichern sets datok; if not, it returns with the flag still set.
+                ' only if the case has a file name; a cancelled or failed Save As leaves it empty
+                ' and returns with the flag still set.
                 Antwort = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." _
                   + Chr(13) + "Wir empfehlen Ihnen Ihre Eingaben zu speichern." + Chr(13) + Chr(13) _
                   + "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
@@ -343,7 +344,7 @@ Partial Public Class Erlebensfall
                 ElseIf Antwort = MsgBoxResult.Yes Then
                     speichern()
 
-                    If datok = False Then
+                    If Dateiname = "" Then
                         Exit Sub
                     End If
 

@@ -317,8 +317,9 @@ Partial Public Class Lebensdauer
                 If dichtig = MsgBoxResult.No Then datenänderung = False
                 If dichtig = MsgBoxResult.Yes Then
                     speichern()
-                    ' If the save did not succeed, the flag stays set and the form stays open.
-                    If datok = False Then Exit Sub
+                    ' A cancelled or failed Save As leaves Dateiname empty; then the flag stays set
+                    ' and the input stays.
+                    If Dateiname = "" Then Exit Sub
                     datenänderung = False
                 End If
             End If

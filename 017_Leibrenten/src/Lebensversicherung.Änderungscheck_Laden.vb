@@ -7,7 +7,7 @@ Partial Public Class Lebensversicherung
 
     ''' <summary>
     ''' Asks to save pending edits. "No" only clears the flag and leaves the form open. "Yes" saves
-    ''' and, if the save succeeds, closes the form.
+    ''' and clears the flag only if the save succeeded; the callers read the flag.
     ''' </summary>
     Private Sub Änderungscheck()
         Try
@@ -26,17 +26,13 @@ Partial Public Class Lebensversicherung
                 ElseIf msg = MsgBoxResult.Yes Then
 
                     speichern()
-                    ' speichern reports its outcome through datok. When false, the flag stays set
-                    ' and the form stays open, so the unsaved state is kept.
-                    If datok = False Then
+                    ' A cancelled or failed Save As leaves Dateiname empty. Then the flag stays set,
+                    ' so the unsaved state is kept.
+                    If Dateiname = "" Then
                         Exit Sub
                     End If
 
                     datenänderung = False
-
-                    ' Close runs only after a successful save, so callers may find the form
-                    ' closing once this returns.
-                    Close()
                 End If
             End If
         Catch ex As Exception
@@ -400,11 +396,11 @@ Partial Public Class Lebensversicherung
         End Try
     End Sub
     ''' <summary>
-    ''' leeren runs after Änderungscheck whatever the answer and whatever datok is. After a
-    ''' successful save, the form is already closing when it runs.
+    ''' leeren runs after Änderungscheck only when the flag is cleared (No or a good save).
     ''' </summary>
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         leeren()
     End Sub
 

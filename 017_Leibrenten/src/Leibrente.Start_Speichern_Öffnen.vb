@@ -248,7 +248,8 @@ Partial Public Class Leibrente
                     datenänderung = False
                 ElseIf result = vbYes Then
                     speichern()
-                    If datok = False Then
+                    ' A cancelled or failed Save As leaves Dateiname empty.
+                    If Dateiname = "" Then
                         Exit Sub
                     End If
                     datenänderung = False

@@ -371,8 +371,9 @@ Partial Public Class Prämie_Erlebensfall
 
                     speichern()
 
-                    ' The flag stays True and the form stays open when saving did not set datok.
-                    If datok = False Then
+                    ' The flag stays True and the input stays when a cancelled or failed Save As left
+                    ' Dateiname empty.
+                    If Dateiname = "" Then
                         Exit Sub
                     End If
 

@@ -242,9 +242,9 @@ Partial Public Class Prämie_LV
                     datenänderung = False
                 ElseIf antwort = vbYes Then
                     speichern()
-                    ' If the save does not report success through datok, datenänderung stays True
+                    ' If a cancelled or failed Save As left Dateiname empty, datenänderung stays True
                     ' and the question comes again next time; the callers then keep the inputs.
-                    If datok = False Then Exit Sub Else datenänderung = False
+                    If Dateiname = "" Then Exit Sub Else datenänderung = False
                 End If
             End If
 

@@ -459,7 +459,8 @@ Partial Public Class Prämie_Leibrente
                     datenänderung = False
                 ElseIf benutzer = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = True Then
+                    ' A cancelled or failed Save As leaves Dateiname empty and the flag set.
+                    If Dateiname <> "" Then
                         datenänderung = False
                     End If
                 End If

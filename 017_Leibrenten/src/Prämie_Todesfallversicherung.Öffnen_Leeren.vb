@@ -321,9 +321,9 @@ Partial Public Class Prämie_Todesfallversicherung
                     Exit Sub
                 ElseIf benutzer = MsgBoxResult.Yes Then
                     speichern()
-                    ' datok is read after speichern. When it is False, datenänderung stays True,
-                    ' so the next check asks again.
-                    If datok = False Then
+                    ' A cancelled or failed Save As leaves Dateiname empty. Then datenänderung stays
+                    ' True, so the next check asks again.
+                    If Dateiname = "" Then
                         Exit Sub
                     Else
                         datenänderung = False

@@ -138,7 +138,7 @@ Partial Public Class Rente_Anfangskapital
                     Exit Sub
                 ElseIf Antwort = vbYes Then
                     speichern()
-                    If datok = False Then
+                    If datok = False Or Dateiname = "" Then
                         Exit Sub
                     End If
                     datenänderung = False

@@ -116,7 +116,7 @@ Partial Public Class Rente_Entnahmedauer
                     Exit Sub
                 ElseIf result = MsgBoxResult.Yes Then
                     speichern()
-                    If datok = False Then
+                    If datok = False Or Dateiname = "" Then
                         Exit Sub
                     Else
                         datenänderung = False

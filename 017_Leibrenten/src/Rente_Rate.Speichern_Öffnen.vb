@@ -89,7 +89,7 @@ Partial Public Class Rente_Rate
                     datenänderung = False
                 ElseIf ant = vbYes Then
                     speichern()
-                    If datok = False Then
+                    If datok = False Or Dateiname = "" Then
                         Exit Sub
                     End If
                     datenänderung = False

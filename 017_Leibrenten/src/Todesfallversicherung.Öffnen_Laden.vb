@@ -283,14 +283,14 @@ Partial Public Class Todesfallversicherung
             ToolStrip1.Focus()
 
             If datenänderung Then
-                ' Yes saves first. The flag is then cleared only if the save set datok, and otherwise
-                ' nothing else happens here.
+                ' Yes saves first. The flag is then cleared only if the case has a file name (a
+                ' cancelled or failed Save As leaves it empty), and otherwise nothing else happens here.
                 Dim val As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & vbCr & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & vbCr & vbCr & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
                 If val = vbNo Then
                     datenänderung = False
                 ElseIf val = vbYes Then
                     speichern()
-                    If datok = False Then Exit Sub
+                    If Dateiname = "" Then Exit Sub
                     datenänderung = False
                 End If
             End If

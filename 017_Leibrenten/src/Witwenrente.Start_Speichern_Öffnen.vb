@@ -237,7 +237,8 @@ Partial Public Class Witwenrente
                     datenänderung = False
                 ElseIf result = vbYes Then
                     speichern()
-                    If datok = False Then
+                    ' A cancelled or failed Save As leaves Dateiname empty.
+                    If Dateiname = "" Then
                         Exit Sub
                     End If
                     datenänderung = False
