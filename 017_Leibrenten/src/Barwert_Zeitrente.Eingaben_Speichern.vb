@@ -174,9 +174,9 @@ Partial Public Class Barwert_Zeitrente
 
                 ElseIf meldung = MsgBoxResult.Yes Then
                     speichern()
-                    ' If saving did not succeed, closing is cancelled so the inputs stay on
-                    ' screen.
-                    If datok = False Then
+                    ' If saving did not succeed or the Save As was cancelled, closing is cancelled
+                    ' so the inputs stay on screen.
+                    If datok = False Or Dateiname = "" Then
                         e.Cancel = True
                         Exit Sub
                     End If

@@ -111,7 +111,7 @@ Partial Public Class Rente_Anfangskapital
                     Me.Close()
                 ElseIf Antwort = vbYes Then
                     speichern()
-                    If datok = False Then
+                    If datok = False Or Dateiname = "" Then
                         e.Cancel = True
                         Exit Sub
                     End If

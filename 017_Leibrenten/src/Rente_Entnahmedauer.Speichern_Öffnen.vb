@@ -85,9 +85,9 @@ Partial Public Class Rente_Entnahmedauer
                     Me.Close()
                 ElseIf result = MsgBoxResult.Yes Then
                     speichern()
-                    ' When the save did not succeed (datok false), closing is cancelled and the
-                    ' inputs stay on screen.
-                    If datok = False Then
+                    ' When the save did not succeed (datok false, or a cancelled Save As left no
+                    ' Dateiname), closing is cancelled and the inputs stay on screen.
+                    If datok = False Or Dateiname = "" Then
                         e.Cancel = True
                         Exit Sub
                     End If

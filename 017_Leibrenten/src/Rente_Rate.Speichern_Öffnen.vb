@@ -61,8 +61,9 @@ Partial Public Class Rente_Rate
                     Me.Close()
                 ElseIf ant = vbYes Then
                     speichern()
-                    ' If saving leaves datok False, closing is cancelled.
-                    If datok = False Then
+                    ' If saving leaves datok False or a cancelled Save As no Dateiname, closing is
+                    ' cancelled.
+                    If datok = False Or Dateiname = "" Then
                         e.Cancel = True
                         Exit Sub
                     End If
