@@ -136,6 +136,8 @@ Partial Public Class BewGLeibrente
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             Datum = CDate(Stichtag.Value)
 
@@ -218,15 +220,6 @@ Partial Public Class BewGLeibrente
                 Mindestdatum.BackColor = Color.Empty
             End If
 
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
-            End If
 
             ' With dynamisation on, the number of payments between adjustments must be non-zero.
             ' Because empty fields were set to 0 above, an empty field fails here too.

@@ -109,6 +109,8 @@ Partial Public Class Erlebensfall
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             Dim d1 As Date
             d1 = Stichtag.Value
@@ -191,15 +193,6 @@ Partial Public Class Erlebensfall
                 End If
             Else
                 Mindestdatum.BackColor = Color.Empty
-            End If
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
             End If
 
 

@@ -276,6 +276,8 @@ Partial Public Class Lebensdauer
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = System.Drawing.Color.Empty
             End If
             Dim ST As Date = Stichtag.Value
             Dim GebD2 As Date = Gebdatum1.Value
@@ -320,16 +322,6 @@ Partial Public Class Lebensdauer
                 Höchstdatum.BackColor = System.Drawing.Color.Empty
             End If
             '==========================================================================================================
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = System.Drawing.Color.FromArgb(255, 160, 122) 'LightSalmon()
-
-                TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122) 'LightSalmon()
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = System.Drawing.Color.Empty
-            End If
             '==========================================================================================================
 
             datok = True

@@ -110,6 +110,7 @@ Partial Public Class Lebensversicherung
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else : Stichtag.BackColor = Nothing
             End If
 
             Dim d As Date
@@ -195,14 +196,6 @@ Partial Public Class Lebensversicherung
             End If
 
 
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else : Stichtag.BackColor = Nothing
-            End If
 
             ' With dynamisation on, only a count of exactly 0 is rejected here.
             If Anzahl.Value = 0 And check4.Checked = True Then

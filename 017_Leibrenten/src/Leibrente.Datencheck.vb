@@ -137,6 +137,8 @@ Partial Public Class Leibrente
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             Dim Startdat As Date = Stichtag.Value
             Dim Geburtsdat As Date = Gebdatum1.Value
@@ -221,15 +223,6 @@ Partial Public Class Leibrente
                 Mindestdatum.BackColor = Color.Empty
             End If
 
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
-            End If
 
             ' With check4 ticked, the number of payments between adjustments must not be 0. The
             ' test is an equality test only.

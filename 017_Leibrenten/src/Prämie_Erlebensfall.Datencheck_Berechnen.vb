@@ -93,6 +93,8 @@ Partial Public Class Prämie_Erlebensfall
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             d1 = CDate(Stichtag.Value)
             d2 = CDate(Gebdatum1.Value)
@@ -171,15 +173,6 @@ Partial Public Class Prämie_Erlebensfall
             End If
 
 
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
-            End If
 
 
             ' Only an exact 0 is rejected, and only while check4 is set.

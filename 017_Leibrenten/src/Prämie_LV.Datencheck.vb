@@ -99,6 +99,8 @@ Partial Public Class Prämie_LV
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             Stich = Stichtag.Value
             gebd = Gebdatum1.Value
@@ -186,15 +188,6 @@ Partial Public Class Prämie_LV
                 Mindestdatum.BackColor = Color.Empty
             End If
 
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
-            End If
 
             ' A zero count is only an error when check4 is ticked. An emptied field was turned
             ' into 0 above, so it fails here too.

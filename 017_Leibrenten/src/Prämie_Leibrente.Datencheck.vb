@@ -124,6 +124,8 @@ Partial Public Class Prämie_Leibrente
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             dt0 = Stichtag.Value
             dt1 = Gebdatum1.Value
@@ -202,15 +204,6 @@ Partial Public Class Prämie_Leibrente
                 Mindestdatum.BackColor = Color.Empty
             End If
             'Check ob Stichtag ein datum ist
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
-            End If
 
             'Check ob Anzahl=0, wenn Dynamisierung gewählt (es muss sich nach Anzahl Zahlungen die Sparrate ändern)
             If Anzahl.Value = 0 And check4.Checked Then

@@ -89,6 +89,8 @@ Partial Public Class Prämie_Todesfallversicherung
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             Datum = Stichtag.Value
             Datum2 = Gebdatum1.Value
@@ -168,15 +170,6 @@ Partial Public Class Prämie_Todesfallversicherung
                 End If
             Else
                 Mindestdatum.BackColor = Color.Empty
-            End If
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
             End If
             ' This relies on the empty-to-zero step above. An empty count with adjustment ticked
             ' therefore fails here.

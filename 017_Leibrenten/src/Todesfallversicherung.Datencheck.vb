@@ -94,13 +94,6 @@ Partial Public Class Todesfallversicherung
                 End If
 
                 
-                If Not IsDate(Stichtag.Value) Then
-                    Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                    TTs.BackColor = Color.FromArgb(255, 160, 122)
-                    TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                    Stichtag.Focus()
-                    Exit Sub
-                End If
                 ' A birth date equal to the valuation date passes. Only a later one is rejected.
                 Dim DatumA, DatumB As Date
                 If Not IsDate(Stichtag.Value) Then
@@ -109,6 +102,8 @@ Partial Public Class Todesfallversicherung
                     TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                     Stichtag.Focus()
                     Exit Sub
+                Else
+                    Stichtag.BackColor = Color.Empty
                 End If
                 DatumA = CType(Stichtag.Value, Date)
                 DatumB = CType(Gebdatum1.Value, Date)
@@ -189,15 +184,6 @@ Partial Public Class Todesfallversicherung
                     Mindestdatum.BackColor = Color.Empty
                 End If
 
-                If Not IsDate(Stichtag.Value) Then
-                    Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                    TTs.BackColor = Color.FromArgb(255, 160, 122)
-                    TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
-                    Stichtag.Focus()
-                    Exit Sub
-                Else
-                    Stichtag.BackColor = Color.Empty
-                End If
 
                 ' With check4 set, Anzahl is the number of payments between adjustments, and a
                 ' value of 0 is rejected.

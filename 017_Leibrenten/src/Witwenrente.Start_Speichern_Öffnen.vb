@@ -543,6 +543,8 @@ Partial Public Class Witwenrente
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
+            Else
+                Stichtag.BackColor = Color.Empty
             End If
             Dim Startdat As Date = Stichtag.Value
             Dim Geburtsdat As Date = Gebdatum1.Value
@@ -622,15 +624,6 @@ Partial Public Class Witwenrente
                 Mindestdatum.BackColor = Color.Empty
             End If
 
-            If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.BackColor = Color.FromArgb(255, 160, 122)
-                TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert der Rentenzahlungen wird auf dieses Datum bezogen berechnet."
-                Stichtag.Focus()
-                Exit Sub
-            Else
-                Stichtag.BackColor = Color.Empty
-            End If
 
             If Anzahl.Value = 0 And check4.Checked Then
                 Anzahl.BackColor = Color.FromArgb(255, 160, 122)
