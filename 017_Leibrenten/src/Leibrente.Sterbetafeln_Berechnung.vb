@@ -28,9 +28,11 @@ Partial Public Class Leibrente
                 Next i
             Catch
             End Try
-            ' Restores the earlier selection. If merk is outside the new item range, the outer
-            ' Catch ends the method here and combo5b keeps its old items.
-            combo5.SelectedIndex = merk
+            ' Restores the earlier selection. If merk is outside the new item range, combo5 is
+            ' left without a selection and combo5b is still rebuilt below.
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk
+            End If
             'Comboboxb
             combo5b.Items.Clear()
             ' combo5b is an item-for-item copy of combo5, so an index picked in one list means the
