@@ -33,7 +33,7 @@ Partial Public Class Prämie_LV
                 End If
 
                 ' Each saved field sits in column 2 of a fixed row, so the row numbers below are
-                ' the file layout. Rows 8, 51, 63, 66 and 67 are not read here, but they keep
+                ' the file layout. Rows 8, 63, 66 and 67 are not read here, but they keep
                 ' their places. Moving or inserting a row shifts every later field.
                 EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)  'Datei öffnen
 
@@ -113,6 +113,7 @@ Partial Public Class Prämie_LV
 
 
                 check2b.Checked = CBool(EG.Item(50, 2))
+                check3b.Checked = CBool(EG.Item(51, 2))
 
 
                 MinJahre.Value = EG.Item(52, 2)
