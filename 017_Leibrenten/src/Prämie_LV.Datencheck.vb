@@ -201,8 +201,8 @@ Partial Public Class Prämie_LV
                 Anzahl.BackColor = Color.Empty
             End If
 
-            ' Needs both check2 and check7 ticked. With either unticked, a zero step count passes.
-            If check2.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
+            ' Needs both check4 and check7 ticked. With either unticked, a zero step count passes.
+            If check4.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
                 DynAnz.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
                 TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
