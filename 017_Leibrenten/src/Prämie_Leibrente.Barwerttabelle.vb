@@ -121,6 +121,7 @@ Partial Public Class Prämie_Leibrente
                         fgQ(datensatz, 19) = fgQ(datensatz - 1, 19) + fgQ(datensatz, 18)
                     Loop
                     Lfd = Lfd + 1
+                    If Lfd >= fgT.Rows.Count Then fgT.Rows.Count = Lfd + 1
                     fgT(Lfd, 1) = dt01
                     fgT(Lfd, 2) = fgQ(fgQ.Rows.Count - 1, 19)
                     If Lfd > 1 Then
