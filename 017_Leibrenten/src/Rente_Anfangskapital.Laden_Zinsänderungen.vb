@@ -117,6 +117,8 @@ Partial Public Class Rente_Anfangskapital
                 CR = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
                 CR.Style = fgzins.Styles("white")
                 sortiergrid(Me.fgzins, 1)
+                datenänderung = True
+                Ausblenden()
             End If
 
         Catch ex As Exception
@@ -135,6 +137,7 @@ Partial Public Class Rente_Anfangskapital
                 Else
                     e.Handled = True
                     e.KeyChar = Nothing
+                    Exit Sub
                 End If
             ElseIf e.Col = 2 Then
                 If e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or _
@@ -173,6 +176,8 @@ Partial Public Class Rente_Anfangskapital
                     End If
                 Else
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 End If
             End If
 
