@@ -288,9 +288,9 @@ Partial Public Class Rente_Anfangskapital
                 effzinsglobal(fg, Combo6.SelectedIndex, fgEff, effektivzins, existiert)
                 ' Five decimals: for example, 3.5 is shown as "3.50000 %".
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
-                ' The effective-rate view copies fgEff only when it is drawn, so it is redrawn
-                ' only if that view is active.
-                If Combo5.SelectedIndex = 3 Then
+                ' The effective-rate and summary views read the results only when drawn, so they
+                ' are redrawn only if one of them is active.
+                If Combo5.SelectedIndex = 3 Or Combo5.SelectedIndex = 4 Then
                     ergebnisdarstellung()
                 End If
             End If
