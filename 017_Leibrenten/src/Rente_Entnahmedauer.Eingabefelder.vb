@@ -48,7 +48,7 @@ Partial Public Class Rente_Entnahmedauer
 
             ' wertalt is the text saved on the last GotFocus, so this only detects a change
             ' correctly if this control is the one that got focus most recently.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If If(tb Is Notiz, wertalt <> tb.Text, CDbl(wertalt) <> CDbl(tb.Text)) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -101,7 +101,7 @@ Partial Public Class Rente_Entnahmedauer
 
     Private Sub TextBox_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ratdatum1.GotFocus, _
         Minsparrate.GotFocus, Maxsparrate.GotFocus, Zins.GotFocus, DynAnz.GotFocus, Delta.GotFocus, Delta2.GotFocus, Anzahl.GotFocus, Betrag.GotFocus, _
-        Anfdatum.GotFocus, Anfvermögen.GotFocus, Notiz.GotFocus
+        Anfdatum.GotFocus, Anfvermögen.GotFocus, Notiz.GotFocus, Endvermögen.GotFocus
 
         tb = sender
         ' wertalt and tb are single shared fields, so only the control that got focus last can be
