@@ -157,6 +157,7 @@ Partial Public Class Rente_Entnahmedauer
                 Else
                     e.Handled = True
                     e.KeyChar = ""
+                    Exit Sub
                 End If
             ElseIf e.Col = 2 Then
                 If e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or _
@@ -192,6 +193,8 @@ Partial Public Class Rente_Entnahmedauer
                     End If
                 Else
                     e.Handled = True
+                    e.KeyChar = ""
+                    Exit Sub
                 End If
 
             End If
@@ -215,23 +218,23 @@ Partial Public Class Rente_Entnahmedauer
     Private Sub fgzins_cellchanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgzins.CellChanged
         If e.Col = 1 Then
             Try
-                If Len(fgzins.Item(fgzins.Row, fgzins.Col)) > 0 Then
+                If Len(fgzins.Item(e.Row, e.Col)) > 0 Then
                     ' On success the cell is rewritten as CStr of the parsed date, so all dates
                     ' are stored in one format whatever form was typed.
-                    loctoParseExact = DateTime.ParseExact(fgzins.Item(fgzins.Row, fgzins.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
-                    fgzins.Item(fgzins.Row, fgzins.Col) = CStr(loctoParseExact)
+                    loctoParseExact = DateTime.ParseExact(fgzins.Item(e.Row, e.Col), zulässig, System.Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
+                    fgzins.Item(e.Row, e.Col) = CStr(loctoParseExact)
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
-                    Dim yyyA2 As CellRange = fgzins.GetCellRange(fgzins.Row, fgzins.Col, fgzins.Row, fgzins.Col)
+                    Dim yyyA2 As CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     yyyA2.Style = fgzins.Styles("white")
                 End If
             Catch
                 ' An unparsable date is wiped rather than kept, marked red, and reported in the
                 ' status bar.
-                fgzins.Item(fgzins.Row, e.Col) = ""
+                fgzins.Item(e.Row, e.Col) = ""
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                Dim yyyA2 As CellRange = fgzins.GetCellRange(fgzins.Row, e.Col, fgzins.Row, e.Col)
+                Dim yyyA2 As CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                 yyyA2.Style = fgzins.Styles("red")
             End Try
         End If
