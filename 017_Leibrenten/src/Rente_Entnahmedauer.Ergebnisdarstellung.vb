@@ -234,9 +234,9 @@ Partial Public Class Rente_Entnahmedauer
                 ' Shown with five decimals, e.g. 3.5 becomes "3.50000 %", with separators taken
                 ' from the current culture.
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
-                ' Only the effective-interest view copies fgEff, so the other views need no
-                ' refresh here.
-                If Combo5.SelectedIndex = 3 Then ergebnisdarstellung()
+                ' The effective-interest view copies fgEff and the summary view shows the rate and
+                ' method, so only these two views need a refresh here.
+                If Combo5.SelectedIndex = 3 OrElse Combo5.SelectedIndex = 4 Then ergebnisdarstellung()
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
