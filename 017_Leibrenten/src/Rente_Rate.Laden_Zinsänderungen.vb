@@ -164,7 +164,7 @@ Partial Public Class Rente_Rate
                         e.KeyChar <> CType("5", Char) And e.KeyChar <> CType("6", Char) And e.KeyChar <> CType("7", Char) And _
                         e.KeyChar <> CType("8", Char) And e.KeyChar <> CType("9", Char) And _
                         e.KeyChar <> CType(Chr(127), Char) And e.KeyChar <> CType(Chr(8), Char) Then
-                    e.Handled = True : e.KeyChar = ""
+                    e.Handled = True : e.KeyChar = "" : Exit Sub
                 End If
             ElseIf e.Col = 2 Then
                 'Prüfen ob gültige Ziffer
@@ -175,7 +175,7 @@ Partial Public Class Rente_Rate
                          e.KeyChar <> CType(Chr(127), Char) And e.KeyChar <> CType(Chr(8), Char) Then
                     ' Reached for any key other than a digit, ',', Delete (127) or Backspace (8)
                     ' in the rate column.
-                    e.Handled = True
+                    e.Handled = True : e.KeyChar = "" : Exit Sub
                     'Prüfen ob Datum der Zeile vorhanden
                 ElseIf Len(fgzins.Item(e.Row, 1)) = 0 Then
                     e.Handled = True : e.KeyChar = ""
@@ -222,24 +222,24 @@ Partial Public Class Rente_Rate
     Private Sub fgzins_cellchanged(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgzins.CellChanged
         If e.Col = 1 Then
             Try
-                If Len(fgzins.Item(fgzins.Row, fgzins.Col)) > 0 Then
+                If Len(fgzins.Item(e.Row, e.Col)) > 0 Then
                     ' A date is accepted only in one of the formats in zulässig under the current
                     ' culture. On success it is written back through CStr, so every date cell ends
                     ' up in the same form.
-                    loctoParseExact = Date.ParseExact(CStr(fgzins.Item(fgzins.Row, fgzins.Col)), zulässig, CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None)
-                    fgzins.Item(fgzins.Row, fgzins.Col) = CStr(loctoParseExact)
+                    loctoParseExact = Date.ParseExact(CStr(fgzins.Item(e.Row, e.Col)), zulässig, CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None)
+                    fgzins.Item(e.Row, e.Col) = CStr(loctoParseExact)
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
-                    Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(fgzins.Row, fgzins.Col, fgzins.Row, fgzins.Col)
+                    Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     ziffer.Style = fgzins.Styles("white")
                 End If
             Catch
                 ' A failed parse empties the cell, gives it the "red" style and reports it in the
                 ' status bar. A later valid entry resets the cell to "white".
-                fgzins.Item(fgzins.Row, e.Col) = ""
+                fgzins.Item(e.Row, e.Col) = ""
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(fgzins.Row, e.Col, fgzins.Row, e.Col)
+                Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                 ziffer.Style = fgzins.Styles("red")
             End Try
         End If
