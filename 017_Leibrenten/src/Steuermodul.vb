@@ -167,7 +167,7 @@ Module Steuermodul
         ' For row 1, j is not reset here.
         If i <> 1 Then j = i - 1
 
-        fg(i, 24) = fg(j, 24) + fg(i, 3)
+        If i = 1 Then fg(i, 24) = fg(i, 3) Else fg(i, 24) = fg(j, 24) + fg(i, 3)
         runden(fg(i, 24), 2)
 
     End Sub
@@ -332,6 +332,7 @@ Module Steuermodul
     Sub Übernahmezinsdaten_St(ByRef fg As Object, ByVal x As Object)
         ' Rates and limits are copied down from the previous row. Because of this, they only need
         ' to be entered where they change.
+        If i = 1 Then Exit Sub
         j = i - 1
         fg(i, 9) = fg(j, 9)
         fg(i, 10) = fg(j, 10)
@@ -387,7 +388,7 @@ Module Steuermodul
     Sub kumulierteZinsenrechnen_St(ByRef fg As Object, ByVal x As Object)
         If i <> 1 Then j = i - 1
         ' This is the running interest total since the last credit posting.
-        fg(i, 19) = fg(j, 19) + fg(i, 18)
+        If i = 1 Then fg(i, 19) = fg(i, 18) Else fg(i, 19) = fg(j, 19) + fg(i, 18)
     End Sub
     Sub zinsgutschrift_St(ByRef fg As Object, ByVal x As Object, ByVal Steu As Object, ByVal fgV As Object)
         If i <> 1 Then j = i - 1
