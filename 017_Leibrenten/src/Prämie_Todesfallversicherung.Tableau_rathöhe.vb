@@ -55,7 +55,7 @@ Partial Public Class Prämie_Todesfallversicherung
 					.Margins.Bottom = 180
 					.Landscape = True
 				End With
-				.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+				.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 			End With
 
 		Catch ex As Exception
@@ -203,7 +203,7 @@ Module rathöhe
 			u = ((1 + Zins) ^ T1) - 1
 			g = ((1 + Zins) ^ T1) * Zins
 
-			lr = u / g
+			If g = 0 Then lr = T1 Else lr = u / g
 
 			Restp = Summe1 * lr + Kap
 
@@ -244,6 +244,7 @@ Module rathöhe
 			' The step size comes from the first deviation only and is halved on every later pass,
 			' so the loop always ends. Bx is still 0 here when t2 is 0.
 			If g2 <> 1 Then
+				If (((T1) * n) + Bx) = 0 Then Exit Sub
 				g3 = Rest / ((((T1) * n) + Bx))
 				g2 = 1
 			Else
