@@ -182,6 +182,7 @@ Public Class Form1
         ' until the dialog closes.
         frm.anzeigen(fg)
         frm.ShowDialog()
+        frm.Dispose()
         Cursor = Cursors.Default
     End Sub
 
