@@ -203,7 +203,7 @@ Partial Public Class Form1
                 Do
                     i = i + 1
                     If fgK(i, 3) = Nothing Then hi1 = 0 Else hi1 = fgK(i, 3)
-                    Kostenfaktor = Kostenfaktor * (1 + (hi1 / 100))
+                    Kostenfaktor = Kostenfaktor * (1 + (hi1 / 100)) ^ Min(1, FristJahr / 360)
                     FristJahr = FristJahr - 360
                     ' After i whole years, FristJahr holds the leftover days, and the following
                     ' row's rate is raised to that fraction. Subtracting 360 again makes FristJahr
