@@ -255,7 +255,7 @@ Partial Public Class Form1
                 b1.Style = fg1.Styles("Inti_green")
 
                 b1 = fg5.GetCellRange(13, 4, 13, 4)
-                b1.Style = fg1.Styles("green")
+                b1.Style = fg1.Styles("Inti_green")
 
                 b1 = fg5.GetCellRange(13, 5, 13, 5)
                 b1.Style = fg1.Styles("Inti_green")
@@ -929,7 +929,7 @@ Partial Public Class Form1
                 .Item(2, 5) = "Messbetrag €"
 
                 .Item(4, 1) = "97"
-                .Item(4, 2) = "Halbreingewinn nach Zeile 94"
+                .Item(4, 2) = "Halbreingewinn nach Zeile 93"
 
                 .Item(5, 1) = "98"
                 .Item(5, 2) = "Betrag aus Zeile 85"
