@@ -76,14 +76,18 @@ Partial Public Class Form1
             fg6(8, 4) = fg6(6, 4) - fg6(7, 4)
             fg6(10, 4) = fg6(8, 4) - fg6(9, 4)
             fg6(12, 4) = fg6(10, 4) - fg6(11, 4)
-            ' Revenue of zero skips the percentages, so the percentage cells keep their previous
-            ' values.
+            ' Revenue of zero skips the division and sets the percentage cells to zero.
             If fg6(4, 4) <> 0 Then
                 ' Share of revenue in percent, e.g. 50000 of 200000 gives 25.
                 fg6(6, 5) = 100 * (fg6(6, 4) / fg6(4, 4))
                 fg6(8, 5) = 100 * (fg6(8, 4) / fg6(4, 4))
                 fg6(10, 5) = 100 * (fg6(10, 4) / fg6(4, 4))
                 fg6(12, 5) = 100 * (fg6(12, 4) / fg6(4, 4))
+            Else
+                fg6(6, 5) = 0
+                fg6(8, 5) = 0
+                fg6(10, 5) = 0
+                fg6(12, 5) = 0
             End If
             Richtsatz_suchen()
         Catch ex As Exception
