@@ -128,6 +128,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
+            abbruch = True
         End Try
 
 
@@ -166,6 +167,7 @@ Partial Public Class Form1
                 fg7.SaveGrid(Dateiname7, FileFormatEnum.TextComma, FileFlags.AsDisplayed, Encoding.Default)
 
                 datenänderung = False
+                abbruch = False
 
 
             Else
@@ -177,6 +179,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
+            abbruch = True
         End Try
 
     End Sub
@@ -203,6 +206,14 @@ Partial Public Class Form1
                     TTs.BackColor = System.Drawing.Color.Empty
                 End If
 
+                For Each präfix As String In New String() {"\fg1_", "\fg2_", "\fg3_", "\fg4_", "\fg4b_", "\fg5_", "\fg6_", "\fg7_"}
+                    If Not System.IO.File.Exists(System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & präfix & System.IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)) Then
+                        TTs.Text = "Zugehörige Datei fehlt: " & System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & präfix & System.IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
+                        TTs.BackColor = Color.FromArgb(255, 160, 122)
+                        Exit Sub
+                    End If
+                Next
+
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
                 dateiname = OpenFileDialog1.FileName
 
@@ -223,6 +234,7 @@ Partial Public Class Form1
                     combo3_nothing = True
                     Combo3.Text = "" 'Combo Gewerbeart
                 End Try
+                combo3_nothing = False
 
                 check1.Checked = EG(5, 2) ' Wechselperiode ja/nein
                 Combo4.SelectedIndex = CByte(EG(6, 2)) ' Kreiskirchensteuer ja/nein
@@ -243,8 +255,8 @@ Partial Public Class Form1
                 dateiname6 = directory & "\fg6_" & fileName
                 Dateiname7 = directory & "\fg7_" & fileName
 
-                ' All eight companion files must exist. The first missing one throws, and the
-                ' outer catch skips the remaining grids, the version check and the class check.
+                ' All eight companion files are checked for existence before loading. A load error
+                ' throws, and the outer catch skips the remaining grids, the version check and the class check.
                 fg1.LoadGrid(dateiname1, FileFormatEnum.TextComma, FileFlags.AsDisplayed, Encoding.Default)
                 fg2.LoadGrid(dateiname2, FileFormatEnum.TextComma, FileFlags.AsDisplayed, Encoding.Default)
                 fg3.LoadGrid(dateiname3, FileFormatEnum.TextComma, FileFlags.AsDisplayed, Encoding.Default)
@@ -297,8 +309,8 @@ Partial Public Class Form1
             datenänderung = False
             dateiname = ""
             Combo1.SelectedIndex = 0
-            ' Setting index 4 fires the Combo3 handler, which also sets Combo2. If combo3_nothing
-            ' is still True from an earlier open, Combo2 is left unchanged.
+            ' Setting index 4 fires the Combo3 handler, which also sets Combo2. combo3_nothing
+            ' is reset after each open, so Combo2 is updated here too.
             Combo3.SelectedIndex = 4
             Combo4.SelectedIndex = 0
             check1.Checked = True
