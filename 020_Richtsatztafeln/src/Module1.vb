@@ -368,8 +368,9 @@ LError:
             fg(i + startzeile, 5) = Kennung
             fg(i + startzeile, 7) = Beschreibung
             fg(i + startzeile, 8) = Beschreibung          'kompletter Text inclusive Klammern
-            ' With a = 1 and Stufen = 1 only the start row is written, even when Enddatum is set.
-            If a = 1 And (Stufen = 1 Or Stufen = 0) Or a = 0 And Len(Enddatum) < 5 Then
+            ' With a = 1 and Stufen = 1 only the start row is written, even when Enddatum is set;
+            ' with no change interval (a = 99999999) and no Enddatum, too.
+            If a = 1 And (Stufen = 1 Or Stufen = 0) Or a = 99999999 And Len(Enddatum) < 5 Then
                 fg.Rows.Count = i + startzeile + 1
                 Exit Sub
             End If
