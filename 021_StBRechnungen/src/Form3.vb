@@ -32,13 +32,16 @@ Public Class form3
                 Me.Text = "Steuerberatergebührenrechner" & Programmname & "     " & dateiname
                 TTS.Text = dateiname
                 Call speicherkern()
-                ' abbruch records whether the Save-As dialog was cancelled. FormClosing and the
+                ' abbruch records whether the save was cancelled or failed. FormClosing and the
                 ' exit menu read it to stop closing.
                 abbruch = False
             Else
                 abbruch = True
             End If
-        Catch
+        Catch ex As Exception
+            FileClose(1)
+            abbruch = True
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
     Private Sub speichern()
@@ -47,14 +50,17 @@ Public Class form3
             If dateiname <> "" Then
                 SaveFileDialog1.FileName = dateiname
                 Call speicherkern()
+                abbruch = False
             Else
                 SaveFileDialog1.FileName = ""
                 Call speichernunter()
             End If
-        Catch
+        Catch ex As Exception
             ' File number 1 is also used by öffnen. It is closed on every path here so that a
             ' failed write does not leave it open for the next open or save.
             FileClose(1)
+            abbruch = True
+            MsgBox("Fehler: " & ex.Message)
         End Try
         FileClose(1)
     End Sub
@@ -114,6 +120,10 @@ Public Class form3
                     fgRe(i, j) = ""
                 Next
             Next
+            fgRe(25, 9) = "Entgelte für Post u. Telekommunikation § 16"
+            fgRe(26, 9) = "Nettorechnungsbetrag"
+            fgRe(27, 9) = "Umsatzsteuer 19%"
+            fgRe(28, 9) = "Gesamtbetrag"
             i = fgRe.Rows.Count
             B1.Value = 0
             B2.Value = 0
@@ -175,7 +185,7 @@ Public Class form3
             End
         ElseIf MSG = MsgBoxResult.Yes Then
             speichern()
-            ' The close is cancelled when the Save-As dialog was cancelled.
+            ' The close is cancelled when the save was cancelled or failed.
             If abbruch = True Then
                 e.Cancel = True
             End If
@@ -394,6 +404,7 @@ Public Class form3
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete And fgRe.Focused Then
             poslöschen()
+            rechnungsbetrag()
         End If
     End Sub
     Private Sub fgRe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgRe.DoubleClick
@@ -568,7 +579,7 @@ Public Class form3
             Exit Sub
         Else
             ' Callers handle the totals. The delete button recalculates them after this method,
-            ' while the Delete key path calls only this method.
+            ' and the Delete key path does the same.
             For i = 1 To fgRe.Cols.Count - 1
                 fgRe(indi, i) = ""
             Next
