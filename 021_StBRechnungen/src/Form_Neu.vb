@@ -57,7 +57,7 @@ Public Class form_Neu
             "und ist abhängig von der erbrachten Dienstleistung (Gebührentatbestand)." & Chr(13) & _
             "Der Hebesatz ist ein Bruch bestehend aus 'Zähler' und 'Nenner'.")
             ToolTip1.SetToolTip(GroupBox3, "Die errechnete Gebühr unter Zugrundelegung von Tabelle, Gegenstandswert und Hebesatz.")
-            ToolTip1.SetToolTip(Button2, "Der Gegenstandswert wird übertragen in das Register 'Gebühren'.")
+            ToolTip1.SetToolTip(Button1, "Der Gegenstandswert wird übertragen in das Register 'Gebühren'.")
             ToolTip1.SetToolTip(Button2, "Die Daten werden in die Rechnung übernommen. Es erfolgt ein Rücksprung in das Hauptmenü.")
             ToolTip1.SetToolTip(Button3, "Die Daten werden nicht in die Rechnung übernommen. Es erfolgt ein Rücksprung in das Hauptmenü.")
             ToolTip1.SetToolTip(Combo4, "Ja: Für diesen Gebührentatbestand wird die zulässige Gebühr nach § 16 " & Chr(13) & "für Porto und Telekommunikation automatisch errechnet und in die Gesamtrechnung übernommen.")
@@ -307,7 +307,7 @@ Public Class form_Neu
                     If Gegw <= Val(fg.Item(i, 1)) Then
                         Zwert = Val(fg.Item(i, 1))
                         fg.Select(i, 0, i, 2)
-                        Exit Sub
+                        Exit For
                     Else
                         fg.Select(rowA, 0, rowA, 2)
                     End If
