@@ -589,7 +589,7 @@ Partial Class Form1
         Me.Vorst_Gesamt.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Vorst_Gesamt.FormatType = C1.Win.C1Input.FormatTypeEnum.Currency
         Me.Vorst_Gesamt.Location = New System.Drawing.Point(280, 74)
-        Me.Vorst_Gesamt.MaxLength = 5
+        Me.Vorst_Gesamt.MaxLength = 0
         Me.Vorst_Gesamt.Name = "Vorst_Gesamt"
         Me.Vorst_Gesamt.Size = New System.Drawing.Size(85, 21)
         Me.Vorst_Gesamt.TabIndex = 4
