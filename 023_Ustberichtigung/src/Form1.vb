@@ -340,7 +340,7 @@ Public Class Form1
         Me.KeyPreview = False
     End Sub
     Private Sub QE_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles QE.LostFocus
-        Me.KeyPreview = False
+        Me.KeyPreview = True
     End Sub
 
 
@@ -479,6 +479,7 @@ Public Class Form1
             ' The cursor is restored both after the dialog and in the error path.
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            öffnenstart = False
             Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
@@ -508,7 +509,7 @@ Public Class Form1
             If CDate(Anschaff.Value) < CDate("01.01.2002") Then
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Datum der Anschaffung des Wirtschaftsgutes muss nach dem 31.12.2001 liegen."
-                AD.Focus() : datenok = False : Exit Sub
+                Anschaff.Focus() : datenok = False : Exit Sub
             End If
             If Vorst_Gesamt.Text = "" Then
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
@@ -678,7 +679,7 @@ Public Class Form1
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
-    Private tb As TextBox
+    Private tb As TextBoxBase
     Private tk As ComboBox
     Dim wertalt, comboindexalt, checkindexalt As Object
     ''' <summary>
@@ -710,10 +711,10 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' wertalt can be shared by all three fields because only one of them has focus at a time.
+    ''' wertalt can be shared by all these fields because only one of them has focus at a time.
     ''' </summary>
-    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Vorst_abgezogen.GotFocus, Vorst_Gesamt.GotFocus, ND.GotFocus
-        tb = CType(sender, TextBox)
+    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Vorst_abgezogen.GotFocus, Vorst_Gesamt.GotFocus, ND.GotFocus, AD.GotFocus, Anschaff.GotFocus, QE.GotFocus
+        tb = CType(sender, TextBoxBase)
         wertalt = tb.Text
     End Sub
 
@@ -722,9 +723,9 @@ Public Class Form1
     ''' Leave and LostFocus both run for the same change; they compare against the same wertalt, so
     ''' both set the same flag.
     ''' </summary>
-    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles AD.Leave
+    Private Sub TextBox_Leave_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles AD.Leave, Anschaff.Leave, QE.Leave
         Try
-            tb = CType(sender, TextBox)
+            tb = CType(sender, TextBoxBase)
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Call ausblenden()
@@ -794,10 +795,12 @@ Public Class Form1
                 Me.Cursor = Cursors.WaitCursor
                 form.Erganzeigen(fgL, fg)
                 form.ShowDialog()
+                form.Dispose()
                 Me.Cursor = Cursors.Default
             End If
-        Catch
+        Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
 
     End Sub
