@@ -149,7 +149,7 @@ Module Module3
             fgL.Item(1, 5) = aktValue
             fgL.Item(1, 6) = 1
             fgL.Item(1, 7) = aktValue
-            fgL.Item(1, 8) = VorstGrossprozent - aktValue
+            fgL.Item(1, 8) = aktValue - VorstGrossprozent
 
             ' Monthly correction is the share difference applied to the total input tax spread
             ' over the period. Example: 12000 at 50 % against 80 % deducted over 60 months gives
@@ -161,7 +161,7 @@ Module Module3
             fgL.Item(1, 9) = aktValue1
             fgL.Item(1, 10) = aktValue1
 
-            If CDate(fgL.Item(1, 2)) = endedat Then
+            If CDate(fgL.Item(1, 2)) = endedat Or Month(fgL.Item(1, 1)) = 12 Then
 
                 If Abs(CDbl(fgL.Item(1, 8))) < 10 And Abs(CDbl(fgL.Item(1, 10))) <= grenze1 Then
                     fgL.Item(1, 11) = 0
@@ -256,7 +256,11 @@ Module Module3
                         runden(fgL.Item(k, 9), 2)
                         fgL.Item(k, 10) = fgL.Item(k, 9)
                         runden(fgL.Item(k, 10), 2)
-                        fgL.Item(k, 11) = 0
+                        If CDate(fgL.Item(k, 2)) = endedat And (Abs(fgL.Item(k, 8)) >= 10 Or Abs(fgL.Item(k, 10)) >= grenze1) Then
+                            fgL.Item(k, 11) = fgL.Item(k, 10)
+                        Else
+                            fgL.Item(k, 11) = 0
+                        End If
 
                     End If
 
@@ -294,7 +298,7 @@ Module Module3
                     fgL.Item(j, 12) = 1
 
                 ElseIf UstVA = 1 Then
-                    If Month(fgL.Item(j, 1)) = 3 Then
+                    If Month(fgL.Item(j, 1)) Mod 3 = 0 Then
                         fgL.Item(j, 12) = 1
                     End If
 
@@ -446,7 +450,7 @@ Module Module3
                                     akt_abst_kum = 0
 
                                     'hier wird der Konsolidierungseffekt des bereits gemeldeten Betrages aufgerechnet
-                                    For akt_zeile_grid = j - 1 To 1 + j - pruef_Wert Step -1
+                                    For akt_zeile_grid = j - 1 To Max(1, 1 + j - pruef_Wert) Step -1
                                         akt_abst_kum = akt_abst_kum + fgL.Item(akt_zeile_grid, 15)
                                     Next
                                 End If
@@ -497,7 +501,8 @@ Module Module3
 
         Catch ex As Exception
 
-            ' Errors are only shown, and ergebnis_existiert keeps its previous value.
+            ' Errors are shown, and ergebnis_existiert is cleared.
+            ergebnis_existiert = False
             MsgBox("Fehler: " & ex.Message)
 
         End Try
