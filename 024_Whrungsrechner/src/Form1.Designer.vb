@@ -421,7 +421,7 @@ Partial Class Form1
         '
         Me.BearbeitenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.RückgängigToolStripMenuItem, Me.ToolStripSeparator3, Me.AusschneidenToolStripMenuItem, Me.KopierenToolStripMenuItem, Me.EinfügenToolStripMenuItem})
         Me.BearbeitenToolStripMenuItem.Name = "BearbeitenToolStripMenuItem"
-        Me.BearbeitenToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
+        Me.BearbeitenToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.BearbeitenToolStripMenuItem.Size = New System.Drawing.Size(71, 20)
         Me.BearbeitenToolStripMenuItem.Text = "Bearbeiten"
         '
