@@ -110,6 +110,7 @@ Public Class Form1
                 m_Zip.Open(Zielpfad)
             Catch
                 MessageBox.Show("Invalid ZIP file, please try again.", "C1Zip")
+                Exit Sub
             End Try
             m_Zip.Entries.Extract("eurofxref-hist.csv")
             ' Opens the extracted CSV with the program Windows associates with .csv files.
@@ -174,7 +175,7 @@ Public Class Form1
             End If
         Catch ex As Exception
 
-            Throw New System.Exception(ex.Message.ToString)
+            MessageBox.Show(ex.Message.ToString, "Info")
         End Try
 
         Me.Cursor = Cursors.Default
@@ -230,7 +231,7 @@ Public Class Form1
             Dim dat As Date = CDate(Me.WDAt.Text)
             ' Steps back one day at a time, at most 10 tries, to reach the nearest earlier day
             ' that has rates. If none of the 10 days is found, sw1 stays -1, the IndexOf below
-            ' throws, and the caught error leaves Wechselkurs unchanged.
+            ' throws, and the caught error sets Wechselkurs to 0.
             Do
                 i = i + 1
                 ' Builds the search key as yyyy-MM-dd with zero-padded month and day, e.g. month 3
@@ -262,7 +263,7 @@ Public Class Form1
                 Me.TTs.BackColor = Color.Yellow
                 Me.TTs.Text = "Für den Tag liegen keine Kurse vor. Daher wurden die Kurse vom " & dat & " herangezogen"
 
-            Else
+            ElseIf Me.TTs.BackColor <> Color.Yellow Then
                 Me.TTs.BackColor = Color.Empty
                 Me.TTs.Text = ""
 
@@ -295,6 +296,7 @@ Public Class Form1
             Wechselkurs = CDbl(rs)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
+            Wechselkurs = 0
 
         End Try
     End Sub
@@ -373,6 +375,7 @@ Public Class Form1
             Loop
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
+            Wechselkurs = 0
 
         End Try
     End Sub
@@ -460,6 +463,11 @@ Public Class Form1
 
             Else
                 Monatskurs_finden(wkurz, Kurs_2)
+            End If
+            If Kurs_1 = 0 Or Kurs_2 = 0 Then
+                ausblenden()
+                Me.Cursor = Cursors.Default
+                Exit Sub
             End If
             Me.fg(2, 1) = 1
             Me.fg(2, 2) = Me.combo1.Text
