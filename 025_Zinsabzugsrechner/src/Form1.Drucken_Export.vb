@@ -80,6 +80,7 @@ Partial Public Class Form1
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -108,6 +109,7 @@ Partial Public Class Form1
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -318,7 +320,9 @@ Partial Public Class Form1
                 t_doc.Save(1)
                 Cursor = Cursors.Default
             End If
-        Catch
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
 
     End Sub
@@ -377,7 +381,9 @@ Partial Public Class Form1
 
 
             Cursor = Cursors.Default
-        Catch
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
@@ -408,6 +414,7 @@ Partial Public Class Form1
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
