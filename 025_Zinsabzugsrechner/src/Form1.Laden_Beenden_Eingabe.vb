@@ -215,16 +215,27 @@ Partial Public Class Form1
     End Sub
     Public Sub fg1_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fg1.KeyDown
         Try
-            ' Delete empties the current cell only when the column is past 10.
-            If e.KeyCode = Keys.Delete And fg1.Col > 10 Then
+            ' Delete empties the current cell only where fg1_KeyPressEdit lets a user type.
+            If e.KeyCode = Keys.Delete And fg1.Col > 10 And Not Gesperrt(fg1.Row, fg1.Col) Then
 
                 fg1(fg1.Row, fg1.Col) = Nothing
+                If öffnenstart = False Then
+                    datenänderung = True
+                End If
 
             End If
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)
         End Try
     End Sub
+    Private Function Gesperrt(ByVal zeile As Integer, ByVal spalte As Integer) As Boolean
+        Return spalte / 2 = Int(spalte / 2) Or spalte < 11 Or zeile < 10 Or zeile = 13 Or zeile = 14 _
+        Or zeile = 18 Or zeile = 19 Or zeile = 22 Or zeile = 23 Or zeile = 26 _
+        Or zeile = 27 Or (zeile >= 30 And zeile <= 33) Or (zeile = 34 And Combo3.SelectedIndex = 0) _
+        Or (zeile = 34 And combo2_Aktuell = 0) Or zeile = 35 Or (zeile = 36 And Combo3.SelectedIndex = 0) _
+        Or zeile = 37 Or (zeile = 38 And Combo3.SelectedIndex = 0) Or (zeile = 38 And combo2_Aktuell = 0) _
+        Or (zeile >= 39 And zeile <= 45) Or zeile = 48 Or zeile > 50 And zeile <> 65 And zeile <> 66
+    End Function
     Public Sub fg1_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg1.KeyPressEdit
         Dim gerade As Boolean
         Try
@@ -269,6 +280,8 @@ Partial Public Class Form1
             And e.KeyChar <> Chr(127) And e.KeyChar <> Chr(8) Then
 
                 e.Handled = True
+                e.KeyChar = Chr(Nothing)
+                Exit Sub
 
             ElseIf e.KeyChar = ","c Then
                 ' A comma is refused as the first character and when inhalt already holds one,
