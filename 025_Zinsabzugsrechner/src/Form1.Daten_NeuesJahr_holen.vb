@@ -298,12 +298,13 @@ Partial Public Class Form1
             '================================
             If EG(1 + k, 3) = Nothing Then EG(1 + k, 3) = "0"
             '================================
-            If EG(1 + k, 3) = "0" Then
+            If EG(1 + k, 3) = "0" AndAlso k >= 30 Then
 
                 'Di.St.StartWert
                 '   =================
                 fg1(38, 11) = EG(23 + k - 30, 1)
-                ' This branch runs only when column 3 of the block's first row is "0". Nothing was
+                ' This branch runs only when column 3 of the block's first row is "0" and a preceding
+                ' block exists (k >= 30). Nothing was
                 ' turned into "0" just before, and that "0" is also written back into EG. The
                 ' branch reads rows 23 to 25 of the preceding 30-row block, not the current one.
                 ' With k = 90 those are EG rows 83 to 85. It overwrites fg1 rows 38, 36 and 34,
