@@ -33,6 +33,7 @@ Partial Public Class Form1
                 Daten_AltesJahr_übergeben()
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, Encoding.Default)
+                datenänderung = False
 
             Else
                 SaveFileDialog1.FileName = ""
@@ -92,6 +93,8 @@ Partial Public Class Form1
 
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)
+        Finally
+            öffnenstart = False
         End Try
 
     End Sub
@@ -167,13 +170,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub verdeckte_Daten()
-        For k = 11 To fg1.Cols.Count - 1
+        For k = 11 To fg1.Cols.Count - 1 Step 2
             If fg1(11, k) <> Nothing Or fg1(12, k) <> Nothing Or fg1(16, k) <> Nothing Or fg1(17, k) <> Nothing Or fg1(21, k) <> Nothing Or fg1(25, k) <> Nothing Or fg1(29, k) <> Nothing Or fg1(47, k) <> Nothing Or fg1(50, k) <> Nothing Then
                 reply = MsgBox("Sie haben als Anzahl Gesellschafter = 1 gewählt, aber teilweise für Sonderbilanzen Daten eingegeben." + vbCr + "Um eine Berechnung durchführen zu können, werden diese Daten für das Jahr " + Combo2.Text & " gelöscht.", vbOKCancel, "Sonderbilanzwerte löschen")
                 If reply = vbCancel Then
                     ' Setting SelectedIndex raises this handler again, this time with the old
                     ' value.
                     combo1.SelectedIndex = combo1_Alt
+                    Exit For
                 ElseIf reply = vbOK Then
                     For j = 11 To fg1.Cols.Count - 1 Step 2
                         fg1(11, j) = Nothing : fg1(12, j) = Nothing : fg1(16, j) = Nothing
