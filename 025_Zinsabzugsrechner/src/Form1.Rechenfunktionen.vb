@@ -190,8 +190,8 @@ Partial Public Class Form1
             fg1(72, 10) = fg1(70, 10) - fg1(71, 10)
             fg1(73, 10) = fg1(54, 10)                  ' Geringe Schuldzinsen
             fg1(74, 10) = fg1(72, 10) - fg1(73, 10)    ' Ungedeckte Schulden
-            ' This branch applies the percentage to row 72. The other branch applies it to row 69
-            ' minus row 71 and also sets row 80.
+            ' This branch applies the percentage to row 72 and clears row 80. The other branch
+            ' applies it to row 69 minus row 71 and puts half of row 79 into row 80.
             If combo2_Aktuell >= 9 Then
                 If fg1(72, 10) <> 0 Then
                     ' Avoids division by zero. Row 74 at 150000 over row 72 at 200000 gives 75.
@@ -206,6 +206,7 @@ Partial Public Class Form1
                 fg1(78, 10) = hi1 * fg1(72, 10) / 100
                 If fg1(78, 10) < 0 Then fg1(78, 10) = 0
                 fg1(79, 10) = fg1(77, 10) + fg1(78, 10)
+                fg1(80, 10) = 0
             Else
                 If fg1(72, 10) <> 0 Then
                     fg1(75, 10) = 100 * (fg1(74, 10) / fg1(72, 10))  ' Ungedeckte Schulden in %
