@@ -10,8 +10,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Only runs once neu has set starten. Net interest is expense minus income, and the interest
     ''' carryforward is added before the test. For example, expense 3,500,000, income 600,000 and
-    ''' carryforward 200,000 give 3,100,000, so the check goes on to step 2. Any exception is
-    ''' swallowed.
+    ''' carryforward 200,000 give 3,100,000, so the check goes on to step 2. Any exception clears
+    ''' the result message and the step flags.
     ''' </summary>
     Private Sub Zinssaldo_Berechnen()
         Try
@@ -36,6 +36,11 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As Exception
+            Me.QE.Text = ""
+            step2 = False
+            step3 = False
+            step4 = False
+            step5 = False
         End Try
     End Sub
 
