@@ -135,8 +135,8 @@ Partial Public Class Form1
                 Me.Text = Programmname & "     " & dateiname
                 TTs.Text = dateiname
                 TabC.SelectedIndex = 0 'erste Reiter zuerst aufrufen
-                ' The cell must hold a number from 0 to 255 for CByte. If it doesn't, the empty
-                ' Catch skips the rest, and starten stays False.
+                ' The cell must hold a number from 0 to 255 for CByte. If it doesn't, the Catch
+                ' reports the error, skips the rest, and sets starten back to True.
                 Combo1.SelectedIndex = CByte(EG(1, 2))
                 Combo2.SelectedIndex = CByte(EG(2, 2))
                 ' An empty cell compares equal to Nothing, so the checkbox keeps its current
@@ -158,7 +158,9 @@ Partial Public Class Form1
                 datenänderung = False
                 starten = True
             End If
-        Catch
+        Catch ex As Exception
+            starten = True
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
     Private Sub speichernunter() Handles SpeichernUnterToolStripMenuItem1.Click
@@ -187,6 +189,7 @@ Partial Public Class Form1
                 Eingabedaten()
                 SaveFileDialog1.FileName = dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                datenänderung = False
             Else
                 SaveFileDialog1.FileName = ""
                 speichernunter()
