@@ -28,9 +28,11 @@ Partial Public Class Prämie_LV
             Catch
 
             End Try
-            ' merk must be a valid index here. Otherwise the exception goes to the outer Catch and
-            ' combo5b is left unfilled.
-            combo5.SelectedIndex = merk
+            ' Restores the earlier selection. If merk is outside the new item range, combo5 is
+            ' left without a selection and combo5b is still rebuilt below.
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk
+            End If
 
 
             combo5b.Items.Clear()
