@@ -18,6 +18,9 @@ Partial Public Class Prämie_Erlebensfall
             ' Form1_Keydown relies on.
             KeyPreview = True
 
+            Änderungscheck()
+            If datenänderung = True Then Exit Sub
+
             OpenFileDialog1.Filter = "(*.L7R)|*.L7R"      'Nur Lebensversicherungspläne laden
 
             Dim endung As Object
