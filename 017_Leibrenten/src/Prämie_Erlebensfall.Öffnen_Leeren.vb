@@ -53,11 +53,8 @@ Partial Public Class Prämie_Erlebensfall
                 ' fields.
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Xml, FileFlags.AsDisplayed)
 
-
-                Dateiname = OpenFileDialog1.FileName 'Dateiname merken zum überschreiben
-                Me.Text = toolname + Programmname + "     " + Dateiname  '''''wird in der Kopfzeile angezeigt.
-
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
 
                 ' Each field is read from column 2 of its own grid row, and the row numbers are
                 ' the file layout. Rows 8, 14–16, 51, 63, 66 and 67 are not read back here.
@@ -155,6 +152,11 @@ Partial Public Class Prämie_Erlebensfall
                 ' This is cleared only after every field is set, so a fully loaded plan counts as
                 ' unchanged. A load that failed part way leaves the flag as it was.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName 'Dateiname merken zum überschreiben
+                Me.Text = toolname + Programmname + "     " + Dateiname  '''''wird in der Kopfzeile angezeigt.
+
+                TTs.Text = Dateiname
 
             End If
         Catch ex As Exception
