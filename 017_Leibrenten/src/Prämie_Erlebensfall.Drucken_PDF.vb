@@ -82,7 +82,7 @@ Partial Public Class Prämie_Erlebensfall
                 .Landscape = True
             End With
 
-            Matrix.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile) 'Druck Berechnungstableau
+            Matrix.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile) 'Druck Berechnungstableau
 
 
         Catch ex As Exception

@@ -93,8 +93,7 @@ Partial Public Class Prämie_Erlebensfall
             End With
 
 
-            ' The header text is also passed as the document name shown in the print queue.
-            MatrixB.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            MatrixB.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             ' Any error is only reported in a message box, and the print is abandoned.
@@ -178,7 +177,7 @@ Partial Public Class Prämie_Erlebensfall
                 .Landscape = True
             End With
 
-            MatrixC.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            MatrixC.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
