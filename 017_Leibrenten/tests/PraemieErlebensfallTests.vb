@@ -113,6 +113,23 @@ Public Class PraemieErlebensfallTests
                    Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.L6R")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Open_offers_to_save_a_typed_change_first()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "offen.L7R")
+                   f.Activate()
+                   f.A_Kosten.Focus()
+                   f.A_Kosten.Text = "250"
+                   f.B_Kosten.Focus()
+                   Ui.Reset()
+                   Ui.Answer = DialogResult.Yes   ' save the change, then open the plan
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
+                   Assert.StartsWith("Nicht gespeicherte Daten gehen beim Beenden", Ui.Messages.Single())
+                   Assert.Equal(250.0, CDbl(f.A_Kosten.Value))
+               End Sub)
+    End Sub
 End Class
 
 ' The checks before the computation and the Einfach-Version.
