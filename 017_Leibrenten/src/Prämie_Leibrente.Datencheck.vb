@@ -236,6 +236,8 @@ Partial Public Class Prämie_Leibrente
                     TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                     Maxsparrate.Focus()
                     Exit Sub
+                Else
+                    Maxsparrate.BackColor = Color.Empty
                 End If
             Else
                 Maxsparrate.BackColor = Color.Empty
