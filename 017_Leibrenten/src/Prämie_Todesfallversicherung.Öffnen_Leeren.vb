@@ -289,6 +289,8 @@ Partial Public Class Prämie_Todesfallversicherung
     ''' </summary>
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         ' Benutzt um Datei zu öffnen
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         Ausblenden()
     End Sub
