@@ -500,6 +500,8 @@ Partial Public Class Prämie_Leibrente
     End Sub
 
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         Ausblenden()
     End Sub
