@@ -894,7 +894,7 @@ Partial Public Class Prämie_Leibrente
                 .Margins.Bottom = 180
                 .Landscape = Quer
             End With
-            fg.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            fg.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
