@@ -197,8 +197,6 @@ Partial Public Class Rente_Anfangskapital
 
     Private Sub drucken()
         Try
-            ' Without a space here the title runs straight into Programmname, unlike the preview
-            ' title below.
             docname = "Anfangskapital einer Zeitrente" & Programmname & "     " & Dateiname
             Fußzeile = ""
 
