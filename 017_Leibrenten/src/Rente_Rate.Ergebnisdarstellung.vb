@@ -232,9 +232,9 @@ Partial Public Class Rente_Rate
                 ' Five decimals plus a percent sign, e.g. 3.456789 becomes "3.45679 %" with
                 ' English separators.
                 effzins.Value = Format(effektivzins, "##,##0.00000") & " %"
-                ' The copied table is redrawn only when the effective-interest view is the one
-                ' showing. Other views are not refreshed here.
-                If Combo5.SelectedIndex = 3 Then
+                ' The effective-interest view copies the table and the summary view shows the rate
+                ' and method, so these two views are redrawn when showing.
+                If Combo5.SelectedIndex = 3 Or Combo5.SelectedIndex = 4 Then
                     ergebnisdarstellung()
                 End If
             End If
