@@ -209,24 +209,24 @@ Partial Public Class Rente_Anfangskapital
     Private Sub fgzins_cellchanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgzins.CellChanged
         If e.Col = 1 Then
             Try
-                If Len(fgzins(fgzins.Row, fgzins.Col)) > 0 Then
+                If Len(fgzins(e.Row, e.Col)) > 0 Then
                     ' Only the formats in zulässig are accepted, read in the current culture. A
                     ' failed parse clears the cell and marks it red.
-                    loctoParseExact = DateTime.ParseExact(CStr(fgzins(fgzins.Row, fgzins.Col)), zulässig, CultureInfo.CurrentCulture, DateTimeStyles.None)
-                    fgzins(fgzins.Row, fgzins.Col) = CType(loctoParseExact, String)
+                    loctoParseExact = DateTime.ParseExact(CStr(fgzins(e.Row, e.Col)), zulässig, CultureInfo.CurrentCulture, DateTimeStyles.None)
+                    fgzins(e.Row, e.Col) = CType(loctoParseExact, String)
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
                     Dim CR As New C1.Win.C1FlexGrid.CellRange
-                    CR = fgzins.GetCellRange(fgzins.Row, fgzins.Col, fgzins.Row, fgzins.Col)
+                    CR = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                     CR.Style = fgzins.Styles("white")
                 End If
 
             Catch
-                fgzins(fgzins.Row, e.Col) = ""
+                fgzins(e.Row, e.Col) = ""
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das eingegebene Datum war fehlerhaft"
                 Dim CR As New C1.Win.C1FlexGrid.CellRange
-                CR = fgzins.GetCellRange(fgzins.Row, e.Col, fgzins.Row, e.Col)
+                CR = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
                 CR.Style = fgzins.Styles("red")
             End Try
         End If
