@@ -138,6 +138,8 @@ Partial Public Class Rente_Entnahmedauer
                 Dim xxxC2 As CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
                 xxxC2.Style = fgzins.Styles("white")
                 sortiergrid(fgzins, 1)
+                datenänderung = True
+                Ausblenden()
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

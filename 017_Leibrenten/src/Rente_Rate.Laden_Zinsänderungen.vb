@@ -147,6 +147,8 @@ Partial Public Class Rente_Rate
                 Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
                 ziffer.Style = fgzins.Styles("white")
                 Call sortiergrid(fgzins, 1)
+                datenänderung = True
+                Call Ausblenden()
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
