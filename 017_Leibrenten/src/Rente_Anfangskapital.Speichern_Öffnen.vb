@@ -94,8 +94,8 @@ Partial Public Class Rente_Anfangskapital
 #End Region
 #Region "Speichern, Öffnen, Neu"
     ''' <summary>
-    ''' On Yes and No, datenänderung is cleared before Close is called again. The nested FormClosing
-    ''' then passes without a second prompt.
+    ''' On No, and on Yes after a successful save, datenänderung is cleared before Close is called
+    ''' again. The nested FormClosing then passes without a second prompt.
     ''' </summary>
     Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Antwort As Object
@@ -419,7 +419,8 @@ Partial Public Class Rente_Anfangskapital
         Ausblenden()
     End Sub
     ''' <summary>
-    ''' leeren runs whatever the answer to the prompt is. Unsaved input is discarded after a No.
+    ''' leeren runs after No, or after Yes once the save has succeeded. Unsaved input is discarded
+    ''' after a No.
     ''' </summary>
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
