@@ -322,10 +322,12 @@ Partial Public Class Rente_Anfangskapital
                 If Not (e.KeyChar = "." Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Delete) Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Back)) Then
                     e.Handled = True
                     e.KeyChar = Chr(0)
+                    Exit Sub
                 End If
             ElseIf e.Col = 2 Or e.Col = 4 Or e.Col = 5 Then
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Delete) Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Back)) Then
                     e.Handled = True
+                    Exit Sub
                 ElseIf e.KeyChar = "," Then
                     ' A comma is rejected as the first character and when inhalt already holds
                     ' one. This relies on inhalt being the current cell's buffer, which LeaveCell
@@ -345,8 +347,7 @@ Partial Public Class Rente_Anfangskapital
                     Next
                 End If
             End If
-            ' This is also reached for rejected keys, except in the comma cases that exit early,
-            ' so nearly any keystroke marks the data as changed.
+            ' Only accepted keys get here, so each marks the data as changed.
             datenänderung = True
             zahl(inhalt, e.KeyChar)
         Catch ex As Exception

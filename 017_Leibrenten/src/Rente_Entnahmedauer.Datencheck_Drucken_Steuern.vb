@@ -313,12 +313,12 @@ Partial Public Class Rente_Entnahmedauer
                 If e.KeyChar = "." Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or _
                     e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = ChrW(127) Or e.KeyChar = ChrW(8) Then
                 Else
-                    e.Handled = True : e.KeyChar = ChrW(0)
+                    e.Handled = True : e.KeyChar = ChrW(0) : Exit Sub
                 End If
             ElseIf e.Col = 2 Or e.Col = 4 Or e.Col = 5 Then
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or
                         e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = ChrW(127) Or e.KeyChar = ChrW(8)) Then
-                    e.Handled = True
+                    e.Handled = True : Exit Sub
                 ElseIf e.KeyChar = "," Then
                     ' A comma is refused as the first character and when inhalt already holds one,
                     ' so at most one comma can appear.

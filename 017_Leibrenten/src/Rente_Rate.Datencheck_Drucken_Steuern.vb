@@ -370,6 +370,7 @@ Partial Public Class Rente_Rate
                 Else
                     e.Handled = True
                     e.KeyChar = vbNullChar 'Zahlen
+                    Exit Sub
                 End If
             ElseIf e.Col = 2 Or e.Col = 4 Or e.Col = 5 Then 'Rentenspalte
                 If e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8) Then  'Zahlen + Komma
@@ -396,10 +397,11 @@ Partial Public Class Rente_Rate
                     End If
                 Else
                     e.Handled = True
+                    Exit Sub
                 End If
             End If
 
-            ' This is set for every key, including rejected ones.
+            ' This is set for every accepted key.
             datenänderung = True
 
             zahl(inhalt, e.KeyChar)
