@@ -86,6 +86,49 @@ Public Class RenteAnfangskapitalTests
     End Sub
 
     <Fact>
+    Public Sub The_summary_view_follows_the_calculation_method()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Berechnen.PerformClick()
+                   f.Combo5.SelectedIndex = 4
+                   f.Combo6.SelectedIndex = 1
+                   Dim zeile = Function(t As String) Enumerable.Range(1, f.fgG.Rows.Count - 1).Single(Function(i) CStr(f.fgG(i, 1)) = t)
+                   Assert.Equal("AIDB (360)", CStr(f.fgG(zeile("Berechnungsmethode"), 2)))
+                   Assert.Equal(f.effzins.Text, CStr(f.fgG(zeile("Effektivzins"), 2)))
+               End Sub)
+    End Sub
+
+    ' Delete on the rate cell of the only rate change empties the row and hides the results,
+    ' with no date error. A rate change typed below a later one and left from its rate cell:
+    ' sorting keeps both dates.
+    <Fact>
+    Public Sub Delete_hides_the_results_and_sorting_keeps_the_dates_of_rate_changes()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Berechnen.PerformClick()
+                   f.fgzins.Select(1, 2)
+                   Ui.Press(f.fgzins, Keys.Delete)
+                   Assert.Equal("", CStr(f.fgzins(1, 1)))
+                   Assert.NotEqual("Das eingegebene Datum war fehlerhaft", f.TTs.Text)
+                   Assert.False(f.ErgBox.Visible)
+                   f.fgzins(1, 1) = "31.12.2020"
+                   f.fgzins(1, 2) = "5"
+                   f.Activate()
+                   f.TabA.SelectedIndex = 1
+                   f.fgzins.Select(2, 1)
+                   f.fgzins(2, 1) = "30.06.2020"
+                   f.fgzins(2, 2) = "8"
+                   f.fgzins.Select(2, 2)
+                   f.fgzins.Focus()
+                   Ui.Pump()
+                   f.TabA.SelectedIndex = 0
+                   f.Zins.Focus()
+                   Ui.Pump()
+                   Assert.Equal({"30.06.2020", "8", "31.12.2020", "5"}, {f.fgzins(1, 1), f.fgzins(1, 2), f.fgzins(2, 1), f.fgzins(2, 2)}.Select(Function(x) CStr(x)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_dynamic_annuity_needs_a_maximum_above_the_payment()
         Ui.Run(Sub()
                    Dim f = Start()
