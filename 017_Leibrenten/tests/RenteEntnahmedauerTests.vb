@@ -45,6 +45,66 @@ Public Class RenteEntnahmedauerTests
     End Sub
 
     <Fact>
+    Public Sub The_summary_view_follows_the_calculation_method()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Berechnen.PerformClick()
+                   f.Combo5.SelectedIndex = 4
+                   f.Combo6.SelectedIndex = 1
+                   Dim zeile = Function(t As String) Enumerable.Range(1, f.fgG.Rows.Count - 1).Single(Function(i) CStr(f.fgG(i, 1)) = t)
+                   Assert.Equal("AIDB (360)", CStr(f.fgG(zeile("Berechnungsmethode"), 2)))
+                   Assert.Equal(f.effzins.Text, CStr(f.fgG(zeile("Effektivzins"), 2)))
+               End Sub)
+    End Sub
+
+    ' Delete on the rate cell of the only rate change empties the row and hides the results,
+    ' with no date error. A rate change typed below a later one and left from its rate cell:
+    ' sorting keeps both dates.
+    <Fact>
+    Public Sub Delete_hides_the_results_and_sorting_keeps_the_dates_of_rate_changes()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Berechnen.PerformClick()
+                   f.fgzins.Select(1, 2)
+                   Ui.Press(f.fgzins, Keys.Delete)
+                   Assert.Equal("", CStr(f.fgzins(1, 1)))
+                   Assert.NotEqual("Das eingegebene Datum war fehlerhaft", f.TTs.Text)
+                   Assert.False(f.ErgBox.Visible)
+                   f.fgzins(1, 1) = "31.12.2021"
+                   f.fgzins(1, 2) = "5"
+                   f.Activate()
+                   f.TabA.SelectedIndex = 1
+                   f.fgzins.Select(2, 1)
+                   f.fgzins(2, 1) = "30.06.2021"
+                   f.fgzins(2, 2) = "8"
+                   f.fgzins.Select(2, 2)
+                   f.fgzins.Focus()
+                   Ui.Pump()
+                   f.TabA.SelectedIndex = 0
+                   f.Zins.Focus()
+                   Ui.Pump()
+                   Assert.Equal({"30.06.2021", "8", "31.12.2021", "5"}, {f.fgzins(1, 1), f.fgzins(1, 2), f.fgzins(2, 1), f.fgzins(2, 2)}.Select(Function(x) CStr(x)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub An_edited_note_is_offered_for_saving()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Activate()
+                   f.TabA.SelectedIndex = 3
+                   Ui.Type(f.Notiz, "Kunde A")
+                   f.TabA.SelectedIndex = 0
+                   f.Zins.Focus()
+                   Ui.Pump()
+                   Assert.Equal("", f.TTs.Text)
+                   Ui.Answer = DialogResult.No
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_capital_that_outlasts_150_years_and_too_small_a_capital_give_messages()
         Ui.Run(Sub()
                    Dim f = Start()
