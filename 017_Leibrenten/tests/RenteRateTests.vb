@@ -88,6 +88,51 @@ Public Class RenteRateTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub The_summary_view_follows_the_calculation_method()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Berechnen.PerformClick()
+                   f.Combo5.SelectedIndex = 4
+                   f.Combo6.SelectedIndex = 1
+                   Assert.Equal("AIDB (360)", Ergebnis(f, "Berechnungsmethode"))
+                   Assert.Equal(f.effzins.Text, Ergebnis(f, "Effektivzins"))
+               End Sub)
+    End Sub
+
+    ' Delete on the rate cell of the only rate change empties the row and hides the results,
+    ' with no date error. A rate change typed below a later one and left from its rate cell:
+    ' sorting keeps both dates.
+    <Fact>
+    Public Sub Delete_hides_the_results_and_sorting_keeps_the_dates_of_rate_changes()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.fgzins(1, 1) = "31.12.2026"
+                   f.fgzins(1, 2) = "5"
+                   f.Berechnen.PerformClick()
+                   Assert.True(f.p.Enabled)
+                   f.fgzins.Select(1, 2)
+                   Ui.Press(f.fgzins, Keys.Delete)
+                   Assert.Equal("", CStr(f.fgzins(1, 1)))
+                   Assert.NotEqual("Das eingegebene Datum war fehlerhaft", f.TTs.Text)
+                   Assert.False(f.p.Enabled)
+                   f.fgzins(1, 1) = "31.12.2026"
+                   f.fgzins(1, 2) = "5"
+                   f.Activate()
+                   f.TabA.SelectedIndex = 1
+                   f.fgzins.Select(2, 1)
+                   f.fgzins(2, 1) = "30.06.2026"
+                   f.fgzins(2, 2) = "8"
+                   f.fgzins.Select(2, 2)
+                   f.fgzins.Focus()
+                   Ui.Pump()
+                   f.TabA.SelectedIndex = 0
+                   f.Zins.Focus()
+                   Ui.Pump()
+                   Assert.Equal({"30.06.2026", "8", "31.12.2026", "5"}, {f.fgzins(1, 1), f.fgzins(1, 2), f.fgzins(2, 1), f.fgzins(2, 2)}.Select(Function(x) CStr(x)))
+               End Sub)
+    End Sub
+
     ''' <summary>The interest credit row of a date in the schedule.</summary>
     Private Shared Function TaxRow(f As Rente_Rate, datum As Date) As Integer
         For i = 1 To f.fg.Rows.Count - 1
