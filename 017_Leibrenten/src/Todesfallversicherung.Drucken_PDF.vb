@@ -333,7 +333,6 @@ Partial Public Class Todesfallversicherung
 
         Try
             tb = CType(sender, TextBox)
-            If tb.Text = "" Then tb.Text = CStr(0)
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()

@@ -354,10 +354,6 @@ Partial Public Class Witwenrente
 
 
             tb = DirectCast(sender, TextBox)
-            ' Unlike TextBox_Leave_Datum, an empty date box is filled with "0" here before
-            ' comparing.
-            If tb.Text = "" Then tb.Text = CStr(0)
-
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()
