@@ -7,8 +7,8 @@ Module Tafeln
 
     ''' <summary>
     ''' Rounds zahl in place to Kommastellen decimal places. It scales up, adds half a unit carrying
-    ''' the sign of zahl, cuts with Int and scales back. Example with 3 places: 12.3456 becomes
-    ''' 12345.6, then 12346.1, Int gives 12346, and the result is 12.346.
+    ''' the sign of zahl, cuts with Fix and scales back. Example with 3 places: 12.3456 becomes
+    ''' 12345.6, then 12346.1, Fix gives 12346, and the result is 12.346.
     ''' </summary>
     Sub runden2(ByRef zahl As Double, ByVal Kommastellen As Integer)
         ' faktor and vorzeichen are Decimal, and the product is taken as Decimal, so a half that a
@@ -23,11 +23,11 @@ Module Tafeln
         End If
         faktor = CDec(10 ^ Kommastellen)
         ' vorzeichen makes the 0.5 offset follow the sign of zahl.
-        ' Int rounds toward negative infinity. For positive zahl this is the same as cutting off
-        ' the fraction, so the 0.5 added decides the direction.
+        ' Fix cuts off the fraction toward zero for either sign, so the 0.5 added decides the
+        ' direction.
         ' zahl is ByRef, so the caller's variable is overwritten. When an Object local is passed,
         ' as h in Tabelle3, it is converted to Double and the rounded value is written back.
-        zahl = CDbl(Int(CDec(zahl) * faktor + 0.5D * vorzeichen) / faktor)
+        zahl = CDbl(Fix(CDec(zahl) * faktor + 0.5D * vorzeichen) / faktor)
     End Sub
 
 
@@ -531,7 +531,7 @@ Module Tafeln
 
             ' Here h goes through runden2, while dif and the sum still go through runden. Example:
             ' Jahre = 2, Monate = 3, Tage = 0 gives dif = 1.394 − 0.949 = 0.445 and h = 0.25 ×
-            ' 0.445 = 0.11125. runden2 computes 111.25 + 0.5 = 111.75, and Int gives 111, so h
+            ' 0.445 = 0.11125. runden2 computes 111.25 + 0.5 = 111.75, and Fix gives 111, so h
             ' becomes 0.111. The sum before the final runden call is 0.949 + 0.111 = 1.060.
             runden2(h, 3)
 
@@ -2548,7 +2548,7 @@ Module Tafeln
             Faktor = ya + h
             ' Example: Jahre = 10, Monate = 6, Tage = 10 gives a share of 0.5 + 0.027778 =
             ' 0.527778, dif = 8.315 − 7.745 = 0.570, h = 0.300833 and a sum of 8.045833. runden2
-            ' computes 8045.833 + 0.5 = 8046.333, and Int gives 8046, so Faktor is 8.046.
+            ' computes 8045.833 + 0.5 = 8046.333, and Fix gives 8046, so Faktor is 8.046.
             runden2(Faktor, 3)
         Else
             Faktor = ya
