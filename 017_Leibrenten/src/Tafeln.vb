@@ -167,7 +167,7 @@ Module Tafeln
         ' returned and Tage is never read, even when it is non-zero. The same test guards both yb
         ' and the calculation below, and the two tests must stay alike.
         If Monate <> 0 Then
-            yb = tab(Jahre + 1)
+            yb = tab(Math.Min(Jahre + 1, 100))
         Else
             yb = ya
         End If
@@ -371,7 +371,7 @@ Module Tafeln
         ya = tab(Jahre)
 
         If Monate <> 0 Then
-            yb = tab(Jahre + 1)
+            yb = tab(Math.Min(Jahre + 1, 150))
         Else
             yb = ya
         End If
@@ -516,7 +516,7 @@ Module Tafeln
         ya = tab(Jahre)
 
         If Monate <> 0 Then
-            yb = tab(Jahre + 1)
+            yb = tab(Math.Min(Jahre + 1, 100))
         Else
             yb = ya
         End If
@@ -2533,7 +2533,7 @@ Module Tafeln
         ya = tab(Jahre)
 
         If Monate <> 0 Then
-            yb = tab(Jahre + 1)
+            yb = tab(Math.Min(Jahre + 1, 102))
         Else
             yb = ya
         End If
