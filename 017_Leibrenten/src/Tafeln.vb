@@ -1145,7 +1145,7 @@ Module Tafeln
         y5 = tab(ZR2, Kl2)
         y6 = tab(ZR2, Kl)
         dif_y = y5 - y6
-        rest = dif_y * (h / 0.5) 'Das 0,5 weil halbjährlich
+        rest = dif_y * ((Zins2 - Kl * 0.5) / 0.5) 'Das 0,5 wegen der Zinsschritte
         y3 = y6 + rest
         runden(y3, 3)
 
@@ -1154,7 +1154,7 @@ Module Tafeln
         y5 = tab(ZR, Kl2)
         y6 = tab(ZR, Kl)
         dif_y = y5 - y6
-        rest = dif_y * (h / 0.5)
+        rest = dif_y * ((Zins2 - Kl * 0.5) / 0.5)
         y4 = y6 + rest
         runden(y4, 3)
 
@@ -2202,14 +2202,14 @@ Module Tafeln
         y5 = tab(ZR2, Kl2)
         y6 = tab(ZR2, Kl)
         dif_y = y5 - y6
-        rest = dif_y * (h / 0.5) 'Das 0,5 weil halbjährlich
+        rest = dif_y * ((Zins2 - 9 - Kl * 0.5) / 0.5) 'Das 0,5 wegen der Zinsschritte
         y3 = y6 + rest
         runden(y3, 3)
 
         y5 = tab(ZR, Kl2)
         y6 = tab(ZR, Kl)
         dif_y = y5 - y6
-        rest = dif_y * (h / 0.5)
+        rest = dif_y * ((Zins2 - 9 - Kl * 0.5) / 0.5)
         y4 = y6 + rest
         runden(y4, 3)
 
