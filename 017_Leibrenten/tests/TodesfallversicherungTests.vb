@@ -196,4 +196,18 @@ Public Class TodesfallversicherungTests
                    Assert.Equal(5.5, CDbl(f.Zins.Value))
                End Sub)
     End Sub
+
+    ' Tafeln.Anlage9a, driven through the BewG Zeitrente: a term of 102 years and some months
+    ' takes the table's last factor, 18,6 (trial mode: 4.000 € a year).
+    <Fact>
+    Public Sub Anlage_9a_past_its_last_row_takes_the_last_factor()
+        Ui.Run(Sub()
+                   Dim f = BewGZeitrenteTests.Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
+                   f.Höchstdatum.Value = #6/30/2122#
+                   f.Berechnen.PerformButtonClick()
+                   Assert.Equal("102/5/29", f.fgB(10, 2))
+                   Assert.Equal(18.6, CDbl(f.fgB(11, 2)))
+                   Assert.Equal("74.400,00", f.L_Barwert.Text)
+               End Sub)
+    End Sub
 End Class
