@@ -555,7 +555,7 @@ Partial Class Form1
         Me.Vorst_abgezogen.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Vorst_abgezogen.FormatType = C1.Win.C1Input.FormatTypeEnum.Currency
         Me.Vorst_abgezogen.Location = New System.Drawing.Point(280, 101)
-        Me.Vorst_abgezogen.MaxLength = 5
+        Me.Vorst_abgezogen.MaxLength = 0
         Me.Vorst_abgezogen.Name = "Vorst_abgezogen"
         Me.Vorst_abgezogen.Size = New System.Drawing.Size(85, 21)
         Me.Vorst_abgezogen.TabIndex = 5
