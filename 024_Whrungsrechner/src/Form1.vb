@@ -583,6 +583,7 @@ Public Class Form1
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
 
         End Try
