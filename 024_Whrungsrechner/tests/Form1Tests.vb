@@ -129,9 +129,9 @@ Public Class Form1Tests
                    ' December 2023 holds one served day, 29.12.2023; the month of 15.12.2023 averages it
                    Calc(f, f.rb2, "15.12.2023", GBP, USD)
                    Assert.Equal(1.105 / 0.86905, CDbl(f.fg(2, 4)), 10)
-                   ' a month without served days leaves the rate 0
+                   ' a month without served days gives no rate, so no result shows (not 0 or infinity)
                    Calc(f, f.rb2, "15.06.2023", 0, USD)
-                   Assert.Equal(0.0, CDbl(f.fg(2, 4)))
+                   Assert.False(f.GroupBox1.Visible)
                End Sub)
     End Sub
 
