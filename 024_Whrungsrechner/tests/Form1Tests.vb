@@ -147,10 +147,14 @@ Public Class Form1Tests
                        Assert.Equal(Drawing.Color.Yellow, f.TTs.BackColor)
                        Assert.Equal("Für den Tag liegen keine Kurse vor. Daher wurden die Kurse vom 29.12.2023 herangezogen", f.TTs.Text)
                    Next
-                   ' 08.01.2024: the ten days 08.01.-30.12. hold no rates
+                   ' two currencies other than the euro: the second lookup keeps the notice of the first
+                   Calc(f, f.rb1, "31.12.2023", USD, GBP)
+                   Assert.Equal("Für den Tag liegen keine Kurse vor. Daher wurden die Kurse vom 29.12.2023 herangezogen", f.TTs.Text)
+                   ' 08.01.2024: the ten days 08.01.-30.12. hold no rates; the rate of the last calculation is not used
                    Calc(f, f.rb1, "08.01.2024", 0, GBP)
                    Assert.Single(Ui.Messages)
                    Assert.StartsWith("Fehler: ", Ui.Messages(0))
+                   Assert.False(f.GroupBox1.Visible)
                End Sub)
     End Sub
 
