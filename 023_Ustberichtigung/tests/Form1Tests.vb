@@ -288,6 +288,28 @@ Public Class Form1Tests
                    ' quarterly returns: the return of the quarter ending 30.09.2016
                    Korrektur(f, "01.01.2014", 12000, 12000, 60, 0, 1)
                    Assert.Equal({"USt-VA 30.09.2016 -6000,00"}, Reported())
+                   ' a sale in the first calendar year of a first use in June: 57 months 09.2014 to 05.2019
+                   Change(f, 1, "01.09.2014", 1)
+                   Korrektur(f, "01.06.2014", 12000, 12000, 60, 0, 0)
+                   Assert.Equal({"USt-VA 30.09.2014 -11400,00"}, Reported())
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_first_or_last_year_of_one_month_reports_its_correction()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' first use in December: 12000 / 60 * (50 % - 100 %) = -100 in 2014 alone
+                   Change(f, 1, "01.12.2014", 0, "50")
+                   Korrektur(f, "01.12.2014", 12000, 12000, 60, 0, 0)
+                   Assert.Equal({"USt-Erklärung 2014 -100,00", "USt-Erklärung 2015 -1200,00", "USt-Erklärung 2016 -1200,00", "USt-Erklärung 2017 -1200,00", "USt-Erklärung 2018 -1200,00", "USt-Erklärung 2019 -1100,00"}, Reported())
+                   Assert.Equal(-50.0, CDbl(fgL(1, 8)))
+                   ' first use in February: the period ends with January 2019
+                   Change(f, 1, "01.01.2016", 0, "50")
+                   Korrektur(f, "01.02.2014", 12000, 12000, 60, 0, 0)
+                   Assert.Equal({"USt-Erklärung 2016 -1200,00", "USt-Erklärung 2017 -1200,00", "USt-Erklärung 2018 -1200,00", "USt-Erklärung 2019 -100,00"}, Reported())
+                   Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
 End Class
