@@ -159,6 +159,27 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Closing_asks_to_save_after_only_the_purchase_date_or_the_note_changed()
+        Ui.Run(Sub()
+                   For Each feld In {"Anschaff", "QE"}
+                       Dim f = Start()
+                       If feld = "Anschaff" Then
+                           f.Anschaff.Focus()
+                           f.Anschaff.Value = CDate("01.02.2014")
+                       Else
+                           f.QE.Focus()
+                           f.QE.Text = "Lager"
+                       End If
+                       f.ND.Focus()
+                       Ui.Answers.Enqueue(DialogResult.Cancel)
+                       f.Close()
+                       Assert.True(f.Visible, feld)
+                       Assert.Single(Ui.Messages)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Checks_stop_the_calculation_with_their_message()
         Ui.Run(Sub()
                    Dim f = Start()
