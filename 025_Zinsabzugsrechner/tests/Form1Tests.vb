@@ -132,6 +132,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Partner_count_switch_cancelled_asks_once_and_keeps_every_partners_balances()
+        Ui.Run(Sub()
+                   Dim f = Start(partner:=3)
+                   Tippe(f, 11, 13, "900") : Tippe(f, 11, 15, "700")
+                   Ui.Answers.Enqueue(DialogResult.Cancel)
+                   f.combo1.SelectedIndex = 0
+                   Assert.Single(Ui.Messages)
+                   Assert.Equal(2, f.combo1.SelectedIndex)
+                   Gleich(900, N(f, 11, 13)) : Gleich(700, N(f, 11, 15))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Default_partner_count_from_the_settings_dialog_is_used_by_New()
         Ui.Run(Sub()
                    Dim f = Start()
