@@ -181,6 +181,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Delete_leaves_a_computed_carry_over_and_its_result_alone()
+        Ui.Run(Sub()
+                   Dim f = Start("2009")
+                   Tippe(f, 10, 11, "80000") : Tippe(f, 20, 11, "30000")
+                   f.Combo2.Text = "2010"
+                   f.fg1.Select(34, 11)
+                   Ui.Press(f.fg1, Keys.Delete)
+                   f.fg1.Select(3, 1)
+                   Gleich(50000, N(f, 34, 11)) : Gleich(50000, N(f, 41, 11))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Kurzergebnis_tab_and_notes_per_year()
         Ui.Run(Sub()
                    Dim f = Start()
