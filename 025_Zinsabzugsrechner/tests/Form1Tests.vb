@@ -254,6 +254,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Cancelled_open_leaves_the_year_switch_storing_each_year()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Tippe(f, 10, 11, "150000")
+                   Ui.Files.Enqueue(Nothing)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   f.Combo2.Text = "2011"
+                   Assert.Null(f.fg1(10, 11))
+                   f.Combo2.Text = "2010"
+                   Gleich(150000, N(f, 10, 11))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_Excel_and_Pdf_are_refused_in_trial_mode()
         Ui.Run(Sub()
                    Dim f = Start()
