@@ -116,6 +116,29 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Open_of_a_file_without_a_stored_choice_reports_it_and_the_check_goes_on()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim a = Ui.TestFile("ohne_Wahl.ZSR")
+                   Schritt1(f, "1000000", "0")
+                   Ui.Files.Enqueue(a)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   ' the first choice of step 2 stored as none (-1)
+                   Dim zeilen = File.ReadAllLines(a)
+                   Dim zellen = zeilen(1).Split(","c)
+                   zellen(2) = "-1"
+                   zeilen(1) = String.Join(",", zellen)
+                   File.WriteAllLines(a, zeilen)
+                   Ui.Files.Enqueue(a)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Schritt1(f, "5000000", "1000000")
+                   Assert.Equal("Weiter mit Schritt 2", f.QE.Text)
+                   Assert.StartsWith("Fehler: ", Ui.Messages.Single())
+                   File.Delete(a)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_Excel_PDF_help_and_exit_menus()
         Ui.Run(Sub()
                    Dim f = Start()
