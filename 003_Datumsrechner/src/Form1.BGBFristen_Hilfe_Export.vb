@@ -178,6 +178,7 @@ Partial Public Class Form1
             Excel_Export(fga, Excel_Speicherort, False)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub

@@ -421,6 +421,7 @@ Partial Public Class Form1
             Ffg.Rows.Fixed = 0
             Ffg.Cols.Fixed = 0
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub

@@ -45,6 +45,7 @@ Partial Public Class Form1
             xport.Save(1)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -85,6 +86,7 @@ Partial Public Class Form1
             fgE.Rows.Fixed = 0
             fgE.Cols.Fixed = 0
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -120,6 +122,7 @@ Partial Public Class Form1
             fgE.Rows.Fixed = 0
             fgE.Cols.Fixed = 0
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -158,6 +161,7 @@ Partial Public Class Form1
             End Try
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -176,6 +180,7 @@ Partial Public Class Form1
             Excel_Export(Ffg, Excel_Speicherort, False)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -194,6 +199,7 @@ Partial Public Class Form1
             Excel_Export(fgE, Excel_Speicherort, False)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -212,6 +218,7 @@ Partial Public Class Form1
             Excel_Export(fgE, Excel_Speicherort, False)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
