@@ -769,6 +769,7 @@ Public Class Form1
             pm.Save(1)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -802,6 +803,7 @@ Public Class Form1
             pm.Save(1)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
@@ -827,6 +829,7 @@ Public Class Form1
             pm.Save(1)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
