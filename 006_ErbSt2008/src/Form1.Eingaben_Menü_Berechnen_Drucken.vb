@@ -512,6 +512,7 @@ Partial Public Class Form1
             PdfCreator.Save(0)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
         End Try
 
