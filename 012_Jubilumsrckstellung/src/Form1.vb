@@ -845,6 +845,7 @@ Public Class Form1
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " + ex.Message)
 
         End Try
