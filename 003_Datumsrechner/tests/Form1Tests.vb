@@ -515,6 +515,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Failed_excel_export_of_the_holidays_gives_the_cursor_back()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 1
+                   Headline("")
+                   f.FeiertageToolStripMenuItem1.PerformClick()
+                   ' the file cannot be opened here (README), so the export ends in its Catch
+                   Assert.Equal({"Fehler: Access denied"}, Ui.Messages.ToArray())
+                   Assert.Equal(Cursors.Default, f.Cursor)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Invalid_inputs_show_the_program_messages()
         Ui.Run(Sub()
                    Dim f = Start()
