@@ -160,4 +160,18 @@ Public Class Form1Tests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Yearly_cost_rate_counts_pro_rata_for_a_term_under_one_year()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' 180 days to go: half of the first year's +4 %, as the flat rate would give
+                   Fill(f, "31.12.2014", "30.06.2015", "31.12.2013", "30.06.2015", "100000")
+                   f.Combo2.SelectedIndex = 1
+                   f.fgK(1, 3) = 4
+                   f.Berechnen.PerformClick()
+                   Assert.Equal(1.04 ^ 0.5, CDbl(f.fg(18, 2)), 9)
+                   Assert.Equal(100000 * 1.04 ^ 0.5, CDbl(f.fg(19, 2)), 6)
+               End Sub)
+    End Sub
+
 End Class
