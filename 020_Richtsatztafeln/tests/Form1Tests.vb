@@ -62,6 +62,21 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Revenue_set_back_to_zero_gives_zero_shares()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Combo1.SelectedIndex = 0
+                   f.Combo2.SelectedIndex = 2
+                   Summary(f, 300000, 120000, 60000, 45000, 30000)
+                   Assert.Equal(60.0, CDbl(f.fg6(6, 5)), 6)
+                   Summary(f, 0, 120000, 60000, 45000, 30000)
+                   Assert.Equal({0.0, 0.0, 0.0, 0.0}, {CDbl(f.fg6(6, 5)), CDbl(f.fg6(8, 5)), CDbl(f.fg6(10, 5)), CDbl(f.fg6(12, 5))})
+                   ' the deviation from the benchmark then starts from 0 %, not from the old 60 %
+                   Assert.Equal(-CDbl(f.fg6(6, 8)), CDbl(f.fg6(6, 9)), 6)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Benchmark_rules_bands_trades_years_and_the_missing_year()
         Ui.Run(Sub()
                    Dim f = Start()
