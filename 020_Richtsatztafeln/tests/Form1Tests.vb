@@ -239,6 +239,57 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Open_with_a_missing_companion_file_loads_nothing()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim dir = Path.Combine(Path.GetTempPath(), "rst_missing")
+                   If Directory.Exists(dir) Then Directory.Delete(dir, True)
+                   Directory.CreateDirectory(dir)
+                   Dim file = Path.Combine(dir, "Fall.RST")
+                   f.Mandant.Text = "Muster GmbH"
+                   f.TabC.SelectedIndex = 2
+                   f.fg1(4, 4) = 300000
+                   f.Übernehmen1.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   IO.File.Delete(Path.Combine(dir, "fg7_Fall"))
+                   f.ToolStripButtonNeu.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("", f.Mandant.Text)
+                   Assert.Null(f.fg6(4, 4))
+                   Assert.DoesNotContain("Fall.RST", f.Text)
+                   Assert.StartsWith("Zugehörige Datei fehlt: ", f.TTs.Text)
+                   Assert.EndsWith("fg7_Fall", f.TTs.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Trade_chosen_after_opening_a_file_without_one_sets_the_class()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim dir = Path.Combine(Path.GetTempPath(), "rst_trade")
+                   If Directory.Exists(dir) Then Directory.Delete(dir, True)
+                   Directory.CreateDirectory(dir)
+                   Dim file = Path.Combine(dir, "Fall.RST")
+                   f.Combo2.SelectedIndex = 0
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   ' the same case saved with no trade selected
+                   Dim eg As New C1FlexGrid()
+                   eg.LoadGrid(file, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                   eg(4, 2) = -1
+                   eg.SaveGrid(file, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(0, f.Combo2.SelectedIndex)
+                   ' trade "Bäckerei" maps to class 3 "Bäckerei, Konditorei"
+                   f.Combo3.SelectedIndex = 5
+                   Assert.Equal(2, f.Combo2.SelectedIndex)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Open_rejects_other_extensions_and_warns_on_an_older_version()
         Ui.Run(Sub()
                    Dim f = Start()
