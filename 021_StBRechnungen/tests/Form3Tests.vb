@@ -156,6 +156,25 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub Delete_key_recomputes_the_totals_and_Neu_keeps_their_captions()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' Start clears the invoice through Neu: the total rows keep their captions for print and export
+                   Assert.Equal("Nettorechnungsbetrag", f.fgRe(26, 9))
+                   Assert.Equal("Gesamtbetrag", f.fgRe(28, 9))
+                   Position(f, 1, ESt, "10000")   ' 178,50 €
+                   Position(f, 2, Zeit, "4")      ' 200 €
+                   Assert.Equal(378.5, N(f.B2.Value), 2)
+                   f.fgRe.Focus()
+                   f.fgRe.Row = 1
+                   Ui.Press(f.fgRe, Keys.Delete)
+                   Assert.Equal(200, N(f.fgRe(1, 14)), 2)
+                   Assert.Equal(200, N(f.B2.Value), 2)
+                   Assert.Equal(238, N(f.B4.Value), 2)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Fee_by_old_rules_and_by_StBVV_with_minimum_value()
         Ui.Run(Sub()
                    Dim f = Start()
