@@ -306,6 +306,30 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub Close_keeps_the_invoice_open_while_the_save_fails_and_ends_once_it_succeeds()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim dir = Path.Combine(Path.GetTempPath(), "StBRechnungen.Weg")
+                   Dim file = Path.Combine(dir, "Muster.SRe")
+                   Directory.CreateDirectory(dir)
+                   Position(f, 1, ESt, "10000")
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   ' the folder is gone when the program saves on closing
+                   Directory.Delete(dir, True)
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Assert.True(f.Visible)
+                   Assert.StartsWith("Fehler: ", Ui.Messages.Last())
+                   Directory.CreateDirectory(dir)
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   f.Close()
+                   Assert.False(f.Visible)
+                   Assert.True(IO.File.Exists(file))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_shows_the_preview_of_the_invoice()
         Ui.Run(Sub()
                    Dim f = Start()
