@@ -761,6 +761,7 @@ Public Class form3
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
