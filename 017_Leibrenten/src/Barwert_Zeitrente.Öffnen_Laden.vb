@@ -189,6 +189,8 @@ Partial Public Class Barwert_Zeitrente
 
 
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Ausblenden runs after öffnen even when the dialog was cancelled or the load failed.
         Ausblenden()

@@ -181,6 +181,8 @@ Partial Public Class BewGLeibrente
         speichernunter()
     End Sub
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
 
         ' After opening, results stay hidden until a new calculation shows them.

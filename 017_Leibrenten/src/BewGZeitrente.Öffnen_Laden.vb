@@ -167,6 +167,8 @@ Partial Public Class BewGZeitrente
     End Sub
 
     Private Sub ÖffnenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung Then Exit Sub
         öffnen()
         Ausblenden()
     End Sub

@@ -313,6 +313,8 @@ Partial Public Class Erlebensfall
     End Sub
 
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Results are hidden after every open attempt, even a cancelled one, so no result from
         ' earlier inputs stays visible.

@@ -299,6 +299,8 @@ Partial Public Class Lebensdauer
         speichernunter()
     End Sub
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Runs even if the dialog is cancelled, so the results are hidden either way.
         Ausblenden()

@@ -349,6 +349,8 @@ Partial Public Class Lebensversicherung
         speichernunter()
     End Sub
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Runs even when the dialog was cancelled or loading failed, so results are hidden after
         ' every open attempt.

@@ -219,6 +219,8 @@ Partial Public Class Prämie_LV
         speichernunter()
     End Sub
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Result panels and export buttons are hidden after loading, even if the dialog was
         ' cancelled, so older results are never shown next to the new inputs.

@@ -415,6 +415,8 @@ Partial Public Class Rente_Anfangskapital
         speichernunter()
     End Sub
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         Ausblenden()
     End Sub

@@ -380,6 +380,8 @@ Partial Public Class Rente_Entnahmedauer
     End Sub
 
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Runs even when the open dialog was cancelled.
         Ausblenden()

@@ -351,6 +351,8 @@ Partial Public Class Rente_Rate
         speichernunter()
     End Sub
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' Runs after öffnen, even when opening was cancelled or rejected.
         Ausblenden()

@@ -263,6 +263,8 @@ Partial Public Class Todesfallversicherung
     End Sub
 
     Private Sub ÖffnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Änderungscheck()
+        If datenänderung = True Then Exit Sub
         öffnen()
         ' This runs even when the dialog was cancelled or the file rejected, so old results are
         ' hidden in every case.
