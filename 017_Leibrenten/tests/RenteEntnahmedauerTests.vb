@@ -168,4 +168,23 @@ Public Class RenteEntnahmedauerFileTests
                    Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "plan.ZRA")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Open_offers_to_save_an_edited_note_first()
+        Ui.Run(Sub()
+                   Dim f = RenteEntnahmedauerTests.Start()
+                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "notiz.ZRE")
+                   f.Activate()
+                   f.TabA.SelectedIndex = 3
+                   Ui.Type(f.Notiz, "Kunde A")
+                   f.TabA.SelectedIndex = 0
+                   f.Zins.Focus()
+                   Ui.Pump()
+                   Ui.Reset()
+                   Ui.Answer = DialogResult.Yes   ' save the note, then open the plan
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
+                   Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
+                   Assert.Equal("Kunde A", f.Notiz.Text)
+               End Sub)
+    End Sub
 End Class
