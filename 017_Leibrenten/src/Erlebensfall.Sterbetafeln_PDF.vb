@@ -173,7 +173,9 @@ Partial Class Erlebensfall
 
             ' Erweiterung durch Einlesen der Werte aus dem Heute ##################################################################
             ' zuletzt aktuelle und ausgewählte Methode im Menü anzeigen
-            combo5.SelectedIndex = merk 'Wieder holen des Auswahlindex
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk 'Wieder holen des Auswahlindex
+            End If
 
             combo5b.Items.Clear()
             For i = 0 To combo5.Items.Count - 1

@@ -34,9 +34,11 @@ Partial Public Class Prämie_Erlebensfall
             Catch
             End Try
 
-            ' If merk is outside the range of loaded items, this setter throws. The outer Catch
-            ' then skips the combo5b fill, and combo5b stays empty.
-            combo5.SelectedIndex = merk
+            ' Restores the earlier selection. If merk is outside the new item range, combo5 is
+            ' left without a selection and combo5b is still rebuilt below.
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk
+            End If
 
             'Füllung Combobox Ersatzzustimmen
             combo5b.Items.Clear()

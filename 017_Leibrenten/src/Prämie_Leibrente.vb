@@ -102,7 +102,9 @@ Partial Public Class Prämie_Leibrente
                     combo5.Items.Add(fgSpeich(0, i))
                 Next
             Catch : End Try
-            combo5.SelectedIndex = merk
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk
+            End If
             combo5b.Items.Clear()
             For i = 0 To combo5.Items.Count - 1
                 combo5b.Items.Add(combo5.Items(i))

@@ -25,9 +25,11 @@ Partial Public Class Prämie_Todesfallversicherung
                     End If
                 Next
             Catch : End Try
-            ' If merk lies outside the list, this throws, the outer Catch swallows it, and combo5b
-            ' is not refilled.
-            combo5.SelectedIndex = merk
+            ' Restores the earlier selection. If merk is outside the new item range, combo5 is
+            ' left without a selection and combo5b is still rebuilt below.
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk
+            End If
 
             combo5b.Items.Clear()
             ' combo5b gets a copy of combo5's items, so both lists share the same indices.

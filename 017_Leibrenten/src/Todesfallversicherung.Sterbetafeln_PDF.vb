@@ -31,9 +31,11 @@ Partial Class Todesfallversicherung
                 Next
             Catch
             End Try
-            ' If merk is out of range, this throws, the outer Catch swallows it, and combo5b stays
-            ' empty.
-            combo5.SelectedIndex = merk
+            ' Restores the earlier selection. If merk is outside the new item range, combo5 is
+            ' left without a selection and combo5b is still rebuilt below.
+            If merk >= -1 AndAlso merk < combo5.Items.Count Then
+                combo5.SelectedIndex = merk
+            End If
             combo5b.Items.Clear()
             For i = 0 To combo5.Items.Count - 1
                 combo5b.Items.Add(combo5.Items(i))

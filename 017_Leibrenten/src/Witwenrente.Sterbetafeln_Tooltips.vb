@@ -30,9 +30,11 @@ Private Sub combo5_aufbauen()
         Catch
         End Try
 
-        ' merk must be a valid index in the rebuilt list. Otherwise the outer Catch ends the
-        ' method here and combo5b stays empty.
-        combo5.SelectedIndex = merk
+        ' Restores the earlier selection. If merk is outside the new item range, combo5 is
+        ' left without a selection and combo5b is still rebuilt below.
+        If merk >= -1 AndAlso merk < combo5.Items.Count Then
+            combo5.SelectedIndex = merk
+        End If
 
         combo5b.Items.Clear()
         ' combo5b gets a copy of combo5 after the file tables are added, so both lists share the
