@@ -62,12 +62,11 @@ Partial Public Class Barwert_Zeitrente
 
     ''' <summary>
     ''' This handler is also wired to Leave, so it runs alongside TextBox_Leave_Datum when a date
-    ''' box is left; an emptied date box is set to 0 here.
+    ''' box is left.
     ''' </summary>
     Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Anfdatum.Leave, ratdatum1.Leave      ' Textfeld Datum
         Try
             tb = sender
-            If tb.Text = "" Then TB.text = 0
             If wertalt = tb.Text Then
             Else
                 datenänderung = True

@@ -206,9 +206,6 @@ Partial Public Class BewGZeitrente
     Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Datum1.LostFocus, Höchstdatum.LostFocus
         Try
             tb = CType(sender, System.Windows.Forms.TextBox)
-            ' An empty date text is replaced by 0 before the comparison. The Leave handler above
-            ' does not do this.
-            If tb.Text = "" Then : tb.Text = 0 : End If
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Call Ausblenden()

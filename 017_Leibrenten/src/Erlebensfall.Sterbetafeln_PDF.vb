@@ -39,13 +39,6 @@ Partial Class Erlebensfall
 
             tb = CType(sender, System.Windows.Forms.TextBox)
 
-            If tb.Text = "" Then
-                ' A blank field is stored as "0" before the comparison, so clearing a field that
-                ' held "0" does not count as a change.
-                tb.Text = 0
-
-            End If
-
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()

@@ -354,11 +354,6 @@ Partial Public Class Leibrente
     Private Sub TextBox_lostfocus_Datum(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stichtag.LostFocus, Gebdatum2.LostFocus, Gebdatum1.LostFocus, Datum1.LostFocus, Höchstdatum.LostFocus
         Try
             tb = sender
-            ' An emptied date field becomes "0" and counts as a change unless it held "0" before.
-            ' TextBox_Leave_Datum has no such step.
-            If tb.Text = "" Then
-                tb.Text = 0
-            End If
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Ausblenden()

@@ -385,11 +385,6 @@ Partial Public Class Prämie_Erlebensfall
     Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles Gebdatum1.LostFocus, Gebdatum2.LostFocus, Stichtag.LostFocus, Mindestdatum.LostFocus, Höchstdatum.LostFocus, Auszdatum.LostFocus, P_Datum1.LostFocus
         Try
             tb = sender
-            ' Only the LostFocus handler replaces empty text with 0. The Leave handler compares
-            ' the empty text as it is.
-            If tb.Text = "" Then
-                tb.Text = 0
-            End If
             If wertalt <> tb.Text Then
                 datenänderung = True
                 Call Ausblenden()

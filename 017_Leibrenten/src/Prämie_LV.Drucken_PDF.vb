@@ -409,10 +409,6 @@ Partial Public Class Prämie_LV
 
 
 			tb = sender
-			If tb.Text = "" Then
-				tb.Text = 0
-			End If
-
 			If wertalt <> tb.Text Then
 				datenänderung = True
 				Ausblenden()

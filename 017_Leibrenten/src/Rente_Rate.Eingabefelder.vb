@@ -89,16 +89,12 @@ Partial Public Class Rente_Rate
 
     ''' <summary>
     ''' This also handles the Leave events of the date boxes, so it runs alongside
-    ''' TextBox_Leave_Datum. An empty date field becomes "0" here, and that new text then counts as
-    ''' a change.
+    ''' TextBox_Leave_Datum.
     ''' </summary>
     Private Sub TextBox_lostfocus_Datum(ByVal sender As Object, ByVal e As System.EventArgs) Handles ratdatum1.Leave, Enddatum.Leave, Anfdatum.Leave
-        ' allgemeine Prozedur für alle Datum-Textboxen - füllt bei Inhalt "" mit 0 auf
+        ' allgemeine Prozedur für alle Datum-Textboxen
         Try
             tb = CType(sender, TextBox)
-            If tb.Text = "" Then
-                tb.Text = CStr(0)
-            End If
 
             ' Dates are compared as text, not parsed, so any different spelling of the same date
             ' still marks the data as changed.
