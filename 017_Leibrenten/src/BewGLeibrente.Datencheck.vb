@@ -253,6 +253,8 @@ Partial Public Class BewGLeibrente
                     TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                     Maxsparrate.Focus()
                     Exit Sub
+                Else
+                    Maxsparrate.BackColor = Color.Empty
                 End If
             Else
                 Maxsparrate.BackColor = Color.Empty

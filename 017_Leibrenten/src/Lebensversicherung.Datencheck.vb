@@ -227,6 +227,7 @@ Partial Public Class Lebensversicherung
                     TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                     Maxsparrate.Focus()
                     Exit Sub
+                Else : Maxsparrate.BackColor = Nothing
                 End If
             Else : Maxsparrate.BackColor = Nothing
             End If

@@ -258,6 +258,8 @@ Partial Public Class Leibrente
                     TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                     Maxsparrate.Focus()
                     Exit Sub
+                Else
+                    Maxsparrate.BackColor = Color.Empty
                 End If
             Else
                 Maxsparrate.BackColor = Color.Empty

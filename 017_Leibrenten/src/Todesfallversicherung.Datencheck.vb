@@ -218,6 +218,8 @@ Partial Public Class Todesfallversicherung
                         TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                         Maxsparrate.Focus()
                         Exit Sub
+                    Else
+                        Maxsparrate.BackColor = Color.Empty
                     End If
                 Else
                     Maxsparrate.BackColor = Color.Empty

@@ -654,6 +654,8 @@ Partial Public Class Witwenrente
                     TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                     Maxsparrate.Focus()
                     Exit Sub
+                Else
+                    Maxsparrate.BackColor = Color.Empty
                 End If
             Else
                 Maxsparrate.BackColor = Color.Empty
