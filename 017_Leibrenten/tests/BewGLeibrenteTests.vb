@@ -63,12 +63,13 @@ Public Class BewGLeibrenteTests
                    f.NeuToolStripMenuItem.PerformClick()
                    Assert.Equal("Max Muster", CStr(f.Namen.Value))
                    Ui.Reset()
+                   Ui.Answer = DialogResult.No   ' Open: the unsaved name is not saved
                    Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
                    Assert.Equal("Erika Muster", CStr(f.Namen.Value))
                    Assert.Equal(#1/1/1946#, CDate(f.Gebdatum1.Value))
                    Assert.Equal(#1/1/2016#, CDate(f.Stichtag.Value))
                    Assert.Equal(500.0, CDbl(f.Betrag.Value))
-                   Assert.Empty(Ui.Messages)
+                   Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
                    Fremdtyp_abgelehnt(f.ÖffnenToolStripMenuItem, f.TTs, file, "fall.Z1R")
                End Sub)
     End Sub
