@@ -59,6 +59,8 @@ Partial Public Class Barwert_Zeitrente
                 ' The file holds the EG grid itself. Each input sits in column 2 at the same row
                 ' that Eingabedaten writes, so the rows here and there must stay in step.
                 EG.LoadGrid(OpenFileDialog1.FileName, p, q)
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
                 TabA.SelectedIndex = 0
 
                 Anfdatum.Text = EG(2, 2)

@@ -30,9 +30,8 @@ Partial Public Class BewGZeitrente
                 Else : TTs.BackColor = Color.Empty
                 End If
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname & Programmname & "     " & Dateiname
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
 
                 ' Each assignment can throw on a cell of the wrong type. The Catch below then
                 ' shows the error in the status bar, and fields filled before that point keep
@@ -63,6 +62,10 @@ Partial Public Class BewGZeitrente
                 ' Cleared last, so that change handlers fired while filling the controls do not
                 ' leave a freshly loaded file marked as edited.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

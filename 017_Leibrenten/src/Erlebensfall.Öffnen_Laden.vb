@@ -51,9 +51,8 @@ Partial Public Class Erlebensfall
                 ' column 2, one row per field. The row numbers are the file layout, so changing
                 ' them makes existing files load into the wrong fields.
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname + Programmname + "     " + Dateiname
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
 
               
                 ' CByte throws for a cell that is not a number in 0..255; the outer Catch then
@@ -162,6 +161,10 @@ Partial Public Class Erlebensfall
                 Monatsende_Überprüfen()
                 ' Cleared last so a freshly loaded file counts as unchanged.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname + Programmname + "     " + Dateiname
+                TTs.Text = Dateiname
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

@@ -150,9 +150,8 @@ Partial Public Class Lebensdauer
                 Else
                     TTs.BackColor = Color.Empty
                     EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Binary, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
-                    Dateiname = OpenFileDialog1.FileName
-                    Me.Text = toolname & Programmname & "     " & Dateiname
-                    TTs.Text = Dateiname
+                    ' Until every field is read, a save may overwrite neither the old nor the new file.
+                    Dateiname = ""
                     ' CByte fails for values outside 0 to 255. The outer Catch then stops loading,
                     ' and the fields after this one keep their old values.
                     combo1.SelectedIndex = CByte(EG(1, 2))
@@ -201,6 +200,10 @@ Partial Public Class Lebensdauer
                     ' Set last, so a change flag raised while the controls were filled does not
                     ' count as unsaved data.
                     datenänderung = False
+
+                    Dateiname = OpenFileDialog1.FileName
+                    Me.Text = toolname & Programmname & "     " & Dateiname
+                    TTs.Text = Dateiname
                 End If
             End If
         Catch ex As Exception

@@ -139,9 +139,8 @@ Partial Public Class Lebensversicherung
                 ' LoadGrid replaces the whole grid content before the rows are copied into the
                 ' controls.
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname & Programmname & "     " & Dateiname
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
                 ' CByte throws for an index outside 0 to 255, e.g. -1 for a combo with no
                 ' selection. Outside the two inner Try blocks, that ends loading, and the
                 ' remaining fields keep their previous values.
@@ -217,6 +216,10 @@ Partial Public Class Lebensversicherung
                 Monatsende_Überprüfen()
                 ' Reset only after every field is set, so the loaded case starts as unchanged.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

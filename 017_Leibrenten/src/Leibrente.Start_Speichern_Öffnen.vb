@@ -372,9 +372,8 @@ Partial Public Class Leibrente
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
                 ' The mode comes first: combo11_SelectedIndexChanged sets the title and labels.
                 combo11.SelectedIndex = CByte(EG.Item(57, 2))
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname & Programmname & "     " & Dateiname
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
                 combo1.SelectedIndex = CByte(EG.Item(1, 2))
                 Gebdatum1.Value = EG.Item(2, 2)
                 Namen.Value = EG.Item(3, 2)
@@ -440,6 +439,10 @@ Partial Public Class Leibrente
                 GebJahr.Value = EG.Item(56, 2)
                 Monatsende_Überprüfen()
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

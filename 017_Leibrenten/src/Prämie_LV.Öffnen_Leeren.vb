@@ -37,14 +37,11 @@ Partial Public Class Prämie_LV
                 ' their places. Moving or inserting a row shifts every later field.
                 EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)  'Datei öffnen
 
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname & Programmname & "     " & Dateiname
-
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
                 ' CByte throws unless the cell holds a whole number from 0 to 255. Any throw in
                 ' this block jumps to the outer Catch. The fields set so far keep the file's
-                ' values and the rest keep their old ones, while Dateiname and the title already
-                ' name the new file.
+                ' values and the rest keep their old ones.
                 combo1.SelectedIndex = CByte(EG.Item(1, 2))
                 Gebdatum1.Value = EG.Item(2, 2)
                 Namen.Value = EG.Item(3, 2)
@@ -141,6 +138,10 @@ Partial Public Class Prämie_LV
                 ' Cleared only after the last field is set, so a freshly loaded file counts as
                 ' saved.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
             End If
 
         Catch ex As Exception

@@ -363,9 +363,8 @@ Partial Public Class Prämie_Leibrente
                 End If
                 TTs.BackColor = System.Drawing.Color.Empty
                 EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = toolname & Programmname & "     " & Dateiname
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
                 combo1.SelectedIndex = CByte(EG.Item(1, 2))
                 Gebdatum1.Value = EG.Item(2, 2)
                 Namen.Value = EG.Item(3, 2)
@@ -443,6 +442,10 @@ Partial Public Class Prämie_Leibrente
                 D1_Kostenb.Value = EG.Item(67, 2)
                 Monatsende_Überprüfen()
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

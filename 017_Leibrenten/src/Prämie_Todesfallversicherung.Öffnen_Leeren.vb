@@ -41,11 +41,8 @@ Partial Public Class Prämie_Todesfallversicherung
                 Else
                     TTs.BackColor = System.Drawing.Color.Empty
                     EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
-                    Dateiname = OpenFileDialog1.FileName
-                    ' The title shows the tool and program name, then the open file path after a
-                    ' gap of spaces.
-                    Me.Text = toolname & Programmname & "     " & Dateiname
-                    TTs.Text = Dateiname
+                    ' Until every field is read, a save may overwrite neither the old nor the new file.
+                    Dateiname = ""
                     ' Everything below reads column 2 of a fixed row per field, so these row
                     ' numbers are the file layout. Moving a row breaks files saved with the old
                     ' layout. Rows 8, 51, 57 to 59, 63, 66 and 67 are not read here.
@@ -132,6 +129,12 @@ Partial Public Class Prämie_Todesfallversicherung
                 ' Reached only when the extension check passed and every field loaded without an
                 ' exception, so a freshly opened file counts as unchanged.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                ' The title shows the tool and program name, then the open file path after a
+                ' gap of spaces.
+                Me.Text = toolname & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

@@ -275,9 +275,8 @@ Partial Public Class Rente_Anfangskapital
                 Else
                     TTs.BackColor = Nothing
                     EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.CustomBinary, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
-                    Dateiname = OpenFileDialog1.FileName
-                    Me.Text = "Anfangskapital einer Zeitrente" & " " & Programmname & "     " & Dateiname
-                    TTs.Text = Dateiname
+                    ' Until every field is read, a save may overwrite neither the old nor the new file.
+                    Dateiname = ""
                     TabA.SelectedIndex = 0
                 End If
                 ' Restoring starts only after EG has been loaded from the file.
@@ -309,6 +308,10 @@ Partial Public Class Rente_Anfangskapital
                 ' Values set in code do not go through the GotFocus/Leave pair. Clearing the flag
                 ' marks the loaded state as saved.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = "Anfangskapital einer Zeitrente" & " " & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
                 Pfad = Path.GetDirectoryName(OpenFileDialog1.FileName)
                 Datei = Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
                 Dateiname2 = Pfad & "\Ratenkredit_ZinsRB_" & Datei

@@ -246,9 +246,8 @@ Partial Public Class Rente_Entnahmedauer
                 End If
 
                 Me.EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
-                Dateiname = OpenFileDialog1.FileName
-                Me.Text = "Entnahmedauer einer Zeitrente" & Programmname & "     " & Dateiname
-                TTs.Text = Dateiname
+                ' Until every field is read, a save may overwrite neither the old nor the new file.
+                Dateiname = ""
                 TabA.SelectedIndex = 0
                 Anfvermögen.Value = EG.Item(1, 2)
                 Anfdatum.Text = EG.Item(2, 2)
@@ -281,6 +280,10 @@ Partial Public Class Rente_Entnahmedauer
                 Notiz.Value = EG.Item(30, 2)
                 ' Reset after filling so a freshly loaded file counts as unchanged.
                 datenänderung = False
+
+                Dateiname = OpenFileDialog1.FileName
+                Me.Text = "Entnahmedauer einer Zeitrente" & Programmname & "     " & Dateiname
+                TTs.Text = Dateiname
 
                 Dim pfad As String, datei As String, dateiVarianten As String, neuerdateiname As String
                 pfad = Path.GetDirectoryName(OpenFileDialog1.FileName)

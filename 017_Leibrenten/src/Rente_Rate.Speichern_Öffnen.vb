@@ -209,9 +209,8 @@ Partial Public Class Rente_Rate
                 Else
                     TTs.BackColor = Color.Empty
                     EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
-                    Dateiname = OpenFileDialog1.FileName
-                    Me.Text = "Rente - Rentenbetrag " + Programmname + "     " + Dateiname
-                    TTs.Text = Dateiname
+                    ' Until every field is read, a save may overwrite neither the old nor the new file.
+                    Dateiname = ""
                     TabA.SelectedIndex = 0 'Eingabe
                     Anfvermögen.Value = EG(1, 2)
                     Anfdatum.Text = EG(2, 2)
@@ -241,6 +240,10 @@ Partial Public Class Rente_Rate
 
                     ' Cleared only after all controls are filled from the file.
                     datenänderung = False
+
+                    Dateiname = OpenFileDialog1.FileName
+                    Me.Text = "Rente - Rentenbetrag " + Programmname + "     " + Dateiname
+                    TTs.Text = Dateiname
                     Dim pfad As String
                     Dim pfadname, pfadname1 As String
                     Dim dateinameKurz As String

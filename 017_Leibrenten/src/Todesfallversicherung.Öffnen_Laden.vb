@@ -34,11 +34,8 @@ Partial Public Class Todesfallversicherung
                     ' row numbers are the file layout. Moving one would misread existing files.
                     EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
                     'letztes Argument sehe Hilfe 16.13.18
-                    Dateiname = OpenFileDialog1.FileName
-
-                    Text = toolname & Programmname & "     " & Dateiname
-
-                    TTs.Text = Dateiname
+                    ' Until every field is read, a save may overwrite neither the old nor the new file.
+                    Dateiname = ""
 
                     ' CByte rounds, and an index beyond the combo's items throws.
                     combo1.SelectedIndex = CByte(EG(1, 2))
@@ -117,6 +114,10 @@ Partial Public Class Todesfallversicherung
                     ' This is reset only after every input is set, so a freshly loaded case counts
                     ' as unchanged.
                     datenänderung = False
+
+                    Dateiname = OpenFileDialog1.FileName
+                    Text = toolname & Programmname & "     " & Dateiname
+                    TTs.Text = Dateiname
 
                 End If
             End If
