@@ -78,8 +78,7 @@ Partial Public Class BewGLeibrente
                     .Landscape = True
                 End With
 
-                ' Kopfzeile is passed both as document name and as page header.
-                fgB.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+                fgB.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
             Else
 
@@ -104,7 +103,7 @@ Partial Public Class BewGLeibrente
                     .Landscape = False
                 End With
 
-                fgT.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+                fgT.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
             End If
 

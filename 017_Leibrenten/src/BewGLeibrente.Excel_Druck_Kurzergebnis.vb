@@ -317,8 +317,7 @@ System.EventArgs) Handles Combo10.SelectedIndexChanged, Combo10.LostFocus, Combo
                 .Landscape = False
             End With
 
-            ' Kopfzeile is passed both as the document name and as the page header.
-            fgG.PrintGrid(Kopfzeile, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)

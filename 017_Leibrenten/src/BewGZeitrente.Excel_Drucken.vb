@@ -108,7 +108,7 @@ Partial Public Class BewGZeitrente
          ' The settings are already applied to the document's default page settings, so this only
          ' drops the local reference.
          PageSetup = Nothing
-         Me.fgG.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+         Me.fgG.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
       Catch ex As Exception
          MsgBox("Fehler: " & ex.Message)
       End Try
@@ -155,7 +155,7 @@ Partial Public Class BewGZeitrente
             ' portrait.
             PageSetup.Landscape = True
             PageSetup = Nothing
-            Me.fgB.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            Me.fgB.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
          Else
             pd = Me.fgT.PrintParameters.PrintDocument
             preview = Me.fgT.PrintParameters.PrintPreviewDialog
@@ -169,7 +169,7 @@ Partial Public Class BewGZeitrente
             PageSetup.Margins.Bottom = 180
             PageSetup.Landscape = False
             PageSetup = Nothing
-            Me.fgT.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            Me.fgT.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
          End If
       Catch ex As Exception
          MsgBox("Fehler: " & ex.Message)

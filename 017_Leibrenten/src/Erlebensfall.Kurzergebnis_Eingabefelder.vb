@@ -148,8 +148,7 @@ Partial Public Class Erlebensfall
                 .Margins.Bottom = 180 ' zusätzlichen Platz für Infos im Footer schaffen
                 .Landscape = False
             End With
-            ' Kopfzeile is passed both as the document name and as the header.
-            fgG.PrintGrid(Kopfzeile, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

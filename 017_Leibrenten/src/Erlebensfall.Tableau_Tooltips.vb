@@ -98,8 +98,7 @@ Partial Public Class Erlebensfall
 
             End With
 
-            ' Kopfzeile is passed as both the document name and the page header.
-            MatrixB.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            MatrixB.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

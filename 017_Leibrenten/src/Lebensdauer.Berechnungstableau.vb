@@ -232,8 +232,7 @@ Partial Public Class Lebensdauer
                 .Margins.Bottom = 180
                 .Landscape = True
             End With
-            ' Kopfzeile is used both as the document name and as the page header.
-            MatrixB.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
+            MatrixB.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

@@ -89,8 +89,7 @@ Partial Public Class Lebensdauer
                 .Landscape = True
             End With
 
-            ' Kopfzeile serves as both the print job title and the page header.
-            fgG.PrintGrid(Kopfzeile, _
+            fgG.PrintGrid(docname, _
                 C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, _
                          Kopfzeile, Fußzeile)
 

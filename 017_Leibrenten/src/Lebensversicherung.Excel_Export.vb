@@ -210,8 +210,7 @@ Partial Public Class Lebensversicherung
             .Landscape = False
         End With
 
-        ' Kopfzeile is passed both as the document name and as the page header.
-        fgG.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+        fgG.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

@@ -73,7 +73,7 @@ Partial Public Class Leibrente
                 pp.Margins.Bottom = 180
                 pp.Landscape = True
                 pp = Nothing
-                Matrix.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+                Matrix.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
             Else
                 Dim dokument1 As PrintDocument = fgT.PrintParameters.PrintDocument
                 Dim dialog As Form = fgT.PrintParameters.PrintPreviewDialog
@@ -88,7 +88,7 @@ Partial Public Class Leibrente
                 pp.Margins.Bottom = 180
                 pp.Landscape = False
                 pp = Nothing
-                fgT.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+                fgT.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

@@ -251,8 +251,7 @@ Partial Public Class Leibrente
                 .Landscape = False
             End With
 
-            ' Kopfzeile serves both as the print job name and as the page header.
-            fgG.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
+            fgG.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

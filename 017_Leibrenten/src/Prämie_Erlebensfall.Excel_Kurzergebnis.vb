@@ -141,8 +141,7 @@ Partial Public Class Prämie_Erlebensfall
                 .Margins.Bottom = 180
                 .Landscape = False
             End With
-            ' The same header text serves as the document name and the page header.
-            fgG.PrintGrid(Kopfzeile, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
             ' ~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

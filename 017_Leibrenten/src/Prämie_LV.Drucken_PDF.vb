@@ -88,8 +88,7 @@ Partial Public Class Prämie_LV
 
 			End With
 
-			' Kopfzeile is passed both as the document title and as the page header.
-			Matrix.PrintGrid(Kopfzeile, _
+			Matrix.PrintGrid(docname, _
 					C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
 		Catch ex As System.Exception

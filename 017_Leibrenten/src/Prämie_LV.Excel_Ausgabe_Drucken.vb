@@ -159,8 +159,7 @@ weiter:
                 .Margins.Bottom = 180
                 .Landscape = False
             End With
-            ' Kopfzeile is passed as both the document name and the header.
-            fgG.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)

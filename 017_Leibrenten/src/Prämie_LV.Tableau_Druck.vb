@@ -52,8 +52,7 @@ Partial Public Class Prämie_LV
                 .Margins.Bottom = 180
                 .Landscape = True
             End With
-            ' The header text is also passed as the document name, so it also names the print job.
-            MatrixB.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, _
+            MatrixB.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, _
                 Kopfzeile, Fußzeile)
         Catch ex As Exception
             ' Any failure while building or printing only shows a message; nothing is rethrown.
@@ -107,7 +106,7 @@ Partial Public Class Prämie_LV
                 .Margins.Bottom = 180
                 .Landscape = True
             End With
-            MatrixC.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, _
+            MatrixC.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, _
                 Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

@@ -81,7 +81,7 @@ Partial Public Class Prämie_Todesfallversicherung
             'Drucken im Querformat
             doc.DefaultPageSettings.Landscape = True
             'Schicken an den Drucker
-            Matrix.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            Matrix.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

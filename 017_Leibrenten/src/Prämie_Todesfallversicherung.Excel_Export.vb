@@ -226,8 +226,7 @@ Partial Public Class Prämie_Todesfallversicherung
                 .Landscape = False
             End With 'PrintDocument.DefaultPageSettings
 
-            ' Kopfzeile serves as both the document name and the page header.
-            fgG.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

@@ -126,7 +126,7 @@ Partial Public Class Prämie_Todesfallversicherung
 					.Margins.Bottom = 180
 					.Landscape = True
 				End With
-				.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+				.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 			End With
 		Catch ex As Exception
 			MsgBox("Fehler: " & ex.Message)

@@ -61,8 +61,7 @@ Partial Public Class Todesfallversicherung
                 .Margins.Bottom = 180
                 .Landscape = True
             End With
-            ' The header text is also passed as the document name shown in the print dialog.
-            Matrix.PrintGrid(Kopfzeile, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
+            Matrix.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
             Exit Sub

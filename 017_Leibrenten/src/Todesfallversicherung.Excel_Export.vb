@@ -241,9 +241,7 @@ Partial Public Class Todesfallversicherung
                 .Margins.Bottom = 180
                 .Landscape = False
             End With
-            ' The first argument is the document name, so the header text also names the print
-            ' job.
-            fgG.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

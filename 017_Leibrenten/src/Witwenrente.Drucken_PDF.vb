@@ -59,8 +59,7 @@ Partial Public Class Witwenrente
                 .Landscape = True
             End With
 
-            ' Kopfzeile is passed both as the document title and as the page header.
-            Matrix.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
+            Matrix.PrintGrid(docname, PrintGridFlags.ShowPreviewDialog, Kopfzeile, CStr(Fußzeile))
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

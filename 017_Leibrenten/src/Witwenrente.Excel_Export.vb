@@ -212,8 +212,7 @@ Partial Public Class Witwenrente
                 .Landscape = False
             End With
 
-            ' Kopfzeile serves as both the print job name and the page header.
-            fgG.PrintGrid(Kopfzeile, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
+            fgG.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
