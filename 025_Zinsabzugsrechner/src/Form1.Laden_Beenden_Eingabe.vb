@@ -229,6 +229,11 @@ Partial Public Class Form1
         End Try
     End Sub
     Private Function Gesperrt(ByVal zeile As Integer, ByVal spalte As Integer) As Boolean
+        ' Even column numbers are locked, so input lands only in odd columns from 11 up.
+        ' Example: column 12 gives 12 / 2 = 6 = Int(6), so it is locked.
+        ' And binds tighter than Or, so the last term locks rows above 50 except 65 and
+        ' 66. Rows 34 and 38 are open only when Combo3.SelectedIndex and combo2_Aktuell
+        ' are both non-zero. Row 36 needs only Combo3.SelectedIndex non-zero.
         Return spalte / 2 = Int(spalte / 2) Or spalte < 11 Or zeile < 10 Or zeile = 13 Or zeile = 14 _
         Or zeile = 18 Or zeile = 19 Or zeile = 22 Or zeile = 23 Or zeile = 26 _
         Or zeile = 27 Or (zeile >= 30 And zeile <= 33) Or (zeile = 34 And Combo3.SelectedIndex = 0) _
@@ -237,30 +242,13 @@ Partial Public Class Form1
         Or (zeile >= 39 And zeile <= 45) Or zeile = 48 Or zeile > 50 And zeile <> 65 And zeile <> 66
     End Function
     Public Sub fg1_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg1.KeyPressEdit
-        Dim gerade As Boolean
         Try
             Dim zähler As Integer
             Dim Schluss As Integer
             Dim kc As Object = Asc(e.KeyChar)
 
 
-            ' Even column numbers are locked, so input lands only in odd columns from 11 up.
-            ' Example: column 12 gives 12 / 2 = 6 = Int(6), so it is locked.
-            If e.Col / 2 = Int(e.Col / 2) Then
-                gerade = True
-            Else
-                gerade = False
-            End If
-
-            ' And binds tighter than Or, so the last term locks rows above 50 except 65 and
-            ' 66. Rows 34 and 38 are open only when Combo3.SelectedIndex and combo2_Aktuell
-            ' are both non-zero. Row 36 needs only Combo3.SelectedIndex non-zero.
-            If gerade = True Or e.Col < 11 Or e.Row < 10 Or e.Row = 13 Or e.Row = 14 _
-            Or e.Row = 18 Or e.Row = 19 Or e.Row = 22 Or e.Row = 23 Or e.Row = 26 _
-            Or e.Row = 27 Or (e.Row >= 30 And e.Row <= 33) Or (e.Row = 34 And Combo3.SelectedIndex = 0) _
-            Or (e.Row = 34 And combo2_Aktuell = 0) Or e.Row = 35 Or (e.Row = 36 And Combo3.SelectedIndex = 0) _
-            Or e.Row = 37 Or (e.Row = 38 And Combo3.SelectedIndex = 0) Or (e.Row = 38 And combo2_Aktuell = 0) _
-            Or (e.Row >= 39 And e.Row <= 45) Or e.Row = 48 Or e.Row > 50 And e.Row <> 65 And e.Row <> 66 Then
+            If Gesperrt(e.Row, e.Col) Then
 
                 ' Clearing KeyChar as well as setting Handled keeps the rejected key out of
                 ' the cell and out of inhalt.
