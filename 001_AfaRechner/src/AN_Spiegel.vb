@@ -22,7 +22,7 @@ Module AN_Spiegel
 
             Dim fg_Ausgabe As New C1.Win.C1FlexGrid.C1FlexGrid
             Dim fg_FirmenStamm As New C1.Win.C1FlexGrid.C1FlexGrid
-            fg_FirmenStamm.LoadGrid(Firma_Speicherort, FileFormatEnum.Excel, CType(8, FileFlags), System.Text.Encoding.Default)
+            fg_FirmenStamm.LoadGrid(Firma_Speicherort, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
             With fg_Ausgabe
                 .Cols.Count = fg_Sp.Cols.Count
@@ -223,7 +223,7 @@ Module AN_Spiegel
                         .Margins.Right = 15
                     End With
 
-                    fg_FirmenStamm.LoadGrid(Firma_Speicherort, FileFormatEnum.Excel, CType(8, FileFlags), System.Text.Encoding.Default)
+                    fg_FirmenStamm.LoadGrid(Firma_Speicherort, FileFormatEnum.Excel, FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
                     ' The tab splits the header into parts that PrintGrid aligns separately.
                     ' Berechnen_Index3 supplies the year shown after 31.12.
@@ -289,7 +289,7 @@ Module AN_Spiegel
                     Do
                         Try
                             blnFehler = False
-                            .SaveExcel(pfad, CType(16, FileFlags))
+                            .SaveExcel(pfad, FileFlags.SaveMergedRanges)
                         Catch
                             blnFehler = True
                             Dim antwort1

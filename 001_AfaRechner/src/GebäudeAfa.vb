@@ -27,7 +27,7 @@ Public Class GebäudeAfa
         fgAfaStufen.Select(0, 0, 0, 0)
 
         Try
-            fgGebAfa.LoadGrid(GebAfa_Speicherort, 0, 8, System.Text.Encoding.Default)
+            fgGebAfa.LoadGrid(GebAfa_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
             ' Forces 43 columns so that indexes up to 42 exist even when the file has fewer. All
             ' columns are hidden except the name and the L/D marker.
             fgGebAfa.Cols.Count = 43
@@ -145,7 +145,7 @@ Public Class GebäudeAfa
 
         ' The same arguments are used for loading and saving, so the file round-trips in one
         ' format and encoding.
-        fgGebAfa.SaveGrid(GebAfa_Speicherort, 0, 8, System.Text.Encoding.Default)
+        fgGebAfa.SaveGrid(GebAfa_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
         leeren()
 
@@ -182,7 +182,7 @@ Public Class GebäudeAfa
             fgGebAfa.Item(aktiveZeile, 41) = ""
         End If
 
-        fgGebAfa.SaveGrid(GebAfa_Speicherort, 0, 8, System.Text.Encoding.Default)
+        fgGebAfa.SaveGrid(GebAfa_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
         leeren()
 
@@ -310,7 +310,7 @@ Public Class GebäudeAfa
 
             fgGebAfa.Rows.Count = fgGebAfa.Rows.Count - 1
 
-            fgGebAfa.SaveGrid(GebAfa_Speicherort, 0, 8, System.Text.Encoding.Default)
+            fgGebAfa.SaveGrid(GebAfa_Speicherort, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
             leeren()
 

@@ -81,12 +81,12 @@ Partial Module Rechenmodule1
 
             ' Lese die ges. Info aus der Bewegungsliste(k); hier nur die Anlagenkartei
 
-            fg_Neu.LoadGrid(WG_Speicherort & firmenindex, 0, 8, System.Text.Encoding.Default)
+            fg_Neu.LoadGrid(WG_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
             test = fg_Neu(zeile, 58)
             WG_Nr = fg_Neu(zeile, 58)
-            fg_Bew.LoadGrid(Bew_Speicherort & firmenindex & ("T") & WG_Nr, 0, 8, System.Text.Encoding.Default)
-            fg_LAfa.LoadGrid(LAFA_Speicherort & firmenindex & ("T") & WG_Nr, 0, 8, System.Text.Encoding.Default)
-            fg_MAfa.LoadGrid(MAFA_Speicherort & firmenindex & ("T") & WG_Nr, 0, 8, System.Text.Encoding.Default)
+            fg_Bew.LoadGrid(Bew_Speicherort & firmenindex & ("T") & WG_Nr, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            fg_LAfa.LoadGrid(LAFA_Speicherort & firmenindex & ("T") & WG_Nr, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+            fg_MAfa.LoadGrid(MAFA_Speicherort & firmenindex & ("T") & WG_Nr, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
             ND = fg_Neu(zeile, 13) : AD_Datum = fg_Neu(zeile, 3) : AB_Datum = fg_Neu(zeile, 14)
             If fg_Neu(zeile, 15) = 1 Then

@@ -25,7 +25,7 @@ Public Class SonderAFA1
         ToolStripButtonSpeichern.Visible = False
         ToolTip1.SetToolTip(fgSAFA, "Bearbeiten:" & vbCr & "Klicken Sie in der Tabelle auf die zu bearbeitende Afa-Art.")
         Try
-            fgSAFA.LoadGrid(SAFA_Speicherort, FileFormatEnum.TextComma, CType(8, FileFlags), System.Text.Encoding.Default)
+            fgSAFA.LoadGrid(SAFA_Speicherort, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             ' Hides every column so only the name column stays visible in the list.
             For i = 0 To fgSAFA.Cols.Count - 1
                 fgSAFA.Cols(i).Width = 0
@@ -97,7 +97,7 @@ Public Class SonderAFA1
             fgSAFA(zeile, 8) = ""
         End If
         ' The whole grid is written back to the file after every change.
-        fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, CType(8, FileFlags), System.Text.Encoding.Default)
+        fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
         leeren()
     End Sub
 
@@ -115,7 +115,7 @@ Public Class SonderAFA1
         Else
             fgSAFA(aktiveZeile, 8) = ""
         End If
-        fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, CType(8, FileFlags), System.Text.Encoding.Default)
+        fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
         leeren()
     End Sub
 
@@ -210,7 +210,7 @@ Public Class SonderAFA1
             Next
 
             fgSAFA.Rows.Count = fgSAFA.Rows.Count - 1
-            fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, CType(8, FileFlags), System.Text.Encoding.Default)
+            fgSAFA.SaveGrid(SAFA_Speicherort, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             leeren()
         Catch
             MsgBox("Die Datei konnte nicht gespeichert werden.", MsgBoxStyle.Exclamation, "löschen")

@@ -29,7 +29,7 @@ Public Class Standort1
             ' The file name is the storage path plus the company index, so each company has its
             ' own list. If loading fails, the grid keeps its designer rows and only the width is
             ' set.
-            Me.fgStO.LoadGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+            Me.fgStO.LoadGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
             ' Columns 0 and 2 stay in the file but are hidden; column 2 holds the note.
             Me.fgStO.Cols(0).Width = 0
             Me.fgStO.Cols(1).Width = 200
@@ -89,7 +89,7 @@ Public Class Standort1
 
         ' Saved with the same format, flags and encoding as in Load, so the file reads back the
         ' same way.
-        Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+        Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
         leeren()
 
@@ -100,7 +100,7 @@ Public Class Standort1
         Me.fgStO(aktiveZeile, 1) = Me.Standort.Text
         Me.fgStO(aktiveZeile, 2) = Me.StO_Beschreibung.Text
 
-        Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+        Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
         leeren()
 
@@ -151,7 +151,7 @@ Public Class Standort1
             Me.fgStO(i, 1) = ""
             Me.fgStO(i, 2) = ""
             Me.fgStO.Rows.Count = Me.fgStO.Rows.Count - 1
-            Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+            Me.fgStO.SaveGrid(STO_Speicherort & firmenindex, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
             leeren()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
