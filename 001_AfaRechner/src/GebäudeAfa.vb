@@ -282,7 +282,7 @@ Public Class GebäudeAfa
 
         ' A locked type (column 41 = "1") can never be deleted here.
         If fgGebAfa.Item(zeile, 41) = "1" Then
-            a = MsgBox("Die Afa-Art ist gesperrt und kann daher nicht gelöscht werden.", 0, "löschen")
+            a = MsgBox("Die Afa-Art ist gesperrt und kann daher nicht gelöscht werden.", MsgBoxStyle.OkOnly, "löschen")
             Exit Sub
         End If
 
