@@ -153,21 +153,21 @@ Public Class Kontenverwaltung1
     End Sub
 
     ''' <summary>
-    ''' InhaltNeu holds the text as it was when the cell was entered. The leave and lost-focus
+    ''' InhaltAlt holds the text as it was when the cell was entered. The leave and lost-focus
     ''' handlers compare against it to detect a rename.
     ''' </summary>
     Private Sub fgBilanz_cellenter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fgBilanz.EnterCell
         If anhalten = False Then
             Aindex = fgBilanz.Row
-            InhaltNeu = Me.fgBilanz(Aindex, 2)
+            InhaltAlt = Me.fgBilanz(Aindex, 2)
         End If
     End Sub
 
     Private Sub fgBilanz_cellleave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fgBilanz.LeaveCell
         If anhalten = False Then
-            InhaltAlt = Me.fgBilanz(Aindex, 2)
+            InhaltNeu = Me.fgBilanz(Aindex, 2)
             ' Row 0 is the header, so it never triggers a rename.
-            If Aindex > 0 And InhaltAlt <> InhaltNeu Then
+            If Aindex > 0 And InhaltNeu <> InhaltAlt Then
                 Changeindex = Aindex
                 Beschriftungändern()
             End If
@@ -180,8 +180,8 @@ Public Class Kontenverwaltung1
     ''' </summary>
     Private Sub fgBilanz_lostfocus(ByVal sender As Object, ByVal e As EventArgs) Handles fgBilanz.LostFocus
         If anhalten = False Then
-            InhaltAlt = Trim(Me.fgBilanz(Aindex, 2))
-            If Aindex > 0 And InhaltAlt <> InhaltNeu Then
+            InhaltNeu = Trim(Me.fgBilanz(Aindex, 2))
+            If Aindex > 0 And InhaltNeu <> InhaltAlt Then
                 Changeindex = Aindex
                 Beschriftungändern()
             End If
@@ -191,7 +191,7 @@ Public Class Kontenverwaltung1
     Private Sub Beschriftungändern()
         anhalten = True
         ' Moving the selection to the header cell fires LeaveCell and EnterCell again. Anhalten is
-        ' set first so those handlers skip, and Aindex and InhaltNeu keep their values.
+        ' set first so those handlers skip, and Aindex and InhaltAlt keep their values.
         fgBilanz.Select(0, 0, 0, 0)
         If Changeindex > 0 Then
 
