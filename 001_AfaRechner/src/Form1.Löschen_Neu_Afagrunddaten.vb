@@ -228,12 +228,12 @@ Partial Public Class Form1
             ' For example AK 10000 and a maximum rate of 20 give a maximum amount of 2000.
             Info_maxbetrag.Value = (Info_AK.Value * Info_maxSAtz.Value) / 100
 
-            Dim maxsafaocl As Integer = CInt(fg_SAfa.Item(Combo4.SelectedIndex + 1, 5))
+            Dim maxsafacol As Integer = CInt(fg_SAfa.Item(Combo4.SelectedIndex + 1, 5))
 
 
             ' Column 0 holds the row labels, columns 1 to n one year each and the last column the
             ' totals, so 5 years give 7 columns.
-            fgSAfa.Cols.Count = maxsafaocl + 2
+            fgSAfa.Cols.Count = maxsafacol + 2
 
             Dim style As CellStyle = fgSAfa.Styles.Add("FormatK")
             style.Format = "N2"
@@ -244,13 +244,13 @@ Partial Public Class Form1
             rg.Style = fgSAfa.Styles("FormatK")
 
 
-            For j = 1 To maxsafaocl
+            For j = 1 To maxsafacol
                 ' Year headers start with the acquisition year, so 5 years cover that year and the
                 ' next four.
                 fgSAfa.Item(0, j) = Year(AB_Datum.Value) + j - 1
             Next
             ' Keeps the year shown in the last year column.
-            Last_SAfaJahr = CInt(fgSAfa.Item(0, maxsafaocl))
+            Last_SAfaJahr = CInt(fgSAfa.Item(0, maxsafacol))
             fgSAfa.Item(0, fgSAfa.Cols.Count - 1) = "Summe"
             Safa_Summe()
         Catch
