@@ -226,12 +226,12 @@ SFTest:
         If FB.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.Cursor = Cursors.WaitCursor
             cpfad = FB.SelectedPath
-            Dim reversee As String
+            Dim pfadende As String
             ' The last 21 characters of the chosen path start with "S_" when the folder itself is
             ' a backup folder. For example, "S_14.07.2008_18.59.12" is exactly 21 characters long.
-            reversee = Microsoft.VisualBasic.Right(cpfad, 21)
+            pfadende = Microsoft.VisualBasic.Right(cpfad, 21)
             Dim pruf As String
-            pruf = Microsoft.VisualBasic.Left(reversee, 2)
+            pruf = Microsoft.VisualBasic.Left(pfadende, 2)
             If pruf = "S_" Then
                 pru = True
                 MsgSF = MsgBox("Bitte wählen Sie einen übergeordneten Pfad der Sicherungsdateien." & Chr(13) & _
@@ -305,10 +305,10 @@ DSFTEST:
         If FB.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.Cursor = Cursors.WaitCursor
             cpfad = FB.SelectedPath
-            Dim reversee As String
-            reversee = Microsoft.VisualBasic.Right(cpfad, 21)
+            Dim pfadende As String
+            pfadende = Microsoft.VisualBasic.Right(cpfad, 21)
             Dim pruf As String
-            pruf = Microsoft.VisualBasic.Left(reversee, 2)
+            pruf = Microsoft.VisualBasic.Left(pfadende, 2)
             If pruf <> "S_" Then
                 pru = True
                 MsgSF = MsgBox("Sicherungsdateien haben das Format S_14.07.2008 18.59.12." & Chr(13) & _
