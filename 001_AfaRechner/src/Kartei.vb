@@ -224,8 +224,7 @@ Module Kartei
                         fg.SaveExcel(filename, C1.Win.C1FlexGrid.FileFlags.SaveMergedRanges)
                     Catch
                         fehlermeldung = True
-                        Dim Meldung = vbOKCancel
-                        Dim msg As Object = MsgBox("Schließen Sie bitte die geöffnete Datei Anlagenkartei.xls", Meldung)
+                        Dim msg As Object = MsgBox("Schließen Sie bitte die geöffnete Datei Anlagenkartei.xls", vbOKCancel)
                         If msg = vbCancel Then
                             Exit Sub
                         End If
