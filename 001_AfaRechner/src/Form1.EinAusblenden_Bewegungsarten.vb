@@ -168,7 +168,7 @@ Partial Public Class Form1
         ND.Enabled = False
         rbB()
     End Sub
-    Private Sub checkbox2_KeyPressEditKopie(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+    Private Sub CheckBox2_SonderafaErlaubt(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         'Prüfung ob Sonderafa erlaubt ist. Wenn Einzelpostenbuchung = 1 (dann darf die Sonderafa nicht verteil werden)
         ' also muss, wenn dieses kontrolliert werden.
 
