@@ -108,7 +108,7 @@ Partial Public Class Form1
     ''' This handles Click, not DoubleClick, so a single click already loads the row into the
     ''' editor.
     ''' </summary>
-    Private Sub fg_DoubleClick(sender As Object, e As System.EventArgs) Handles fg.Click
+    Private Sub fg_Click(sender As Object, e As System.EventArgs) Handles fg.Click
         fgD_Klicken()
     End Sub
 
