@@ -71,9 +71,9 @@ Public Class AnlagenspiegelAbfrage
         TTs.Text = ""
 
         If W_Jahr.Text = Nothing Then
-            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             TTs.Text = "Geben Sie das Wirtschaftsjahr ein - Format (JJJJ)."
-            W_Jahr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            W_Jahr.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             W_Jahr.Focus()
             Exit Sub
         Else
@@ -82,9 +82,9 @@ Public Class AnlagenspiegelAbfrage
 
         ' W_Jahr has MaxLength 4, so this check means exactly four characters.
         If Len(W_Jahr.Text) < 4 Then
-            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             TTs.Text = "Geben Sie das Wirtschaftsjahr ein - Format (JJJJ)."
-            W_Jahr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            W_Jahr.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             W_Jahr.Focus()
             Exit Sub
         Else
@@ -98,9 +98,9 @@ Public Class AnlagenspiegelAbfrage
         ' and Y+151 is rejected. There is no lower bound beyond the length check.
         If W_Jahr.Value - Year(Today) > 150 Then
 
-            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             TTs.Text = "Das maximale Bilanzjahr =" & maxjahr
-            W_Jahr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            W_Jahr.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             W_Jahr.Focus()
             Exit Sub
         Else

@@ -28,9 +28,9 @@ Public Class AnlagenverzeichnisAbfrage
         TTs.BackColor = Color.Empty
         TTs.Text = ""
         If W_Jahr.Text = Nothing Then
-            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             TTs.Text = "Geben Sie das Wirtschaftsjahr ein - Format (JJJJ)."
-            W_Jahr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            W_Jahr.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             W_Jahr.Focus()
             Exit Sub
         Else
@@ -38,9 +38,9 @@ Public Class AnlagenverzeichnisAbfrage
         End If
         ' Together with MaxLength = 4, this means the entry is exactly four characters.
         If Len(W_Jahr.Text) < 4 Then
-            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             TTs.Text = "Geben Sie das Wirtschaftsjahr ein - Format (JJJJ)."
-            W_Jahr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            W_Jahr.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             W_Jahr.Focus()
             Exit Sub
         Else
@@ -50,9 +50,9 @@ Public Class AnlagenverzeichnisAbfrage
         ' The latest accepted year is the current year plus 150, the value ni shows in the
         ' message.
         If (W_Jahr.Value - (Year(Today))) > 150 Then
-            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             TTs.Text = "Das maximale Bilanzjahr =" & ni
-            W_Jahr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+            W_Jahr.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             W_Jahr.Focus()
             Exit Sub
         Else

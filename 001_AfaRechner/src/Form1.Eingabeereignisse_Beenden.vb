@@ -52,10 +52,10 @@ Partial Public Class Form1
                 ' Spjahr is the last closed fiscal year. With Spjahr = 2022, 31.12.2022 is
                 ' rejected and 01.01.2023 is accepted.
                 If Year(AD_Datum.Value) <= Spjahr Then
-                    TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     TTs.Text = "Unzulässiges Datum: Das Wirtschaftjahr ist gesperrt (Jahresabschluss ist schon erfolgt). Sie können die Sperrung aufheben unter 'Firma bearbeiten/Jahresabschluss."
 
-                    AD_Datum.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    AD_Datum.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
 
                     ' Focus goes back to the field, so the user cannot leave it while a locked
                     ' year is entered.
@@ -82,7 +82,7 @@ Partial Public Class Form1
             tb = CType(sender, TextBox)
             If IsDate(tb.Text) = True Then
                 If Year(tb.Text) <= Spjahr Then
-                    TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     TTs.Text = "Unzulässiges Datum: Das Wirtschaftjahr ist gesperrt (Jahresabschluss ist schon erfolgt). Sie können die Sperrung aufheben unter 'Firma bearbeiten/Jahresabschluss."
                     Button2.Enabled = False
                     Button5.Enabled = False
@@ -95,7 +95,7 @@ Partial Public Class Form1
                     Button2.Enabled = True
                     Button5.Enabled = True
                     If rabo6.Checked And CDate(tb.Text) < CDate(AD_Datum.Value) Then
-                        TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                        TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                         TTs.Text = "Das Datum darf nicht vor dem Anschaffungsdatum liegen."
                         Button2.Enabled = False
                         Button5.Enabled = False
@@ -104,14 +104,14 @@ Partial Public Class Form1
                         ' The string is built as dd.mm.yyyy, so CDate reads it correctly only
                         ' under a culture with day-first order.
                         If CDate(tb.Text) < CDate("01.01." + ÜJahr.Text) Then
-                            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                             TTs.Text = "Das Datum darf nicht vor dem Übernahmedatum liegen."
                             Button2.Enabled = False
                             Button5.Enabled = False
                             Exit Sub
                         End If
                     ElseIf rabo7.Checked AndAlso check2.Checked AndAlso CDate(tb.Text) < CDate(Umb_Datum.Text) Then
-                        TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                        TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                         TTs.Text = "Das Datum darf nicht vor dem Übernahmedatum liegen."
                         Button2.Enabled = False
                         Button5.Enabled = False
@@ -122,7 +122,7 @@ Partial Public Class Form1
                     End If
                 End If
             Else
-                TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                 TTs.Text = "Unzulässiges Datum (Format: tt.mm.jjjj"
                 Button2.Enabled = False
                 Button5.Enabled = False
@@ -143,7 +143,7 @@ Partial Public Class Form1
             ' Button2 as they were.
             If Len((tb.Text)) = 4 Then
                 If CDbl((tb.Text)) <= Spjahr Then
-                    TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     TTs.Text = "Unzulässiges Datum: Das Wirtschaftjahr ist gesperrt (Jahresabschluss ist schon erfolgt). Sie können die Sperrung aufheben unter 'Firma bearbeiten/Jahresabschluss."
                     ' Unlike the date field, only Button2 is disabled here. Button5 stays as the
                     ' last check left it.
@@ -153,19 +153,19 @@ Partial Public Class Form1
                     TTs.BackColor = System.Drawing.Color.Empty
                     Button2.Enabled = True
                     If rabo6.Checked And CInt(tb.Text) < Year(AD_Datum.Value) Then
-                        TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                        TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                         TTs.Text = "Das Jahr darf nicht vor dem Anschaffungsjahr liegen."
                         Button2.Enabled = False
                     ElseIf rabo7.Checked And check2.Checked = False Then
                         ' The same mode rules as BewDatum_lostfocus apply, compared by year only.
                         ' With ÜJahr = 2020, 2019 is rejected.
                         If CInt(tb.Text) < ÜJahr.Value Then
-                            TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                            TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                             TTs.Text = "Das Jahr darf nicht vor dem Übernahmejahr liegen."
                             Button2.Enabled = False
                         End If
                     ElseIf rabo7.Checked And check2.Checked And CInt(tb.Text) < Year(Umb_Datum.Value) Then
-                        TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                        TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                         TTs.Text = "Das Jahr darf nicht vor dem Zubuchungsjahr liegen."
                         Button2.Enabled = False
                     Else
