@@ -17,7 +17,7 @@ Public Class AfaT
     ' Form1's group box enabled and visible, read by Form1 before ShowDialog (Mono disables the
     ' owner while the dialog is open).
     Public Übernahme As Boolean
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AfaT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim Pfad, PfadZ As String
             Pfad = My.Application.Info.DirectoryPath & "\afatabellen"

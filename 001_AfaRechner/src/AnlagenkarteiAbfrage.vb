@@ -3,7 +3,7 @@ Public Class AnlagenkarteiAbfrage
     Dim datok As Boolean
     Dim OKButton As Boolean
 
-    Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub AnlagenkarteiAbfrage_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If OKButton = False Then
             ' FormClosing also fires after OK, so this flag keeps a confirmed choice; closing with
             ' the window button resets the action like Abbrechen.

@@ -3,7 +3,7 @@ Public Class AnlagenspiegelAbfrage
     Dim OKButton As Boolean
 
 
-    Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub AnlagenspiegelAbfrage_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If OKButton = False Then
 
             ' Closing by any route other than an accepted OK counts as cancel.

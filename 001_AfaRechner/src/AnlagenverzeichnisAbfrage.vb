@@ -6,14 +6,14 @@ Public Class AnlagenverzeichnisAbfrage
     ''' Runs on every way of closing, including the title-bar close box, so the pending action is
     ''' cleared unless OK was clicked.
     ''' </summary>
-    Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub AnlagenverzeichnisAbfrage_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not OKButton Then
             Berechnenaktion = 0
         End If
 
     End Sub
 
-    Private Sub AnlaenverzeichnisAbfrage1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AnlagenverzeichnisAbfrage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         OKButton = False
         rb1.Checked = True
         Combo1.SelectedIndex = 0

@@ -8,7 +8,7 @@ Public Class GebäudeAfa
     Dim tb As TextBox
     Dim ND As Double
 
-    Private Sub Standort1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GebäudeAfa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' With KeyPreview on, Return is turned into Tab by the KeyDown handler.
         KeyPreview = True

@@ -12,7 +12,7 @@ Public Class SonderAFA1
     Dim tb As TextBox
     Dim tbtime As TextBox
 
-    Private Sub Standort1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SonderAFA1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Lets the form see Enter before the focused control, so Enter moves to the next field
         ' like Tab.
         Me.KeyPreview = True
@@ -38,7 +38,7 @@ Public Class SonderAFA1
         End Try
     End Sub
 
-    Private Sub SonserAfa1_Keydown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub SonderAFA1_Keydown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then
             ProcessTabKey(True)
             e.Handled = True
