@@ -52,7 +52,7 @@ Partial Public Class Form1
     End Sub
 
     '++++++++++++++++++++++++++++++++++Druckvorschau++++++++++++++++++++++++++++++++++++++++++++++++
-    Private Sub p_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim frm As Form = fg_K.PrintParameters.PrintPreviewDialog
         frm.Text = ""
         frm.StartPosition = FormStartPosition.Manual

@@ -274,7 +274,7 @@ Public Class GebäudeAfa
         Next
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLöschen.Click
+    Private Sub ToolStripButtonLöschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLöschen.Click
 
         zeile = fgGebAfa.Row
 

@@ -176,7 +176,7 @@ Public Class SonderAFA1
         Speicherart = 2
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLöschen.Click
+    Private Sub ToolStripButtonLöschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLöschen.Click
         zeile = fgSAFA.Row
         Dim spalte As Integer
         ' A type whose column 8 holds "1" is locked and cannot be deleted.

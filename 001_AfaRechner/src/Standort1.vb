@@ -136,7 +136,7 @@ Public Class Standort1
         Speicherart = 2
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLöschen.Click
+    Private Sub ToolStripButtonLöschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLöschen.Click
         Try
             zeile = Me.fgStO.Row
             ' Each row from the selected one on takes the values of the next. After the loop i
