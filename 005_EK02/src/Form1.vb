@@ -73,7 +73,7 @@ Public Class Form1
             If Dateiname <> "" Then
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
-                EG.SaveGrid(SaveFileDialog1.FileName, CType(0, FileFormatEnum), CType(8, FileFlags))
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
                 datenänderung = False
             Else
                 SaveFileDialog1.FileName = ""
@@ -88,7 +88,7 @@ Public Class Form1
             Eingabedaten()
             SaveFileDialog1.Filter = "(*.EKB)|*.EKB"
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                EG.SaveGrid(SaveFileDialog1.FileName, CType(0, FileFormatEnum), CType(8, FileFlags))
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
                 Dateiname = SaveFileDialog1.FileName
                 Me.Text = "EK-02 - /Körperschaftsteuerguthaben-Bilanzierung " & Programmname & "     " & Dateiname
                 TTs.Text = Dateiname
@@ -106,7 +106,7 @@ Public Class Form1
         Try
             OpenFileDialog1.Filter = "(*.EKB)|*.EKB"
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                EG.LoadGrid(OpenFileDialog1.FileName, CType(0, FileFormatEnum), CType(8, FileFlags))
+                EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
                 'Eingabedaten einlesen
                 neu()
                 Dateiname = OpenFileDialog1.FileName
@@ -530,7 +530,7 @@ Public Class Form1
             fgE.Cols(3).Format = "##,##0.00"
             fgE.Cols(4).Format = "##,##0.00"
             fgE.Cols(5).Format = "##,##0.00"
-            fgE.Rows(0).TextAlign = 4 'grid: mitte=4, links=1, rechts=7
+            fgE.Rows(0).TextAlign = TextAlignEnum.CenterCenter 'grid: mitte=4, links=1, rechts=7
             fgE.Select(0, 0, 0, 0)
         Catch
             TTs.Text = fehlertext
@@ -610,7 +610,7 @@ Public Class Form1
                 .Landscape = True
             End With
             Kopfzeile = docname
-            fgE.PrintGrid(Kopfzeile, CType(16, C1.Win.C1FlexGrid.PrintGridFlags), Kopfzeile, Dateiname + vbLf + Fußzeile)
+            fgE.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Dateiname + vbLf + Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
@@ -631,7 +631,7 @@ Public Class Form1
                 .Landscape = True
             End With
             Kopfzeile = docname
-            fg.PrintGrid(Kopfzeile, CType(16, C1.Win.C1FlexGrid.PrintGridFlags), Kopfzeile, Dateiname + vbLf + Fußzeile)
+            fg.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Dateiname + vbLf + Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
