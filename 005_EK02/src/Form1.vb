@@ -21,7 +21,6 @@ Public Class Form1
     Dim datenänderung As Boolean
     Private tb As TextBox
     Private tk As ComboBox
-    Dim test As Object
     ''' <summary>
     ''' hi1 holds the scaled present value while rounding.
     ''' </summary>
@@ -254,7 +253,6 @@ Public Class Form1
     Private Sub TextBox_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles KöGu.LostFocus, EK02.LostFocus, zins.LostFocus
         Try
             tb = CType(sender, TextBox)
-            Dim test As Object = sender
             ' An emptied field becomes 0 so later reads of the field never get an empty value.
             If tb.Text = "" Then
                 tb.Text = 0
@@ -499,7 +497,6 @@ Public Class Form1
             ' SelectedIndexChanged and redraws fg for the first date.
             Combo3.Items.Clear()
             For i = 1 To anz
-                test = fgE(i, 1)
                 Combo3.Items.Add(fgE(i, 1))
             Next i
             Combo3.SelectedIndex = 0
