@@ -155,10 +155,10 @@ Public Class Form1
             rg11 = fg2.GetCellRange(11, 1, 11, 7)
             rg11.Style = fg2.Styles("farbig")
 
-            Dim rg23 As C1.Win.C1FlexGrid.CellRange
-            rg23 = fg2.GetCellRange(21, 1, 21, 6)
+            Dim rg21 As C1.Win.C1FlexGrid.CellRange
+            rg21 = fg2.GetCellRange(21, 1, 21, 6)
             ' Discount factors in row 21 show five decimals.
-            rg23.Style = fg2.Styles("FormatE")
+            rg21.Style = fg2.Styles("FormatE")
 
             fg2(0, 0) = "Jahr"
             fg2(1, 0) = "Umsatzerlöse"
@@ -1189,15 +1189,15 @@ Public Class Form1
     Sub Rech()
         Dim steuerbmgl, GewSteuer As Double
         Dim GewinnNachV As Double
-        Dim gewdenominator As Single
-        Dim KoeSt, SatzjahresgewStbK As Double
+        Dim Hebesatz As Single
+        Dim Meßbetrag, SatzjahresgewStbK As Double
 
         Try
-            Dim rechxx As Integer
+            Dim Gesellschaftsform As Integer
             ' Combo1 index 0, 1, 2 becomes code 1, 2, 2 for Gewsteuer.
-            rechxx = Combo1.SelectedIndex + 1
+            Gesellschaftsform = Combo1.SelectedIndex + 1
 
-            If rechxx = 3 Then rechxx = 2
+            If Gesellschaftsform = 3 Then Gesellschaftsform = 2
             ' Captions are rebuilt first because the discount factors below read their years from
             ' row 0. Changing Kaufjahr.Value alone does not update them.
             Kaufjahrrechnen()
@@ -1215,14 +1215,14 @@ Public Class Form1
                 ' The trade tax base also adds Hinzurechnungen to the adjusted profit and removes
                 ' Kürzungen.
                 steuerbmgl = GewinnNachV + fg1(14, z) - fg1(15, z)
-                gewdenominator = fg1(6, z)
+                Hebesatz = fg1(6, z)
 
 
-                Gewsteuer1.Gewsteuer(Kaufjahr.Value, 1, steuerbmgl, gewdenominator, rechxx, GewSteuer, 0, KoeSt, SatzjahresgewStbK, 0, 0, 0)
+                Gewsteuer1.Gewsteuer(Kaufjahr.Value, 1, steuerbmgl, Hebesatz, Gesellschaftsform, GewSteuer, 0, Meßbetrag, SatzjahresgewStbK, 0, 0, 0)
 
                 ' For freelancers (index 2) every value returned by Gewsteuer is dropped. They
                 ' share code 2 with index 1 only for that call.
-                If Combo1.SelectedIndex = 2 Then GewSteuer = 0 : KoeSt = 0 : SatzjahresgewStbK = 0
+                If Combo1.SelectedIndex = 2 Then GewSteuer = 0 : Meßbetrag = 0 : SatzjahresgewStbK = 0
                 fg2(12, z) = GewSteuer
 
                 If Combo1.SelectedIndex = 0 Then
@@ -1252,11 +1252,11 @@ Public Class Form1
                     fg2(17, z) = GewinnNachV
                     fg2(18, z) = fg2(17, z) * fg1(3, z) / 100      'Einkommensteuer
                     If Combo1.SelectedIndex = 1 Then
-                        ' Creditable trade tax is 3.8 times KoeSt from Gewsteuer. It is capped
+                        ' Creditable trade tax is 3.8 times Meßbetrag from Gewsteuer. It is capped
                         ' first at the income tax and then at the trade tax charged, so it never
-                        ' exceeds either. Example: KoeSt 2,000 gives 7,600; with income tax 10,000
+                        ' exceeds either. Example: Meßbetrag 2,000 gives 7,600; with income tax 10,000
                         ' and trade tax 7,000 the result is 7,000.
-                        fg2(19, z) = KoeSt * 3.8
+                        fg2(19, z) = Meßbetrag * 3.8
                         If fg2(19, z) > fg2(18, z) Then fg2(19, z) = fg2(18, z)
                         If fg2(19, z) > fg2(12, z) Then fg2(19, z) = fg2(12, z)
                     Else
