@@ -975,9 +975,6 @@ Public Class Form1
             Dim i, j As Integer
             fg1.Styles.Focus.BackColor = Color.White
 
-            Dim Taste As Object
-            Taste = Asc(e.KeyChar)
-
             If e.Row = 2 Or e.Row = 3 Or e.Row = 4 Or e.Row = 5 Or e.Row = 6 Or e.Row = 9 Or e.Row = 10 Or e.Row = 14 Or e.Row = 15 Or e.Row = 18 Then
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8)) Then
                     e.Handled = True
@@ -1081,9 +1078,6 @@ Public Class Form1
          C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg2.KeyPressEdit
         Try
             Dim i, j As Integer
-
-            Dim Taste As Object
-            Taste = Asc(e.KeyChar)
 
             If e.Row = 1 Or e.Row = 3 Or e.Row = 4 Or e.Row = 5 Or e.Row = 6 Or e.Row = 7 Or e.Row = 9 Or e.Row = 10 Then
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8)) Then
