@@ -53,16 +53,16 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
-        Dim zve1, zve2, zve3, sSteuer1, estKinder As [Double]
+        Dim ESt100, zve2, ESt1000, sSteuer1, estKinder As [Double]
         Dim gz As [Double]
         Dim bb, kiste As Object
         Dim soli2 As [Double]
         Dim prozent1, prozent2, p1, p2 As [Double]
         Dim xz As Int32
-        Dim solisatz As [Double]
+        Dim Durchschnittssatz As [Double]
         Dim s1 As Int32
         Dim stile1, stile2 As C1.Win.C1FlexGrid.CellStyle
-        Dim solisatz1 As [Double]
+        Dim Gesamtsteuersatz As [Double]
         Try
             fg.Clear()
             Datcheck()
@@ -135,20 +135,20 @@ Partial Public Class Form1
             If Veranlagungsjahr >= 2001 Then
                 ' Marginal tax is recomputed into soli2 so that Solizuschlag keeps the displayed
                 ' value.
-                EstModul(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, zve1, soli2, Gewko.Value, Gewmeßbetrag.Value, selbstArbeitLuF.Value, SonstigeEinkünfte.Value, Gewerbesteuer.Value)
+                EstModul(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, ESt100, soli2, Gewko.Value, Gewmeßbetrag.Value, selbstArbeitLuF.Value, SonstigeEinkünfte.Value, Gewerbesteuer.Value)
             Else
-                EstModul_vor2001(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, zve1, soli2, Gewko.Value, Gewmeßbetrag.Value)
+                EstModul_vor2001(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, ESt100, soli2, Gewko.Value, Gewmeßbetrag.Value)
             End If
-            ' zve1 is reused. It becomes the tax at zve + 100 minus the tax at zve. For example,
+            ' ESt100 is reused. It becomes the tax at zve + 100 minus the tax at zve. For example,
             ' 25,100 against 25,000.
-            zve1 = zve1 - Einkommsteuer
+            ESt100 = ESt100 - Einkommsteuer
             zve2 = zve.Value + 1000
             If Veranlagungsjahr >= 2001 Then
-                EstModul(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, zve3, soli2, Gewko.Value, Gewmeßbetrag.Value, selbstArbeitLuF.Value, SonstigeEinkünfte.Value, Gewerbesteuer.Value)
+                EstModul(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, ESt1000, soli2, Gewko.Value, Gewmeßbetrag.Value, selbstArbeitLuF.Value, SonstigeEinkünfte.Value, Gewerbesteuer.Value)
             Else
-                EstModul_vor2001(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, zve3, soli2, Gewko.Value, Gewmeßbetrag.Value)
+                EstModul_vor2001(fg, ComboW.SelectedIndex, zve2, Progeinkommen.Value, Veranlagungsart, Veranlagungsjahr, ESt1000, soli2, Gewko.Value, Gewmeßbetrag.Value)
             End If
-            zve3 = zve3 - Einkommsteuer
+            ESt1000 = ESt1000 - Einkommsteuer
             fg.Visible = True
 
             stile1 = fg.Styles.Add("Rechts")
@@ -232,23 +232,23 @@ Partial Public Class Form1
             fg(xz, 1) = "Durchschnitts-Einkommenssteuersatz"
             ' Double division by zero does not throw. It gives Infinity or NaN, so zero income is
             ' reset to a rate of 0 on the next line.
-            solisatz = Einkommsteuer / zve.Value
-            If zve.Value = 0 Then solisatz = 0
-            runden(solisatz, 5)
-            fg(xz, 2) = solisatz
+            Durchschnittssatz = Einkommsteuer / zve.Value
+            If zve.Value = 0 Then Durchschnittssatz = 0
+            runden(Durchschnittssatz, 5)
+            fg(xz, 2) = Durchschnittssatz
             xz = xz + 1
             fg(xz, 1) = "Durchschnitts-Gesamtsteuersatz"
-            solisatz1 = gz / zve.Value
-            If zve.Value = 0 Then solisatz1 = 0
-            runden(solisatz1, 5)
-            fg(xz, 2) = solisatz1
+            Gesamtsteuersatz = gz / zve.Value
+            If zve.Value = 0 Then Gesamtsteuersatz = 0
+            runden(Gesamtsteuersatz, 5)
+            fg(xz, 2) = Gesamtsteuersatz
             xz = xz + 2
 
             fg(xz, 1) = "Einkommensteuer für die nächsten 100 " & ComboW.Text
-            fg(xz, 2) = Format(zve1, "##,##0.00") & " " & ComboW.Text
+            fg(xz, 2) = Format(ESt100, "##,##0.00") & " " & ComboW.Text
             xz = xz + 1
             fg(xz, 1) = "Einkommensteuer für die nächsten 1000 " & ComboW.Text
-            fg(xz, 2) = Format(zve3, "##,##0.00") & " " & ComboW.Text
+            fg(xz, 2) = Format(ESt1000, "##,##0.00") & " " & ComboW.Text
             xz = xz + 1
 
             fg.Width = 365
