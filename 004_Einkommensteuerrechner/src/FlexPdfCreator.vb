@@ -142,7 +142,6 @@ Public Class FlexPdfCreator
 
         ' caption value and format
         'Das Grundgerüst für das file muss leider handgestrickt sein
-        Dim caption As String = "Some long string to be rendered into a small rectangle. "
         Dim format1 As New StringFormat()
         format1.Alignment = StringAlignment.Near
         format1.LineAlignment = StringAlignment.Center

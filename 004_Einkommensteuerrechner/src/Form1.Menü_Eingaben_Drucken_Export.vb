@@ -470,8 +470,7 @@ Partial Public Class Form1
     Private Sub ImpressumToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpressumToolStripMenuItem.Click
         Try
             ' ChrW(92) is a backslash. If the file cannot be opened, this is silently ignored.
-            Dim appdatapath As String = My.Application.Info.DirectoryPath & ChrW(92) & "Impressum.chm"
-            Process.Start(appdatapath)
+            Process.Start(My.Application.Info.DirectoryPath & ChrW(92) & "Impressum.chm")
         Catch
 
         End Try
@@ -482,8 +481,7 @@ Partial Public Class Form1
     Private Sub NutzungsbestimmungenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NutzungsbestimmungenToolStripMenuItem.Click
         Try
             ' Unlike Impressum, a failure here is reported in a message box.
-            Dim appdatapath As String = My.Application.Info.DirectoryPath & ChrW(92) & "Nutzungsbedingungen.chm"
-            Process.Start(appdatapath)
+            Process.Start(My.Application.Info.DirectoryPath & ChrW(92) & "Nutzungsbedingungen.chm")
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

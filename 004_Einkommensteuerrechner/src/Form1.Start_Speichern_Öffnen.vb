@@ -29,13 +29,9 @@ Partial Public Class Form1
                 Fußzeile = "© www.syvibex-soft.de"
                 Fußtext = "© www.syvibex-soft.de"
 
-                Dim icon1 As Icon
-
                 ' The icon is always loaded from the copy in appdatapath. If that copy is missing,
                 ' New Icon throws and the outer Catch skips the title, tooltips and neu().
-                icon1 = New Icon(appdatapath + "\" + "prideno2.ico")
-
-                Me.Icon = icon1
+                Me.Icon = New Icon(appdatapath + "\" + "prideno2.ico")
             Else
                 Try
                     Dim DateiNameneu As String = My.Application.Info.DirectoryPath + "\" + "allevio.ico"
@@ -47,9 +43,7 @@ Partial Public Class Form1
                 Programmname = "Einkommensteuerrechner - ALLEVIO - Version 2016.1"
                 Fußzeile = "© ALLEVIO Verlag"
                 Fußtext = "© ALLEVIO Verlag"
-                Dim icon1 As Icon
-                icon1 = New Icon(appdatapath + "\" + "allevio.ico")
-                Me.Icon = icon1
+                Me.Icon = New Icon(appdatapath + "\" + "allevio.ico")
                 ' Load waits here until the modal splash dialog is closed.
                 SplashScreen1.ShowDialog()
             End If
