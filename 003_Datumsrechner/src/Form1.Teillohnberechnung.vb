@@ -43,13 +43,13 @@ Partial Public Class Form1
             If Year(CDate(StDatc.Text)) <> Year(CDate(EDatc.Text)) Then
                 ' The year is checked before the month because the month check alone would accept
                 ' the same month in two different years.
-                MsgBox("Start- und Enddatum müssen im gleichen Jahr und Monat liegen. ", 0 + 0 + 0, Nothing)
+                MsgBox("Start- und Enddatum müssen im gleichen Jahr und Monat liegen. ", MsgBoxStyle.OkOnly, Nothing)
                 EDatc.Focus()
                 DatOK = False
                 Exit Sub
             End If
             If Month(CDate(StDatc.Text)) <> Month(CDate(EDatc.Text)) Then
-                MsgBox("Start- und Enddatum müssen im gleichen Jahr und Monat liegen. ", 0 + 0 + 0, Nothing)
+                MsgBox("Start- und Enddatum müssen im gleichen Jahr und Monat liegen. ", MsgBoxStyle.OkOnly, Nothing)
                 EDatc.Focus()
                 DatOK = False
                 Exit Sub
@@ -75,7 +75,7 @@ Partial Public Class Form1
 
                 If IsDate(FGSTilg(i, 1)) = True Then '----Wenn Start in der Flex-Zelle Datum drin hat
                     If IsDate(FGSTilg(i, 2)) = False Then '----Wenn Ende in der Flex-Zelle KEIN Datum drin hat
-                        MsgBox("Eine Datumseingabe fehlt ", 0, Nothing)         'Fehler wird angezeigt, dass eine Datumseingabe fehlt..
+                        MsgBox("Eine Datumseingabe fehlt ", MsgBoxStyle.OkOnly, Nothing)         'Fehler wird angezeigt, dass eine Datumseingabe fehlt..
 
                         FGSTilg.Select(i, 2, i, 2)                              'Cursor an die richtige Stelle, in Spalte 2 der Monatstage
                         DatOK = False                                           'Prüfvariable auf "fehler" setzen weil eine Datumseingabe fehlt
@@ -84,7 +84,7 @@ Partial Public Class Form1
                     ' This is reached only when both cells hold dates. A one-day absence with
                     ' equal dates passes.
                     If CDate(FGSTilg(i, 2)) < CDate(FGSTilg(i, 1)) Then         'wenn Enddatum kleiner als Anfangsdatum ist
-                        MsgBox("Das Enddatum einer Fehlzeit muss größer als das Anfangsdatum sein ", 0, Nothing)
+                        MsgBox("Das Enddatum einer Fehlzeit muss größer als das Anfangsdatum sein ", MsgBoxStyle.OkOnly, Nothing)
                         ' The bad end date is cleared so that the user has to enter it again
                         ' before the check can pass.
                         FGSTilg(i, 2) = ""                                      'Enddatum löschen
@@ -96,14 +96,14 @@ Partial Public Class Form1
 
                 If IsDate(FGSTilg(i, 2)) = True Then                            'Wenn Ende in der Flex Zelle ein Datum drin hat...
                     If IsDate(FGSTilg(i, 1)) = False Then                       'Wenn NICHT in der Flex-Zelle ANFANGSDATUM drin hat
-                        MsgBox("Eine Datumseingabe fehlt ", 0, Nothing)         'Fehler wird angezeigt, dass eine Datumseingabe fehlt..
+                        MsgBox("Eine Datumseingabe fehlt ", MsgBoxStyle.OkOnly, Nothing)         'Fehler wird angezeigt, dass eine Datumseingabe fehlt..
 
                         FGSTilg.Select(i, 1, i, 1)                              'Cursor an die richtige Stelle, in Spalte 1 der Monatstage
                         DatOK = False                                           'Prüfvariable auf "fehler" setzen weil eine Datumseingabe fehlt
                         Exit Sub                                                'Und sofortiges Ende der Prüfung
                     End If
                     If CDate(FGSTilg(i, 2)) < CDate(FGSTilg(i, 1)) Then         'wenn Enddatum kleiner als Anfangsdatum ist
-                        MsgBox("Das Enddatum einer Fehlzeit muss größer als das Anfangsdatum sein ", 0, Nothing)
+                        MsgBox("Das Enddatum einer Fehlzeit muss größer als das Anfangsdatum sein ", MsgBoxStyle.OkOnly, Nothing)
                         FGSTilg(i, 2) = ""                                      'Enddatum löschen
                         FGSTilg.Select(i, 2, i, 2)                              'Cursor an die richtige Stelle, in Spalte 2 der Monatstage
                         DatOK = False                                           'Prüfvariable auf "fehler" setzen weil Enddatum kleiner war wie Startdatum
