@@ -163,8 +163,6 @@ Public Class FlexPdfCreator
             fußRahmen.Height = 50
         End If
 
-        Dim description As String = "Some long string to be rendered into a small rectangle. "
-
         Dim strfmt = New StringFormat()
         strfmt.Alignment = StringAlignment.Near
         strfmt.LineAlignment = StringAlignment.Center

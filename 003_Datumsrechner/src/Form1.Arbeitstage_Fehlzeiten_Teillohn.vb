@@ -138,8 +138,6 @@ Partial Public Class Form1
 
     Sub fgstilg_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fgSTilg.KeyPressEdit
         Try
-            Dim zahl1
-            zahl1 = Asc(e.KeyChar)
             ' Only the two date columns are limited to digits, '.', Delete (127) and Backspace
             ' (8). Other keys are discarded by setting Handled and clearing KeyChar.
             If e.Col = 1 Or e.Col = 2 Then

@@ -119,7 +119,6 @@ Partial Public Class Form1
 #Region "Aufruf der Exportmodule für Excel- und PDF-Export sowie Drucken"
     Private Sub pdf_Export_R_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pdf_Export_R.Click
         Try
-            Dim druck As String = Format(Date.Now, "d")
             ' The first row and column are made fixed only for the PDF. They are reset to 0 after
             ' saving.
             fga.Rows.Fixed = 1
@@ -165,7 +164,6 @@ Partial Public Class Form1
 
     Private Sub Excelexport_R_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Excelexport_R.Click
         Try
-            Dim druck As String = Format(Date.Now, "d")
             fga.Select(0, 0, 0, 0)
             Kopfzeile = ""
             Extra_Headline = ""

@@ -162,8 +162,7 @@ Partial Public Class Form1
                 Fußtext = "© www.syvibex-soft.example"
                 ' The icon is read from the appdata copy. If neither this run nor an earlier one
                 ' placed it there, this throws and the outer Catch skips all remaining setup.
-                Dim Symbol2 As New System.Drawing.Icon(appdatapath & "\Prideno2.ico")
-                Me.Icon = Symbol2
+                Me.Icon = New System.Drawing.Icon(appdatapath & "\Prideno2.ico")
                 UpdateToolStripMenuItem.Visible = False
             Else
                 Dim fal As String
@@ -183,8 +182,7 @@ Partial Public Class Form1
                 Fußzeile = "© ALLEVIO Verlag"
                 Fußtext = "© ALLEVIO Verlag"
 
-                Dim Symbol2 As New System.Drawing.Icon(appdatapath & "\allevio.ico")
-                Me.Icon = Symbol2
+                Me.Icon = New System.Drawing.Icon(appdatapath & "\allevio.ico")
                 ' Modal, so loading continues only after the splash screen is closed.
                 SplashScreen1.ShowDialog()
 
@@ -234,13 +232,10 @@ Partial Public Class Form1
 
             End Try
 
-            Dim z2 As String
-            z2 = fn
-
 
             ' AsDisplayed loads cell text as shown in the sheet. Encoding.Default is the system
             ' ANSI code page, which matters for umlauts.
-            fg.LoadGrid(z2, FileFormatEnum.Excel, FileFlags.AsDisplayed, Encoding.Default)
+            fg.LoadGrid(fn, FileFormatEnum.Excel, FileFlags.AsDisplayed, Encoding.Default)
             To3 = "Meldedatum/Fälligkeit:" & vbCr & vbCr & "Bei Sozialversicherungsbeitragsmeldung und Zusammenfassender Meldung:" & vbCr & "Das Datum, bis zu dem die Meldung erfolgt sein muss." & vbCr & "Umsatzsteuervoranmeldung, Lohnsteuervoranmeldung:" & vbCr & "Das Datum, bis zu dem die Meldung erfolgt sein muss." & vbCr & "Fälligkeit der Zahlung (ohne Berücksichtigung der Schonfrist)" & vbCr & "Grundsteuer, Einkommensteuervorauszahlungen, Gewerbesteuervorauszahlungen, Körperschaftsteuervorauszahlungen:" & vbCr & "Fälligkeit der Zahlung (ohne Berücksichtigung der Schonfrist)" & vbCr & vbCr & "Zahlungsdatum/Ende Schonfrist:" & vbCr & vbCr & "Bei Sozialversicherungsbeitragsmeldung und Zusammenfassender Meldung:" & vbCr & "Das Datum, bis zu dem die Zahlung erfolgt sein muss." & vbCr & "Übrige: Fälligkeit der Zahlung mit Berücksichtigung der Schonfrist" & vbCr & vbCr & "Allgemein:" & vbCr & vbCr & "Ein Säumniszuschlag, der wegen Nichtzahlung bei Fälligkeit entstanden ist, wird bei" & vbCr & "Verspätungen bis zu 3 Tagen (Schonfrist) nicht erhoben. Die Schonfrist gilt nicht" & vbCr & "für Bar- und Scheckzahlungen. Bei Zahlungen per Scheck ist zu beachten, dass diese erst 3" & vbCr & "Tage „nach Eingang des Schecks als geleistet gelten. Ist eine Steuer z.B. am 10.1." & vbCr & "fällig muss der „Scheck spätestens am 7.1. beim Finanzamt eingehen."
             ToolTip1.SetToolTip(fgE, To3)
 

@@ -6,7 +6,6 @@ Partial Public Class Form1
 
     Private Sub JahreskalenderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JahreskalenderToolStripMenuItem.Click
         Try
-            Dim h As String = Format(Date.Now, "d")
             Dim x As Integer
             Dim y As Integer
             Fußzeile = Fußtext
@@ -51,7 +50,6 @@ Partial Public Class Form1
     End Sub
     Private Sub SteuertermineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SteuertermineToolStripMenuItem.Click
         Try
-            Dim h As String = Format(Date.Now, "d")
             ' fgE normally runs with no fixed rows or columns. It gets one of each only for this
             ' PDF export and drops back to zero below.
             fgE.Rows.Fixed = 1
@@ -92,7 +90,6 @@ Partial Public Class Form1
     End Sub
     Private Sub SpezielleJahrestageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpezielleJahrestageToolStripMenuItem.Click
         Try
-            Dim h As String = Format(Date.Now, "d")
             fgE.Rows.Fixed = 1
             fgE.Cols.Fixed = 1
             Fußzeile = Fußtext
@@ -167,7 +164,6 @@ Partial Public Class Form1
     End Sub
     Private Sub FeiertageToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FeiertageToolStripMenuItem1.Click
         Try
-            Dim h As String = Format(Date.Now, "d")
             Ffg.Select(0, 0, 0, 0)
             Kopfzeile = ""
             Extra_Headline = ""
@@ -186,7 +182,6 @@ Partial Public Class Form1
     End Sub
     Private Sub SpezielleJahrestageToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpezielleJahrestageToolStripMenuItem1.Click
         Try
-            Dim h As String = Format(Date.Now, "d")
             fgE.Select(0, 0, 0, 0)
             Kopfzeile = ""
             Extra_Headline = ""
@@ -205,7 +200,6 @@ Partial Public Class Form1
     End Sub
     Private Sub TermineSteuernUndSozialversicherungToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TermineSteuernUndSozialversicherungToolStripMenuItem.Click
         Try
-            Dim h As String = Format(Date.Now, "d")
             fgE.Select(0, 0, 0, 0)
             Kopfzeile = ""
             Extra_Headline = ""
