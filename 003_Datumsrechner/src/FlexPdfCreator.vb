@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports C1.C1Pdf
 
 Public Class FlexPdfCreator
-    Private y As New SaveFileDialog
+    Private speicherDialog As New SaveFileDialog
     Private dateiname As String = ""
     Private Headline As String
     Private Fuß_Zeile As String

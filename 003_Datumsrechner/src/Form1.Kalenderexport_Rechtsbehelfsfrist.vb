@@ -23,22 +23,22 @@ Partial Public Class Form1
             Kopfzeile = Extra_Headline & vbLf & Modulname & vbLf & "Feiertage " & Combo4.Text
             Me.Cursor = Cursors.WaitCursor
             Me.Cursor = Cursors.WaitCursor
-            Dim Zeile_farbe As Integer = 40
-            Dim Spalten_farbe As Integer = grid.Cols.Count
+            Dim Zeilen_je_Seite As Integer = 40
+            Dim Spaltenzahl As Integer = grid.Cols.Count
             ' Starting at Rows.Fixed leaves the UserData of the header row untouched.
             For x = grid.Rows.Fixed To grid.Rows.Count - 1
                 ' Only rows whose index is a multiple of 40 get "*". Every other row is set to
                 ' Nothing, which also clears marks from an earlier export. With one fixed row,
                 ' rows 40, 80, 120 and so on are marked.
-                grid.Rows(x).UserData = IIf(x Mod Zeile_farbe = 0, "*", Nothing)
+                grid.Rows(x).UserData = IIf(x Mod Zeilen_je_Seite = 0, "*", Nothing)
             Next
             For y = grid.Cols.Fixed To grid.Cols.Count - 1
-                ' Spalten_farbe equals Cols.Count and y never exceeds Cols.Count - 1, so y Mod
-                ' Spalten_farbe is zero only at y = 0. With one fixed column, no column is marked
+                ' Spaltenzahl equals Cols.Count and y never exceeds Cols.Count - 1, so y Mod
+                ' Spaltenzahl is zero only at y = 0. With one fixed column, no column is marked
                 ' and this loop just clears the marks. For example, with 13 columns y runs 1 to 12
                 ' and none is divisible by 13. With no columns the loop body never runs, so the
                 ' zero divisor is never used.
-                grid.Cols(y).UserData = IIf(y Mod Spalten_farbe = 0, "*", Nothing)
+                grid.Cols(y).UserData = IIf(y Mod Spaltenzahl = 0, "*", Nothing)
             Next
             Dim xport As New FlexPdfCreator(grid, Kopfzeile, Fußzeile, True)
             xport.Save(1)
@@ -67,15 +67,15 @@ Partial Public Class Form1
             Me.Cursor = Cursors.WaitCursor
             Dim x As Integer
             Dim y As Integer
-            Dim Zeile_farbe As Integer = 40
-            Dim Spalten_farbe As Integer = fgE.Cols.Count
+            Dim Zeilen_je_Seite As Integer = 40
+            Dim Spaltenzahl As Integer = fgE.Cols.Count
             For x = fgE.Rows.Fixed To fgE.Rows.Count - 1
-                fgE.Rows(x).UserData = IIf(x Mod Zeile_farbe = 0, "*", Nothing)
+                fgE.Rows(x).UserData = IIf(x Mod Zeilen_je_Seite = 0, "*", Nothing)
             Next
             ' Same rule as the grid export: with one fixed column no column index reaches
             ' Cols.Count, so all column marks end up Nothing.
             For y = fgE.Cols.Fixed To fgE.Cols.Count - 1
-                fgE.Cols(y).UserData = IIf(y Mod Spalten_farbe = 0, "*", Nothing)
+                fgE.Cols(y).UserData = IIf(y Mod Spaltenzahl = 0, "*", Nothing)
             Next
             Dim xport As New FlexPdfCreator(fgE, Kopfzeile, Fußzeile, False)
             xport.Save(0)
@@ -105,13 +105,13 @@ Partial Public Class Form1
             Me.Cursor = Cursors.WaitCursor
             Dim x As Integer
             Dim y As Integer
-            Dim Zeile_farbe As Integer = 40
-            Dim Spalten_farbe As Integer = fgE.Cols.Count
+            Dim Zeilen_je_Seite As Integer = 40
+            Dim Spaltenzahl As Integer = fgE.Cols.Count
             For x = fgE.Rows.Fixed To fgE.Rows.Count - 1
-                fgE.Rows(x).UserData = IIf(x Mod Zeile_farbe = 0, "*", Nothing)
+                fgE.Rows(x).UserData = IIf(x Mod Zeilen_je_Seite = 0, "*", Nothing)
             Next
             For y = fgE.Cols.Fixed To fgE.Cols.Count - 1
-                fgE.Cols(y).UserData = IIf(y Mod Spalten_farbe = 0, "*", Nothing)
+                fgE.Cols(y).UserData = IIf(y Mod Spaltenzahl = 0, "*", Nothing)
             Next
             Dim xport As New FlexPdfCreator(fgE, Kopfzeile, Fußzeile, False)
             xport.Save(0)

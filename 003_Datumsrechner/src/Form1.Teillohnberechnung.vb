@@ -137,7 +137,7 @@ Partial Public Class Form1
             Dim Arbeitszeitpro_30stel As Double
             Dim Kürzungstage As Integer
             Dim Tage_Gesamt As Object
-            Dim Tage_im_Monat As Date
+            Dim Monatsende As Date
 
             Dim Ende_Zahlungszeitraum As Date = CDate(EDatc.Value)            'Enddatum des Teillohn-Zahlungszeitraums
             ' DateDiff counts day boundaries, so 1 is added to include both ends. For example, the
@@ -153,10 +153,10 @@ Partial Public Class Form1
             Dim End_Zahlung As Date = CDate(EDatc.Value)
 
             ' Anzahl aller Tage im Monat ausrechnen für die 3.0er Methode
-            Tage_im_Monat = DateSerial(Year(StDatc.Value), Month(StDatc.Value) + 1, 0)
+            Monatsende = DateSerial(Year(StDatc.Value), Month(StDatc.Value) + 1, 0)
 
             ' Wenn Endet auf Monatsletzten Tag und keine Kürzungstage dann 30
-            If (Tage_Gesamt = Tage_im_Monat.Day) And (Kürzungstage = 0) Then
+            If (Tage_Gesamt = Monatsende.Day) And (Kürzungstage = 0) Then
                 ' A period from the 1st to the last day with no deductions counts as a full 30.
                 ' For example, 1–28 February with Betrag 3000 gives 3000 × 30/30 = 3000.
                 Tage_Gesamt = 30
