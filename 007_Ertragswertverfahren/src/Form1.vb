@@ -132,11 +132,11 @@ Public Class Form1
             beige.BackColor = Color.Beige
 
 
-            Dim KleineZahlRED As C1.Win.C1FlexGrid.CellStyle
-            KleineZahlRED = fg2.Styles.Add("FormatE")
-            KleineZahlRED.Format = "N5"
-            KleineZahlRED.DataType = GetType(Decimal)
-            KleineZahlRED.BackColor = Color.Beige
+            Dim KleineZahlBeige As C1.Win.C1FlexGrid.CellStyle
+            KleineZahlBeige = fg2.Styles.Add("FormatE")
+            KleineZahlBeige.Format = "N5"
+            KleineZahlBeige.DataType = GetType(Decimal)
+            KleineZahlBeige.BackColor = Color.Beige
 
             ' B12:H23 mit Beige generieren 
             Dim rg12bis23 As C1.Win.C1FlexGrid.CellRange
