@@ -56,7 +56,7 @@ Partial Public Class Kfz_Finanzierung
             'Es wird konntrolliert ob der SpeicherungsDialog geöffnet werden konnte
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The flag 8 and the Excel format must match the LoadGrid call in öffnen.
-                EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, 8)
+                EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
                 Dateiname = SaveFileDialog1.FileName
                 Dim kfz_h, kfz_b, ordner, datei As String
 
@@ -68,8 +68,8 @@ Partial Public Class Kfz_Finanzierung
                 kfz_b = ordner & "\Kredit_B_" & datei
                 ' Encoding.Default is the machine's ANSI code page, so a file set opened on a
                 ' machine with another code page may read non-ASCII text differently.
-                fgH.SaveGrid(kfz_h, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, 8, System.Text.Encoding.Default)
-                fgB.SaveGrid(kfz_b, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, 8, System.Text.Encoding.Default)
+                fgH.SaveGrid(kfz_h, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgB.SaveGrid(kfz_b, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
                 Me.Text = "Kfz - Finanzierung versus Barkauf " & Programmname & "     " & Dateiname
                 TTs.Text = Dateiname
@@ -91,7 +91,7 @@ Partial Public Class Kfz_Finanzierung
             If Dateiname <> "" Then
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
-                EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, 8)
+                EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
 
 
                 Dim kfz_h, kfz_b, ordner, datei As String
@@ -100,8 +100,8 @@ Partial Public Class Kfz_Finanzierung
                 kfz_h = ordner & "\Kredit_H_" & datei
                 kfz_b = ordner & "\Kredit_B_" & datei
 
-                fgH.SaveGrid(kfz_h, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, 8, System.Text.Encoding.Default)
-                fgB.SaveGrid(kfz_b, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, 8, System.Text.Encoding.Default)
+                fgH.SaveGrid(kfz_h, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgB.SaveGrid(kfz_b, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
                 datenänderung = False
             Else
@@ -138,7 +138,7 @@ Partial Public Class Kfz_Finanzierung
                     TTs.BackColor = Drawing.Color.Empty
                 End If
 
-                EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, 8)
+                EG.LoadGrid(OpenFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
                 Dateiname = OpenFileDialog1.FileName
                 Me.Text = "Kfz - Finanzierung versus Barkauf " & Programmname & "     " & Dateiname
                 TTs.Text = Dateiname
@@ -205,8 +205,8 @@ Partial Public Class Kfz_Finanzierung
                         fgB(i, j) = ""
                     Next
                 Next
-                fgH.LoadGrid(kfz_h, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, 8, System.Text.Encoding.Default)
-                fgB.LoadGrid(kfz_b, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, 8, System.Text.Encoding.Default)
+                fgH.LoadGrid(kfz_h, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgB.LoadGrid(kfz_b, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 ' Tab 1 shows image 0 only while a note exists. -1 removes the image.
                 If Notiz.Text <> "" Then TabA.TabPages.Item(1).ImageIndex = 0 Else TabA.TabPages.Item(1).ImageIndex = -1
             End If

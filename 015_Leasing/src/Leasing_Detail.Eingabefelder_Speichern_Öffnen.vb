@@ -208,7 +208,7 @@ Partial Public Class Leasing_Detail
                 ' C:\Fälle\Muster.LRD the tables go to C:\Fälle\Leasing_GewStA_Muster,
                 ' Leasing_EstA_Muster and Leasing_KöstA_Muster, with no extension. öffnen rebuilds
                 ' the same names, so both places must change together.
-                EG.SaveGrid(SaveFileDialog1.FileName, CType(3, C1.Win.C1FlexGrid.FileFormatEnum), CType(8, C1.Win.C1FlexGrid.FileFlags))
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextCustom, FileFlags.AsDisplayed)
                 Dateiname = SaveFileDialog1.FileName
 
                 Dim d As String = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
@@ -223,9 +223,9 @@ Partial Public Class Leasing_Detail
                 f$ = d & "\Leasing_EstA_" & n$
                 k$ = d & "\Leasing_KöstA_" & n$
 
-                fgGewSt.SaveGrid(m$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
-                fgEst.SaveGrid(f$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
-                fgKöst.SaveGrid(k$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
+                fgGewSt.SaveGrid(m$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgEst.SaveGrid(f$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgKöst.SaveGrid(k$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
 
                 Me.Text = "Leasing - Gesamtkosten und Effektivzins " & Programmname & "     " & Dateiname
@@ -250,7 +250,7 @@ Partial Public Class Leasing_Detail
             If Dateiname <> "" Then
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
-                EG.SaveGrid(SaveFileDialog1.FileName, CType(3, C1.Win.C1FlexGrid.FileFormatEnum), CType(8, C1.Win.C1FlexGrid.FileFlags))
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextCustom, FileFlags.AsDisplayed)
                 Dim d As String = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
                 Dim f$
 
@@ -263,9 +263,9 @@ Partial Public Class Leasing_Detail
                 f$ = d & "\Leasing_EstA_" & n$
                 k$ = d & "\Leasing_KöstA_" & n$
 
-                fgGewSt.SaveGrid(m$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
-                fgEst.SaveGrid(f$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
-                fgKöst.SaveGrid(k$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
+                fgGewSt.SaveGrid(m$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgEst.SaveGrid(f$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgKöst.SaveGrid(k$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
                 datenänderung = False
             Else
@@ -345,7 +345,7 @@ Partial Public Class Leasing_Detail
                 TTs.BackColor = Color.Empty
 
 
-                EG.LoadGrid(OpenFileDialog1.FileName, CType(3, C1.Win.C1FlexGrid.FileFormatEnum), CType(8, C1.Win.C1FlexGrid.FileFlags))
+                EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.TextCustom, FileFlags.AsDisplayed)
                 Dateiname = OpenFileDialog1.FileName
                 Me.Text = "Leasing - Gesamtkosten und Effektivzins " & Programmname & "     " & Dateiname
                 TTs.Text = Dateiname
@@ -391,9 +391,9 @@ Partial Public Class Leasing_Detail
                 m$ = d & "\Leasing_GewStA_" & n$
                 f$ = d & "\Leasing_EstA_" & n$
                 k$ = d & "\Leasing_KöstA_" & n$
-                fgGewSt.LoadGrid(m$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
-                fgEst.LoadGrid(f$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
-                fgKöst.LoadGrid(k$, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
+                fgGewSt.LoadGrid(m$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgEst.LoadGrid(f$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgKöst.LoadGrid(k$, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 Enddat()
 
                 If Notiz.Text <> "" Then
@@ -443,15 +443,15 @@ Partial Public Class Leasing_Detail
             Try
                 ' Each tax table loads in its own Try. A missing or unreadable file leaves that
                 ' grid as it was, and the others still load.
-                fgGewSt.LoadGrid(dateiVerwaltung_SteuernGewsT, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
+                fgGewSt.LoadGrid(dateiVerwaltung_SteuernGewsT, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             Catch
             End Try
             Try
-                fgEst.LoadGrid(dateiVerwaltung_SteuernEst, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
+                fgEst.LoadGrid(dateiVerwaltung_SteuernEst, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             Catch
             End Try
             Try
-                fgKöst.LoadGrid(dateiVerwaltung_SteuernKöst, CType(0, FileFormatEnum), CType(8, FileFlags), System.Text.Encoding.Default)
+                fgKöst.LoadGrid(dateiVerwaltung_SteuernKöst, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
             Catch
             End Try
             fgGewSt.Select(0, 0, 0, 0)

@@ -148,7 +148,7 @@ Public Class RAP_Leasing
             If Dateiname <> "" Then
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
-                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, CType(8, FileFlags))
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
                 datenänderung = False
             Else
                 SaveFileDialog1.FileName = ""
@@ -165,7 +165,7 @@ Public Class RAP_Leasing
             Eingabedaten()
             SaveFileDialog1.Filter = "(*.RLS)|*.RLS"
             If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, CType(8, FileFlags))
+                EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
 
                 Dateiname = SaveFileDialog1.FileName
 
@@ -202,7 +202,7 @@ Public Class RAP_Leasing
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                 Else
                     TTs.BackColor = Color.Empty
-                    EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Binary, CType(8, FileFlags))
+                    EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
                     Dateiname = OpenFileDialog1.FileName
                     Me.Text = toolname & "     " & Dateiname
                     TTs.Text = Dateiname
