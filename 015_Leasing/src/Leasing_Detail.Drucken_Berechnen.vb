@@ -261,12 +261,12 @@ Partial Public Class Leasing_Detail
             fgEffnSt.Clear()
 
             ' Datentypen für Zahlungsreihe festlegen
-            CType(fgnSt.Cols(1), C1.Win.C1FlexGrid.Column).DataType = GetType(Date)
+            fgnSt.Cols(1).DataType = GetType(Date)
 
             ' A Date column makes the later sort order rows by time rather than by text.
-            CType(fg.Cols(1), C1.Win.C1FlexGrid.Column).DataType = GetType(Date)
+            fg.Cols(1).DataType = GetType(Date)
 
-            CType(fgSteu.Cols(1), C1.Win.C1FlexGrid.Column).DataType = GetType(Date)
+            fgSteu.Cols(1).DataType = GetType(Date)
 
             'Anschaffungswert ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
             Zeile_Reihe = 1

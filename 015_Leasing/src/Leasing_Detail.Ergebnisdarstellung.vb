@@ -22,7 +22,7 @@ Partial Public Class Leasing_Detail
                     fgSteu.Location = New Point(10000, 10000)
                     fgnSt.Location = New Point(10000, 10000)
 
-                    CType(fg.Cols(3), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
+                    fg.Cols(3).Format = "##,##0.00"
                     fg.Cols(1).Width = 70
                     fg.Cols(3).Width = 80
                     fg.Cols(7).Width = 120
@@ -70,14 +70,14 @@ Partial Public Class Leasing_Detail
                     ' plus 25 gives 675. This overrides the 622 set above.
                     fgEffzins.Width = 675
 
-                    CType(fgEffzins.Cols(2), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
-                    CType(fgEffzins.Cols(3), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
+                    fgEffzins.Cols(2).Format = "##,##0.00"
+                    fgEffzins.Cols(3).Format = "##,##0.00"
                     ' Column 5 gets three decimals only for Combo1 index 3 and whole numbers
                     ' otherwise. Column 4 is visible only for index 0.
                     If Combo1.SelectedIndex = 3 Then
-                        CType(fgEffzins.Cols(5), C1.Win.C1FlexGrid.Column).Format = "##,##0.000"
+                        fgEffzins.Cols(5).Format = "##,##0.000"
                     Else
-                        CType(fgEffzins.Cols(5), C1.Win.C1FlexGrid.Column).Format = "##,##0"
+                        fgEffzins.Cols(5).Format = "##,##0"
                     End If
                     If Combo1.SelectedIndex = 0 Then
                         fgEffzins.Cols(4).Width = 40
@@ -86,11 +86,11 @@ Partial Public Class Leasing_Detail
                         fgEffzins.Cols(4).Width = 0
                         fgEffzins.Cols(5).Width = 90
                     End If
-                    CType(fgEffzins.Cols(6), C1.Win.C1FlexGrid.Column).Format = "##,##0.00000"
-                    CType(fgEffzins.Cols(7), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
-                    CType(fgEffzins.Cols(8), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
+                    fgEffzins.Cols(6).Format = "##,##0.00000"
+                    fgEffzins.Cols(7).Format = "##,##0.00"
+                    fgEffzins.Cols(8).Format = "##,##0.00"
 
-                    CType(fgEffzins.Rows(0), C1.Win.C1FlexGrid.Row).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
+                    fgEffzins.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
 
                     fgEffzins.Select(0, 0, 0, 0)
 
@@ -162,7 +162,7 @@ Partial Public Class Leasing_Detail
                     fgG.Cols(0).Width = 0
                     fgG.Cols(1).Width = 200
                     fgG.Cols(2).Width = 120
-                    CType(fgG.Cols(2), C1.Win.C1FlexGrid.Column).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.RightCenter
+                    fgG.Cols(2).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.RightCenter
                     fgG.Height = fg.Height
                     fgG.Width = 345
 
@@ -177,7 +177,7 @@ Partial Public Class Leasing_Detail
                     ' Columns 0 and 1 keep their own format. Only columns 2 and up are formatted
                     ' as amounts.
                     For i = 2 To fgSteu.Cols.Count - 1
-                        CType(fgSteu.Cols(i), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
+                        fgSteu.Cols(i).Format = "##,##0.00"
                     Next
 
                     fgSteu.Cols(0).Width = 0
@@ -224,7 +224,7 @@ Partial Public Class Leasing_Detail
                     fgSteu.Location = New Point(10000, 10000)
                     fgnSt.Location = New Point(6, 40)
 
-                    CType(fgnSt.Cols(3), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
+                    fgnSt.Cols(3).Format = "##,##0.00"
                     fgnSt.Cols(1).Width = 70
                     fgnSt.Cols(3).Width = 80
                     fgnSt.Cols(7).Width = 120
@@ -264,12 +264,12 @@ Partial Public Class Leasing_Detail
                     fgEffzins.Cols(8).Width = 95
                     fgEffzins.Width = 675
 
-                    CType(fgEffzins.Cols(2), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
-                    CType(fgEffzins.Cols(3), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
+                    fgEffzins.Cols(2).Format = "##,##0.00"
+                    fgEffzins.Cols(3).Format = "##,##0.00"
                     If Combo1.SelectedIndex = 3 Then
-                        CType(fgEffzins.Cols(5), C1.Win.C1FlexGrid.Column).Format = "##,##0.000"
+                        fgEffzins.Cols(5).Format = "##,##0.000"
                     Else
-                        CType(fgEffzins.Cols(5), C1.Win.C1FlexGrid.Column).Format = "##,##0"
+                        fgEffzins.Cols(5).Format = "##,##0"
                     End If
                     If Combo1.SelectedIndex = 0 Then
                         fgEffzins.Cols(4).Width = 40
@@ -279,10 +279,10 @@ Partial Public Class Leasing_Detail
                         fgEffzins.Cols(5).Width = 90
                     End If
 
-                    CType(fgEffzins.Cols(6), C1.Win.C1FlexGrid.Column).Format = "##,##0.00000"
-                    CType(fgEffzins.Cols(7), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
-                    CType(fgEffzins.Cols(8), C1.Win.C1FlexGrid.Column).Format = "##,##0.00"
-                    CType(fgEffzins.Rows(0), C1.Win.C1FlexGrid.Row).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
+                    fgEffzins.Cols(6).Format = "##,##0.00000"
+                    fgEffzins.Cols(7).Format = "##,##0.00"
+                    fgEffzins.Cols(8).Format = "##,##0.00"
+                    fgEffzins.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
                     fgEffzins.Select(0, 0, 0, 0)
 
             End Select

@@ -19,7 +19,7 @@ Partial Public Class Leasing_Kurzform
                     fg.Location = New System.Drawing.Point(6, 40)
                     fgEffzins.Location = New System.Drawing.Point(10000, 10000)
                     fgG.Location = New System.Drawing.Point(10000, 10000)
-                    CType(fg.Cols(3), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.00" 'Format ändern
+                    fg.Cols(3).Format = "##,##0.00" 'Format ändern
                     fg.Cols(1).Width = 70
                     fg.Cols(3).Width = 80 'Spalten breite ändern
                     fg.Cols(7).Width = 120
@@ -53,14 +53,14 @@ Partial Public Class Leasing_Kurzform
                     fgEffzins.Cols(8).Width = 95
                     'Liste Breit machen
                     fgEffzins.Width = 675
-                    CType(fgEffzins.Cols(2), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.00" 'Format ändern
-                    CType(fgEffzins.Cols(3), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.00" 'Format ändern
+                    fgEffzins.Cols(2).Format = "##,##0.00" 'Format ändern
+                    fgEffzins.Cols(3).Format = "##,##0.00" 'Format ändern
                     ' With rate period index 3, column 5 holds percentages with three decimals;
                     ' otherwise it holds whole days.
                     If Combo1.SelectedIndex = 3 Then
-                        CType(fgEffzins.Cols(5), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.000" 'Format ändern Prozente
+                        fgEffzins.Cols(5).Format = "##,##0.000" 'Format ändern Prozente
                     Else
-                        CType(fgEffzins.Cols(5), C1.Win.C1FlexGrid.RowCol).Format = "##,##0"      'Format ändern Tage
+                        fgEffzins.Cols(5).Format = "##,##0"      'Format ändern Tage
                     End If
                     ' Zinssatz nur bei monatlich sichtbar, ansonsten nach rechts
                     If Combo1.SelectedIndex = 0 Then
@@ -70,10 +70,10 @@ Partial Public Class Leasing_Kurzform
                         fgEffzins.Cols(4).Width = 0
                         fgEffzins.Cols(5).Width = 90
                     End If
-                    CType(fgEffzins.Cols(6), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.00000" 'Format ändern
-                    CType(fgEffzins.Cols(7), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.00" 'Format ändern
-                    CType(fgEffzins.Cols(8), C1.Win.C1FlexGrid.RowCol).Format = "##,##0.00" 'Format ändern
-                    CType(fgEffzins.Rows(0), C1.Win.C1FlexGrid.RowCol).TextAlign = C1.Win.[C1FlexGrid].TextAlignEnum.CenterCenter
+                    fgEffzins.Cols(6).Format = "##,##0.00000" 'Format ändern
+                    fgEffzins.Cols(7).Format = "##,##0.00" 'Format ändern
+                    fgEffzins.Cols(8).Format = "##,##0.00" 'Format ändern
+                    fgEffzins.Rows(0).TextAlign = C1.Win.[C1FlexGrid].TextAlignEnum.CenterCenter
                     fgEffzins.Select(0, 0, 0, 0)
                 Case 2 ' ###### Grunddaten ######
                     ' Enough rows must exist before rows 1 to 9 are written. The count is cut back
@@ -116,7 +116,7 @@ Partial Public Class Leasing_Kurzform
                     fgG.Cols(0).Width = 0
                     fgG.Cols(1).Width = 200
                     fgG.Cols(2).Width = 120
-                    CType(fgG.Cols(2), C1.Win.C1FlexGrid.RowCol).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.RightCenter
+                    fgG.Cols(2).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.RightCenter
                     fgG.Height = fg.Height
                     fgG.Width = 345
                     fgG.Rows.Count = j + 1
@@ -197,12 +197,12 @@ Partial Public Class Leasing_Kurzform
                 For Zeile = fg.Rows.Fixed To fg.Rows.Count - 1
                     ' Marks every row whose index is a multiple of 40 (40, 80, 120 …) with "*" and
                     ' clears the mark on all others. The fixed row 0 is not visited.
-                    CType(fg.Rows(Zeile), C1.Win.C1FlexGrid.RowCol).UserData = IIf(Zeile Mod Zeilen_Zaehler = 0, "*", Nothing)
+                    fg.Rows(Zeile).UserData = IIf(Zeile Mod Zeilen_Zaehler = 0, "*", Nothing)
                 Next
                 For Spalte = fg.Cols.Fixed To fg.Cols.Count - 1
                     ' The divisor equals Cols.Count and the index stays below it. So only column 0
                     ' can be marked, and only when the grid has no fixed columns.
-                    CType(fg.Cols(Spalte), C1.Win.C1FlexGrid.RowCol).UserData = IIf(Spalte Mod Spalten_Zaehler = 0, "*", Nothing)
+                    fg.Cols(Spalte).UserData = IIf(Spalte Mod Spalten_Zaehler = 0, "*", Nothing)
                 Next
 
                 Dim pdf1 As New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
@@ -217,10 +217,10 @@ Partial Public Class Leasing_Kurzform
                 Dim Spalten_Zaehler = fgEffzins.Cols.Count
 
                 For Zeile_Eff = fgEffzins.Rows.Fixed To fgEffzins.Rows.Count - 1
-                    CType(fgEffzins.Rows(Zeile_Eff), C1.Win.C1FlexGrid.RowCol).UserData = IIf(Zeile_Eff Mod Zeilen_Zaehler = 0, "*", Nothing)
+                    fgEffzins.Rows(Zeile_Eff).UserData = IIf(Zeile_Eff Mod Zeilen_Zaehler = 0, "*", Nothing)
                 Next
                 For Spalte_Eff = fgEffzins.Cols.Fixed To fgEffzins.Cols.Count - 1
-                    CType(fgEffzins.Cols(Spalte_Eff), C1.Win.C1FlexGrid.RowCol).UserData = IIf(Spalte_Eff Mod Spalten_Zaehler = 0, "*", Nothing)
+                    fgEffzins.Cols(Spalte_Eff).UserData = IIf(Spalte_Eff Mod Spalten_Zaehler = 0, "*", Nothing)
                 Next
 
                 Dim pdf2 As New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
@@ -234,10 +234,10 @@ Partial Public Class Leasing_Kurzform
                 Dim Spalten_Zaehler = fgG.Cols.Count
 
                 For ZeileG = fgG.Rows.Fixed To fgG.Rows.Count - 1
-                    CType(fgG.Rows(ZeileG), C1.Win.C1FlexGrid.RowCol).UserData = IIf(ZeileG Mod Zeilen_Zaehler = 0, "*", Nothing)
+                    fgG.Rows(ZeileG).UserData = IIf(ZeileG Mod Zeilen_Zaehler = 0, "*", Nothing)
                 Next
                 For SpalteG = fgG.Cols.Fixed To fgG.Cols.Count - 1
-                    CType(fgG.Cols(SpalteG), C1.Win.C1FlexGrid.RowCol).UserData = IIf(SpalteG Mod Spalten_Zaehler = 0, "*", Nothing)
+                    fgG.Cols(SpalteG).UserData = IIf(SpalteG Mod Spalten_Zaehler = 0, "*", Nothing)
                 Next
 
                 Dim pdf3 As New FlexPdfCreator(fgG, Kopfzeile, Fußzeile, False)

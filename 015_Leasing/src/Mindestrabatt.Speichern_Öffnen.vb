@@ -109,7 +109,7 @@ Partial Public Class Mindestrabatt
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .AMB sind zulässig."
                     ' The status line turns a warning colour for a rejected file, and a valid open
                     ' resets it.
-                    TTs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    TTs.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
                     Exit Sub
                 Else
                     TTs.BackColor = Nothing
