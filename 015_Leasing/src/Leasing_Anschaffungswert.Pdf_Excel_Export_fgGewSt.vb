@@ -103,7 +103,7 @@ Partial Public Class Leasing_Anschaffungswert
 
 
                 pdf = New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
-                pdf.Save(CInt(1))
+                pdf.Save(1)
 
             ElseIf Combo5.SelectedIndex = 1 Or Combo5.SelectedIndex = 5 Then
                 ' Combo5 entries 1 and 5 both export fgEffzins.
@@ -123,7 +123,7 @@ Partial Public Class Leasing_Anschaffungswert
                 Next
 
                 pdf2 = New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
-                pdf2.Save(CInt(1))
+                pdf2.Save(1)
             ElseIf Combo5.SelectedIndex = 2 Then
 
                 fgG.Rows.Fixed = 1
@@ -142,7 +142,7 @@ Partial Public Class Leasing_Anschaffungswert
                 Next
 
                 pdf3 = New FlexPdfCreator(fgG, Kopfzeile, Fußzeile, False)
-                pdf3.Save(CInt(0))
+                pdf3.Save(0)
             ElseIf Combo5.SelectedIndex = 3 Then
                 fgSteu.Rows.Fixed = 1
                 Dim pdf4 As FlexPdfCreator
@@ -160,7 +160,7 @@ Partial Public Class Leasing_Anschaffungswert
                 Next
 
                 pdf4 = New FlexPdfCreator(fgSteu, Kopfzeile, Fußzeile, False)
-                pdf4.Save(CInt(0))
+                pdf4.Save(0)
             ElseIf Combo5.SelectedIndex = 4 Then
                 fgnSt.Rows.Fixed = 1
                 Dim pdf5 As FlexPdfCreator
@@ -178,7 +178,7 @@ Partial Public Class Leasing_Anschaffungswert
                 Next
 
                 pdf5 = New FlexPdfCreator(fgnSt, Kopfzeile, Fußzeile, False)
-                pdf5.Save(CInt(0))
+                pdf5.Save(0)
             End If
 
         Catch ex As Exception

@@ -5,7 +5,6 @@ Partial Public Class Leasing_Kurzform
 
     Private Sub ToolStripExcel_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.Click
 
-        Dim fehler As Exception
         Try
 
             docname = "Leasing - Kurzform" & Programmname & "     " & Dateiname
@@ -63,8 +62,7 @@ Partial Public Class Leasing_Kurzform
 
 
         Catch ex As Exception
-            fehler = ex
-            MsgBox("Fehler: " & fehler.Message)
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
