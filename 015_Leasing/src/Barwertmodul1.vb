@@ -609,7 +609,7 @@ Module Barwertmodul1
             Dim t As Integer
             Dim abzinsbe As Double, s2 As Double
             Dim bv0 As Double, z As Integer
-            Dim bla0 As Double, bla1 As Double
+            Dim zins0 As Double, zins1 As Double
             Dim h As Double, i As Double, o As Double, k As Double
 
             t = 0
@@ -619,8 +619,8 @@ Module Barwertmodul1
             h = 0
             z = 0
             zinsalt = 10  'Startzins
-            bla0 = 0
-            bla1 = 0
+            zins0 = 0
+            zins1 = 0
             vendwert = 0
             diffvendwert = 0
 
@@ -647,9 +647,9 @@ Module Barwertmodul1
                     Call BarwertPAngVNeuBar(fg, zinsalt, startdatum, 1, bv0, fg2)
             End Select
 
-            bla0 = zinsalt
+            zins0 = zinsalt
             vendwert = bv0
-            i = bla0
+            i = zins0
             h = vendwert
             zinsalt = 1  'neuer Zins
 
@@ -669,9 +669,9 @@ Module Barwertmodul1
                     Call BarwertPAngVNeuBar(fg, zinsalt, startdatum, 1, bv0, fg2)
             End Select
 
-            bla1 = zinsalt
+            zins1 = zinsalt
             diffvendwert = bv0
-            o = bla1
+            o = zins1
             k = diffvendwert
 
             ' t becomes 1 only if the values at 10% and 1% differ in sign or one is zero;
@@ -696,14 +696,14 @@ Module Barwertmodul1
                 ' Secant step on rates as fractions: the next rate is where the line through the
                 ' last two (rate, value) points crosses zero. With 10% giving -50 and 1% giving
                 ' +40: 0.10 - (-50)(0.01 - 0.10) / (40 + 50) = 0.05, i.e. 5%.
-                abzinsbe = (bla0 / 100) - (vendwert * ((bla1 / 100) - (bla0 / 100)) / (diffvendwert - vendwert))
+                abzinsbe = (zins0 / 100) - (vendwert * ((zins1 / 100) - (zins0 / 100)) / (diffvendwert - vendwert))
                 ' Once the root is bracketed, a secant step landing on or outside the open
                 ' interval between o and i is replaced by the midpoint, (i + o) / 200 as a
                 ' fraction. The test assumes o lies below i, which holds for the start values 1
                 ' and 10.
                 If t = 1 Then If (abzinsbe >= (i / 100) Or abzinsbe <= (o / 100)) Then abzinsbe = (i + o) / 200
                 zinsalt = abzinsbe * 100
-                bla0 = bla1
+                zins0 = zins1
                 vendwert = diffvendwert
 
                 ' Each trial passes rech = 1, so fg2 is rebuilt on every iteration and ends up
@@ -724,21 +724,21 @@ Module Barwertmodul1
                         Call BarwertPAngVNeuBar(fg, zinsalt, startdatum, 1, bv0, fg2)
                 End Select
 
-                bla1 = zinsalt
+                zins1 = zinsalt
                 diffvendwert = bv0
 
                 ' A trial rate strictly inside the bracket replaces whichever end has a value of
                 ' the same sign, so one end stays positive and the other negative; a rate on or
                 ' outside the bracket leaves it unchanged.
                 If t = 1 Then
-                    If bla1 >= i Or bla1 <= o Then
+                    If zins1 >= i Or zins1 <= o Then
                     Else
                         If (diffvendwert > 0 And h > 0) Or (diffvendwert < 0 And h < 0) Then
-                            i = bla1
+                            i = zins1
                             h = diffvendwert
                         Else
                             If (diffvendwert < 0 And k < 0) Or (diffvendwert > 0 And k > 0) Then
-                                o = bla1
+                                o = zins1
                                 k = diffvendwert
                             End If
                         End If

@@ -94,7 +94,7 @@ Partial Public Class Leasing_Kurzform
             Fußzeile = Fußzeile + Chr(10) + Fußtext + Chr(10) + Format(DateTime.Now, "d") + Chr(9) + Chr(9) + "Seite {0} / {1}"
 
 
-            Dim ddopen As PrintDocument
+            Dim doc As PrintDocument
             Dim Vorschau As Form
             Kopfzeile = ""
             If fgVW(2, 1) <> "" Then
@@ -115,10 +115,10 @@ Partial Public Class Leasing_Kurzform
                     Vorschau.Text = "Leasing - Kurzform " & Programmname & "     " & Dateiname
                     Vorschau.StartPosition = FormStartPosition.Manual
                     Vorschau.WindowState = FormWindowState.Maximized
-                    ddopen = fg.PrintParameters.PrintDocument
+                    doc = fg.PrintParameters.PrintDocument
                     ' Inside Case 0 the index is always 0, so the schedule always prints in
                     ' landscape. The other two grids print in portrait.
-                    With ddopen.DefaultPageSettings
+                    With doc.DefaultPageSettings
                         .Margins.Left = 50
                         .Margins.Bottom = 180
                         If Combo5.SelectedIndex <> 1 Then
@@ -135,8 +135,8 @@ Partial Public Class Leasing_Kurzform
                     Vorschau.Text = "Leasing - Kurzform " & Programmname & "     " & Dateiname
                     Vorschau.StartPosition = FormStartPosition.Manual
                     Vorschau.WindowState = FormWindowState.Maximized
-                    ddopen = fgEffzins.PrintParameters.PrintDocument
-                    With ddopen.DefaultPageSettings
+                    doc = fgEffzins.PrintParameters.PrintDocument
+                    With doc.DefaultPageSettings
                         .Margins.Left = 50
                         .Margins.Bottom = 180
                         .Landscape = False
@@ -149,8 +149,8 @@ Partial Public Class Leasing_Kurzform
                     Vorschau.Text = "Leasing - Kurzform " & Programmname & "     " & Dateiname
                     Vorschau.StartPosition = FormStartPosition.Manual
                     Vorschau.WindowState = FormWindowState.Maximized
-                    ddopen = fgG.PrintParameters.PrintDocument
-                    With ddopen.DefaultPageSettings
+                    doc = fgG.PrintParameters.PrintDocument
+                    With doc.DefaultPageSettings
                         .Margins.Left = 50
                         .Margins.Bottom = 180
                         .Landscape = False

@@ -289,11 +289,11 @@ Partial Public Class Leasing_Rate
 
     Public Sub fgGewSt_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fgGewSt.KeyPressEdit
         Try
-            Dim irgendwas As Object
+            Dim zeichencode As Object
             Dim Zeichenlänge, i As Integer
 
 
-            irgendwas = Asc(e.KeyChar)
+            zeichencode = Asc(e.KeyChar)
             If e.Col = 1 Then
                 ' Column 1 takes only digits, Delete (127) and Backspace (8). Any other key is
                 ' swallowed.

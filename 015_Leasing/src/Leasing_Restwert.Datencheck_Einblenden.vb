@@ -6,7 +6,7 @@ Partial Public Class Leasing_Restwert
 #Region "Routine zum Testen der Inhalte der Eingabefelder"
     Private Sub datencheck()
         Try
-            Dim Kannweg As Short
+            Dim füllgrad As Short
             ' Resets the fgGewSt row under the cursor to the white style before any check runs.
             ' The other rows are restyled by the loops below.
             Dim rg As CellRange = fgGewSt.GetCellRange(fgGewSt.Row, 1, fgGewSt.Row, fgGewSt.Cols.Count - 1)
@@ -160,24 +160,24 @@ Partial Public Class Leasing_Restwert
                 If rb1.Checked = True Or rb2.Checked = True Then
                     ' Row 0 is never checked; the data rows start at 1.
                     For i = 1 To fgGewSt.Rows.Count - 1
-                        Kannweg = 0
+                        füllgrad = 0
                         If fgGewSt(i, 1) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgGewSt(i, 2) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgGewSt(i, 3) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgGewSt(i, 4) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
-                        ' VB evaluates And before Or, so this reads Kannweg = 4 Or (Kannweg = 0
+                        ' VB evaluates And before Or, so this reads füllgrad = 4 Or (füllgrad = 0
                         ' And i > 1). Row 1 must have all four cells filled, while any later row
                         ' may be complete or entirely empty. A row with one to three filled cells
                         ' is marked red and ends the check.
-                        If Kannweg = 4 Or Kannweg = 0 And i > 1 Then
+                        If füllgrad = 4 Or füllgrad = 0 And i > 1 Then
                             rg = fgGewSt.GetCellRange(i, 1, i, fgGewSt.Cols.Count - 1)
                             rg.Style = fgGewSt.Styles("White")
                         Else
@@ -192,19 +192,19 @@ Partial Public Class Leasing_Restwert
                 End If
                 If rb1.Checked = True Then
                     For i = 1 To fgKöst.Rows.Count - 1
-                        Kannweg = 0
+                        füllgrad = 0
                         If fgKöst(i, 1) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgKöst(i, 2) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgKöst(i, 3) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         ' Same rule with three columns: row 1 needs all three, and later rows need
                         ' three or none.
-                        If Kannweg = 3 Or Kannweg = 0 And i > 1 Then
+                        If füllgrad = 3 Or füllgrad = 0 And i > 1 Then
                             rg = fgKöst.GetCellRange(i, 1, i, fgKöst.Cols.Count - 1)
                             rg.Style = fgGewSt.Styles("White")
                         Else
@@ -219,25 +219,25 @@ Partial Public Class Leasing_Restwert
                 End If
                 If Not rb1.Checked = True Then
                     For i = 1 To fgEst.Rows.Count - 1
-                        Kannweg = 0
+                        füllgrad = 0
                         If fgEst(i, 1) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgEst(i, 2) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgEst(i, 3) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgEst(i, 4) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         If fgEst(i, 5) <> "" Then
-                            Kannweg = Kannweg + 1
+                            füllgrad = füllgrad + 1
                         End If
                         ' Same rule with five columns: row 1 needs all five, and later rows need
                         ' five or none.
-                        If Kannweg = 5 Or Kannweg = 0 And i > 1 Then
+                        If füllgrad = 5 Or füllgrad = 0 And i > 1 Then
                             rg = fgEst.GetCellRange(i, 1, i, fgEst.Cols.Count - 1)
                             rg.Style = fgGewSt.Styles("White")
                         Else

@@ -112,17 +112,17 @@ Partial Public Class Leasing_Restwert
     Private Sub Monatsletzter()
         Try
             Dim kk As Date, todate As Date, fromdate As Date
-            Dim fduers As Object, td As Object
+            Dim fd As Object, td As Object
             kk = Leasing_Datum.Value : Dim tag As Object = kk.Day
             fromdate = Leasing_Datum.Value
-            fduers = DatePart("m", fromdate)
+            fd = DatePart("m", fromdate)
             todate = DateAdd("d", 1, fromdate)
             td = DatePart("m", todate)
             ' Shows check1 only when the date is the last day of a month that has fewer than 31
             ' days. The month changes from this date to the next day only on a month's last day,
             ' and day 31 is excluded. Examples: 30 April gives 4 vs 5 and day 30, so visible; 31
             ' March gives day 31, so hidden; 15 March stays in March, so hidden.
-            If fduers <> td And tag <> 31 Then
+            If fd <> td And tag <> 31 Then
                 check1.Visible = True
             Else
                 check1.Visible = False

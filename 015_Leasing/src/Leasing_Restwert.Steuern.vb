@@ -9,10 +9,10 @@ Partial Public Class Leasing_Restwert
             ' styles are left to that handler.
             If löschen Then Exit Sub
             If e.Col = 1 Then
-                Dim zef As Int16 = Len(fgGewSt(fgGewSt.Row, fgGewSt.Col))
+                Dim Länge As Int16 = Len(fgGewSt(fgGewSt.Row, fgGewSt.Col))
                 ' A year is kept only when it is empty or exactly four characters long: "2024"
                 ' stays, while "202" or "20245" is cleared and marked red.
-                If zef = 0 Or zef = 4 Then
+                If Länge = 0 Or Länge = 4 Then
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
                     Dim myStyle As CellRange
@@ -137,8 +137,8 @@ Partial Public Class Leasing_Restwert
         Try
             If löschen Then Exit Sub
             If e.Col = 1 Then
-                Dim zef As Int16 = Len(fgEst(fgEst.Row, fgEst.Col))
-                If zef = 0 Or zef = 4 Then
+                Dim Länge As Int16 = Len(fgEst(fgEst.Row, fgEst.Col))
+                If Länge = 0 Or Länge = 4 Then
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
                     Dim myStyle As CellRange
@@ -247,8 +247,8 @@ Partial Public Class Leasing_Restwert
         Try
             If löschen Then Exit Sub
             If e.Col = 1 Then
-                Dim zef As Int16 = Len(fgKöst(fgKöst.Row, fgKöst.Col))
-                If zef = 0 Or zef = 4 Then
+                Dim Länge As Int16 = Len(fgKöst(fgKöst.Row, fgKöst.Col))
+                If Länge = 0 Or Länge = 4 Then
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
                     Dim myStyle As CellRange

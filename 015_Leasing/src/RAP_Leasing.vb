@@ -430,8 +430,8 @@ Public Class RAP_Leasing
             For c = fg.Cols.Fixed To fg.Cols.Count - 1
                 fg.Cols(c).UserData = IIf(c Mod Spalten = 0, "*", Nothing)
             Next
-            Dim payroll As New FlexPdfCreator(fg, Kopfzeile, Fußzeile, False)
-            payroll.Save(0)
+            Dim pdf As New FlexPdfCreator(fg, Kopfzeile, Fußzeile, False)
+            pdf.Save(0)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
