@@ -121,7 +121,7 @@ Partial Public Class Mindestrabatt
                 If Combo8.SelectedIndex = 1 Then
                     datum_1 = datum_1
                 Else
-                    datum_1 = DateAdd(DateInterval.Month, Combo7.SelectedIndex + 1, CDate(datum_1))
+                    datum_1 = DateAdd(DateInterval.Month, Combo7.SelectedIndex + 1, datum_1)
                 End If
                 ' Stops at the first empty row, so instalment blocks must be entered without gaps.
                 For i = 1 To fgH.Rows.Count - 1
@@ -218,11 +218,11 @@ Partial Public Class Mindestrabatt
                 If Combo8.SelectedIndex = 1 Then
                     datum_1 = datum_1
                 Else
-                    datum_1 = DateAdd(DateInterval.Month, Combo7.SelectedIndex + 1, CDate(datum_1))
+                    datum_1 = DateAdd(DateInterval.Month, Combo7.SelectedIndex + 1, datum_1)
                 End If
                 extrazeile = fg_H.Rows.Count
                 Zahlungsreihe(fg_H, datum_1, r1, "Rate", 1, 1, 1, 1, 0.0, 0.0, 0.0, 0.0, CStr(datum_1), ZZbasis, False, extrazeile, 3, 1, 0)
-                datum_1 = DateAdd(DateInterval.Month, Combo7.SelectedIndex + 1, CDate(datum_1))
+                datum_1 = DateAdd(DateInterval.Month, Combo7.SelectedIndex + 1, datum_1)
                 extrazeile = fg_H.Rows.Count
                 Dim datum_2 As Date
                 ' The schedule is one first, Ratenzahl − 2 middle and one last instalment; datum_2
