@@ -141,9 +141,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Keydown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        ' Enter (key code 13) moves focus to the next control like Tab, and Handled stops the
+        ' Enter moves focus to the next control like Tab, and Handled stops the
         ' default Enter handling.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             ProcessTabKey(True)
             e.Handled = True
         End If

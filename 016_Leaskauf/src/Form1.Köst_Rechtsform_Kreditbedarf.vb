@@ -438,7 +438,7 @@ Partial Public Class Form1
     End Sub
     'Druckfunktionen Ratenplan Grid
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        fgD.PrintGrid("", CType(16, PrintGridFlags), "", "")
+        fgD.PrintGrid("", PrintGridFlags.ShowPreviewDialog, "", "")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -464,7 +464,7 @@ Partial Public Class Form1
                 .Margins.Bottom = 1
                 .Landscape = True
             End With
-            fgÜ.PrintGrid("", CType(16, PrintGridFlags), "Header", "Footer")
+            fgÜ.PrintGrid("", PrintGridFlags.ShowPreviewDialog, "Header", "Footer")
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
