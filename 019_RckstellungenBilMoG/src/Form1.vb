@@ -628,7 +628,7 @@ Partial Public Class Form1
                 .Landscape = False
             End With
             Kopfzeile = docname
-            fg.PrintGrid(Kopfzeile, CType(16, PrintGridFlags), Kopfzeile, Fußzeile)
+            fg.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)
         End Try
