@@ -197,7 +197,7 @@ Public Class DegrAfaForm
     ''' Closing by any means runs the same check and copy. Invalid data cancels the close. Close()
     ''' in Button1_Click also raises this event, so both steps run a second time there.
     ''' </summary>
-    Private Sub FormXX_formclosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub DegrAfaForm_formclosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             datencheck()
             If daOK = False Then
