@@ -11,10 +11,10 @@ Module Steuern_Kredit_Leasing
                         ByRef fehler As Boolean, ByVal Startdatum As Date, ByVal abzins As Double, ByVal Kalkzi_berechnen As Boolean, ByRef abzi_nSt As Double)
         Dim gew As Boolean, Zerobond As Double
         Dim fakt As Double, Gewera As Double, sum_stfreib As Double, Gewst As Double, st_grundl As Double, sumSt As Double, SolZ As Double
-        Dim Jahr As Short, stpfl_Ertr As Double, zvE As Double, bez_gesamt As Double, bez_PreS As Double
+        Dim Veranlagungsart As Short, stpfl_Ertr As Double, zvE As Double, bez_gesamt As Double, bez_PreS As Double
         Dim bez_PlSt As Double, gewmessbetrag As Double, gewmessbetrag_vInv As Double
         Dim DatJahresende As Date, Diff As Double
-        Dim Kstz As Double, PreuSzGrunds As Short
+        Dim Kstz As Double, Steuerjahr As Short
         Dim StpflErtrag As Double, Erlrbez As Double, Verlroutp As Double, VerlrTo As Double, Juk As Double, Estz As Double, KSt As Double
         Dim ZeileG As Integer, ZeileEst As Integer, Zeilez As Integer
         Dim Zähl As Integer, Zähl1 As Integer
@@ -200,30 +200,30 @@ Module Steuern_Kredit_Leasing
                                 Estz = CDbl(fgEst.Item(ZeileEst, 3))
                                 ' Any text other than "Grundtarif" selects 2.
                                 If fgEst.Item(ZeileEst, 4) = "Grundtarif" Then
-                                    Jahr = 1
+                                    Veranlagungsart = 1
                                 Else
-                                    Jahr = 2
+                                    Veranlagungsart = 2
                                 End If
                                 ' Only the first two characters of column 5 are converted to the
                                 ' church tax rate.
                                 Kstz = CDbl(Mid(CStr(fgEst.Item(ZeileEst, 5)), 1, 2))
-                                PreuSzGrunds = CShort(fgSteuK.Item(Zeilez, 1))
+                                Steuerjahr = CShort(fgSteuK.Item(Zeilez, 1))
                                 fgSteuK.Item(Zeilez, 18) = zvE
                                 If GewBetrieb Then
                                     Gewerbeeinhei = GewerbeE_vorInv
                                 Else
                                     Gewerbeeinhei = 0
                                 End If
-                                Call EstModul(fgGewSt, zvE, Estz, Jahr, PreuSzGrunds, Est_Sz_Ki_vInv, Kirchensteuer, Gewerbeeinhei, _
+                                Call EstModul(fgGewSt, zvE, Estz, Veranlagungsart, Steuerjahr, Est_Sz_Ki_vInv, Kirchensteuer, Gewerbeeinhei, _
                                 gewmessbetrag_vInv, 0, 0, CDbl(fgSteuK.Item(Zeilez, 17)))
-                                Call EstModul(fgGewSt, zvE, Estz, Jahr, PreuSzGrunds, Est_Sz_Ki_nInv, Kirchensteuer_ohneGew, Gewerbeeinhei, _
+                                Call EstModul(fgGewSt, zvE, Estz, Veranlagungsart, Steuerjahr, Est_Sz_Ki_nInv, Kirchensteuer_ohneGew, Gewerbeeinhei, _
                                0, 0, 0, 0)
                                 ' SolZ holds the gap between the call without trade-tax figures
                                 ' and the call with them, so (Est_Sz_Ki_vInv + SolZ) equals
                                 ' Est_Sz_Ki_nInv: the Kstz rate applies to the result computed
                                 ' without trade-tax credit.
                                 SolZ = Est_Sz_Ki_nInv - Est_Sz_Ki_vInv
-                                If PreuSzGrunds >= 2002 Then
+                                If Steuerjahr >= 2002 Then
                                     KSt = (Est_Sz_Ki_vInv + SolZ) * Kstz / 100
                                 End If
                                 fgSteuK.Item(Zeilez, 23) = Est_Sz_Ki_vInv + Kirchensteuer + KSt
@@ -235,14 +235,14 @@ Module Steuern_Kredit_Leasing
                                 ' The taxable income after investment adds column 9 to the income
                                 ' before investment.
                                 fgSteuK.Item(Zeilez, 19) = zvE + fgSteuK.Item(Zeilez, 9)
-                                Call EstModul(fgGewSt, fgSteuK.Item(Zeilez, 19), Estz, Jahr, PreuSzGrunds, Est_Sz_Ki_vInv, Kirchensteuer, Gewerbeeinhei, _
+                                Call EstModul(fgGewSt, fgSteuK.Item(Zeilez, 19), Estz, Veranlagungsart, Steuerjahr, Est_Sz_Ki_vInv, Kirchensteuer, Gewerbeeinhei, _
                                 gewmessbetrag, 0, 0, CDbl(fgSteuK.Item(Zeilez, 15)))
-                                Call EstModul(fgGewSt, fgSteuK.Item(Zeilez, 19), Estz, Jahr, PreuSzGrunds, Est_Sz_Ki_nInv, Kirchensteuer_ohneGew, Gewerbeeinhei, _
+                                Call EstModul(fgGewSt, fgSteuK.Item(Zeilez, 19), Estz, Veranlagungsart, Steuerjahr, Est_Sz_Ki_nInv, Kirchensteuer_ohneGew, Gewerbeeinhei, _
                               0, 0, 0, 0)
                                 ' As above, KSt here is Est_Sz_Ki_nInv * Kstz / 100 for the income
                                 ' after investment.
                                 SolZ = Est_Sz_Ki_nInv - Est_Sz_Ki_vInv
-                                If PreuSzGrunds >= 2002 Then
+                                If Steuerjahr >= 2002 Then
                                     KSt = (Est_Sz_Ki_vInv + SolZ) * Kstz / 100
                                 End If
                                 fgSteuK.Item(Zeilez, 20) = Est_Sz_Ki_vInv + Kirchensteuer + KSt
