@@ -7,7 +7,6 @@ Module Afa
         ' AfaArt = Linear=True/Degressiv=False
         Dim Nicht_nach_Restwert_Auflösen As Boolean = False
         Dim Afa_Stop_D As Date
-        Dim variable As Integer
         Dim Buchwert_1 As Double
         Dim i As Integer, j As Integer
         Dim behalbfAfa As Integer
@@ -52,7 +51,6 @@ Module Afa
                 SAfA_vorhanden = True
             End If
         Next
-        variable = ND
 
         ' Expands the five rate-table rows (column 1 rate, column 2 number of years) into one rate
         ' per year. Rows 1 to 4 at 10 and row 2 at 3 years of 5 give years 1-4 at 10 and 5-7 at 5.
@@ -85,7 +83,7 @@ Module Afa
             behalbfAfa = 12
         End If
 
-        If behalbfAfa > variable Then behalbfAfa = variable
+        If behalbfAfa > ND Then behalbfAfa = ND
         fgAfa(1, 1) = "31.12." & Str(Year(AD))
         fgAfa(1, 2) = AK
 
