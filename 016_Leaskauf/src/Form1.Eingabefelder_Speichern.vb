@@ -197,12 +197,12 @@ Partial Public Class Form1
                 Dateiname = SaveFileDialog1.FileName
                 Pfad = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
                 dn = System.IO.Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName)
-                Dim dgeb, dE, dS, dRate, dK, dGew, dZ As String
+                Dim dgeb, dE, dS, dRate, dGewSt, dKöst, dZ As String
                 ' Companion files sit in the same folder, with a prefix and the base name and no
                 ' extension. For example, D:\x\Plan.LKV yields D:\x\Leasing_EstKA_Plan.
-                dK = Pfad & "\Leasing_GewStKA_" & dn
+                dGewSt = Pfad & "\Leasing_GewStKA_" & dn
                 dE = Pfad & "\Leasing_EstKA_" & dn
-                dGew = Pfad & "\Leasing_KöstKA_" & dn
+                dKöst = Pfad & "\Leasing_KöstKA_" & dn
                 dS = Pfad & "\Leasing_fgStilg_" & dn
                 dZ = Pfad & "\Leasing_fgzins_" & dn
                 dgeb = Pfad & "\Leasing_fggebühr_" & dn
@@ -210,9 +210,9 @@ Partial Public Class Form1
 
                 ' Encoding.Default is the machine's ANSI code page, so these text files must be
                 ' read back with the same code page to keep umlauts intact.
-                fgGewSt.SaveGrid(dK, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgGewSt.SaveGrid(dGewSt, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 fgEst.SaveGrid(dE, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
-                fgKöst.SaveGrid(dGew, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgKöst.SaveGrid(dKöst, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 Me.Text = "Finanzierung vs. Leasing " + Programmname + "     " + Dateiname
                 TTs.Text = Dateiname
                 datenänderung = False
@@ -238,18 +238,18 @@ Partial Public Class Form1
                 EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.Binary, FileFlags.AsDisplayed)
                 Pfad = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
                 dn = System.IO.Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName)
-                Dim dgeb, dE, dS, dRate, dK, dGew, dZ As String
-                dK = Pfad & "\Leasing_GewStKA_" & dn
+                Dim dgeb, dE, dS, dRate, dGewSt, dKöst, dZ As String
+                dGewSt = Pfad & "\Leasing_GewStKA_" & dn
                 dE = Pfad & "\Leasing_EstKA_" & dn
-                dGew = Pfad & "\Leasing_KöstKA_" & dn
+                dKöst = Pfad & "\Leasing_KöstKA_" & dn
                 dS = Pfad & "\Leasing_fgStilg_" & dn
                 dZ = Pfad & "\Leasing_fgzins_" & dn
                 dgeb = Pfad & "\Leasing_fggebühr_" & dn
                 dRate = Pfad & "\Leasing_fgrate_" & dn
 
-                fgGewSt.SaveGrid(dK, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgGewSt.SaveGrid(dGewSt, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 fgEst.SaveGrid(dE, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
-                fgKöst.SaveGrid(dGew, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                fgKöst.SaveGrid(dKöst, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 ' Unlike Save As, this path leaves the window title and status text unchanged.
                 datenänderung = False
             Else
