@@ -47,10 +47,10 @@ Partial Public Class Form1
             ToolTip1.SetToolTip(AK_Datum, "Das Datum, an dem Ihnen das Wirtschaftsgut überlassen wird." & vbCr & vbCr & _
                                           "Annahme: Kreditbeginn und Überlassung des Wirtschaftsgutes beginnen am gleichen Tag (Standard).")
             ToolTip1.SetToolTip(Sz, "Sonderzahlung. Ein Betrag, der zum Zeitpunkt der Anschaffung zusätzlich zu den Leasingraten einmalig gezahlt werden muss.")
-            Dim v003 As String
+            Dim Hinweis_USt_Basis As String
             ' This text is shared by all Brutto/Netto/ohne USt selectors and is appended to the
             ' tooltips of both cost grids. A change here reaches all of them.
-            v003 = "Basis für den eingegebenen Betrag." & vbCr & vbCr & _
+            Hinweis_USt_Basis = "Basis für den eingegebenen Betrag." & vbCr & vbCr & _
                    "Brutto     : Es handelt sich um einen Betrag incl. Umsatzsteuer." & vbCr & _
                    "Netto      : Es handelt sich um einen Nettobetrag ohne die ausgewiesene Umsatzsteuer." & vbCr & _
                    "ohne USt: Der Betrag enthält mangels Umsatzsteuerausweis keine Umsatzsteuer." & vbCr & vbCr & _
@@ -61,7 +61,7 @@ Partial Public Class Form1
                    "Sie können hier eingeben:" & vbCr & _
                    "100.000 € netto oder 119.000 € Brutto."
 
-            ToolTip1.SetToolTip(combo16, v003)
+            ToolTip1.SetToolTip(combo16, Hinweis_USt_Basis)
 
             ' Worked example from the text: 119,000 gross includes 19,000 VAT. Half of that is
             ' deductible, which gives 9,500, and 119,000 − 9,500 = 109,500.
@@ -149,7 +149,7 @@ Partial Public Class Form1
                                            "Sie ist steuerfrei.")
             ToolTip1.SetToolTip(InvZulDat, "Zahlungszeitpunkt der Investitionszulage")
             ' The cost tooltips end with the shared VAT text under the "USt:" label, so changes to
-            ' v003 show up here as well.
+            ' Hinweis_USt_Basis show up here as well.
             ToolTip1.SetToolTip(fgKKost, "Hier geben Sie Kosten ein:" & vbCr & _
                      "Notwendig ist nur die Eingabe der Kosten, die abweichend sind zu der Leasingvariante." & vbCr & _
                      "Das kann z.B. bei den Versicherungszahlungen der Fall sein." & vbCr & _
@@ -163,7 +163,7 @@ Partial Public Class Form1
                      "sonst = begrenzte Anzahl an Zahlungen" & vbCr & _
                      vbCr & _
                      "USt:" & vbCr & _
-                     v003)
+                     Hinweis_USt_Basis)
 
             ToolTip1.SetToolTip(fgRKredit, "Hier geben Sie die Kreditraten/Zahlungen ein:" & vbCr & _
                      vbCr & _
@@ -178,13 +178,13 @@ Partial Public Class Form1
             ToolTip1.SetToolTip(LLaufzeit, "Vertragslaufzeit des Leasingvertrages." & vbCr & _
                                 "Der Vertragsbeginn des Leasingvertrages entspricht dem Kaufdatum bei der Kaufvariante.")
             ToolTip1.SetToolTip(combo2, "Zahlungsabstand zwischen 2 Leasingraten in Monaten.")
-            ToolTip1.SetToolTip(Combo17, v003)
+            ToolTip1.SetToolTip(Combo17, Hinweis_USt_Basis)
             ToolTip1.SetToolTip(Sz, "Die Leasingsonderzahlung wird bei Bilanzierenden proportional zum Leasinggesamtaufwand" & _
                          " auf die einzelnen Leasingmonate als Aufwand verteilt." & vbCr & _
                          "Bei der Überschussrechnung wird die Leasingsonderzahlung im Zahlungsjahr in voller Höhe als Aufwand behandelt.")
             ToolTip1.SetToolTip(Sz_Datum, "Datum, an dem die Leasingsonderzahlung erfolgt.")
 
-            ToolTip1.SetToolTip(Combo23, v003)
+            ToolTip1.SetToolTip(Combo23, Hinweis_USt_Basis)
             ToolTip1.SetToolTip(Einmalkaution, "Es gibt Leasingverträge, bei denen eine Einmalkaution zu zahlen ist." & vbCr & _
              "Die Einmalkaution wird bei Kauf zum Leasingende mit dem Restwert verrechnet.")
             ToolTip1.SetToolTip(Kautionsdate, "Datum, an dem die Einmalkaution gezahlt wird.")
@@ -206,7 +206,7 @@ Partial Public Class Form1
             ToolTip1.SetToolTip(restwert, "Der Betrag, der bei Kauf zum Leasingende zu zahlen ist." & vbCr & _
              "Die Einmalkaution und die angesparte Kaution mindern den Zahlungsbetrag.")
 
-            ToolTip1.SetToolTip(combo19, v003)
+            ToolTip1.SetToolTip(combo19, Hinweis_USt_Basis)
             ToolTip1.SetToolTip(Combo7, "Die Handlungsalternative, die Sie bei Leasingende ausüben.")
 
             ToolTip1.SetToolTip(GrErSt_L, "Sofern es sich um den Kauf eines Gebäudes handelt, tragen Sie hier die fällige Grunderwerbsteuer ein." & vbCr & _
@@ -259,7 +259,7 @@ Partial Public Class Form1
                     "z.B. am 01.01. bei monatlicher Zahlung." & vbCr & "Nachschüssig: Die Zahlung findet " & _
                     "am Ende einer Periode statt: z.B. am 01.02. bei monatlicher Zahlung.")
             ToolTip1.SetToolTip(Miete, "Mietzahlung für das Wirtschaftsgut nach Leasingende.")
-            ToolTip1.SetToolTip(Combo20, v003)
+            ToolTip1.SetToolTip(Combo20, Hinweis_USt_Basis)
             ToolTip1.SetToolTip(Combo8, "Zeitlicher Abstand zwischen den Mietzahlungen.")
 
             ' This grid carries the same text as fgKKost, apart from naming the other variant.
@@ -275,7 +275,7 @@ Partial Public Class Form1
                       "sonst = begrenzte Anzahl an Zahlungen" & vbCr & _
                       vbCr & _
                       "USt:" & vbCr & _
-                      v003)
+                      Hinweis_USt_Basis)
 
             ' Worked example from the text: half of 250,000 rent is 125,000. After the 100,000
             ' allowance, 25,000 remains, and 25 % of that gives an addition of 6,250.
@@ -383,15 +383,15 @@ Partial Public Class Form1
                               "Am Ende des Vergleichszeitraumes erfolgt bei der Kaufvariante eine Veräusserung des Wirtschaftsgutes" & vbCr & _
                               "zum eingegebenen Marktwert. Gleiches gilt für die Leasingvariante, sofern nach Leasingende das Wirtschaftsgut gekauft wurde.")
 
-            Dim v005 As Object
-            v005 = "Die Abdiskontierung der Zahlungsreihen der Kauf- und Leasingvariante erfolgt mit dem Kalkulationszins nach Steuern." & vbCr & _
+            Dim Hinweis_Kalkulationszins As Object
+            Hinweis_Kalkulationszins = "Die Abdiskontierung der Zahlungsreihen der Kauf- und Leasingvariante erfolgt mit dem Kalkulationszins nach Steuern." & vbCr & _
                 "Als Kalkulationszins ist die Rendite einer alternativen Anlagemöglichkeit heranzuziehen. Bei einer überwiegend auf Fremdfinanzierung" & vbCr & _
                 "angewiesenen Unternehmung wird dies der aktuelle Kreditzinssatz sein, bei vorwiegender Eigenfinanzierung wird die Rendite" & vbCr & _
                 "einer Kapitalanlage verwendet. Es muß zudem berücksichtigt werden, dass dieser Kalkulationszins noch um die Ertragsteuerbelastung korrigiert wird."
 
             ' The discount-rate text is used only for this field. Combo15 explains the before-tax
             ' and after-tax choice separately.
-            ToolTip1.SetToolTip(Kalk_Zins, v005)
+            ToolTip1.SetToolTip(Kalk_Zins, Hinweis_Kalkulationszins)
 
             ToolTip1.SetToolTip(Combo15, "Zins vor Steuern:" & vbCr & _
                     "Der Kalkulationszins nach Steuern wird vom Programm berechnet und dann für die Abdiskontierung der Zahlungsreihen verwendet. " & vbCr & vbCr & _
@@ -399,7 +399,7 @@ Partial Public Class Form1
                     "Der Zins wird direkt für die Abdiskontierung der Zahlungsreihen herangezogen." & vbCr & _
                     "Eine rechnerische Ermittlung des Kalkulationszinssatzes erfolgt nicht !")
 
-            ToolTip1.SetToolTip(Combo22, v003)
+            ToolTip1.SetToolTip(Combo22, Hinweis_USt_Basis)
 
             ToolTip1.SetToolTip(Marktwert, "Am Ende des Vergleichszeitraumes erfolgt bei der Kaufvariante eine Veräusserung des Wirtschaftsgutes" & vbCr & _
                             "zum eingegebenen Marktwert. Gleiches gilt für die Leasingvariante, sofern nach Leasingende das Wirtschaftsgut gekauft wurde.")
