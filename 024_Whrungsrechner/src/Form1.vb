@@ -608,7 +608,7 @@ Public Class Form1
 
             End With
             Kopfzeile = docname
-            fg.PrintGrid(Kopfzeile, CType(16, PrintGridFlags), Kopfzeile, Fußzeile)
+            fg.PrintGrid(Kopfzeile, PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
