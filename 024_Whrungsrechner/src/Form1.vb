@@ -395,14 +395,14 @@ Public Class Form1
 
             ' Skips the 10 characters of "Cube time=" plus the opening quote and takes the
             ' 10-character yyyy-MM-dd date.
-            a = Trim(datum.Substring(CInt(sw1) + 11, 10))
+            a = Trim(datum.Substring(sw1 + 11, 10))
 
             ' Reordered to dd.MM.yyyy for CDate.
             Datenbank_Datum = CDate(a.Substring(8, 2) & "." & a.Substring(5, 2) & "." & a.Substring(0, 4))
 
-            Me.WDAt.Value = CDate(Datenbank_Datum)
+            Me.WDAt.Value = Datenbank_Datum
 
-            Me.LK.Value = CDate(Datenbank_Datum)
+            Me.LK.Value = Datenbank_Datum
 
         Catch
         End Try
