@@ -102,7 +102,7 @@ Public Class Form1
             "2 Jahre später nutzen Sie den PKW zu 60% als Makler und zu 40% als Versicherungsvertreter." & vbCr & _
             "Geben Sie hier 60% ein = Vorsteuerunschädliche Nutzung.")
             With Me.fg
-                .Rows(0).TextAlign = 4
+                .Rows(0).TextAlign = TextAlignEnum.CenterCenter
                 ' Width 0 hides the fixed column 0, so only the three data columns show.
                 .Cols(0).Width = 0
                 .Cols(1).Width = 60
