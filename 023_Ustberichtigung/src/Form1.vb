@@ -421,7 +421,7 @@ Public Class Form1
     ''' Starts a new case without asking to save: it forgets the file name, empties EG and clears
     ''' the change flag, then resets the fields through neu.
     ''' </summary>
-    Private Sub neuStepA()
+    Private Sub neuerFall()
         Try
             dateiname = ""
             OpenFileDialog1.FileName = ""
@@ -435,11 +435,11 @@ Public Class Form1
 
     End Sub
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
-        Call neuStepA()
+        Call neuerFall()
     End Sub
 
     Private Sub NeuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem.Click
-        Call neuStepA()
+        Call neuerFall()
     End Sub
     ''' <summary>
     ''' Reads the layout written by Eingabedaten. Empty combo cells leave the current selection as
