@@ -289,22 +289,22 @@ Partial Public Class Form1
 
             Cursor = Cursors.WaitCursor
 
-            Dim m_container_schritte As Integer = 60
-            Dim v_metall_schritte As Integer = fg1.Cols.Count
+            Dim zeilen_schritte As Integer = 60
+            Dim spalten_schritte As Integer = fg1.Cols.Count
             Dim i As Integer
 
             ' Rows are counted from 0, fixed rows included. Every row index divisible by 60 gets
             ' "*" and every other row is reset to Nothing, so marks left by an earlier export
             ' never survive. Example: one fixed row and 130 rows mark only rows 60 and 120.
             For i = fg1.Rows.Fixed To fg1.Rows.Count - 1
-                fg1.Rows(i).UserData = IIf(i Mod m_container_schritte = 0, "*", Nothing)
+                fg1.Rows(i).UserData = IIf(i Mod zeilen_schritte = 0, "*", Nothing)
             Next
 
-            ' v_metall_schritte equals Cols.Count, which i never reaches, so i Mod it is 0 only
+            ' spalten_schritte equals Cols.Count, which i never reaches, so i Mod it is 0 only
             ' for i = 0. A column is marked only when fg1 has no fixed columns, and then only
             ' column 0.
             For i = fg1.Cols.Fixed To fg1.Cols.Count - 1
-                fg1.Cols(i).UserData = IIf(i Mod v_metall_schritte = 0, "*", Nothing)
+                fg1.Cols(i).UserData = IIf(i Mod spalten_schritte = 0, "*", Nothing)
             Next
 
 
@@ -360,18 +360,18 @@ Partial Public Class Form1
 
 
             Cursor = Cursors.WaitCursor
-            Dim i, v_metall_schritte, m_container_schritte As Integer
+            Dim i, spalten_schritte, zeilen_schritte As Integer
 
-            m_container_schritte = 60
-            v_metall_schritte = fg2.Cols.Count
+            zeilen_schritte = 60
+            spalten_schritte = fg2.Cols.Count
 
             ' This is the same row and column marking as in pdf_Gesamtexport, applied to fg2.
             For i = fg2.Rows.Fixed To fg2.Rows.Count - 1
-                fg2.Rows(i).UserData = IIf(i Mod m_container_schritte = 0, "*", Nothing)
+                fg2.Rows(i).UserData = IIf(i Mod zeilen_schritte = 0, "*", Nothing)
             Next
 
             For i = fg2.Cols.Fixed To fg2.Cols.Count - 1
-                fg2.Cols(i).UserData = IIf(i Mod v_metall_schritte = 0, "*", Nothing)
+                fg2.Cols(i).UserData = IIf(i Mod spalten_schritte = 0, "*", Nothing)
             Next
 
             ' The short result PDF is always landscape and always uses Save(1), regardless of
