@@ -18,46 +18,46 @@ Public Class FlexPdfCreator
         Fuß_Zeile = Fuß_text
         breit = Breitformat
         _images = New ArrayList()
-        Dim r As Integer
-        Dim oben_row As Integer = 10
+        Dim col As Integer
+        Dim links_col As Integer = 10
         Dim rechts_col As Integer = flex.Cols.Fixed
         Dim breite As Integer = 0
         ' With Startspalte 0, a column or row whose UserData is "*" ends a block, as does the last
         ' column or row; each such column and row pair yields one image.
         If Startspalte = 0 Then
-            oben_row = flex.Cols.Fixed
+            links_col = flex.Cols.Fixed
             rechts_col = flex.Cols.Fixed
-            For r = flex.Cols.Fixed To flex.Cols.Count - 1
-                If r = flex.Cols.Count - 1 OrElse (flex.Cols(r).UserData IsNot Nothing AndAlso flex.Cols(r).UserData.ToString() = "*") Then
-                    rechts_col = r
-                    Dim oben_col As Integer = flex.Rows.Fixed
-                    Dim unten_col As Integer = flex.Rows.Fixed
-                    Dim c As Integer
-                    For c = flex.Rows.Fixed To flex.Rows.Count - 1
-                        If c = flex.Rows.Count - 1 OrElse (flex.Rows(c).UserData IsNot Nothing AndAlso flex.Rows(c).UserData.ToString() = "*") Then
-                            unten_col = c
-                            _images.Add(flex.CreateImage(oben_col, oben_row, unten_col, rechts_col))
-                            oben_col = c + 1
+            For col = flex.Cols.Fixed To flex.Cols.Count - 1
+                If col = flex.Cols.Count - 1 OrElse (flex.Cols(col).UserData IsNot Nothing AndAlso flex.Cols(col).UserData.ToString() = "*") Then
+                    rechts_col = col
+                    Dim oben_row As Integer = flex.Rows.Fixed
+                    Dim unten_row As Integer = flex.Rows.Fixed
+                    Dim row As Integer
+                    For row = flex.Rows.Fixed To flex.Rows.Count - 1
+                        If row = flex.Rows.Count - 1 OrElse (flex.Rows(row).UserData IsNot Nothing AndAlso flex.Rows(row).UserData.ToString() = "*") Then
+                            unten_row = row
+                            _images.Add(flex.CreateImage(oben_row, links_col, unten_row, rechts_col))
+                            oben_row = row + 1
                         End If
                     Next
                 End If
             Next
         Else
-            ' Otherwise a block ends whenever r is a whole multiple of Spalten, or at the last
-            ' column; with Spalten 5 that is r = 5, 10, 15. Every block spans row 1 to the last
+            ' Otherwise a block ends whenever col is a whole multiple of Spalten, or at the last
+            ' column; with Spalten 5 that is col = 5, 10, 15. Every block spans row 1 to the last
             ' row.
-            For r = Startspalte To flex.Cols.Count - 1
-                breite += flex.Cols(r).Width
+            For col = Startspalte To flex.Cols.Count - 1
+                breite += flex.Cols(col).Width
                 ' No image is made while all columns since the last break have zero width; those
                 ' columns fall into the next block.
-                If breite > 0 And (r = flex.Cols.Count - 1 Or Fix(r / Spalten) = (r / Spalten)) Then
-                    rechts_col = r + Startspalte
+                If breite > 0 And (col = flex.Cols.Count - 1 Or Fix(col / Spalten) = (col / Spalten)) Then
+                    rechts_col = col + Startspalte
                     ' Both column edges are clamped to the last column so CreateImage stays in
                     ' range.
                     If rechts_col > flex.Cols.Count - 1 Then rechts_col = flex.Cols.Count - 1
-                    If oben_row > flex.Cols.Count - 1 Then oben_row = flex.Cols.Count - 1
-                    _images.Add(flex.CreateImage(1, oben_row, flex.Rows.Count - 1, rechts_col))
-                    oben_row = oben_row + Spalten
+                    If links_col > flex.Cols.Count - 1 Then links_col = flex.Cols.Count - 1
+                    _images.Add(flex.CreateImage(1, links_col, flex.Rows.Count - 1, rechts_col))
+                    links_col = links_col + Spalten
                     breite = 0
                 End If
             Next
