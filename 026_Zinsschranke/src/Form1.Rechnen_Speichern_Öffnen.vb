@@ -33,15 +33,15 @@ Partial Public Class Form1
                 ' A positive value means capacity is left over after all net interest. A negative
                 ' value is the part that cannot be deducted. For example, 1,410,000 - 3,800,000
                 ' gives -2,390,000.
-                Dim w_381 As Double = fg(8, 2) - fg(12, 2) 'maximal abzugsfähig zw. nettozinsaufwand des wj, EBITDA laufendes WJ vorab und vortrag zinsvortrag...
+                Dim Differenz As Double = fg(8, 2) - fg(12, 2) 'maximal abzugsfähig zw. nettozinsaufwand des wj, EBITDA laufendes WJ vorab und vortrag zinsvortrag...
                 ' A negative maximum is treated as zero capacity, so the whole net interest counts
                 ' against it.
                 If fg(8, 2) < 0 Then
-                    w_381 = -fg(12, 2)
+                    Differenz = -fg(12, 2)
                 End If
-                If w_381 > 0 Then
+                If Differenz > 0 Then
                     fg(22, 2) = Val(Str(EBITDA_Vortrag.Text)) 'Zinsvortragsbezogene Zinsen, Zinsvortrag des WJ
-                    fg(25, 2) = w_381 'Zinsaufwand des Wirtschaftsjahres und Zinsvortrag abzugsfähig
+                    fg(25, 2) = Differenz 'Zinsaufwand des Wirtschaftsjahres und Zinsvortrag abzugsfähig
                     ' The difference is split by sign. A positive part goes to row 23 and the size
                     ' of a negative part goes to row 24, and the other row is set to 0.
                     If fg(25, 2) - fg(22, 2) > 0 Then
@@ -57,7 +57,7 @@ Partial Public Class Form1
                     fg(20, 2) = 0 'Pos. alter Zinsvortrag für die Zukunft nicht möglich
                 Else
                     fg(17, 2) = Val(Str(Zinsvortrag.Text)) 'alter Zinsvortrag für die Zukunft möglich
-                    fg(20, 2) = -w_381 'Minusbetrag bleibt als alter Zinsvortrag für die Zukunft nicht nutzbar
+                    fg(20, 2) = -Differenz 'Minusbetrag bleibt als alter Zinsvortrag für die Zukunft nicht nutzbar
                     ' The same sign split applies here. The surplus over the old carry-forward
                     ' goes to row 18 and the shortfall goes to row 19, so only one of them is
                     ' non-zero.
