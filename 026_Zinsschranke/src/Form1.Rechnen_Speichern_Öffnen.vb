@@ -15,8 +15,7 @@ Partial Public Class Form1
                 ' example, 1,000,000 + 4,000,000 - 500,000 + 200,000 gives 4,700,000. Thirty
                 ' percent of that is 1,410,000.
                 fg(5, 2) = fg(1, 2) + fg(3, 2) - fg(2, 2) + fg(4, 2) 'EBITDA
-                Dim abzug_prozent As Double = 0.3 * fg(5, 2) 'abzugsfähiger Anteil (30%)
-                fg(6, 2) = abzug_prozent
+                fg(6, 2) = 0.3 * fg(5, 2) 'abzugsfähiger Anteil (30%)
                 ' The EBITDA carry-forward counts only when the third fiscal-year choice is
                 ' selected. Any other choice puts 0 in row 7.
                 If Combo4.SelectedIndex = 2 Then
