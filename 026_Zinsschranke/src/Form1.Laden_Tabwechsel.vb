@@ -12,8 +12,8 @@ Partial Public Class Form1
             ' there before the icon files are copied into it.
             If File.Exists(appdatapath) Then
             Else
-                Dim vb = New DirectoryInfo(appdatapath)
-                vb.Create()
+                Dim Verzeichnis = New DirectoryInfo(appdatapath)
+                Verzeichnis.Create()
             End If
 
 
