@@ -132,21 +132,21 @@ Module Module1
         'Datumsumwandlung dat1   TT.MM.JJJJ 
         ' Datumszerlegung:
         D1 = DatePart("d", Datum1)
-        J1 = DatePart("m", Datum1)
-        M1 = DatePart("yyyy", Datum1)
+        M1 = DatePart("m", Datum1)
+        J1 = DatePart("yyyy", Datum1)
         ' Str puts a leading space before positive numbers; Datumwandler trims it.
         Dim stage1 As String = Str(D1)
-        Dim stmon As String = Str(J1)
-        Dim styear As String = Str(M1)
+        Dim stmon As String = Str(M1)
+        Dim styear As String = Str(J1)
         Datumwandler(stage1, stmon, styear, dat1str)
 
         'Datumsumwandlung dat2   TT.MM.JJJJ 
         d2 = DatePart("d", datum2)
-        J2 = DatePart("m", datum2)
-        M2 = DatePart("yyyy", datum2)
+        M2 = DatePart("m", datum2)
+        J2 = DatePart("yyyy", datum2)
         Dim stage2 As String = Str(d2)
-        Dim stmon2 As String = Str(J2)
-        Dim styear2 As String = Str(M2)
+        Dim stmon2 As String = Str(M2)
+        Dim styear2 As String = Str(J2)
         Datumwandler(stage2, stmon2, styear2, dat2str)
 
         ' Behandlung der Schalttage. 
@@ -155,20 +155,20 @@ Module Module1
         Dim JUL1 As Integer
         Dim JUL2 As Integer
         ' 29.02. of a year is a valid date only in a leap year. The year is taken from the parsed
-        ' date (M1 and M2 hold the years here).
-        strdat1 = "29.02." & Trim(Str(M1))
+        ' date (J1 and J2 hold the years here).
+        strdat1 = "29.02." & Trim(Str(J1))
         If IsDate(strdat1) Then
             JUL1 = 1
         Else : JUL1 = 0
         End If
-        strdat2 = "29.02." & Trim(Str(M2))
+        strdat2 = "29.02." & Trim(Str(J2))
         If IsDate(strdat2) Then
             JUL2 = 1
         Else : JUL2 = 0
         End If
 
         '1. Reduktion des Angangsdatums
-        If J1 = 2 Then
+        If M1 = 2 Then
             If d1 >= 28 And JUL1 = 0 Then
                 d1 = 30
             End If
@@ -178,7 +178,7 @@ Module Module1
 
         End If
         '2. Reduktion des Enddatums
-        If J2 = 2 Then
+        If M2 = 2 Then
             If d2 >= 28 And JUL2 = 0 Then
                 d2 = 30
             End If
@@ -190,7 +190,7 @@ Module Module1
         If d2 = 31 Then d2 = 30
 
         ' Anzahl der Zinstage nach der angloamerikanischen Zinsstaffelmethode
-        Tage = ((M2 - M1) * 360) + ((J2 - J1) * 30) + d2 - d1
+        Tage = ((J2 - J1) * 360) + ((M2 - M1) * 30) + d2 - d1
         dat1 = dat1str
         dat2 = dat2str
 
