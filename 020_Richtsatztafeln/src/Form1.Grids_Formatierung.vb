@@ -890,8 +890,8 @@ Partial Public Class Form1
             Dim x As Integer
             Dim y As Integer
             With fg6
-                x = CInt(.Location.X)
-                y = CInt(.Location.Y)
+                x = .Location.X
+                y = .Location.Y
 
                 Butt1.Location = New Point(x + 340, y + 54)
                 Butt2.Location = New Point(x + 340, y + 78)
