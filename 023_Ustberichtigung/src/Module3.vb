@@ -37,7 +37,7 @@ Module Module3
             Dim grenze2 As Double
             Dim grenze3 As Double
             Dim ende_akt As Boolean
-            Dim top_down As Int16
+            Dim Monate_je_VA As Int16
 
 
             akt_zeile_grid = 0
@@ -61,11 +61,11 @@ Module Module3
 
             'Korrektur der Monate auf Quartale bzw. Halbjahre oder Jahr linken bezogen auf AD
             If UstVA = 0 Then
-                top_down = 1
+                Monate_je_VA = 1
             ElseIf UstVA = 1 Then
-                top_down = 3
+                Monate_je_VA = 3
             ElseIf UstVA = 2 Then
-                top_down = 12
+                Monate_je_VA = 12
             End If
 
             ' Too little input tax means no table is built, and ergebnis_existiert is cleared.
@@ -333,9 +333,9 @@ Module Module3
                         pruef_Wert = Month(CType(fgL.Item(j, 2), Date))
 
                         ' True only when the end month is a multiple of the period length. Example
-                        ' with top_down 3: month 9 gives 3 = 3 and matches, month 8 gives 2
+                        ' with Monate_je_VA 3: month 9 gives 3 = 3 and matches, month 8 gives 2
                         ' against 2.67 and does not.
-                        If Fix(pruef_Wert / top_down) = pruef_Wert / top_down And aktValue <> 0 Then  'hier wird überprüft ob Quartalsende etc. und evtl. eine Pflichtanmeldung vorliegt bzw. UstVA-Nachmeldung
+                        If Fix(pruef_Wert / Monate_je_VA) = pruef_Wert / Monate_je_VA And aktValue <> 0 Then  'hier wird überprüft ob Quartalsende etc. und evtl. eine Pflichtanmeldung vorliegt bzw. UstVA-Nachmeldung
                             If UstVA <> 2 Then
                                 fgL.Item(j, 14) = "USt-VA " & CStr(fgL.Item(j, 2))
                             Else
@@ -406,7 +406,7 @@ Module Module3
                     'Hier wird die Anmeldung geprüft wenn kalendarischer Beginn und noch eine Pflichtanmeldung möglich ist
                     If erster_block = True And akt_abz_vst = 0 Then
                         endmonat = Month(CType(fgL.Item(nr_Zeile, 2), Date))
-                        If Fix(endmonat / top_down) = endmonat / top_down And akt_vst_komplett <> 0 Then  'hier wird überprüft ob Quartalsende etc. und evtl. eine Pflichtanmeldung vorliegt bzw. Nachmeldung
+                        If Fix(endmonat / Monate_je_VA) = endmonat / Monate_je_VA And akt_vst_komplett <> 0 Then  'hier wird überprüft ob Quartalsende etc. und evtl. eine Pflichtanmeldung vorliegt bzw. Nachmeldung
                             If UstVA <> 2 Then
                                 fgL.Item(nr_Zeile, 14) = "USt-VA " & CStr(fgL.Item(nr_Zeile, 2))
                             Else
@@ -439,7 +439,7 @@ Module Module3
                             j = j + 1
                             pruef_Wert = Month(CType(fgL.Item(j, 2), Date))
 
-                            If Fix(pruef_Wert / top_down) = pruef_Wert / top_down And aktValue <> 0 Then
+                            If Fix(pruef_Wert / Monate_je_VA) = pruef_Wert / Monate_je_VA And aktValue <> 0 Then
                                 If UstVA <> 2 Then
                                     fgL.Item(j, 14) = "USt-VA " & CStr(fgL.Item(j, 2))
                                 Else
