@@ -187,7 +187,7 @@ Public Class Ergebnissform1
             ' s starts at 1, so the 39th visible row brings the count to 40 and is tagged.
             s = 1
             datum = Today & vbCr & dateiname & vbCr & Fußtext
-            Dim proz As Boolean = False
+            Dim Querformat As Boolean = False
             fgE.Select(0, 0, 0, 0)
             Me.Cursor = Cursors.WaitCursor
             '
@@ -208,14 +208,14 @@ Public Class Ergebnissform1
             ' Sets docname, which the PDF creator needs.
             Druckformatierung()
             If combo1.SelectedIndex = 0 Then
-                proz = False
+                Querformat = False
             Else
-                proz = True
+                Querformat = True
             End If
 
-            Dim cs As New FlexPdfCreator(fgE, docname, datum, proz)
+            Dim cs As New FlexPdfCreator(fgE, docname, datum, Querformat)
             ' gleich speichern ( save dialog öffnet sich )
-            If proz = True Then
+            If Querformat = True Then
                 cs.Save(1)
 
             Else
@@ -232,13 +232,13 @@ Public Class Ergebnissform1
     End Sub
     Private Sub ToolStripExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripExcel.Click
         Try
-            Dim proz As Boolean
-            proz = False
+            Dim Querformat As Boolean
+            Querformat = False
 
             If combo1.SelectedIndex = 0 Then
-                proz = False
+                Querformat = False
             Else
-                proz = True
+                Querformat = True
             End If
 
 
@@ -247,7 +247,7 @@ Public Class Ergebnissform1
             ' date, then page number and page count on the right.
             Fußzeile = "&L" & dateiname & vbCr & Fußtext & vbCr & "&D&RSeite: &P/&N"
             Kopfzeile = docname
-            ExcelExport1.Excel_Export(fgE, Excel_Speicherort, proz)
+            ExcelExport1.Excel_Export(fgE, Excel_Speicherort, Querformat)
             fgE.Select(0, 0, 0, 0)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
