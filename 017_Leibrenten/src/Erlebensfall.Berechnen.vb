@@ -199,7 +199,7 @@ Partial Public Class Erlebensfall
       ' for 100000.
       If Math.Abs(Ko2) > (Betrag3.Value / 1000) Then
         prompt = "Es wurde keine Lösung gefunden. Prüfen Sie die Eingabedaten."
-        reply = MsgBox(prompt, 0, "OK")
+        reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
         Exit Sub
       End If
       runden(Leibrentenbetrag, 2)

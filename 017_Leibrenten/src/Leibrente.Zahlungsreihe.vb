@@ -61,7 +61,7 @@ Partial Public Class Leibrente
                 ' Rejects guaranteed terms longer than 1370 months after the first payment.
                 If Zwert > 1370 Then
                     prompt = "Die Mindestlaufzeit ist grösser als 114 Jahre. Das Programm berechnet nur Zahlungsreihen bis 114 Jahre."
-                    reply = MsgBox(prompt, 0, "OK")
+                    reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
                     Exit Sub
                 End If
 

@@ -502,7 +502,7 @@ Partial Public Class Prämie_Erlebensfall
         hi3 = kumBarwert
         If hi3 = 0 Then
             prompt = "Es wurde keine Lösung gefunden. Prüfen Sie die Eingabedaten."
-            reply = MsgBox(prompt, 0, "OK")
+            reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
             Exit Sub
         End If
         hi2 = B_Kosten.Value * hi3

@@ -77,7 +77,7 @@ Partial Public Class Rente_Rate
                 xx = MsgBox("Warnung: Zwischen Anfangsdatum und Enddatum liegen " & Sparzeitraum1 & " Jahre. Die Berechnung ist zeitaufwendig. Wollen Sie weiterrechnen ?", MsgBoxStyle.OkCancel, "Berechnen ?")
                 ' MsgBox returns 2 when Cancel is pressed. OK falls through and the calculation
                 ' goes on.
-                If xx = 2 Then Me.Cursor = Cursors.Default : Exit Sub
+                If xx = MsgBoxResult.Cancel Then Me.Cursor = Cursors.Default : Exit Sub
 
             End If
 
