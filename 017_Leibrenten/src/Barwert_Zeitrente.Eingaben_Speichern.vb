@@ -224,7 +224,7 @@ Partial Public Class Barwert_Zeitrente
             SaveFileDialog1.Filter = "(*.BZR)|*.BZR"      ' Dialog Dateityp 
             If SaveFileDialog1.ShowDialog = DialogResult.OK Then
 
-                EG.SaveGrid(SaveFileDialog1.FileName, 3, 8)   ' flexgrid Daten speichern        Bits 8 = Multi Display wenn mehrere Sheets     3 = Format .xfg 
+                EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)   ' flexgrid Daten speichern        Bits 8 = Multi Display wenn mehrere Sheets     3 = Format .xfg 
                 Dateiname = SaveFileDialog1.FileName
                 ' The title shows the file now bound to the form, which later plain saves reuse
                 ' through Dateiname.
@@ -260,7 +260,7 @@ Partial Public Class Barwert_Zeitrente
                 Eingabedaten()
 
                 SaveFileDialog1.FileName = Dateiname                            ' Dateiname nicht verändern
-                EG.SaveGrid(SaveFileDialog1.FileName, 3, 8)                      ' flexgrid Daten speichern        Bits: 8 = Multi Display wenn mehrere Sheets     3 = Format .xfg 
+                EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)                      ' flexgrid Daten speichern        Bits: 8 = Multi Display wenn mehrere Sheets     3 = Format .xfg 
                 datenänderung = False
 
                 Dim file, verz, dat As String

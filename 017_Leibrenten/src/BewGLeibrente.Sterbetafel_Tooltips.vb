@@ -22,7 +22,7 @@ Partial Public Class BewGLeibrente
                 ' Table names are read from row 0 of the grid file with the system default ANSI
                 ' encoding. Names containing umlauts display correctly only if the file uses that
                 ' code page.
-                fgSpeich.LoadGrid(StTafel_path, CType(0, C1.Win.C1FlexGrid.FileFormatEnum), CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+                fgSpeich.LoadGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 For i = 1 To fgSpeich.Cols.Count - 1
                     ' The first empty header cell ends the list, so columns after a gap are never
                     ' offered. Len returns 0 for Nothing, so an unset cell also stops the loop

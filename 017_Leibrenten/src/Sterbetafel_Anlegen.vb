@@ -135,7 +135,7 @@ Public Class Sterbetafel_Anlegen
 
             Try
 
-                fgSpeich.LoadGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+                fgSpeich.LoadGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 For i = 1 To fgSpeich.Cols.Count - 1
                     If Len(fgSpeich.Item(0, i)) <= 0 Then Exit For
                     Combo1.Items.Add(fgSpeich.Item(0, i))
@@ -213,7 +213,7 @@ Public Class Sterbetafel_Anlegen
                 fgSpeich.Item(i + 200, index - AnzahlFix_Tafeln) = fgSt.Item(i, 2)
             Next
 
-            fgSpeich.SaveGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+            fgSpeich.SaveGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
 
             combo_füllen()
             Combo1.SelectedIndex = index - 1
@@ -235,7 +235,7 @@ Public Class Sterbetafel_Anlegen
             Next
             Try
 
-                fgSpeich.LoadGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+                fgSpeich.LoadGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
                 ' Names are read from row 0 until the first empty one, so a gap between user
                 ' tables hides every table after it.
                 For i = 1 To fgSpeich.Cols.Count - 1
@@ -399,7 +399,7 @@ Public Class Sterbetafel_Anlegen
                     fgSpeich.Item(i, j) = fgSpeich.Item(i, j + 1)
                 Next
             Next
-            fgSpeich.SaveGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, CType(8, C1.Win.C1FlexGrid.FileFlags), System.Text.Encoding.Default)
+            fgSpeich.SaveGrid(StTafel_path, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
             combo_füllen()
             ' After a delete the same combo position is selected again. If that was the last table
             ' the assignment throws and the previous entry is taken, or a blank table is started
@@ -513,7 +513,7 @@ Public Class Sterbetafel_Anlegen
                 .Landscape = False
 
             End With
-            fgSt.PrintGrid(Kopfzeile, CType(16, C1.Win.C1FlexGrid.PrintGridFlags), Kopfzeile, Fußzeile)
+            fgSt.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
