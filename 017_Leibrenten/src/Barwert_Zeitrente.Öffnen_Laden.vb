@@ -38,8 +38,7 @@ Partial Public Class Barwert_Zeitrente
         Try
             Me.KeyPreview = True
             OpenFileDialog1.Filter = "(*.BZR)|*.BZR"
-            Dim dgv As DialogResult = OpenFileDialog1.ShowDialog()
-            If dgv = DialogResult.OK Then
+            If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
                 Dim Prüfstring As Object = OpenFileDialog1.FileName
                 ' The last four characters of the path must be ".BZR" in any letter case; the dialog filter
@@ -53,12 +52,9 @@ Partial Public Class Barwert_Zeitrente
                     TTs.BackColor = Color.Empty
                 End If
 
-                Dim p As FileFormatEnum = FileFormatEnum.TextCustom
-                Dim q As FileFlags = FileFlags.AsDisplayed
-
                 ' The file holds the EG grid itself. Each input sits in column 2 at the same row
                 ' that Eingabedaten writes, so the rows here and there must stay in step.
-                EG.LoadGrid(OpenFileDialog1.FileName, p, q)
+                EG.LoadGrid(OpenFileDialog1.FileName, FileFormatEnum.TextCustom, FileFlags.AsDisplayed)
                 ' Until every field is read, a save may overwrite neither the old nor the new file.
                 Dateiname = ""
                 TabA.SelectedIndex = 0
