@@ -276,14 +276,14 @@ Partial Public Class BewGLeibrente
             ' datenänderung is only ever set to True in this file, so once any field changes the
             ' save prompt appears.
             If datenänderung Then
-                Dim reakzahl As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." + Chr(13) +
+                Dim antwort As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." + Chr(13) +
                                   "Wir empfehlen Ihnen Ihre Eingaben zu speichern." + Chr(13) + Chr(13) +
                                   "Möchten Sie nun speichern ?", MsgBoxStyle.YesNoCancel, "Speichern")
-                If reakzahl = vbCancel Then
+                If antwort = vbCancel Then
                     Exit Sub
-                ElseIf reakzahl = vbNo Then
+                ElseIf antwort = vbNo Then
                     Me.Close()
-                ElseIf reakzahl = vbYes Then
+                ElseIf antwort = vbYes Then
                     speichern()
                 End If
             Else

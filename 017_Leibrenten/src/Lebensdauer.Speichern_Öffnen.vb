@@ -317,10 +317,10 @@ Partial Public Class Lebensdauer
         Try
             ToolStrip1.Focus()
             If datenänderung Then
-                Dim dichtig As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & Chr(13) & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & Chr(13) & Chr(13) & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
+                Dim antwort As Object = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & Chr(13) & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & Chr(13) & Chr(13) & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
                 ' "No" clears the flag, so no further prompt is shown for the current data.
-                If dichtig = MsgBoxResult.No Then datenänderung = False
-                If dichtig = MsgBoxResult.Yes Then
+                If antwort = MsgBoxResult.No Then datenänderung = False
+                If antwort = MsgBoxResult.Yes Then
                     speichern()
                     ' A cancelled or failed Save As leaves Dateiname empty; then the flag stays set
                     ' and the input stays.

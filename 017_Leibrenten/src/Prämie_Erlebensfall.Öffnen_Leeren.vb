@@ -352,7 +352,7 @@ Partial Public Class Prämie_Erlebensfall
 
     Private Sub Änderungscheck()
 
-        Dim ergebuserform2 As Object
+        Dim antwort As Object
 
         Try
 
@@ -362,16 +362,16 @@ Partial Public Class Prämie_Erlebensfall
 
 
             If datenänderung = True Then
-                ergebuserform2 = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." + Chr(13) + "Wir empfehlen Ihnen Ihre Eingaben zu speichern." + Chr(13) + Chr(13) + "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
+                antwort = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." + Chr(13) + "Wir empfehlen Ihnen Ihre Eingaben zu speichern." + Chr(13) + Chr(13) + "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
 
 
-                If ergebuserform2 = MsgBoxResult.No Then
+                If antwort = MsgBoxResult.No Then
 
                     ' Declining counts as accepting the loss, so later checks will not ask again.
                     datenänderung = False
                     Exit Sub
 
-                ElseIf ergebuserform2 = MsgBoxResult.Yes Then
+                ElseIf antwort = MsgBoxResult.Yes Then
                     '''''speicherroutine aufrufen
 
                     speichern()

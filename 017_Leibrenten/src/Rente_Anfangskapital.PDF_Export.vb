@@ -88,8 +88,8 @@ Partial Public Class Rente_Anfangskapital
                 For i As Integer = fg.Cols.Fixed To fg.Cols.Count - 1   ' statt cols.Fixed = 1
                     fg.Cols(i).UserData = IIf(i Mod Schritt1 = 0, "*", Nothing)
                 Next
-                Dim wand As New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
-                wand.Save(1)
+                Dim pdf As New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
+                pdf.Save(1)
 
 
             ElseIf Combo5.SelectedIndex = 3 Then  ' EER  Effektivzins
@@ -154,8 +154,8 @@ Partial Public Class Rente_Anfangskapital
                     fgEffzins.Cols(i).UserData = IIf(i Mod Schritt1 = 0, "*", Nothing)
                 Next
 
-                Dim wand As New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
-                wand.Save(1)
+                Dim pdf As New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
+                pdf.Save(1)
 
             ElseIf Combo5.SelectedIndex = 4 Then  ' Graph
 
@@ -218,8 +218,8 @@ Partial Public Class Rente_Anfangskapital
                 Next
 
                 ' The chart passes False and 0 where the two grid exports pass True and 1.
-                Dim wand As New FlexPdfCreator(fgG, Kopfzeile, Fußzeile, False)
-                wand.Save(0)
+                Dim pdf As New FlexPdfCreator(fgG, Kopfzeile, Fußzeile, False)
+                pdf.Save(0)
 
             End If
 

@@ -135,8 +135,8 @@ Partial Public Class Rente_Entnahmedauer
                 For i = 1 To 2
                     fgzins.Item(fgzins.Row, i) = ""
                 Next
-                Dim xxxC2 As CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
-                xxxC2.Style = fgzins.Styles("white")
+                Dim rng As CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
+                rng.Style = fgzins.Styles("white")
                 sortiergrid(fgzins, 1)
                 datenänderung = True
                 Ausblenden()
@@ -227,8 +227,8 @@ Partial Public Class Rente_Entnahmedauer
                     fgzins.Item(e.Row, e.Col) = CStr(loctoParseExact)
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
-                    Dim yyyA2 As CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
-                    yyyA2.Style = fgzins.Styles("white")
+                    Dim rng As CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
+                    rng.Style = fgzins.Styles("white")
                 End If
             Catch
                 ' An unparsable date is wiped rather than kept, marked red, and reported in the
@@ -236,8 +236,8 @@ Partial Public Class Rente_Entnahmedauer
                 fgzins.Item(e.Row, e.Col) = ""
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                Dim yyyA2 As CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
-                yyyA2.Style = fgzins.Styles("red")
+                Dim rng As CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
+                rng.Style = fgzins.Styles("red")
             End Try
         End If
 

@@ -232,12 +232,12 @@ Partial Public Class Rente_Entnahmedauer
             Me.KeyPreview = True
             OpenFileDialog1.Filter = "(*.ZRE)|*.ZRE"
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim itest
-                itest = OpenFileDialog1.FileName
-                itest = Mid(itest, Len(itest) - 3, 4)
+                Dim endung
+                endung = OpenFileDialog1.FileName
+                endung = Mid(endung, Len(endung) - 3, 4)
                 ' A wrong extension leaves the form untouched; the status bar shows the message in
                 ' a highlight colour until the next tab change clears it.
-                If UCase(itest) <> ".ZRE" Then
+                If UCase(endung) <> ".ZRE" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .ZRE sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub

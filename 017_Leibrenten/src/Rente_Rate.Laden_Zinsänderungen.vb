@@ -144,8 +144,8 @@ Partial Public Class Rente_Rate
                 For i = 1 To 2
                     fgzins(fgzins.Row, i) = ""
                 Next
-                Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
-                ziffer.Style = fgzins.Styles("white")
+                Dim rng As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
+                rng.Style = fgzins.Styles("white")
                 Call sortiergrid(fgzins, 1)
                 datenänderung = True
                 Call Ausblenden()
@@ -232,8 +232,8 @@ Partial Public Class Rente_Rate
                     fgzins.Item(e.Row, e.Col) = CStr(loctoParseExact)
                     TTs.Text = ""
                     TTs.BackColor = Color.Empty
-                    Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
-                    ziffer.Style = fgzins.Styles("white")
+                    Dim rng As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
+                    rng.Style = fgzins.Styles("white")
                 End If
             Catch
                 ' A failed parse empties the cell, gives it the "red" style and reports it in the
@@ -241,8 +241,8 @@ Partial Public Class Rente_Rate
                 fgzins.Item(e.Row, e.Col) = ""
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das eingegebene Datum war fehlerhaft"
-                Dim ziffer As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
-                ziffer.Style = fgzins.Styles("red")
+                Dim rng As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(e.Row, e.Col, e.Row, e.Col)
+                rng.Style = fgzins.Styles("red")
             End Try
         End If
     End Sub
