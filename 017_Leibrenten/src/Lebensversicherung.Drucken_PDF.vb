@@ -215,13 +215,13 @@ Partial Public Class Lebensversicherung
             ' A row marker "*" is set each time the count of visible rows reaches a multiple of
             ' 40. Rows with height 0 do not advance the count. Because cnt starts at 1, the first
             ' mark lands on the 39th visible row.
-            Dim charte, countCols, j As Integer
+            Dim seitenzeilen, countCols, j As Integer
             'Zeilenrubrik wird nur jede 40. Zeile aufgerufen
-            charte = 40
+            seitenzeilen = 40
             countCols = fgG.Cols.Count
             For j = fgG.Rows.Fixed To fgG.Rows.Count - 1
                 If fgG.Rows(j).Height > 0 Then cnt = cnt + 1
-                fgG.Rows(j).UserData = IIf(cnt Mod charte = 0, "*", Nothing)
+                fgG.Rows(j).UserData = IIf(cnt Mod seitenzeilen = 0, "*", Nothing)
 
             Next
             For j = fgG.Cols.Fixed To fgG.Cols.Count - 1

@@ -286,15 +286,15 @@ Partial Public Class Rente_Entnahmedauer
             ' the 31st. For example, 30.04 is followed by 01.05, so the month changes and the box
             ' is shown. For 31.05 and 15.04 it stays hidden, since month-end follow-on dates are
             ' only ambiguous for short month ends.
-            Dim loc10 As Date = ratdatum1.Value
-            Dim loc11 As Object = loc10.Day
+            Dim zahldatum As Date = ratdatum1.Value
+            Dim zahltag As Object = zahldatum.Day
             Dim k1, k2 As Object
-            Dim loc2 As Date
-            Dim loc3 As Date = ratdatum1.Value
-            k1 = DatePart("m", loc3)
-            loc2 = DateAdd("d", 1, loc3)
-            k2 = DatePart("m", loc2)
-            If k1 <> k2 And loc11 <> 31 Then
+            Dim folgetag As Date
+            Dim datum As Date = ratdatum1.Value
+            k1 = DatePart("m", datum)
+            folgetag = DateAdd("d", 1, datum)
+            k2 = DatePart("m", folgetag)
+            If k1 <> k2 And zahltag <> 31 Then
                 check1.Visible = True
             Else
                 check1.Visible = False

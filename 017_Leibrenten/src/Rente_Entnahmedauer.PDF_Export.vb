@@ -8,7 +8,7 @@ Partial Public Class Rente_Entnahmedauer
         Try
 
             Dim FlexPdfCreator As FlexPdfCreator
-            Dim aConfig As Integer
+            Dim spaltenzahl As Integer
             Dim c As Integer
             Dim zeile_pos As Integer
             docname = "Entnahmedauer einer Zeitrente" + Programmname + "     " + Dateiname
@@ -69,7 +69,7 @@ Partial Public Class Rente_Entnahmedauer
                 fg.Select(0, 0, 0, 0)
 
                 zeile_pos = 40
-                aConfig = fg.Cols.Count
+                spaltenzahl = fg.Cols.Count
 
 
                 For r As Integer = fg.Rows.Fixed To fg.Rows.Count - 1
@@ -82,7 +82,7 @@ Partial Public Class Rente_Entnahmedauer
                     ' c runs from Cols.Fixed to Count - 1, so c Mod Count is 0 only when c is 0. A
                     ' column is marked only if the grid has no fixed columns; with 5 columns and 1
                     ' fixed, c is 1 to 4 and none is marked.
-                    fg.Cols(c).UserData = IIf(c Mod aConfig = 0, "*", Nothing)
+                    fg.Cols(c).UserData = IIf(c Mod spaltenzahl = 0, "*", Nothing)
                 Next
                 FlexPdfCreator = New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
                 FlexPdfCreator.Save(1)
@@ -134,13 +134,13 @@ Partial Public Class Rente_Entnahmedauer
                 fgEffzins.Select(0, 0, 0, 0)
 
                 zeile_pos = 40
-                aConfig = fgEffzins.Cols.Count
+                spaltenzahl = fgEffzins.Cols.Count
 
                 For r As Integer = fgEffzins.Rows.Fixed To fgEffzins.Rows.Count - 1
                     fgEffzins.Rows(r).UserData = IIf(r Mod zeile_pos = 0, "*", Nothing)
                 Next
                 For c = fgEffzins.Cols.Fixed To fgEffzins.Cols.Count - 1
-                    fgEffzins.Cols(c).UserData = IIf(c Mod aConfig = 0, "*", Nothing)
+                    fgEffzins.Cols(c).UserData = IIf(c Mod spaltenzahl = 0, "*", Nothing)
                 Next
                 FlexPdfCreator = New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
                 FlexPdfCreator.Save(1)
@@ -188,13 +188,13 @@ Partial Public Class Rente_Entnahmedauer
                 fgG.Select(0, 0, 0, 0)
 
                 zeile_pos = 40
-                aConfig = fgG.Cols.Count
+                spaltenzahl = fgG.Cols.Count
 
                 For r As Integer = fgG.Rows.Fixed To fgG.Rows.Count - 1
                     fgG.Rows(r).UserData = IIf(r Mod zeile_pos = 0, "*", Nothing)
                 Next
                 For c = fgG.Cols.Fixed To fgG.Cols.Count - 1
-                    fgG.Cols(c).UserData = IIf(c Mod aConfig = 0, "*", Nothing)
+                    fgG.Cols(c).UserData = IIf(c Mod spaltenzahl = 0, "*", Nothing)
                 Next
                 ' Unlike the other two branches, the overview grid passes False and saves with 0.
                 ' Keep these arguments tied to fgG when moving code between branches.
