@@ -7,7 +7,7 @@ Partial Public Class Rente_Entnahmedauer
     Private Sub PDF_Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PDF_Export.Click
         Try
 
-            Dim FlexPdfCreator As FlexPdfCreator
+            Dim pdf As FlexPdfCreator
             Dim spaltenzahl As Integer
             Dim c As Integer
             Dim zeile_pos As Integer
@@ -84,8 +84,8 @@ Partial Public Class Rente_Entnahmedauer
                     ' fixed, c is 1 to 4 and none is marked.
                     fg.Cols(c).UserData = IIf(c Mod spaltenzahl = 0, "*", Nothing)
                 Next
-                FlexPdfCreator = New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
-                FlexPdfCreator.Save(1)
+                pdf = New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
+                pdf.Save(1)
 
             ElseIf Combo5.SelectedIndex = 3 Then
 
@@ -142,8 +142,8 @@ Partial Public Class Rente_Entnahmedauer
                 For c = fgEffzins.Cols.Fixed To fgEffzins.Cols.Count - 1
                     fgEffzins.Cols(c).UserData = IIf(c Mod spaltenzahl = 0, "*", Nothing)
                 Next
-                FlexPdfCreator = New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
-                FlexPdfCreator.Save(1)
+                pdf = New FlexPdfCreator(fgEffzins, Kopfzeile, Fußzeile, True)
+                pdf.Save(1)
             ElseIf Combo5.SelectedIndex = 4 Then
                 Fußzeile = ""
                 If Convert.ToString(fgVW(14, 1)) <> "" Then
@@ -198,8 +198,8 @@ Partial Public Class Rente_Entnahmedauer
                 Next
                 ' Unlike the other two branches, the overview grid passes False and saves with 0.
                 ' Keep these arguments tied to fgG when moving code between branches.
-                FlexPdfCreator = New FlexPdfCreator(fgG, Kopfzeile, Fußzeile, False)
-                FlexPdfCreator.Save(0)
+                pdf = New FlexPdfCreator(fgG, Kopfzeile, Fußzeile, False)
+                pdf.Save(0)
 
             End If
         Catch ex As Exception
