@@ -41,7 +41,7 @@ Public Class Form1Tests
     End Function
 
     <Fact>
-    Public Sub Job1_change_of_use_gives_monthly_table_and_yearly_reports()
+    Public Sub Change_of_use_gives_monthly_table_and_yearly_reports()
         Ui.Run(Sub()
                    Dim f = Start()
                    Change(f, 1, "010116", 0, "60")
@@ -65,7 +65,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job2_results_window_views_print_excel_and_pdf_under_the_programs_own_name()
+    Public Sub Results_window_views_print_excel_and_pdf_under_the_programs_own_name()
         Ui.Run(Sub()
                    Dim f = Start()
                    Assert.Equal("Vorsteuerkorrektur - syvibex-soft.com", f.Text)
@@ -116,7 +116,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job3_save_new_and_open_a_USK_case()
+    Public Sub Save_new_and_open_a_USK_case()
         Ui.Run(Sub()
                    Dim f = Start()
                    Dim file = Ui.TestFile("ust023.USK")
