@@ -935,8 +935,7 @@ namespace C1.Win.C1FlexGrid
             bool changed = r1 != _row || c1 != _col;
             if (changed && _row >= 0 && _col >= 0 && _row < Rows.Count && _col < Cols.Count && !_inEvent)
             {
-                var le = new RowColEventArgs(_row, _col);
-                OnLeaveCell(le);
+                OnLeaveCell(new RowColEventArgs(_row, _col));
             }
             _row = r1; _col = c1; _rowSel = r2; _colSel = c2;
             if (show && r1 >= Rows.Fixed && r1 < Rows.Count && c1 >= 0 && c1 < Cols.Count) ShowCell(r1, c1);
@@ -1048,7 +1047,6 @@ namespace C1.Win.C1FlexGrid
             if (!_redraw) return;
             var g = e.Graphics;
             g.Clear(Styles.EmptyArea.BackColor);
-            int fh = FixedHeight(), fw = FixedWidth();
             var scrollCols = Enumerable.Range(0, Cols.Fixed).Concat(Enumerable.Range(LeftCol, Math.Max(0, Cols.Count - LeftCol))).ToArray();
             int y = 0;
             for (int r = 0; r < Rows.Fixed && r < Rows.Count; r++) { DrawRowCells(g, r, scrollCols, 0, y, this); y += Rows[r].HeightDisplay; }
@@ -1113,7 +1111,7 @@ namespace C1.Win.C1FlexGrid
                     }
                 if (screen != null && row == _row && c == _col && Focused && FocusRect != FocusRectEnum.None)
                     ControlPaint.DrawFocusRectangle(g, Rectangle.Round(rc));
-                x += rc.Width == w ? w : w;
+                x += w;
             }
         }
 

@@ -225,7 +225,7 @@ namespace C1.Win.C1Input
                 case FormatTypeEnum.LongTime: fmt = "T"; break;
                 case FormatTypeEnum.CustomFormat: case FormatTypeEnum.NumericCustom: fmt = custom; break;
             }
-            if (v is DateTime dt && string.IsNullOrEmpty(fmt)) fmt = "d";
+            if (v is DateTime && string.IsNullOrEmpty(fmt)) fmt = "d";
             if (!string.IsNullOrEmpty(fmt) && v is IFormattable fo) { try { return fo.ToString(fmt, CultureInfo.CurrentCulture); } catch (FormatException) { } }
             return Convert.ToString(v, CultureInfo.CurrentCulture);
         }
