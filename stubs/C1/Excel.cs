@@ -88,7 +88,7 @@ namespace C1.C1Excel
         internal XLCell(ICell c) { _c = c; }
         public object Value
         {
-            get => C1.Win.C1FlexGrid.GridFilesAccess.CellValue(_c);
+            get => C1.Win.C1FlexGrid.GridFiles.CellValue(_c);
             set
             {
                 switch (value)
@@ -135,13 +135,5 @@ namespace C1.C1Excel
         public int FitPagesDown { get => _s.PrintSetup.FitHeight; set => _s.PrintSetup.FitHeight = (short)value; }
         public bool CenterHorizontal { get => _s.HorizontallyCenter; set => _s.HorizontallyCenter = value; }
         public bool PrintGridlines { get => _s.IsPrintGridlines; set => _s.IsPrintGridlines = value; }
-    }
-}
-
-namespace C1.Win.C1FlexGrid
-{
-    internal static class GridFilesAccess
-    {
-        internal static object CellValue(ICell c) => GridFiles.CellValue(c);
     }
 }
