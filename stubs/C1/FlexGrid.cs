@@ -54,7 +54,6 @@ namespace C1.Win.C1FlexGrid
     public enum ShowButtonsEnum { WithFocus, Always, WhenEditing }
     public enum DisplayEnum { TextOnly, ImageOnly, ImageAndText, None, Overlay, Stack }
     public enum TextEffectEnum { Flat, Raised, Inset }
-    public enum ScrollBars2 { None }
 
     // ------------------------------------------------------------------ styles
 
@@ -1322,7 +1321,7 @@ namespace C1.Win.C1FlexGrid
         }
 
         // ---- events
-        public event RowColEventHandler BeforeEdit, AfterEdit, StartEdit, CellChanged, LeaveCell, SetupEditor, ComboCloseUp, BeforeRowColChange2;
+        public event RowColEventHandler BeforeEdit, AfterEdit, StartEdit, CellChanged, LeaveCell, SetupEditor, ComboCloseUp;
         public event ValidateEditEventHandler ValidateEdit;
         public event KeyPressEditEventHandler KeyPressEdit;
         public event KeyEditEventHandler KeyDownEdit, KeyUpEdit;
