@@ -23,7 +23,7 @@ Partial Public Class Form1
                 Dim str1 As String
                 str1 = "Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Alte Rechtslage)´ vornehmen."
                 Dim response1 As Object
-                response1 = MsgBox(str1, 0, "OK")
+                response1 = MsgBox(str1, MsgBoxStyle.OkOnly, "OK")
                 ' Setting SelectedIndex raises this handler again for tab 2; there the date check
                 ' passes, so the status label is reset.
                 TabC1.SelectedIndex = 2
@@ -40,7 +40,7 @@ Partial Public Class Form1
                 Dim str1 As String
                 str1 = "Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Neue Rechtslage)´ vornehmen."
                 Dim response1 As Object
-                response1 = MsgBox(str1, 0, "OK")
+                response1 = MsgBox(str1, MsgBoxStyle.OkOnly, "OK")
                 TabC1.SelectedIndex = 1
             Else
                 Me.TTs.BackColor = Color.Empty

@@ -27,35 +27,35 @@ Partial Public Class Form1
             End If
 
             'Zahleneingabe
-            Versorgungsbezug.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
+            Versorgungsbezug.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
             ' Every numeric input field gets the same NumericInputKeys value. Any new amount field
             ' needs the same line.
-            Proz.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            BV1.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            BV2.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            IV1.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            IV2.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            SV1.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            SV2.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            SV3.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS1.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS2.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS3.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS4.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
+            Proz.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            BV1.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            BV2.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            IV1.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            IV2.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            SV1.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            SV2.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            SV3.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS1.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS2.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS3.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS4.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
 
             'Schenkung
-            BV1a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            BV2a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            IV1a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
+            BV1a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            BV2a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            IV1a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
             ' BSatz is set up together with the gift fields.
-            BSatz.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            SV1a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            SV2a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            SV3a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS1a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS2a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS3a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
-            NS4a.NumericInputKeys = CType(32, C1.Win.C1Input.NumericInputKeyFlags)
+            BSatz.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            SV1a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            SV2a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            SV3a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS1a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS2a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS3a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
+            NS4a.NumericInputKeys = C1.Win.C1Input.NumericInputKeyFlags.Minus
 
             Me.Text = docname
             ' KeyPreview lets the form receive key events before the focused control does.
