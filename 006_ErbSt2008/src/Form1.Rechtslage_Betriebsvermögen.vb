@@ -20,10 +20,8 @@ Partial Public Class Form1
             If Erbdatum.Value < "01.01.2009" Then
                 Me.TTs.BackColor = Color.Yellow
                 Me.TTs.Text = "Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Alte Rechtslage)´ vornehmen."
-                Dim str1 As String
-                str1 = "Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Alte Rechtslage)´ vornehmen."
                 Dim response1 As Object
-                response1 = MsgBox(str1, MsgBoxStyle.OkOnly, "OK")
+                response1 = MsgBox("Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Alte Rechtslage)´ vornehmen.", MsgBoxStyle.OkOnly, "OK")
                 ' Setting SelectedIndex raises this handler again for tab 2; there the date check
                 ' passes, so the status label is reset.
                 TabC1.SelectedIndex = 2
@@ -37,10 +35,8 @@ Partial Public Class Form1
             If Erbdatum.Value >= "01.01.2009" Then
                 TTs.BackColor = Color.Yellow
                 TTs.Text = "Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Neue Rechtslage)´ vornehmen."
-                Dim str1 As String
-                str1 = "Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Neue Rechtslage)´ vornehmen."
                 Dim response1 As Object
-                response1 = MsgBox(str1, MsgBoxStyle.OkOnly, "OK")
+                response1 = MsgBox("Hinweis: Bei dem Erbfall/Schenkungsdatum müssen Sie die Eingaben im Register ´Vermögen (Neue Rechtslage)´ vornehmen.", MsgBoxStyle.OkOnly, "OK")
                 TabC1.SelectedIndex = 1
             Else
                 Me.TTs.BackColor = Color.Empty
