@@ -481,12 +481,12 @@ Partial Public Class Form1
 
         Try
             Dim c1 As Integer
-            Dim flex As Integer
+            Dim SpaltenProSeite As Integer
             Dim PdfCreator As FlexPdfCreator
             Dim r2 As Integer
             Dim Userinfo = Today() & Chr(13) & Dateiname & Chr(13) & Fußtext
             Dim rowsnr As Integer
-            Dim oddoneven2 As Integer
+            Dim ZeilenProSeite As Integer
             rowsnr = 1
             TTs.BackColor = Color.Empty
 
@@ -496,15 +496,15 @@ Partial Public Class Form1
             ' Only visible rows are counted, so rows hidden by the chosen view do not count.
             ' Because rowsnr starts at 1, the first "*" mark falls on the 44th visible row, and
             ' then every 45 rows after it.
-            oddoneven2 = 45
-            flex = fgE.Cols.Count
+            ZeilenProSeite = 45
+            SpaltenProSeite = fgE.Cols.Count
 
             For r2 = fgE.Rows.Fixed To fgE.Rows.Count - 1 Step 1
                 If fgE.Rows(r2).Height > 0 Then rowsnr = rowsnr + 1
-                If r2 > 0 Then fgE.Rows(r2).UserData = IIf(rowsnr Mod oddoneven2 = 0, "*", Nothing)
+                If r2 > 0 Then fgE.Rows(r2).UserData = IIf(rowsnr Mod ZeilenProSeite = 0, "*", Nothing)
             Next
             For c1 = fgE.Cols.Fixed To fgE.Cols.Count - 1 Step 1
-                If c1 > 0 Then fgE.Cols(c1).UserData = IIf(c1 Mod flex = 0, "*", Nothing)
+                If c1 > 0 Then fgE.Cols(c1).UserData = IIf(c1 Mod SpaltenProSeite = 0, "*", Nothing)
             Next
 
             Druckformatierung()

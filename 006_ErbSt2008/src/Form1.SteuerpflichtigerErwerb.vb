@@ -12,7 +12,7 @@ Partial Public Class Form1
     ''' in Erwerb. EF is the share as a fraction, so Proz 25 gives 0.25.
     ''' </summary>
     Private Sub SteuerpflichtigerErwerb2008(ByVal ind As Integer)
-        Dim Rohertrag As Double
+        Dim Abzugsbetrag As Double
         Try
             EF = Proz.Value / 100
             fgE.Item(6, ind) = EF * BV1.Value
@@ -28,15 +28,15 @@ Partial Public Class Form1
                     ' The deduction reaches 0 at 450000.
                     hi5 = (hi4 - 150000) * 0.5
                     If hi5 < 0 Then hi5 = 0
-                    Rohertrag = 150000 - hi5
-                    If Rohertrag < 0 Then Rohertrag = 0
+                    Abzugsbetrag = 150000 - hi5
+                    If Abzugsbetrag < 0 Then Abzugsbetrag = 0
                     ' The cap keeps row 9 from going negative once the relief of row 7 is taken
                     ' off.
-                    If Rohertrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then Rohertrag = fgE.Item(6, ind) - fgE.Item(7, ind)
+                    If Abzugsbetrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then Abzugsbetrag = fgE.Item(6, ind) - fgE.Item(7, ind)
 
                 Else ' Einzel- oder Mitunternehmen----------------------------------
                     fgE.Item(7, ind) = EF * 1 * BV1.Value
-                    Rohertrag = 0
+                    Abzugsbetrag = 0
                 End If
 
             ElseIf rb4.Checked = True Then   'Land- und Forstwirtschaft
@@ -54,10 +54,10 @@ Partial Public Class Form1
                 hi4 = EF * BV1.Value - fgE.Item(7, ind)
                 hi5 = (hi4 - 150000) * 0.5
                 If hi5 < 0 Then hi5 = 0
-                Rohertrag = 150000 - hi5
-                If Rohertrag < 0 Then Rohertrag = 0
-                If Rohertrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then
-                    Rohertrag = fgE.Item(6, ind) - fgE.Item(7, ind)
+                Abzugsbetrag = 150000 - hi5
+                If Abzugsbetrag < 0 Then Abzugsbetrag = 0
+                If Abzugsbetrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then
+                    Abzugsbetrag = fgE.Item(6, ind) - fgE.Item(7, ind)
                 End If
 
             ElseIf rb5.Checked = True Then  'Haus- u. Grundvermoegen
@@ -72,15 +72,15 @@ Partial Public Class Form1
                     ' The 150000 deduction applies only from combo index 6 onward. Below that, row
                     ' 8 stays 0.
                     If comboBV2.SelectedIndex < 6 Then
-                        Rohertrag = 0
+                        Abzugsbetrag = 0
                     Else
                         hi4 = EF * BV1.Value - fgE.Item(7, ind)
                         hi5 = (hi4 - 150000) * 0.5
                         If hi5 < 0 Then hi5 = 0
-                        Rohertrag = 150000 - hi5
-                        If Rohertrag < 0 Then Rohertrag = 0
-                        If Rohertrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then
-                            Rohertrag = fgE.Item(6, ind) - fgE.Item(7, ind)
+                        Abzugsbetrag = 150000 - hi5
+                        If Abzugsbetrag < 0 Then Abzugsbetrag = 0
+                        If Abzugsbetrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then
+                            Abzugsbetrag = fgE.Item(6, ind) - fgE.Item(7, ind)
                         End If
                     End If
                 Else
@@ -91,21 +91,21 @@ Partial Public Class Form1
                     ' 4/7.
                     fgE.Item(7, ind) = EF * 1 * BV1.Value * ((Staffel - 1) / 7)
                     If comboBV2.SelectedIndex < 9 Then
-                        Rohertrag = 0
+                        Abzugsbetrag = 0
                     Else
                         hi4 = EF * BV1.Value - fgE.Item(7, ind)
                         hi5 = (hi4 - 150000) * 0.5
                         If hi5 < 0 Then hi5 = 0
-                        Rohertrag = 150000 - hi5
-                        If Rohertrag < 0 Then Rohertrag = 0
-                        If Rohertrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then
-                            Rohertrag = fgE.Item(6, ind) - fgE.Item(7, ind)
+                        Abzugsbetrag = 150000 - hi5
+                        If Abzugsbetrag < 0 Then Abzugsbetrag = 0
+                        If Abzugsbetrag > fgE.Item(6, ind) - fgE.Item(7, ind) Then
+                            Abzugsbetrag = fgE.Item(6, ind) - fgE.Item(7, ind)
                         End If
                     End If
                 End If
             End If
 
-            fgE.Item(8, ind) = Rohertrag
+            fgE.Item(8, ind) = Abzugsbetrag
             fgE.Item(9, ind) = fgE.Item(6, ind) - fgE.Item(7, ind) - fgE.Item(8, ind)
 
             fgE.Item(11, ind) = EF * BV2.Value
