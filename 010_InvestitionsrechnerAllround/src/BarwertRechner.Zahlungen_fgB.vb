@@ -11,7 +11,7 @@ Partial Public Class BarwertRechner
 
     Private Sub zahl(ByRef inhalt As String, ByVal e As String) 'Zahlen eingeben
         Try
-            If Asc(e) = 8 Then 'löschen mit Backspace
+            If Asc(e) = vbKeyBack Then 'löschen mit Backspace
                 If Len(inhalt) > 0 Then inhalt = Mid(inhalt, 1, Len(inhalt) - 1)
             Else
                 inhalt = inhalt + e
