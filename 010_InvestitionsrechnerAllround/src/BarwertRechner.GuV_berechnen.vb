@@ -8,7 +8,7 @@ Partial Public Class BarwertRechner
         Dim Monate_Zahlungsrhythmus As Integer, Anzahl_pro_Jahr As Integer
         Dim Argdatum As Date
         Dim Zahlungsrhythmus_Text As String
-        Dim Geldstrom As Double, Zinsinpro As Double
+        Dim Geldstrom As Double, GuVBetrag As Double
         Dim Gewerb_abzugsf_Teil As Double
         Dim J As Integer
         Dim row_start As Integer, row_start_Mehrsteu As Integer
@@ -25,8 +25,8 @@ Partial Public Class BarwertRechner
             Dim fgTmp5 As New C1.Win.C1FlexGrid.C1FlexGrid
             Dim fgTmp7 As New C1.Win.C1FlexGrid.C1FlexGrid
             Dim fgTmp6 As New C1.Win.C1FlexGrid.C1FlexGrid
-            Dim Zins_neg As Boolean, Zins_pos As Boolean
-            Zins_pos = False : Zins_neg = False
+            Dim Zahlung_neg As Boolean, Zahlung_pos As Boolean
+            Zahlung_pos = False : Zahlung_neg = False
 
             TabA.SelectedIndex = 0
             fgGuV.Clear()
@@ -67,12 +67,12 @@ Partial Public Class BarwertRechner
                     End If
 
                     ' Example: 10,000 at 5 gives 500.
-                    Zinsinpro = (fgB.Item(i, 3) * fgB.Item(i, 8)) / 100
-                    Zahlungsreihe_Investition(fgTmp5, CDate(fgB.Item(i, 1)), CSng(Geldstrom), fgB.Item(i, 2), CStr(Anzahl_pro_Jahr), Monate_Zahlungsrhythmus, 1, 99999999, 0, CSng(fgB.Item(i, 6)), 999999999999999.0#, -99999999999999998.0, CStr(Argdatum), 255, False, row_start, 1, 1, Zinsinpro)
+                    GuVBetrag = (fgB.Item(i, 3) * fgB.Item(i, 8)) / 100
+                    Zahlungsreihe_Investition(fgTmp5, CDate(fgB.Item(i, 1)), CSng(Geldstrom), fgB.Item(i, 2), CStr(Anzahl_pro_Jahr), Monate_Zahlungsrhythmus, 1, 99999999, 0, CSng(fgB.Item(i, 6)), 999999999999999.0#, -99999999999999998.0, CStr(Argdatum), 255, False, row_start, 1, 1, GuVBetrag)
                     ' The next series appends after the rows already in the grid.
                     row_start = fgTmp5.Rows.Count
                     If fgB.Item(i, 7) = True Then
-                        Zahlungsreihe_Investition(fgTmp7, CDate(fgB.Item(i, 1)), CSng(Geldstrom), fgB.Item(i, 2), CStr(Anzahl_pro_Jahr), Monate_Zahlungsrhythmus, 1, 99999999, 0, CSng(fgB.Item(i, 6)), 999999999999999.0#, -99999999999999998.0, CStr(Argdatum), 255, False, row_start_Mehrsteu, 1, 1, Zinsinpro)
+                        Zahlungsreihe_Investition(fgTmp7, CDate(fgB.Item(i, 1)), CSng(Geldstrom), fgB.Item(i, 2), CStr(Anzahl_pro_Jahr), Monate_Zahlungsrhythmus, 1, 99999999, 0, CSng(fgB.Item(i, 6)), 999999999999999.0#, -99999999999999998.0, CStr(Argdatum), 255, False, row_start_Mehrsteu, 1, 1, GuVBetrag)
                         row_start_Mehrsteu = fgTmp7.Rows.Count
                     End If
                 End If
@@ -89,19 +89,19 @@ Partial Public Class BarwertRechner
             Zins = Barwert_Abfrage.Barzins.Value
             KlassikBarwert_MitText(fgTmp5, Zins, 0, CStr(mindate), 1, Barwert, fgEff)  ' Aufruf Barwertberechnung
             Erg_.Value = Format(Barwert, "##,#0.00")
-            Zins_pos = False : Zins_neg = False
+            Zahlung_pos = False : Zahlung_neg = False
             For i = 1 To fgTmp5.Rows.Count - 1
                 If fgTmp5.Item(i, 4) > 0 Then
-                    Zins_pos = True
+                    Zahlung_pos = True
                 Else
                     If fgTmp5.Item(i, 4) < 0 Then
-                        Zins_neg = True
+                        Zahlung_neg = True
                     End If
                 End If
             Next
             ' An effective rate needs both inflows and outflows. A series of one sign reports
             ' "Existiert nicht" without calling effzinsglobal.
-            If Zins_pos And Zins_neg Then
+            If Zahlung_pos And Zahlung_neg Then
                 effzinsglobal(fgTmp5, 3, fgTmp6, effzins, existiert, False)
             Else
                 existiert = False
@@ -314,17 +314,17 @@ weiter1:
                 Zins = Barwert_Abfrage.Barzins.Value
                 KlassikBarwert_MitText(fgTmp7, Zins, 0, CStr(mindate), 1, Barwert, fgEff)  ' Aufruf Barwertberechnung
                 ErgnSt_.Value = Format(Barwert, "##,#0.00")
-                Zins_pos = False : Zins_neg = False
+                Zahlung_pos = False : Zahlung_neg = False
                 For i = 1 To fgTmp7.Rows.Count - 1
                     If fgTmp7.Item(i, 4) > 0 Then
-                        Zins_pos = True
+                        Zahlung_pos = True
                     Else
                         If fgTmp7.Item(i, 4) < 0 Then
-                            Zins_neg = True
+                            Zahlung_neg = True
                         End If
                     End If
                 Next
-                If Zins_pos And Zins_neg Then
+                If Zahlung_pos And Zahlung_neg Then
                     effzinsglobal(fgTmp7, 3, fgTmp6, effzins, existiert, False)
                 Else
                     existiert = False

@@ -194,20 +194,20 @@ Partial Public Class BarwertRechner
         Try
 
 
-            Dim VorgangTemp As String
+            Dim Zahlungsrhythmus_Text As String
             Dim monatsFaktor As Integer
             Dim EndDatum As Date
-            Dim untervar As Integer
+            Dim Anzahl_pro_Jahr As Integer
             Dim AnzahlJahre As Integer
-            Dim Strukturmerker As Boolean
-            Dim Mischmerker As Boolean
-            Dim jahresbetrag As Double
+            Dim Zahlung_pos As Boolean
+            Dim Zahlung_neg As Boolean
+            Dim Geldstrom As Double
             Dim betrag As Double
             Dim fgB1 As New C1FlexGrid
             Dim fgB2 As New C1FlexGrid
             Dim Zeile_Extra As Integer
-            Mischmerker = False
-            Strukturmerker = False
+            Zahlung_neg = False
+            Zahlung_pos = False
             TabA.SelectedIndex = 0
             fgB.Row = 2
             fgB.Col = 2
@@ -221,8 +221,8 @@ Partial Public Class BarwertRechner
                     ' The interval comes from the first two characters of column 4. "Ei"
                     ' (Einmalig) or an empty cell means a factor of 1. Anything else must be a
                     ' month count, or the conversion throws.
-                    VorgangTemp = Trim((Mid(fgB(i, 4), 1, 2)))
-                    If VorgangTemp = "Ei" Or VorgangTemp = "" Then
+                    Zahlungsrhythmus_Text = Trim((Mid(fgB(i, 4), 1, 2)))
+                    If Zahlungsrhythmus_Text = "Ei" Or Zahlungsrhythmus_Text = "" Then
                         monatsFaktor = 1
                     Else
                         monatsFaktor = Trim((Mid(fgB(i, 4), 1, 2)))
@@ -232,11 +232,11 @@ Partial Public Class BarwertRechner
                     EndDatum = DateAdd(DateInterval.Month, -1 + monatsFaktor * fgB(i, 5), fgB(i, 1))
                     ' Payments per year. Example: 1 gives 12 and 3 gives 4. A result that is not
                     ' whole is rounded when stored in the Integer, so 5 gives 2.
-                    untervar = 12 / monatsFaktor
+                    Anzahl_pro_Jahr = 12 / monatsFaktor
                     If fgB(i, 7) = True Then
-                        jahresbetrag = fgB(i, 3)
+                        Geldstrom = fgB(i, 3)
                     Else
-                        jahresbetrag = 0
+                        Geldstrom = 0
                     End If
 
                     ' Income effect is the amount times the GuV percentage. Example: 1.000 at 100
@@ -244,7 +244,7 @@ Partial Public Class BarwertRechner
                     betrag = fgB(i, 3) * fgB(i, 8) / 100
                     ' Only rows marked as payments enter the payment series.
                     If fgB(i, 7) = True Then
-                        Call Zahlungsreihe_Investition(fgB1, fgB(i, 1), jahresbetrag, fgB(i, 2), untervar, monatsFaktor, 1, 99999999, 0, fgB(i, 6), 1000000000000000.0F, -100000000000000000.0F, EndDatum, 255, False, Zeile_Extra, 1, 1, betrag)
+                        Call Zahlungsreihe_Investition(fgB1, fgB(i, 1), Geldstrom, fgB(i, 2), Anzahl_pro_Jahr, monatsFaktor, 1, 99999999, 0, fgB(i, 6), 1000000000000000.0F, -100000000000000000.0F, EndDatum, 255, False, Zeile_Extra, 1, 1, betrag)
                         ' The next row's series is appended after the rows already in fgB1.
                         Zeile_Extra = fgB1.Rows.Count
                     End If
@@ -269,15 +269,15 @@ Partial Public Class BarwertRechner
             For i = 1 To fgB1.Rows.Count - 1
 
                 If fgB1(i, 4) > 0 Then
-                    Strukturmerker = True
+                    Zahlung_pos = True
 
                 ElseIf fgB1(i, 4) < 0 Then
-                    Mischmerker = True
+                    Zahlung_neg = True
 
                 End If
             Next
 
-            If Strukturmerker And Mischmerker Then
+            If Zahlung_pos And Zahlung_neg Then
                 effzinsglobal(fgB1, 3, fgB2, effzins, existiert, False)
 
             Else

@@ -25,12 +25,12 @@ Module Module5
 
 
                 If fg(i, Spalte) >= 0 And fg(i - 1, Spalte) < 0 Then 'Stelle gefunden y= m*x+c
-                    Dim AmortEnde As Integer, Sa As Double, Datei As Integer, Amortdat As Integer
-                    ZinstagePANGV(fg(i - 1, 1), fg(i, 1), Datei)
+                    Dim AmortEnde As Integer, Sa As Double, Tage As Integer, Amortdat As Integer
+                    ZinstagePANGV(fg(i - 1, 1), fg(i, 1), Tage)
                     Sa = Math.Abs(fg(i, Spalte)) + Math.Abs(fg(i - 1, Spalte))
                     ' Linear zero crossing: -300 then +100 over 90 days gives 67.5, rounded to 68
                     ' on Integer assignment.
-                    Amortdat = Datei * Math.Abs(fg(i - 1, Spalte)) / Sa
+                    Amortdat = Tage * Math.Abs(fg(i - 1, Spalte)) / Sa
 
                     runden(Amortdat, 0)
                     ' 30-day months: 68 days become 2 months plus 8 days.
