@@ -241,10 +241,6 @@ Partial Public Class BarwertRechner
 
 
         Try
-            Dim Asci As Object
-
-            Asci = Asc(e.KeyChar)
-
 
             ' The year column accepts only digits, Delete (127) and Backspace (8). Any other
             ' key is swallowed by setting Handled and replacing the key with Chr(0).
@@ -295,9 +291,7 @@ Partial Public Class BarwertRechner
                         Exit Sub
                     End If
 
-                    Dim cc, Ladung As Integer
-
-                    cc = Len(inhalt)
+                    Dim Ladung As Integer
 
                     ' A second comma is refused if inhalt already holds one. Example: "12,5"
                     ' followed by "," is blocked.
@@ -460,10 +454,6 @@ Partial Public Class BarwertRechner
 
 
         Try
-            Dim Asci As Object
-
-            Asci = Asc(e.KeyChar)
-
 
             If e.Col = 1 Then
                 If e.KeyChar <> "0" And _
@@ -508,9 +498,7 @@ Partial Public Class BarwertRechner
                         Exit Sub
                     End If
 
-                    Dim cc, Ladung As Integer
-
-                    cc = Len(inhalt)
+                    Dim Ladung As Integer
 
                     For Ladung = 0 To Len(inhalt) - 1
                         If inhalt.Substring(Ladung, 1) = "," Then
@@ -652,10 +640,6 @@ Partial Public Class BarwertRechner
 
 
         Try
-            Dim Asci As Object
-
-            Asci = Asc(e.KeyChar)
-
 
             If e.Col = 1 Then
                 If e.KeyChar <> "0" And _
@@ -702,9 +686,7 @@ Partial Public Class BarwertRechner
                         Exit Sub
                     End If
 
-                    Dim cc, Ladung As Integer
-
-                    cc = Len(inhalt)
+                    Dim Ladung As Integer
 
                     ' A second comma in the same value is refused.
                     For Ladung = 0 To Len(inhalt) - 1

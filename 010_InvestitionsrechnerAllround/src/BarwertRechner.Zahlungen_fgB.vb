@@ -60,8 +60,6 @@ Partial Public Class BarwertRechner
         Try
             If editieren Then
                 Try
-                    Dim t As Object = Asc(e.KeyChar)
-
                     ' Without Vollversion only rows 1 to 4 take keys. Setting Handled and a null
                     ' character swallows the key.
                     If Vollversion = False And e.Row > 4 Then

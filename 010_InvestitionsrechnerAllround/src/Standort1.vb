@@ -325,9 +325,6 @@ Public Class Standort1
         Try
             If editieren = True Then
                 Try
-                    Dim zeichencode As Object
-                    zeichencode = Asc(e.KeyChar)
-
 
                     ' A minus sign is refused in the percentage column, so values cannot be typed
                     ' as negative.
