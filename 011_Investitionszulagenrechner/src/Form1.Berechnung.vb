@@ -8,10 +8,10 @@ Partial Public Class Form1
     ''' fehlertext and beeps, leaving the grid partly filled.
     ''' </summary>
     Private Sub rechnen()
-        Dim DiZinsFaktor As Double, DiZinsFaktor2 As Double, GewSt As Double
-        Dim EstSatz As Double, zve As Double
+        Dim DiZinsFaktor As Double, DiZinsFaktor2 As Double, ESt As Double
+        Dim Gewerbesteuer As Double, Messbetrag As Double
         Dim stopp As Date, Ende As Date
-        Dim verbraucht As Object, SonderAfaAufgerechnet As Object
+        Dim verbraucht As Object, Zinsen233a As Object
         Dim AnzMonateJ As Integer
         Dim AbsBgl As Double, SolZ As Double
         Dim hrl As Object, Text1 As String, Antwort As Object
@@ -66,8 +66,8 @@ Partial Public Class Form1
                 fg3.Item(2, z) = hi8 * AKIst.Value
                 fg3.Item(3, z) = fg3.Item(1, z) + fg3.Item(2, z)
 
-                Gewsteuer(fg3.Item(0, z), 1, fg3.Item(3, z), fg2.Item(1, z), Combo1.SelectedIndex + 1, EstSatz, 0, zve, 0, 0, 0, 0)
-                fg3.Item(4, z) = EstSatz
+                Gewsteuer(fg3.Item(0, z), 1, fg3.Item(3, z), fg2.Item(1, z), Combo1.SelectedIndex + 1, Gewerbesteuer, 0, Messbetrag, 0, 0, 0, 0)
+                fg3.Item(4, z) = Gewerbesteuer
                 ' Index 0 charges 15% on positive profit plus 5.5% of that. Index 1 takes trade
                 ' tax and SolZ from EstModul.
                 If Combo1.SelectedIndex = 0 Then
@@ -80,10 +80,10 @@ Partial Public Class Form1
                     fg3.Item(11, z) = 0
                     fg3.Item(12, z) = fg3.Item(4, z) + fg3.Item(5, z) + fg3.Item(6, z)
                 ElseIf Combo1.SelectedIndex = 1 Then
-                    EstModul(fg3, fg3.Item(3, z) + fg2.Item(3, z), 0, combo2.SelectedIndex + 1, fg3.Item(0, z), GewSt, SolZ, fg3.Item(3, z), zve, 0, 0, EstSatz)
+                    EstModul(fg3, fg3.Item(3, z) + fg2.Item(3, z), 0, combo2.SelectedIndex + 1, fg3.Item(0, z), ESt, SolZ, fg3.Item(3, z), Messbetrag, 0, 0, Gewerbesteuer)
                     fg3.Item(5, z) = 0
                     fg3.Item(6, z) = 0
-                    fg3.Item(10, z) = GewSt
+                    fg3.Item(10, z) = ESt
                     fg3.Item(11, z) = SolZ
                     fg3.Item(12, z) = fg3.Item(4, z) + fg3.Item(10, z) + fg3.Item(11, z)
                 End If
@@ -163,9 +163,9 @@ Partial Public Class Form1
 
                 fg3.Item(23, z) = fg3.Item(1, z) + fg3.Item(18, z) + fg3.Item(19, z) + fg3.Item(20, z) + fg3.Item(21, z) + fg3.Item(22, z)
 
-                Gewsteuer(fg3.Item(0, z), 1, fg3.Item(23, z), fg2.Item(1, z), Combo1.SelectedIndex + 1, EstSatz, 0, zve, 0, 0, 0, 0)
+                Gewsteuer(fg3.Item(0, z), 1, fg3.Item(23, z), fg2.Item(1, z), Combo1.SelectedIndex + 1, Gewerbesteuer, 0, Messbetrag, 0, 0, 0, 0)
 
-                fg3.Item(24, z) = EstSatz
+                fg3.Item(24, z) = Gewerbesteuer
 
                 If Combo1.SelectedIndex = 0 Then
                     fg3.Item(25, z) = fg3.Item(23, z) * 0.15
@@ -177,10 +177,10 @@ Partial Public Class Form1
                     fg3.Item(28, z) = 0
                     fg3.Item(29, z) = fg3.Item(24, z) + fg3.Item(25, z) + fg3.Item(26, z)
                 ElseIf Combo1.SelectedIndex = 1 Then
-                    EstModul(fg3, fg3.Item(23, z) + fg2.Item(3, z), 0, combo2.SelectedIndex + 1, fg3.Item(0, z), GewSt, SolZ, fg3.Item(23, z), zve, 0, 0, EstSatz)
+                    EstModul(fg3, fg3.Item(23, z) + fg2.Item(3, z), 0, combo2.SelectedIndex + 1, fg3.Item(0, z), ESt, SolZ, fg3.Item(23, z), Messbetrag, 0, 0, Gewerbesteuer)
                     fg3.Item(25, z) = 0
                     fg3.Item(26, z) = 0
-                    fg3.Item(27, z) = GewSt
+                    fg3.Item(27, z) = ESt
                     fg3.Item(28, z) = SolZ
                     fg3.Item(29, z) = fg3.Item(24, z) + fg3.Item(27, z) + fg3.Item(28, z)
                 End If
@@ -211,9 +211,9 @@ Partial Public Class Form1
                     fg3.Item(41, z) = 0.4 * AKIst.Value
                     fg3.Item(42, z) = fg3.Item(1, z) - fg3.Item(41, z)
 
-                    Gewsteuer(fg3.Item(0, z), 1, fg3.Item(42, z), fg2.Item(1, z), Combo1.SelectedIndex + 1, EstSatz, 0, zve, 0, 0, 0, 0)
+                    Gewsteuer(fg3.Item(0, z), 1, fg3.Item(42, z), fg2.Item(1, z), Combo1.SelectedIndex + 1, Gewerbesteuer, 0, Messbetrag, 0, 0, 0, 0)
 
-                    fg3.Item(43, z) = EstSatz
+                    fg3.Item(43, z) = Gewerbesteuer
 
                     If Combo1.SelectedIndex = 0 Then
                         fg3.Item(44, z) = fg3.Item(42, z) * 0.15
@@ -225,39 +225,39 @@ Partial Public Class Form1
                         fg3.Item(47, z) = 0
                         fg3.Item(48, z) = fg3.Item(43, z) + fg3.Item(44, z) + fg3.Item(45, z)
                     ElseIf Combo1.SelectedIndex = 1 Then
-                        EstModul(fg3, fg3.Item(42, z) + fg2.Item(3, z), 0, combo2.SelectedIndex + 1, fg3.Item(0, z), GewSt, SolZ, fg3.Item(42, z), zve, 0, 0, EstSatz)
+                        EstModul(fg3, fg3.Item(42, z) + fg2.Item(3, z), 0, combo2.SelectedIndex + 1, fg3.Item(0, z), ESt, SolZ, fg3.Item(42, z), Messbetrag, 0, 0, Gewerbesteuer)
                         fg3.Item(44, z) = 0
                         fg3.Item(45, z) = 0
-                        fg3.Item(46, z) = GewSt
+                        fg3.Item(46, z) = ESt
                         fg3.Item(47, z) = SolZ
                         fg3.Item(48, z) = fg3.Item(43, z) + fg3.Item(46, z) + fg3.Item(47, z)
                     End If
 
                     fg3.Item(49, z) = verbraucht
 
-                    SonderAfaAufgerechnet = 0
+                    Zinsen233a = 0
 
                     hi3 = fg3.Item(43, z) - fg3.Item(24, z)
                     hi3 = Fix(hi3 / 50) * 50
-                    SonderAfaAufgerechnet = SonderAfaAufgerechnet + (hi3 * (verbraucht - 15)) * 0.005
+                    Zinsen233a = Zinsen233a + (hi3 * (verbraucht - 15)) * 0.005
 
                     hi3 = fg3.Item(44, z) - fg3.Item(25, z)
                     hi3 = Fix(hi3 / 50) * 50
-                    SonderAfaAufgerechnet = SonderAfaAufgerechnet + (hi3 * (verbraucht - 15)) * 0.005
+                    Zinsen233a = Zinsen233a + (hi3 * (verbraucht - 15)) * 0.005
 
                     hi3 = fg3.Item(45, z) - fg3.Item(26, z)
                     hi3 = Fix(hi3 / 50) * 50
-                    SonderAfaAufgerechnet = SonderAfaAufgerechnet + (hi3 * (verbraucht - 15)) * 0.005
+                    Zinsen233a = Zinsen233a + (hi3 * (verbraucht - 15)) * 0.005
 
                     hi3 = fg3.Item(46, z) - fg3.Item(27, z)
                     hi3 = Fix(hi3 / 50) * 50
-                    SonderAfaAufgerechnet = SonderAfaAufgerechnet + (hi3 * (verbraucht - 15)) * 0.005
+                    Zinsen233a = Zinsen233a + (hi3 * (verbraucht - 15)) * 0.005
 
                     hi3 = fg3.Item(47, z) - fg3.Item(28, z)
                     hi3 = Fix(hi3 / 50) * 50
-                    SonderAfaAufgerechnet = SonderAfaAufgerechnet + (hi3 * (verbraucht - 15)) * 0.005
+                    Zinsen233a = Zinsen233a + (hi3 * (verbraucht - 15)) * 0.005
 
-                    fg3.Item(50, z) = SonderAfaAufgerechnet
+                    fg3.Item(50, z) = Zinsen233a
 
                     fg3.Item(51, z) = fg3.Item(48, z) - fg3.Item(29, z) + fg3.Item(50, z)
 
