@@ -14,7 +14,7 @@ Partial Public Class Form1
         Dim verbraucht As Object, Zinsen233a As Object
         Dim AnzMonateJ As Integer
         Dim AbsBgl As Double, SolZ As Double
-        Dim hrl As Object, Text1 As String, Antwort As Object
+        Dim Text1 As String, Antwort As Object
         Try
             If Not Vollversion Then
                 InvProz.Value = 20
@@ -30,8 +30,7 @@ Partial Public Class Form1
 
             ' Depreciation starts on the first of the acquisition month, so that month counts
             ' fully. Acquisition on 17.03 gives 1 + 9 = 10 months.
-            hrl = "01." & Month(CDate(ADatum.Text)) & "." & Year(CDate(ADatum.Text))
-            afabeginndatum = hrl
+            afabeginndatum = "01." & Month(CDate(ADatum.Text)) & "." & Year(CDate(ADatum.Text))
 
             Restnutzungsdauer = ND.Value
 

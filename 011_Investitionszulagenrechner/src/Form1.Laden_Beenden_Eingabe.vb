@@ -298,11 +298,7 @@ weiter1:
 
         Try
 
-            Dim ea As Object
-
             tb = CType(sender, TextBox)
-
-            ea = sender
 
             ' An empty field becomes 0, stored as the text "0" under Option Strict Off, so later
             ' numeric reads of the field find a number.

@@ -44,12 +44,9 @@ Partial Public Class Form1
     Private Sub ADatum_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles ADatum.MaskInputRejected
         Try
             Vorteil.Text = "--"
-            Dim datumcheck As String
-            datumcheck = ADatum.Text
-
             ' When a keystroke is rejected, the field is cleared and refocused if its text is not
             ' a date.
-            If Not IsDate(datumcheck) Then
+            If Not IsDate(ADatum.Text) Then
                 TTs.Text = "Ungültiges Datum"
                 ADatum.Text = ""
                 ADatum.Focus()

@@ -32,8 +32,7 @@ Partial Public Class Form1
 
     Public Sub fg2_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg2.KeyPressEdit
         Try
-            Dim ausgabe As Object = Asc(e.KeyChar)
-            Dim i, l As Integer
+            Dim i As Integer
             If e.Row = 1 Then
                 ' Row 1 accepts only digits, comma, Delete and Backspace.
                 If e.KeyChar <> "," And e.KeyChar <> "0" And e.KeyChar <> "1" And e.KeyChar <> "2" And e.KeyChar <> "3" And e.KeyChar <> "4" And e.KeyChar <> "5" And e.KeyChar <> "6" And e.KeyChar <> "7" And e.KeyChar <> "8" And e.KeyChar <> "9" And e.KeyChar <> Chr(127) And e.KeyChar <> Chr(8) Then
@@ -46,7 +45,6 @@ Partial Public Class Form1
                         e.KeyChar = ""
                         Exit Sub
                     End If
-                    l = Len(inhalt)
                     For i = 0 To Len(inhalt) - 1
                         If inhalt.Substring(i, 1) = "," Then
                             e.Handled = True
@@ -66,7 +64,6 @@ Partial Public Class Form1
                         e.KeyChar = ""
                         Exit Sub
                     End If
-                    l = Len(inhalt)
                     For i = 0 To Len(inhalt) - 1
                         If inhalt.Substring(i, 1) = "-" Then
                             e.Handled = True
@@ -152,8 +149,7 @@ Partial Public Class Form1
 
             ' Only month and year of the acquisition date count, so the period always starts on
             ' the first of that month.
-            Dim temp = "01." & Month(ADatum.Text) & "." & Year(ADatum.Text)
-            Dim d As DateTime = CDate(temp)
+            Dim d As DateTime = CDate("01." & Month(ADatum.Text) & "." & Year(ADatum.Text))
             ' ND is in months. Example: ADatum 15.03.2020 and ND 36 give 01.03.2023, minus one day
             ' is 28.02.2023. With Planjahr 2020 that makes 2023 - 2020 + 1 = 4 years.
             enddatum = DateAdd(DateInterval.Month, ND.Value, d)
