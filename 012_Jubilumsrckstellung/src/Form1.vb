@@ -888,7 +888,7 @@ Public Class Form1
             End With
             Kopfzeile = docname
             'Fußzeile ist im public module1 deklariert
-            fgR.PrintGrid(Kopfzeile, CType(16, C1.Win.C1FlexGrid.PrintGridFlags), Kopfzeile, Fußzeile)
+            fgR.PrintGrid(Kopfzeile, C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog, Kopfzeile, Fußzeile)
 
 
         Catch ex As Exception
