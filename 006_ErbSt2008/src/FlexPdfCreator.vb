@@ -132,8 +132,6 @@ Public Class FlexPdfCreator
             Rechteck_u.Height = 50      'Größe in Y
         End If
 
-        Dim longstring As String = "Some long string to be rendered into a small rectangle. "
-
         ' use string format to align and wrap string in rectangle
         Dim fmt As New StringFormat()
         fmt.Alignment = StringAlignment.Near
