@@ -126,7 +126,6 @@ Public Class FlexPdfCreator
         ' The headline box spans 10 to 40 points from the top, inside the 72-point margin, so it
         ' stays clear of the image.
         Dim rect As New RectangleF(70, 10, 500, 30)
-        Dim s As String = "Some long string to be rendered into a small rectangle. "
 
         Dim SF1 As New StringFormat
         SF1.Alignment = StringAlignment.Center

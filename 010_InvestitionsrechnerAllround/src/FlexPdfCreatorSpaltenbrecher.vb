@@ -116,7 +116,6 @@ Public Class FlexPdfCreatorSpaltenbrecher
 
         Dim fntHeadline As New Font("Arial", 12.0F)
         Dim rect As New RectangleF(70, 10, 500, 30)
-        Dim s As String = "Some long string to be rendered into a small rectangle. "
 
         Dim SF1 As New StringFormat
         SF1.Alignment = StringAlignment.Center
