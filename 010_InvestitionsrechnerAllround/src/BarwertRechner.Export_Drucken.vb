@@ -101,26 +101,26 @@ Partial Public Class BarwertRechner
                 fgEff.Rows.Fixed = 1
                 fgEff.Select(0, 0, 0, 0)
 
-                Dim z1 As Integer
+                Dim SpaltenProSeite As Integer
                 Dim r, c As Integer
 
-                Dim z2 As Integer
-                z2 = 40
-                z1 = fgEff.Cols.Count
+                Dim ZeilenProSeite As Integer
+                ZeilenProSeite = 40
+                SpaltenProSeite = fgEff.Cols.Count
 
                 ' Every row whose index is a multiple of 40 gets "*" (rows 40, 80, 120); all other
                 ' rows are reset to Nothing so no stale marks remain.
                 For r = fgEff.Rows.Fixed To fgEff.Rows.Count - 1
-                    fgEff.Rows(r).UserData = IIf(r Mod z2 = 0, "*", Nothing)
+                    fgEff.Rows(r).UserData = IIf(r Mod ZeilenProSeite = 0, "*", Nothing)
                 Next
                 For c = fgEff.Cols.Fixed To fgEff.Cols.Count - 1
                     ' c Mod Cols.Count is zero only for column 0, so with 10 columns and one fixed
                     ' column (c = 1 to 9) every column is cleared. This also removes marks left
                     ' from an earlier export.
-                    fgEff.Cols(c).UserData = IIf(c Mod z1 = 0, "*", Nothing)
+                    fgEff.Cols(c).UserData = IIf(c Mod SpaltenProSeite = 0, "*", Nothing)
                 Next
-                Dim dlg As New FlexPdfCreator(fgEff, Extra_Headline)
-                dlg.Save(1)
+                Dim pdf As New FlexPdfCreator(fgEff, Extra_Headline)
+                pdf.Save(1)
 
                 ' Leaves before the tax and profit export below.
                 Exit Sub
@@ -141,22 +141,22 @@ Partial Public Class BarwertRechner
                 fgGuV.Cols.Fixed = 2
                 fgGuV.Select(0, 0, 0, 0)
                 Me.Cursor = Cursors.WaitCursor
-                Dim i1 As Integer
-                Dim z3 As Integer
+                Dim SpaltenProSeite As Integer
+                Dim ZeilenProSeite As Integer
                 Dim r, c As Integer
 
-                z3 = 30
-                i1 = fgGuV.Cols.Count
+                ZeilenProSeite = 30
+                SpaltenProSeite = fgGuV.Cols.Count
 
                 ' Same marking as the cash-flow grid but every 30th row (30, 60, 90).
                 For r = fgGuV.Rows.Fixed To fgGuV.Rows.Count - 1
-                    fgGuV.Rows(r).UserData = IIf(r Mod z3 = 0, "*", Nothing)
+                    fgGuV.Rows(r).UserData = IIf(r Mod ZeilenProSeite = 0, "*", Nothing)
                 Next
                 For c = fgGuV.Cols.Fixed To fgGuV.Cols.Count - 1
-                    fgGuV.Cols(c).UserData = IIf(c Mod i1 = 0, "*", Nothing)
+                    fgGuV.Cols(c).UserData = IIf(c Mod SpaltenProSeite = 0, "*", Nothing)
                 Next
-                Dim dlg As New FlexPdfCreatorSpaltenbrecher(fgGuV, 6, Extra_Headline)
-                dlg.Save(1)
+                Dim pdf As New FlexPdfCreatorSpaltenbrecher(fgGuV, 6, Extra_Headline)
+                pdf.Save(1)
             Finally
                 fgGuV.Cols.Fixed = 1
                 fgGuV.Select(0, 0, 0, 0)
