@@ -469,15 +469,15 @@ Partial Public Class Form1
     Private Sub Ergebnisbildschirm()
         Try
 
-            Dim madm As New Ergebnisse
+            Dim Ergebnisform As New Ergebnisse
             Me.Cursor = Cursors.WaitCursor
 
             ' The result dialog gets fg3, the number of years and the Combo1 choice. It is shown
             ' modally, and the cursor goes back to normal only after it closes.
-            madm.Erganzeigen(fg3, Anzahljahre, Combo1.SelectedIndex)
+            Ergebnisform.Erganzeigen(fg3, Anzahljahre, Combo1.SelectedIndex)
 
-            madm.ShowDialog()
-            madm.Dispose()
+            Ergebnisform.ShowDialog()
+            Ergebnisform.Dispose()
             Me.Cursor = Cursors.Default
 
         Catch
