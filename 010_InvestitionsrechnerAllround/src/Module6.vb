@@ -60,9 +60,9 @@ Module Module6
     End Sub
     Public Sub sortiergrid_Zahl(ByRef fgsort As C1.Win.C1FlexGrid.C1FlexGrid, ByVal spalte As Integer)
         Dim i, j As Integer
-        Dim datum As Double
+        Dim zahl As Double
         Dim s As Integer
-        Dim datum1 As Double
+        Dim zahl1 As Double
         Dim Wert As Object
         Dim cellrange As C1.Win.C1FlexGrid.CellRange
         Dim stil1 As C1.Win.C1FlexGrid.CellStyle
@@ -74,20 +74,20 @@ Module Module6
         Do
             i = i + 1
             If Len(fgsort(i, spalte)) = 0 Then
-                datum1 = 999999999999999
+                zahl1 = 999999999999999
             Else
-                datum1 = CDbl(fgsort(i, spalte))
+                zahl1 = CDbl(fgsort(i, spalte))
             End If
-            datum = datum1
+            zahl = zahl1
             s = i
             For j = i To -1 + fgsort.Rows.Count
                 If Len(fgsort(j, spalte)) > 0 Then
-                    datum1 = CDbl(fgsort(j, spalte))
+                    zahl1 = CDbl(fgsort(j, spalte))
                 Else
-                    datum1 = 999999999999999
+                    zahl1 = 999999999999999
                 End If
-                If datum1 < datum Then
-                    datum = datum1
+                If zahl1 < zahl Then
+                    zahl = zahl1
                     s = j
                 End If
             Next j
