@@ -12,6 +12,10 @@ Public Class LauncherTests
                    Daten()
                    Dim a = Ui.Show(Of Auswahl)()
                    Assert.Equal("Testversion", a.ToolStripStatusLabel1.Text)
+                   ' A form that an earlier test left open would not open anew: only the launcher stays
+                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot a).ToList()
+                       f.Dispose()
+                   Next
                    For Each b As Button In a.Liste.Controls
                        Dim before = Application.OpenForms.Count
                        b.PerformClick()
