@@ -72,8 +72,8 @@ Partial Public Class Barwert_Zeitrente
             End If
 
             If Ende_Datum.Value < Anfdatum.Value Then
-                Anfdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                Me.TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Anfdatum.BackColor = Color.FromArgb(255, 160, 122)
+                Me.TTs.BackColor = Color.FromArgb(255, 160, 122)
                 Me.TTs.Text = "Der für die Berechnung zulässige Bewertungsstichtag kann maximal der " & Ende_Datum.Value & " sein."
                 Anfdatum.Focus()
                 datok = False

@@ -30,8 +30,8 @@ Partial Public Class Prämie_LV
             If Zins.Text = "" Then Zins.Value = 0
 
             If Not IsDate(Gebdatum1.Value) Then
-                Gebdatum1.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Gebdatum1.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Bitte das Geburtsdatum der 1. berechtigten Person eingeben"
                 Gebdatum1.Focus()
                 Exit Sub
@@ -43,8 +43,8 @@ Partial Public Class Prämie_LV
 
             If check1.Checked = True Then
                 If Not IsDate(Gebdatum2.Value) Then
-                    Gebdatum2.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Gebdatum2.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Sie haben angekreuzt, das es eine 2. berechtigte Person gibt. Bitte daher das Geburtsdatum der 2. berechtigten Person eingeben"
                     Gebdatum2.Focus()
                     Exit Sub
@@ -65,8 +65,8 @@ Partial Public Class Prämie_LV
                 gebd = Gebdatum1.Value
                 ' Both bounds are inclusive: 1910 and 2004 pass, 1909 and 2005 are rejected.
                 If Year(gebd) < 1910 Or Year(gebd) > 2004 Then
-                    Gebdatum1.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Gebdatum1.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2004"
                     Gebdatum1.Focus()
                     Exit Sub
@@ -81,8 +81,8 @@ Partial Public Class Prämie_LV
                 gebd = Gebdatum1.Value
                 ' Same rule for the last table, whose range reaches 2009.
                 If Year(gebd) < 1910 Or Year(gebd) > 2009 Then
-                    Gebdatum1.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Gebdatum1.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2009"
                     Gebdatum1.Focus()
                     Exit Sub
@@ -94,8 +94,8 @@ Partial Public Class Prämie_LV
             End If
 
             If Not IsDate(Stichtag.Value) Then
-                Stichtag.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Stichtag.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Bitte das Bewertungsdatum eingeben. Der Barwert wird auf dieses Datum bezogen berechnet."
                 Stichtag.Focus()
                 Exit Sub
@@ -106,8 +106,8 @@ Partial Public Class Prämie_LV
             gebd = Gebdatum1.Value
             ' A birth date equal to the valuation date is accepted. Only a later one fails.
             If gebd > Stich Then
-                Gebdatum1.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Gebdatum1.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das Geburtsdatum darf nicht nach dem Bewertungsstichtag liegen."
                 Gebdatum1.Focus()
                 Exit Sub
@@ -120,8 +120,8 @@ Partial Public Class Prämie_LV
                 Stich = Stichtag.Value
                 gebd = Gebdatum2.Value
                 If gebd > Stich Then
-                    Gebdatum2.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Gebdatum2.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Das Geburtsdatum darf nicht nach dem Bewertungsstichtag liegen."
                     Gebdatum2.Focus()
                     Exit Sub
@@ -133,8 +133,8 @@ Partial Public Class Prämie_LV
             End If
 
             If Not IsDate(Datum1.Value) Then
-                Datum1.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Datum1.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Bitte das Karenzdatum eingeben."
                 Datum1.Focus()
                 Exit Sub
@@ -144,8 +144,8 @@ Partial Public Class Prämie_LV
 
             If check2.Checked = True Then
                 If Not IsDate(Mindestdatum.Value) Then
-                    Mindestdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Mindestdatum.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Bitte das Mindestdatum eingeben, bis zu dem Rentenzahlungen erfolgen."
                     Mindestdatum.Focus()
                     Exit Sub
@@ -158,8 +158,8 @@ Partial Public Class Prämie_LV
 
             If check3.Checked = True Then
                 If Not IsDate(Höchstdatum.Value) Then
-                    Höchstdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Höchstdatum.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Bitte das Datum des Versicherungsendes eingeben."
                     Höchstdatum.Focus()
                     Exit Sub
@@ -176,8 +176,8 @@ Partial Public Class Prämie_LV
                 mi = Mindestdatum.Value
                 ho = Höchstdatum.Value
                 If mi > ho Then
-                    Mindestdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Mindestdatum.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Das Mindestdatum darf nicht größer sein als das Höchstdatum"
                     Mindestdatum.Focus()
                     Exit Sub
@@ -192,8 +192,8 @@ Partial Public Class Prämie_LV
             ' A zero count is only an error when check4 is ticked. An emptied field was turned
             ' into 0 above, so it fails here too.
             If Anzahl.Value = 0 And check4.Checked = True Then
-                Anzahl.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Anzahl.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Zahlungen,nach denen eine Anpassung der Sparrate erfolgt, muss grösser als '0' sein."
                 Anzahl.Focus()
                 Exit Sub
@@ -203,8 +203,8 @@ Partial Public Class Prämie_LV
 
             ' Needs both check4 and check7 ticked. With either unticked, a zero step count passes.
             If check4.Checked = True And check7.Checked = True And DynAnz.Value = 0 Then
-                DynAnz.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                DynAnz.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen muss bei einer Begrenzug größer als '0' sein. "
                 DynAnz.Focus()
                 Exit Sub
@@ -217,8 +217,8 @@ Partial Public Class Prämie_LV
                 ' The maximum must be strictly greater than the starting amount: with Betrag 100,
                 ' a Maxsparrate of 100 is rejected and 100.01 passes.
                 If check4.Checked = True And check6.Checked = True And Maxsparrate.Value <= Betrag.Value Then
-                    Maxsparrate.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Maxsparrate.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Der maximale Sparbetrag muss größer sein als der Anfangssparbetrag"
                     Maxsparrate.Focus()
                     Exit Sub
@@ -234,8 +234,8 @@ Partial Public Class Prämie_LV
             kar = Datum1.Value
             ver = Höchstdatum.Value
             If kar > ver Then
-                Datum1.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Datum1.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Das Karenzdatum darf nicht nach dem Versicherungsende liegen."
                 Datum1.Focus()
                 Exit Sub
@@ -288,8 +288,8 @@ Partial Public Class Prämie_LV
             ' A two-digit entry like 49 is rejected here before the range checks.
             If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
                 If Len(GebJahr.Text) <> 4 Then
-                    GebJahr.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    GebJahr.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Sie haben eine Generationensterbetafel gewählt. Geben Sie daher das Geburtsjahr ein: z.B. 1949"
                     GebJahr.Focus()
                     Exit Sub
@@ -301,8 +301,8 @@ Partial Public Class Prämie_LV
             If combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
                 ' Inclusive range 1910 to 2004, matching the hint text.
                 If GebJahr.Value < 1910 Or GebJahr.Value > 2004 Then
-                    GebJahr.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    GebJahr.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2004"
                     GebJahr.Focus()
                     Exit Sub
@@ -314,8 +314,8 @@ Partial Public Class Prämie_LV
             If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Then
                 ' Inclusive range 1910 to 2009 for the last table.
                 If GebJahr.Value < 1910 Or GebJahr.Value > 2009 Then
-                    GebJahr.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    GebJahr.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2009"
                     GebJahr.Focus()
                     Exit Sub
@@ -326,8 +326,8 @@ Partial Public Class Prämie_LV
 
             If check2.Checked = True Then
                 If Not IsDate(Mindestdatum.Value) Then
-                    Mindestdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Mindestdatum.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Bitte das Mindestdatum eingeben, bis zu dem Rentenzahlungen erfolgen."
                     Mindestdatum.Focus()
                     Exit Sub
@@ -341,8 +341,8 @@ Partial Public Class Prämie_LV
             ' A maximum term of 0 is only rejected when check3b is ticked.
             If check3b.Checked = True Then
                 If MaxJahre.Value = 0 Then
-                    MaxJahre.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    MaxJahre.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Sie haben ´Höchstlaufzeit´ für die Rente gewählt. Geben Sie einen Wert > 0 ein."
                     MaxJahre.Focus()
                     Exit Sub
@@ -356,8 +356,8 @@ Partial Public Class Prämie_LV
             ' Waiting years may equal the maximum term: with MaxJahre 10, Aufschubjahre 10 passes
             ' and 11 is rejected.
             If MaxJahre.Value < Aufschubjahre.Value Then
-                Aufschubjahre.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                Aufschubjahre.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Die Karenzzeit darf nicht größer als die Versicherungsdauer sein."
                 Aufschubjahre.Focus()
                 Exit Sub

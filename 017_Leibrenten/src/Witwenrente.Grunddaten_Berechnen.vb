@@ -25,8 +25,8 @@ Partial Public Class Witwenrente
             ' year before the range checks below can use it.
             If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Or combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
                 If Len(GebJahr.Text) <> 4 Then
-                    GebJahr.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    GebJahr.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Sie haben eine Generationensterbetafel gewählt. Geben Sie daher das Geburtsjahr ein: z.B. 1949"
                     GebJahr.Focus()
                     Exit Sub
@@ -39,8 +39,8 @@ Partial Public Class Witwenrente
             ' second-to-last entry, and 1910 to 2009 for the last one.
             If combo5b.SelectedIndex = AnzahlFix_Tafeln - 2 Then
                 If GebJahr.Value < 1910 Or GebJahr.Value > 2004 Then
-                    GebJahr.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    GebJahr.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2004"
                     GebJahr.Focus()
                     Exit Sub
@@ -51,8 +51,8 @@ Partial Public Class Witwenrente
 
             If combo5b.SelectedIndex = AnzahlFix_Tafeln - 1 Then
                 If GebJahr.Value < 1910 Or GebJahr.Value > 2009 Then
-                    GebJahr.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    GebJahr.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Die ausgewählte Generationensterbetafel gilt nur für Geburtsjahre von 1910 bis 2009"
                     GebJahr.Focus()
                     Exit Sub
@@ -63,8 +63,8 @@ Partial Public Class Witwenrente
 
             If check2.Checked Then
                 If Not IsDate(Mindestdatum.Value) Then
-                    Mindestdatum.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    Mindestdatum.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Bitte das Mindestdatum eingeben, bis zu dem Rentenzahlungen erfolgen."
                     Mindestdatum.Focus()
                     Exit Sub
@@ -77,8 +77,8 @@ Partial Public Class Witwenrente
                 ' With a maximum term selected, 0 years is rejected. A maximum term counted from
                 ' the first payment date would otherwise end on that same date.
                 If MaxJahre.Value = 0 Then
-                    MaxJahre.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
-                    TTs.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(160, Byte), Integer), CType(CType(122, Byte), Integer))
+                    MaxJahre.BackColor = Color.FromArgb(255, 160, 122)
+                    TTs.BackColor = Color.FromArgb(255, 160, 122)
                     TTs.Text = "Sie haben ´Höchstlaufzeit´ für die Rente gewählt. Geben Sie einen Wert >0 ein."
                     MaxJahre.Focus()
                     Exit Sub
