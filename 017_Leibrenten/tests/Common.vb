@@ -70,6 +70,63 @@ Module Common
         menü.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Saves the case, changes the name box, then opens the saved file and answers Yes to the
+    ''' question to save first: the change is saved before the file is read back.
+    ''' </summary>
+    Sub Öffnen_speichert_erst(speichernUnter As ToolStripItem, öffnen As ToolStripItem, namen As C1.Win.C1Input.C1TextBox, name As String)
+        Dim file = Speichern_unter(speichernUnter, name)
+        namen.Focus()
+        namen.Text = "Max Muster"
+        Ui.Reset()
+        Ui.Answer = DialogResult.Yes
+        Datei_öffnen(öffnen, file)
+        Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
+        Assert.Equal("Max Muster", CStr(namen.Value))
+    End Sub
+
+    ''' <summary>
+    ''' A user table copied in the table dialog of the menu item, chosen in combo5, then deleted in
+    ''' the dialog: both table lists hold the fixed tables alone again.
+    ''' </summary>
+    Sub Gewählte_Tafel_löschen(menü As ToolStripItem, combo5 As ComboBox, combo5b As ComboBox)
+        Dim tafel = StTafel_path.Replace("\", "/")
+        If File.Exists(tafel) Then File.Delete(tafel)
+        Assert.True(Ui.Shows(Of Sterbetafel_Anlegen)(Sub() menü.PerformClick(),
+                                                      Sub(d) d.ToolStripButton1_Kopieren.PerformClick(), Sub(d) d.Close()))
+        combo5.SelectedIndex = AnzahlFix_Tafeln
+        Ui.Answer = DialogResult.Yes
+        Assert.True(Ui.Shows(Of Sterbetafel_Anlegen)(Sub() menü.PerformClick(),
+                                                      Sub(d)
+                                                          d.Combo1.SelectedIndex = AnzahlFix_Tafeln
+                                                          d.ToolStripButton_Löschen.PerformClick()
+                                                      End Sub, Sub(d) d.Close()))
+        File.Delete(tafel)
+        Assert.Equal(AnzahlFix_Tafeln, combo5.Items.Count)
+        Assert.Equal(AnzahlFix_Tafeln, combo5b.Items.Count)
+    End Sub
+
+    ''' <summary>
+    ''' With a rate change in row 1 (31.12. of jahr, 5), an earlier one (30.06., 8) is typed into
+    ''' row 2 and left from its rate cell, as a user does: the grid's two rows as text.
+    ''' </summary>
+    Function Frühere_Zinsänderung_eingeben(f As Form, fgzins As C1.Win.C1FlexGrid.C1FlexGrid, tabA As TabControl, zins As Control, jahr As Integer) As String()
+        fgzins(1, 1) = "31.12." & jahr
+        fgzins(1, 2) = "5"
+        f.Activate()
+        tabA.SelectedIndex = 1
+        fgzins.Select(2, 1)
+        fgzins(2, 1) = "30.06." & jahr
+        fgzins(2, 2) = "8"
+        fgzins.Select(2, 2)
+        fgzins.Focus()
+        Ui.Pump()
+        tabA.SelectedIndex = 0
+        zins.Focus()
+        Ui.Pump()
+        Return {fgzins(1, 1), fgzins(1, 2), fgzins(2, 1), fgzins(2, 2)}.Select(Function(x) CStr(x)).ToArray()
+    End Function
+
     ''' <summary>A copy of the saved case under another calculator's ending is refused.</summary>
     Sub Fremdtyp_abgelehnt(menü As ToolStripItem, tts As ToolStripItem, datei As String, name As String, Optional meldung As String = "Kein zulässiger Dateityp.")
         Dim anderer = Ui.TestFile(name)

@@ -227,21 +227,7 @@ Public Class LeibrenteTests
     Public Sub Deleting_the_chosen_user_table_leaves_both_table_lists_alike()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Leibrente (Versicherungsmathematisch)")
-                   Dim tafel = StTafel_path.Replace("\", "/")
-                   If IO.File.Exists(tafel) Then IO.File.Delete(tafel)
-                   Assert.True(Ui.Shows(Of Sterbetafel_Anlegen)(Sub() f.AnzeigenUndErstellenToolStripMenuItem.PerformClick(),
-                                                                 Sub(d) d.ToolStripButton1_Kopieren.PerformClick(), Sub(d) d.Close()))
-                   ' the copy is chosen, then deleted in the dialog
-                   f.combo5.SelectedIndex = AnzahlFix_Tafeln
-                   Ui.Answer = DialogResult.Yes
-                   Assert.True(Ui.Shows(Of Sterbetafel_Anlegen)(Sub() f.AnzeigenUndErstellenToolStripMenuItem.PerformClick(),
-                                                                 Sub(d)
-                                                                     d.Combo1.SelectedIndex = AnzahlFix_Tafeln
-                                                                     d.ToolStripButton_Löschen.PerformClick()
-                                                                 End Sub, Sub(d) d.Close()))
-                   IO.File.Delete(tafel)
-                   Assert.Equal(AnzahlFix_Tafeln, f.combo5.Items.Count)
-                   Assert.Equal(AnzahlFix_Tafeln, f.combo5b.Items.Count)
+                   Gewählte_Tafel_löschen(f.AnzeigenUndErstellenToolStripMenuItem, f.combo5, f.combo5b)
                End Sub)
     End Sub
 End Class

@@ -186,15 +186,7 @@ Public Class PraemieTodesfallFileTests
     Public Sub Opening_a_file_offers_to_save_the_changed_inputs_first()
         Ui.Run(Sub()
                    Dim f = PraemieTodesfallTests.Start()
-                   Dim file = Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "fall.L5R")
-                   f.Namen.Focus()
-                   f.Namen.Text = "Max Muster"
-                   Ui.Reset()
-                   Ui.Answer = DialogResult.Yes
-                   Datei_öffnen(f.ÖffnenToolStripMenuItem, file)
-                   Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
-                   ' saved before the file was read back
-                   Assert.Equal("Max Muster", CStr(f.Namen.Value))
+                   Öffnen_speichert_erst(f.SpeichernUnterToolStripMenuItem1, f.ÖffnenToolStripMenuItem, f.Namen, "fall.L5R")
                End Sub)
     End Sub
 End Class

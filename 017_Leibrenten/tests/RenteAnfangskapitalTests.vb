@@ -111,20 +111,7 @@ Public Class RenteAnfangskapitalTests
                    Assert.Equal("", CStr(f.fgzins(1, 1)))
                    Assert.NotEqual("Das eingegebene Datum war fehlerhaft", f.TTs.Text)
                    Assert.False(f.ErgBox.Visible)
-                   f.fgzins(1, 1) = "31.12.2020"
-                   f.fgzins(1, 2) = "5"
-                   f.Activate()
-                   f.TabA.SelectedIndex = 1
-                   f.fgzins.Select(2, 1)
-                   f.fgzins(2, 1) = "30.06.2020"
-                   f.fgzins(2, 2) = "8"
-                   f.fgzins.Select(2, 2)
-                   f.fgzins.Focus()
-                   Ui.Pump()
-                   f.TabA.SelectedIndex = 0
-                   f.Zins.Focus()
-                   Ui.Pump()
-                   Assert.Equal({"30.06.2020", "8", "31.12.2020", "5"}, {f.fgzins(1, 1), f.fgzins(1, 2), f.fgzins(2, 1), f.fgzins(2, 2)}.Select(Function(x) CStr(x)))
+                   Assert.Equal({"30.06.2020", "8", "31.12.2020", "5"}, Frühere_Zinsänderung_eingeben(f, f.fgzins, f.TabA, f.Zins, 2020))
                End Sub)
     End Sub
 
