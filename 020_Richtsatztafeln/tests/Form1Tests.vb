@@ -20,6 +20,14 @@ Public Class Form1Tests
         Return f
     End Function
 
+    ''' <summary>An empty folder of that name in the temp folder: a case is saved there with its companion files.</summary>
+    Private Shared Function Neuer_Ordner(name As String) As String
+        Dim dir = Path.Combine(Path.GetTempPath(), name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
     ''' <summary>Answers the next headline dialog with the given text.</summary>
     Private Shared Sub Headline(text As String)
         Ui.WhenShown(Of ÜbSchrift)(Sub(d)
@@ -207,9 +215,7 @@ Public Class Form1Tests
     Public Sub Save_as_save_and_open_with_companion_files_and_new()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Path.Combine(Path.GetTempPath(), "rst_test")
-                   If Directory.Exists(dir) Then Directory.Delete(dir, True)
-                   Directory.CreateDirectory(dir)
+                   Dim dir = Neuer_Ordner("rst_test")
                    Dim file = Path.Combine(dir, "Fall.RST")
                    f.Combo2.SelectedIndex = 2
                    f.Mandant.Text = "Muster GmbH"
@@ -242,9 +248,7 @@ Public Class Form1Tests
     Public Sub Open_with_a_missing_companion_file_loads_nothing()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Path.Combine(Path.GetTempPath(), "rst_missing")
-                   If Directory.Exists(dir) Then Directory.Delete(dir, True)
-                   Directory.CreateDirectory(dir)
+                   Dim dir = Neuer_Ordner("rst_missing")
                    Dim file = Path.Combine(dir, "Fall.RST")
                    f.Mandant.Text = "Muster GmbH"
                    f.TabC.SelectedIndex = 2
@@ -268,9 +272,7 @@ Public Class Form1Tests
     Public Sub Trade_chosen_after_opening_a_file_without_one_sets_the_class()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Path.Combine(Path.GetTempPath(), "rst_trade")
-                   If Directory.Exists(dir) Then Directory.Delete(dir, True)
-                   Directory.CreateDirectory(dir)
+                   Dim dir = Neuer_Ordner("rst_trade")
                    Dim file = Path.Combine(dir, "Fall.RST")
                    f.Combo2.SelectedIndex = 0
                    Ui.Files.Enqueue(file)
@@ -293,9 +295,7 @@ Public Class Form1Tests
     Public Sub Open_rejects_other_extensions_and_warns_on_an_older_version()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Path.Combine(Path.GetTempPath(), "rst_old")
-                   If Directory.Exists(dir) Then Directory.Delete(dir, True)
-                   Directory.CreateDirectory(dir)
+                   Dim dir = Neuer_Ordner("rst_old")
                    Dim file = Path.Combine(dir, "Alt.RST")
                    f.Combo2.SelectedIndex = 2
                    Ui.Files.Enqueue(file)
