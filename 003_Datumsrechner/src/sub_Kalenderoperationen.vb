@@ -393,7 +393,7 @@ Module sub_Kalenderoperationen
                     Feiertag.Item(UrDat, 1) = "Lohnsteuer-VA " & nmat
                     Feiertag.Item(UrDat, 2) = DateSerial(Year(CDate(Iddat)), i, 10)
 
-                    If fGS(1, 3) = True Then
+                    If fGS(2, 3) = True Then
                         Feiertag.Item(UrDat, 2) = DateAdd("m", 1, Feiertag.Item(UrDat, 2))
                     End If
                     Meldefristen_Endgültig(Jahr, Feiertag, UrDat)

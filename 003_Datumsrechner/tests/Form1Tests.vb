@@ -441,6 +441,28 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Quarterly_wage_tax_dates_stay_on_the_10th_when_the_vat_deadline_is_extended()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 0
+                   f.TabA.SelectedIndex = 1
+                   f.JahrK.Value = 2026
+                   f.Combo4.SelectedIndex = 0
+                   Ui.WhenShown(Of Steuerartenauswahl)(Sub(d)
+                                                           d.Check1.Checked = True : d.Combo1.SelectedIndex = 0 : d.CheckVA.Checked = True
+                                                           d.Check2.Checked = True : d.Combo2.SelectedIndex = 1
+                                                           For Each c In {d.check3, d.check4, d.check5, d.check6, d.check7, d.Check8}
+                                                               c.Checked = False
+                                                           Next
+                                                           d.Button1.PerformClick()
+                                                       End Sub)
+                   f.Steuertermine.PerformClick()
+                   ' the extension moves the VAT returns only; wage tax for the 4th quarter is due 10.01.2026, a Saturday: Monday 12.01.
+                   Assert.Equal(#1/12/2026#, CDate(f.fgE(Row(f.fgE, 1, "Lohnsteuer-VA IV"), 2)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Reformation_day_2017_is_a_holiday_in_every_state()
         Ui.Run(Sub()
                    Dim f = Start()
