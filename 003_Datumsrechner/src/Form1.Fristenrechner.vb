@@ -369,7 +369,7 @@ Partial Public Class Form1
                     If Fm2 < Fm1 Then
 
                         ' erstmal als Einstiegsniveau beim nun zugrundeliegenden Prüfschema um 4 Wochen zurückgehen
-                        Fmpa = DateSerial(Year(km), am, 15) ' aus Variable holen
+                        Fmpa = IIf(km.Day <= 15, DateSerial(Year(km), Month(km), 15), DateSerial(Year(km), Month(km) + 1, 0)) ' aus km (Kündigungstag + 28 Tage) wie oben
                         kmpa = DateAdd("d", -28, Fmpa)
 
                         TX.Text = TX.Text & _

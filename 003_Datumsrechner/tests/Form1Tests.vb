@@ -137,6 +137,30 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Notice_in_a_small_business_under_four_weeks_falls_back_to_the_statutory_date()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.TabA.SelectedIndex = 0
+                   f.combo7.SelectedIndex = 3
+                   f.Probezeit.Checked = False : f.Aushilfskraft.Checked = False : f.Tarif_KFrist.Checked = False
+                   f.Kleinunternehmer.Checked = True : f.Individuelle_KFrist.Checked = True
+                   f.Anzahl.Value = 1 : f.combo1.SelectedIndex = 1 : f.Combo2.SelectedIndex = 0
+                   f.Eintritt_dat.Value = #1/1/2024#
+                   f.Ak_dat.Value = #3/20/2024#
+                   f.Button5.PerformClick()
+                   ' § 622 (5) Nr. 2 BGB: one week is under four, so § 622 (1): 20.03. + 4 weeks = 17.04., to the month end
+                   Assert.Equal("30.04.2024", f.Kündigung_FE_Datum.Text)
+                   Assert.Equal("02.04.2024", f.Kündigung_FB_Datum.Text)
+                   ' to the quarter's end: 10.03. + 4 weeks = 07.04., so 15.04.
+                   f.Combo2.SelectedIndex = 2
+                   f.Ak_dat.Value = #3/10/2024#
+                   f.Button5.PerformClick()
+                   Assert.Equal("15.04.2024", f.Kündigung_FE_Datum.Text)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Bgb_deadline_asks_about_the_local_holiday_and_moves_past_it()
         Ui.Run(Sub()
                    Dim f = Start()
