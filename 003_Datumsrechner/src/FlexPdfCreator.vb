@@ -64,6 +64,7 @@ Public Class FlexPdfCreator
                     End If
 
                 Next rowpage
+                colpage = col + 1 ' the next column block starts after this one
 
             End If
         Next col

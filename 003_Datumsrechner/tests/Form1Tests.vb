@@ -535,6 +535,23 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Pdf_of_a_grid_split_at_a_marked_column_gives_each_column_block_once()
+        Ui.Run(Sub()
+                   Start()
+                   Dim g As New C1FlexGrid()
+                   g.Rows.Count = 3 : g.Cols.Count = 5
+                   g.Rows.Fixed = 1 : g.Cols.Fixed = 1
+                   For c = 0 To 4 : g.Cols(c).Width = 100 : g(1, c) = "Spalte " & c : Next
+                   g.Cols(2).UserData = "*"
+                   Dim file = Ui.Deleted(Path.Combine(AppData, "Datumsrechner_ALLEVIO.pdf"))
+                   Call New FlexPdfCreator(g, "", "", False).Save(0)
+                   ' one page per block, each with the fixed column: columns 1-2, then 3-4
+                   Dim widths = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value)
+                   Assert.Equal({"300", "300"}, widths.ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Excel_export_of_a_result_without_headline()
         Ui.Run(Sub()
                    Dim f = Start()
