@@ -78,7 +78,7 @@ Partial Module TabelleA
 
         MDB(1, 1) = 125000000 : MDB(1, 2) = 5000000 : MDB(1, 3) = 230
         MDB(2, 1) = 250000000 : MDB(2, 2) = 12500000 : MDB(2, 3) = 402
-        MDB(3, 1) = 999999999999.0# : MDB(3, 2) = 25000000 : MDB(3, 3) = 73
+        MDB(3, 1) = 999999999999.0# : MDB(3, 2) = 25000000 : MDB(3, 3) = 573
         i = 1
         Do
             ' Rows are scanned in ascending order, so the first bound at or above the value picks
@@ -125,7 +125,7 @@ Partial Module TabelleA
             Gebühr = Gebühr + M
             If ia = 1 Then Exit Sub
 
-            ' Above 250,000,000, each started step of 25,000,000 adds 73.
+            ' Above 250,000,000, each started step of 25,000,000 adds 573.
             c = Bemessungsgrundlage - MDB(2, 1)
             mu = c / MDB(3, 2)
             If mu <> Fix(mu) Then mu = Fix(mu) + 1

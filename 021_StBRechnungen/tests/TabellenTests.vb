@@ -37,6 +37,14 @@ Public Class TabellenTests
     End Sub
 
     <Fact>
+    Public Sub Table_B_above_250_million_adds_573_per_started_25_million()
+        ' B: 5.832 € at 50 Mio., + 15 · 230 € to 125 Mio., + 10 · 402 € to 250 Mio., then 573 €
+        ' per started 25 Mio. (old: 546 €; 546 * 1,05 = 573,3)
+        Assert.Equal(5554 + 15 * 219 + 10 * 383 + 546, Gebühr(AddressOf StGebVTabB1, 275000000))
+        Assert.Equal(5832 + 15 * 230 + 10 * 402 + 573, Gebühr(AddressOf StGebVTabB1_Neu, 275000000))
+    End Sub
+
+    <Fact>
     Public Sub StBVV_fees_are_the_old_fees_raised_by_five_percent()
         Assert.Equal(486, Gebühr(AddressOf StGebVTabA1, 10000))
         Assert.Equal(510, Gebühr(AddressOf StGebVTabA1_Neu, 10000))       ' 486 * 1,05 = 510,3
