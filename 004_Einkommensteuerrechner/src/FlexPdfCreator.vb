@@ -56,7 +56,7 @@ Public Class FlexPdfCreator
                     End If
 
                 Next rowend2
-
+                colstart = colend2 + 1
 
             End If
         Next colend2

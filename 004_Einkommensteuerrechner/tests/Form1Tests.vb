@@ -145,6 +145,21 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Pdf_of_a_grid_cut_at_a_marked_column_shows_each_column_block_once()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = Ui.Deleted(Datei(".pdf"))
+                   Eingabe(f, "2016", "50000")
+                   f.Berechnen.PerformClick()
+                   ' the caption column (220 px) closes the first block, the value column (120 px) is the second
+                   f.fg.Cols(1).UserData = "*"
+                   Call New FlexPdfCreator(f.fg, "", "", False).Save(0)
+                   Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
+                   Assert.Equal({120, 220}, breiten.OrderBy(Function(b) b).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Excel_export_writes_inputs_and_results()
         Ui.Run(Sub()
                    Dim f = Start()
