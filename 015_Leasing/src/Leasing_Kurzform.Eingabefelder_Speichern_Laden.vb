@@ -42,6 +42,7 @@ Partial Public Class Leasing_Kurzform
 
     Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles AK.GotFocus, restwert.GotFocus, Ratenzahl.GotFocus, Leasingrate.GotFocus, Sz.GotFocus
         Try
+            tb = CType(sender, TextBox)
             wertalt = tb.Text ' Wert vor der Änderung
         Catch
         End Try

@@ -56,6 +56,20 @@ Public Class KurzformDetailRateTests
                End Sub)
     End Sub
 
+    ''' <summary>After a result, moving through the fields changes nothing; a rate typed as the field left before held it is a change.</summary>
+    <Fact>
+    Public Sub Kurzform_compares_each_field_with_its_own_value_on_entry()
+        Ui.Run(Sub()
+                   Dim f = Kurz()
+                   KurzInput(f)
+                   f.Combo2.Focus() : f.AK.Focus() : f.Sz.Focus() : f.Leasingrate.Focus() : Ui.Pump()
+                   Assert.True(f.p.Enabled)
+                   f.Leasingrate.Value = 3000 : f.restwert.Focus() : Ui.Pump()
+                   Assert.False(f.p.Enabled)
+                   Ui.Answers.Enqueue(DialogResult.No) : f.NeuToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Kurzform_trial_forces_48_rates()
         Ui.Run(Sub()
