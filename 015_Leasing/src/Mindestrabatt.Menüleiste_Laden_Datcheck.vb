@@ -421,9 +421,8 @@ Partial Public Class Mindestrabatt
             ' is checked here. Otherwise only Ratenzahl is checked.
             If Combo1.SelectedIndex = 0 Then
                 ' Counts the filled cells per row: 3 means complete and 0 means empty. A first
-                ' instalment of 0 counts as unfilled. Rows are checked until the first complete or
-                ' empty one. A partly filled row met before that is marked red and ends
-                ' validation.
+                ' instalment of 0 counts as unfilled. Every row is checked; a partly filled row is
+                ' marked red and ends validation.
                 Dim z As Short
                 For i = 1 To fgH.Rows.Count - 1
                     z = 0
@@ -433,7 +432,7 @@ Partial Public Class Mindestrabatt
                     If z = 3 Or z = 0 Then
                         rng = fgH.GetCellRange(i, 1, i, fgH.Cols.Count - 1)
                         rng.Style = fgH.Styles("White")
-                        Exit For
+                        Continue For
                     Else
                         rng = fgH.GetCellRange(i, 1, i, fgH.Cols.Count - 1)
                         rng.Style = fgH.Styles("red")

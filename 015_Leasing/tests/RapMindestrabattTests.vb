@@ -209,6 +209,25 @@ Public Class RapMindestrabattTests
                End Sub)
     End Sub
 
+    ''' <summary>The dealer's rate table: a complete first row and a second row without its rate.</summary>
+    <Fact>
+    Public Sub Mindestrabatt_marks_a_later_rate_row_left_incomplete()
+        Ui.Run(Sub()
+                   Dim f = Mr()
+                   f.Combo1.SelectedIndex = 0
+                   f.AK.Value = 10000 : f.Anzahlung.Value = 0
+                   f.Combo7.SelectedIndex = 0 : f.Combo8.SelectedIndex = 0
+                   f.EziB.Value = 6
+                   f.fgH(1, 1) = "1" : f.fgH(1, 2) = "12" : f.fgH(1, 3) = "850"
+                   f.fgH(2, 1) = "13" : f.fgH(2, 2) = "24"
+                   f.Berechnen.PerformClick()
+                   Assert.Equal("Die Zeile enthält unvollständige Eingaben", f.TTs.Text)
+                   Assert.False(f.p.Enabled)
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.NeuToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Mindestrabatt_saves_opens_prints_and_exports()
         Ui.Run(Sub()
