@@ -736,7 +736,7 @@ Schleife5:
     ''' Builds dd.MM.yyyy text and places a two-digit year in the 2000s. Example: "5", "3", "24"
     ''' give "05.03.2024".
     ''' </summary>
-    Sub Datumwandler(ByVal Tag As String, ByVal Monat As String, ByVal Jahr As String, ByVal Datum As String)
+    Sub Datumwandler(ByVal Tag As String, ByVal Monat As String, ByVal Jahr As String, ByRef Datum As String)
 
         Dim d As String
         If Len(Trim(Tag)) = 1 Then
