@@ -146,6 +146,7 @@ Partial Public Class Mindestrabatt
 
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Änderungscheck()
+        If datenänderung = True Then Exit Sub
         Close()
     End Sub
 

@@ -250,4 +250,18 @@ Public Class RapMindestrabattTests
                    IO.File.Delete(file) : IO.File.Delete(Path.Combine(Path.GetDirectoryName(file), "Kredit_HMRBmr"))
                End Sub)
     End Sub
+
+    ''' <summary>Beenden with a changed input, Yes to saving and the Save As dialog cancelled: the form stays open with the input.</summary>
+    <Fact>
+    Public Sub Mindestrabatt_stays_open_when_the_save_on_Beenden_is_cancelled()
+        Ui.Run(Sub()
+                   Dim f = Mr()
+                   f.Anzahlung.Focus() : f.Anzahlung.Value = 1000 : f.Ratenzahl.Focus() : Ui.Pump()
+                   Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Files.Enqueue(Nothing)
+                   f.BeendenToolStripMenuItem.PerformClick()
+                   Assert.True(f.Visible)
+                   Assert.Equal(1000.0, CDbl(f.Anzahlung.Value))
+                   Ui.Answers.Enqueue(DialogResult.No) : f.NeuToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
 End Class
