@@ -184,7 +184,7 @@ Public Class Ergebniss_Form
                 End If
                 fg.Rows.Count = fg2_b.Rows.Count
                 fg.Cols.Count = fg2_b.Cols.Count
-                For i = 1 To fg4_b.Cols.Count - 1
+                For i = 1 To fg2_b.Cols.Count - 1
                     fg.Cols(i).DataType = fg2_b.Cols(i).DataType
                 Next
                 fg.Rows(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter

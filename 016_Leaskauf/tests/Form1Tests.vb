@@ -558,4 +558,18 @@ Public Class Form1Tests
                    Assert.True(f.Visible)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Yearly_loan_table_keeps_the_number_type_of_every_amount_column()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Beispiel(f)
+                   ' the yearly table has 21 columns, the interest accrual table only 11
+                   Rechne(f, Sub(d)
+                                 Dim jahre = Tabelle(d, 2)
+                                 Assert.False(d.Label1.Visible)
+                                 Assert.All(Enumerable.Range(5, jahre.Cols.Count - 5), Sub(c) Assert.Equal(GetType(Double), jahre.Cols(c).DataType))
+                             End Sub)
+               End Sub)
+    End Sub
 End Class
