@@ -303,7 +303,7 @@ Partial Public Class BewGLeibrente
             ' Compared as numbers, so a reformatted but equal value does not count as a change.
             ' wertalt is shared by all text boxes and is only valid if this box's GotFocus ran
             ' first.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -316,7 +316,7 @@ Partial Public Class BewGLeibrente
         Try
             tb = DirectCast(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If

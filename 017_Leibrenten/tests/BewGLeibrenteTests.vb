@@ -110,6 +110,14 @@ Public Class BewGLeibrenteTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   Leeres_Zahlenfeld_geändert(f.Betrag, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Present_value_table_counts_the_maximum_term_from_each_date()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")

@@ -127,6 +127,20 @@ Module Common
         Return {fgzins(1, 1), fgzins(1, 2), fgzins(2, 1), fgzins(2, 2)}.Select(Function(x) CStr(x)).ToArray()
     End Function
 
+    ''' <summary>
+    ''' A number box that is empty when it gets the focus takes a typed number and is left with Tab:
+    ''' that counts as a change, so New asks to save first (answered No).
+    ''' </summary>
+    Sub Leeres_Zahlenfeld_geändert(feld As C1.Win.C1Input.C1TextBox, neu As ToolStripItem)
+        feld.Value = Nothing
+        Ui.Type(feld, "50")
+        Ui.Press(feld, Keys.Tab)
+        Ui.Reset()
+        Ui.Answer = DialogResult.No
+        neu.PerformClick()
+        Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
+    End Sub
+
     ''' <summary>A copy of the saved case under another calculator's ending is refused.</summary>
     Sub Fremdtyp_abgelehnt(menü As ToolStripItem, tts As ToolStripItem, datei As String, name As String, Optional meldung As String = "Kein zulässiger Dateityp.")
         Dim anderer = Ui.TestFile(name)
