@@ -12,7 +12,7 @@ Partial Public Class Barwert_Zeitrente
         Try
             tb = sender
             If tb.Text = "" Then TB.text = 0
-            If CDbl(wertalt) = CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) = CDbl(tb.Text) Then
             Else
                 datenänderung = True
                 Ausblenden()
@@ -30,7 +30,7 @@ Partial Public Class Barwert_Zeitrente
             ' the placeholder text.
             If Notiz.Text = "0" Then Notiz.Text = "Notiz:"
 
-            If (tb Is Notiz AndAlso wertalt = tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(wertalt) = CDbl(tb.Text)) Then
+            If (tb Is Notiz AndAlso wertalt = tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(IIf(wertalt = "", 0, wertalt)) = CDbl(tb.Text)) Then
             Else
                 datenänderung = True
                 Ausblenden()

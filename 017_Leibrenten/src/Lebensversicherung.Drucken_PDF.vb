@@ -294,7 +294,7 @@ Partial Public Class Lebensversicherung
 
             ' wertalt is the text stored on GotFocus. Leave and LostFocus both run this check, and
             ' either one may set the change flag.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -307,7 +307,7 @@ Partial Public Class Lebensversicherung
             tb = CType(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
 
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If

@@ -276,11 +276,11 @@ Partial Public Class Leibrente
             tb = sender
             ' An empty field is set to 0 so CDbl does not fail on it. Values are compared as
             ' numbers, so an equal number written differently is no change. If the field was empty
-            ' on focus, CDbl(wertalt) throws and only TTs shows the error.
+            ' on focus, the old value counts as 0.
             If tb.Text = "" Then
                 tb.Text = 0
             End If
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -299,7 +299,7 @@ Partial Public Class Leibrente
             If tb.Text = "" Then
                 tb.Text = 0
             End If
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If

@@ -300,7 +300,7 @@ Partial Public Class Prämie_Erlebensfall
 
             ' wertalt comes from the last GotFocus of whichever box had focus. Leave and LostFocus
             ' both run this check, and setting the flag twice has no further effect.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Call Ausblenden()
             End If
@@ -320,7 +320,7 @@ Partial Public Class Prämie_Erlebensfall
                 tb.Text = 0
             End If
 
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Call Ausblenden()
             End If

@@ -322,7 +322,7 @@ Partial Public Class Prämie_LV
 
 			' Leave and LostFocus both run this check; after the first one, datenänderung is
 			' already True.
-			If CDbl(wertalt) <> CDbl(tb.Text) Then
+			If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
 				datenänderung = True
 				Ausblenden()
 			End If
@@ -342,7 +342,7 @@ Partial Public Class Prämie_LV
 				tb.Text = 0
 			End If
 
-			If CDbl(wertalt) <> CDbl(tb.Text) Then
+			If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
 				datenänderung = True
 				Ausblenden()
 			End If

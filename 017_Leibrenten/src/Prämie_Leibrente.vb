@@ -599,7 +599,7 @@ Partial Public Class Prämie_Leibrente
         Try
             tb = sender
             If tb.Text = "" Then tb.Text = 0
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If

@@ -294,9 +294,8 @@ Partial Public Class Prämie_Todesfallversicherung
                 tb.Text = 0
             End If
             ' Values are compared as numbers, so a different spelling of the same value is not a
-            ' change. If the field was empty on focus, CDbl(wertalt) fails and only the status bar
-            ' reports it.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            ' change. If the field was empty on focus, the old value counts as 0.
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -316,7 +315,7 @@ Partial Public Class Prämie_Todesfallversicherung
             If tb.Text = "" Then
                 tb.Text = 0
             End If
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If

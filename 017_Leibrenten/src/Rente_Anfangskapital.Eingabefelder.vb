@@ -21,7 +21,7 @@ Partial Public Class Rente_Anfangskapital
             If tb.Text = "" Then tb.Text = 0
             ' The comparison is numeric, so text that only differs in format counts as unchanged,
             ' e.g. "1000" and "1000,00" are both 1000 under a comma-decimal culture.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 ' The shown results belong to the old inputs, so they are hidden once a value
                 ' really changes.
@@ -42,7 +42,7 @@ Partial Public Class Rente_Anfangskapital
             tb = CType(sender, TextBox)
             If tb.Text = "" Then tb.Text = 0
             If Notiz.Text = "0" Then Notiz.Text = "Notiz:"
-            If (tb Is Notiz AndAlso wertalt <> tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(wertalt) <> CDbl(tb.Text)) Then
+            If (tb Is Notiz AndAlso wertalt <> tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text)) Then
                 datenänderung = True
                 Ausblenden()
             End If

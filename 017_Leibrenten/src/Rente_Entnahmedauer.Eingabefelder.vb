@@ -17,7 +17,7 @@ Partial Public Class Rente_Entnahmedauer
 
             ' Compared as numbers, not text, so retyping the same value in another form (e.g.
             ' "01000" for "1000") is not flagged as a change.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 ' Any real change sets datenänderung and hides results that no longer match the
                 ' inputs.
@@ -48,7 +48,7 @@ Partial Public Class Rente_Entnahmedauer
 
             ' wertalt is the text saved on the last GotFocus, so this only detects a change
             ' correctly if this control is the one that got focus most recently.
-            If If(tb Is Notiz, wertalt <> tb.Text, CDbl(wertalt) <> CDbl(tb.Text)) Then
+            If If(tb Is Notiz, wertalt <> tb.Text, CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text)) Then
                 datenänderung = True
                 Ausblenden()
             End If

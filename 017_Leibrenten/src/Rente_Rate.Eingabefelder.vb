@@ -21,9 +21,9 @@ Partial Public Class Rente_Rate
 
             ' Both values are compared as numbers, so retyping the same amount in another form
             ' (for example "5" and "5,0" where the current culture reads both as 5) is not a
-            ' change. If the old text was empty or not a number, CDbl throws, and the flag is not
-            ' set.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            ' change. An empty old text counts as 0; if the old text is not a number, CDbl throws,
+            ' and the flag is not set.
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 ' Datumstabellen ausblenden und leeren
                 Ausblenden()
@@ -56,7 +56,7 @@ Partial Public Class Rente_Rate
             End If
 
             ' wenn sich der Wert der Textbox geändert hat, Datenänderung=true
-            If (tb Is Notiz AndAlso wertalt <> tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(wertalt) <> CDbl(tb.Text)) Then
+            If (tb Is Notiz AndAlso wertalt <> tb.Text) OrElse (tb IsNot Notiz AndAlso CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text)) Then
 
                 datenänderung = True
                 ' Datumstabellen ausblenden und leeren

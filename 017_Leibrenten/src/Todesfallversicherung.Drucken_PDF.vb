@@ -250,7 +250,7 @@ Partial Public Class Todesfallversicherung
             If tb.Text = "" Then tb.Text = CStr(0)
             ' Compares as numbers in the current culture. For example, "1000" and "1000,00" count
             ' as the same value and do not flag a change.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If
@@ -268,7 +268,7 @@ Partial Public Class Todesfallversicherung
             If tb.Text = "" Then tb.Text = CStr(0)
             ' Leave and LostFocus both run this check. The second run finds the same result, so
             ' datenänderung only ever goes from False to True here.
-            If CDbl(wertalt) <> CDbl(tb.Text) Then
+            If CDbl(IIf(wertalt = "", 0, wertalt)) <> CDbl(tb.Text) Then
                 datenänderung = True
                 Ausblenden()
             End If

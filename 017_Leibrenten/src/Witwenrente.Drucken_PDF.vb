@@ -276,7 +276,7 @@ Partial Public Class Witwenrente
             If tb.Text = "" Then
                 tb.Text = CStr(0)
             End If
-            If CDbl(wertalt) = CDbl(tb.Text) Then Exit Sub
+            If CDbl(IIf(wertalt = "", 0, wertalt)) = CDbl(tb.Text) Then Exit Sub
 
             ' datenänderung triggers the save prompt in BeendenToolStripMenuItem_Click.
             datenänderung = True
@@ -294,7 +294,7 @@ Partial Public Class Witwenrente
             If tb.Text = "" Then
                 tb.Text = CStr(0)
             End If
-            If CDbl(wertalt) = CDbl(tb.Text) Then Exit Sub
+            If CDbl(IIf(wertalt = "", 0, wertalt)) = CDbl(tb.Text) Then Exit Sub
 
             datenänderung = True
             Ausblenden()

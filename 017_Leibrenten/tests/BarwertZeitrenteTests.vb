@@ -30,6 +30,14 @@ Public Class BarwertZeitrenteTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub End_date_before_the_valuation_date_is_refused_by_name()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -55,6 +55,14 @@ Public Class LebensversicherungTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Invalid_inputs_stop_the_computation()
         Ui.Run(Sub()
                    Dim f = Start()

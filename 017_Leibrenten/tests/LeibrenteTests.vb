@@ -46,6 +46,14 @@ Public Class LeibrenteTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (Versicherungsmathematisch)")
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Present_value_table_gives_the_value_on_each_later_valuation_date()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Leibrente (Versicherungsmathematisch)")

@@ -67,6 +67,14 @@ Public Class PraemieLVTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_with_preview_Excel_and_Pdf()
         Ui.Run(Sub()
                    Dim f = Start()

@@ -57,6 +57,14 @@ Public Class PraemieLeibrenteTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Einfach_Version_takes_ages_and_years()
         Ui.Run(Sub()
                    Dim f = Start()

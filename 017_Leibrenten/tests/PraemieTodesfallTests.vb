@@ -65,6 +65,14 @@ Public Class PraemieTodesfallTests
     ' 1,1^k x (1 + 359/360 x 10 %). Sum k=0..9 of 100.000 x (L(k-1) - L(k)) / l40 (L(-1) = l40)
     ' = 1.997,91; premium 1.997,91 / 6,688022 = 298,73.
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub The_simple_version_fills_the_detailed_inputs()
         Ui.Run(Sub()
                    Dim f = Start()

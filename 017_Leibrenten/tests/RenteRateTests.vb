@@ -51,6 +51,14 @@ Public Class RenteRateTests
     ' leaves 0,75 x interest + 250, so B(k) = 1,075 x B(k-1) + 250 - r, B0 = 100.000, B3 = 0:
     ' r = 100.000 x 1,075^3 / (1,075^2 + 1,075 + 1) + 250 = 38.703,76 €; tax in 2025 2.250 €.
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Interest_changes_and_taxes_lower_the_rate()
         Ui.Run(Sub()
                    Dim f = Start()

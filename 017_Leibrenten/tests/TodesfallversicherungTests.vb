@@ -50,6 +50,14 @@ Public Class TodesfallversicherungTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Todesfall-/Risikoversicherung")
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Each_open_form_computes_in_the_mode_it_was_opened_with()
         Ui.Run(Sub()
                    Dim f = Start("Auszahlungsbetrag einer Todesfall-/Risikoversicherung")

@@ -57,6 +57,14 @@ Public Class WitwenrenteTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Witwenrente (Versicherungsmathematisch)")
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Simple_version_takes_the_ages()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Witwenrente (Versicherungsmathematisch)")
