@@ -38,6 +38,14 @@ Public Class BewGZeitrenteTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")
+                   Leeres_Zahlenfeld_geändert(f.Betrag, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Anlage_9a_factor_rounds_a_half_up()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Zeitrente (gem. Bewertungsgesetz)")

@@ -46,6 +46,14 @@ Public Class ErlebensfallTests
     End Sub
 
     <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Erlebensfallversicherung")
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_Excel_and_Pdf_of_the_result()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Erlebensfallversicherung")

@@ -31,6 +31,14 @@ Public Class LebensdauerTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub A_number_typed_into_an_empty_box_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Leeres_Zahlenfeld_geändert(f.Zins, f.NeuToolStripMenuItem)
+               End Sub)
+    End Sub
+
 End Class
 
 Public Class LebensdauerFileTests
