@@ -54,6 +54,20 @@ Public Class ErlebensfallTests
     End Sub
 
     <Fact>
+    Public Sub Dynamisation_with_a_step_limit_needs_a_step()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Erlebensfallversicherung")
+                   f.check4.Checked = True
+                   f.Anzahl.Value = 12
+                   f.check7.Checked = True
+                   f.DynAnz.Value = 0
+                   f.Berechnen.PerformClick()
+                   Assert.StartsWith("Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen", f.TTs.Text)
+                   Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.DynAnz.BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Print_Excel_and_Pdf_of_the_result()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Erlebensfallversicherung")
