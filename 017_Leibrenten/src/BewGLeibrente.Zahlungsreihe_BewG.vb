@@ -237,6 +237,9 @@ Partial Public Class BewGLeibrente
                 Next
 
             Loop Until datumA9 >= datumHilfe
+            ' The result is the value at the valuation date, the table's first row, not the last
+            ' year's.
+            Barwert_Ergebnis = fgT.Item(1, 2)
 
             ' Keeps only the filled rows. The 200 rows set above cover the at most 115 yearly
             ' steps up to the end date.

@@ -46,6 +46,8 @@ Public Class BewGLeibrenteTests
                    Assert.Equal(#1/1/2016#, CDate(f.fgT(1, 1)))
                    Assert.Equal(132060.0, CDbl(f.fgT(1, 2)), 2)
                    Assert.True(CDbl(f.fgT(2, 2)) < CDbl(f.fgT(1, 2)))
+                   ' the result shown is the valuation date's value, not the last table year's
+                   Assert.Equal("132.060,00", f.L_Barwert.Text)
                End Sub)
     End Sub
 
