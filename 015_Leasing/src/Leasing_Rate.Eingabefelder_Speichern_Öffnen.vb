@@ -322,8 +322,8 @@ Partial Public Class Leasing_Rate
             OpenFileDialog1.Filter = "(*.LRR)|*.LRR"
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim dat = OpenFileDialog1.FileName
-                ' Takes the last four characters of the path. Only ".LRR" written exactly like
-                ' this is accepted.
+                ' Takes the last four characters of the path. Only the ending ".LRR", in any
+                ' letter case, is accepted.
                 dat = Mid(dat, Len(dat) - 3, 4)
                 If UCase(dat) <> ".LRR" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .LRR sind zulässig."
