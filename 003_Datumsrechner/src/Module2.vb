@@ -105,7 +105,7 @@ L0:     'FEHLER
     End Sub
 
     'Setzt Tag, Monat und Jahr zu einem Datum im Format tt.mm.jjjj zusammen.
-    Public Sub Datumwandler(ByVal Tag As String, ByVal Monat As String, ByVal Jahr As String, ByVal Datum As String)
+    Public Sub Datumwandler(ByVal Tag As String, ByVal Monat As String, ByVal Jahr As String, ByRef Datum As String)
 
         Dim Tag1 As String
         Dim Monat1 As String

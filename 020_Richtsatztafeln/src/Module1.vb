@@ -209,7 +209,7 @@ LError:
     ''' Pads day and month to two digits and prefixes two-digit years with 20, e.g. 5, 3 and 24 give
     ''' 05.03.2024.
     ''' </summary>
-    Public Sub Datumwandler(ByVal Tag As String, ByVal Monat As String, ByVal Jahr As String, ByVal Datum As String)
+    Public Sub Datumwandler(ByVal Tag As String, ByVal Monat As String, ByVal Jahr As String, ByRef Datum As String)
         'Umwandlung des Datums in einen String in der Form TT.MM.JJJJ
         Dim t, M, J As String
 
