@@ -44,6 +44,7 @@ Public Class FlexPdfCreator
                         r1 = dr + 1
                     End If
                 Next
+                c1 = di + 1
             End If
         Next
     End Sub
