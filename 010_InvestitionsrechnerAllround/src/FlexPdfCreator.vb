@@ -30,12 +30,12 @@ Public Class FlexPdfCreator
                 For r = flex.Rows.Fixed To flex.Rows.Count - 1
                     If r = flex.Rows.Count - 1 OrElse (flex.Rows.Item(r).UserData IsNot Nothing AndAlso (flex.Rows.Item(r).UserData.ToString = "*")) Then
                         r1 = r
-                        ' Every image starts at the first non-fixed column, because r0 never
-                        ' advances, and ends at the break column c0.
+                        ' Every image runs from the block's first column r0 to the break column c0.
                         _images.Add(flex.CreateImage(r00, r0, r1, c0))
                         r00 = r + 1
                     End If
                 Next
+                r0 = c + 1
             End If
         Next
 

@@ -370,6 +370,24 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
+    Public Sub Pdf_of_a_grid_cut_at_a_marked_column_shows_each_column_block_once()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = Path.Combine(AppData, "Investitionsrechner.pdf")
+                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   f.rb1.Checked = True
+                   Investment(f)
+                   Calc(f, 1)
+                   f.fgEff.Cols(2).UserData = "*"
+                   Call New FlexPdfCreator(f.fgEff, "").Save(1)
+                   Dim breite = Function(c As Integer) f.fgEff.Cols(c).WidthDisplay
+                   Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
+                   ' the fixed column 0 heads both blocks: columns 1 and 2, then columns 3 to the last
+                   Assert.Equal({breite(0) + breite(1) + breite(2), breite(0) + Enumerable.Range(3, f.fgEff.Cols.Count - 3).Sum(breite)}, breiten.ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Trial_refuses_keys_from_the_fifth_line()
         Ui.Run(Sub()
                    Dim f = Start()
