@@ -98,6 +98,26 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Pdf_of_a_grid_cut_at_a_marked_column_shows_each_column_block_once()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim pdf = Ui.Deleted(Exported(".pdf"))
+                   Calculate(f, Sub(d)
+                                    Dim g = d.fg5, k = d.fg5.Cols.Fixed
+                                    ' the export names the file; its grid has no marked column
+                                    d.Export.PerformClick()
+                                    IO.File.Delete(pdf)
+                                    g.Cols(k).UserData = "*"
+                                    Call New FlexPdfCreator(g, 0, 8, "", "", False).Save(0)
+                                    Dim breite = Function(a As Integer, z As Integer) Enumerable.Range(a, z - a + 1).Sum(Function(c) g.Cols(c).WidthDisplay)
+                                    Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(pdf), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
+                                    ' the fixed columns head both blocks: the first column after them, then the rest
+                                    Assert.Equal({breite(0, k), breite(0, k - 1) + breite(k + 1, g.Cols.Count - 1)}, breiten.ToArray())
+                                End Sub)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Deduction_is_capped_at_200000_less_open_deductions_and_reversed_above_40_percent_of_the_cost()
         Ui.Run(Sub()
                    ' § 7g Abs. 1: 20 % of 1.000.000 planned, but only 200.000 - 190.000 still open

@@ -40,6 +40,7 @@ Public Class FlexPdfCreator
                             oben_row = row + 1
                         End If
                     Next
+                    links_col = col + 1
                 End If
             Next
         Else
