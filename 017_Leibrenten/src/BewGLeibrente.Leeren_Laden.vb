@@ -444,7 +444,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
 
-    Private Sub check_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged, check4.CheckedChanged
+    Private Sub check_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1.CheckedChanged, check2.CheckedChanged, check3.CheckedChanged, check5.CheckedChanged, check6.CheckedChanged, check7.CheckedChanged, check4.CheckedChanged
 
         checker()
 
@@ -497,7 +497,7 @@ Partial Public Class BewGLeibrente
     End Sub
 
     ' b-Fall
-    Private Sub check_CheckedChangedB(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1b.CheckedChanged
+    Private Sub check_CheckedChangedB(ByVal sender As Object, ByVal e As System.EventArgs) Handles check1b.CheckedChanged, check2b.CheckedChanged, check3b.CheckedChanged
 
         checkerb()
 

@@ -120,6 +120,21 @@ Public Class BewGLeibrenteTests
     End Sub
 
     <Fact>
+    Public Sub Ticking_a_minimum_or_maximum_term_opens_its_field()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
+                   f.check2.Checked = True
+                   f.check3.Checked = True
+                   f.check2b.Checked = True
+                   f.check3b.Checked = True
+                   Assert.True(f.Mindestdatum.Enabled)
+                   Assert.True(f.Höchstdatum.Enabled)
+                   Assert.True(f.MinJahre.Enabled)
+                   Assert.True(f.MaxJahre.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Present_value_table_counts_the_maximum_term_from_each_date()
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Leibrente (gem. Bewertungsgesetz)")
