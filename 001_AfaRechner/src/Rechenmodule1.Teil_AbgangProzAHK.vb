@@ -101,9 +101,11 @@ Partial Module Rechenmodule1
 
 
             ' Column 36 shrinks by the disposal's share of the base. Example: 4000 * 2500 / 10000
-            ' = 1000, so column 33 gets 1500 and column 36 becomes 3000. The base is the divisor
-            ' and must be nonzero.
-            abg_afa = fg_K(zeile, 36) * fg_K(zeile, 4) / summe
+            ' = 1000, so column 33 gets 1500 and column 36 becomes 3000. A zero base gives a share
+            ' of 0.
+            If summe <> 0 Then
+                abg_afa = fg_K(zeile, 36) * fg_K(zeile, 4) / summe
+            End If
             fg_K(zeile, 33) = fg_K(zeile, 4) - abg_afa
             fg_K(zeile, 36) = fg_K(zeile, 36) - abg_afa
             If Year(fg_K(zeile, 1)) <> Year(fg_K(zeile - 1, 1)) Then

@@ -217,6 +217,28 @@ Partial Public Class Form1Tests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Partial_disposal_in_percent_after_the_whole_cost_is_gone_leaves_the_book_value_at_0()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' the trial makes the cost 2.500 €: all of it goes on 01.03.2024, then 10 % more on 01.06.2024
+                   NeuesAnlagegut(f, "Kran", "10.01.2024", 60)
+                   f.TabA.SelectedIndex = 5
+                   f.ListBox1.SelectedIndex = 5
+                   f.Rab1.Checked = True
+                   f.BewDate_B.Value = CDate("01.03.2024") : f.BewBetrag_A.Value = 2500
+                   f.Button2.PerformClick()
+                   f.Rab3.Checked = True
+                   f.BewDate_B.Value = CDate("01.06.2024") : f.BewBetrag_C.Value = 10
+                   f.Button2.PerformClick()
+                   Klick(f.fg, Speichern(f, "Kran"))
+                   Dim datei = KarteiExcel(f)
+                   ' a book value of 0 at the disposal and at the year's end, where the card ends
+                   Assert.Equal("0", Zeilen(datei, "Teilabgang (in % AHK)").Single()(11))
+                   Betrag(0, Zeilen(datei, "Bilanzstichtag").Single()(11))
+               End Sub)
+    End Sub
+
     ''' <summary>Berechnen: the Anlagekartei of the active card to Excel; returns the file written.</summary>
     Private Shared Function KarteiExcel(f As Form1) As String
         Dim datei = appdatapath & "\Anlagenkartei.xls"
