@@ -69,7 +69,10 @@ Partial Public Class Form1
 
         End If
 
-        If e.Col = 2 Then
+        ' The date checks below read the cell under the cursor, so they run only while the cursor
+        ' is on the date column. Otherwise a date that Button2 writes into a row opened by a click
+        ' on its type or amount would fail as no date and be cleared.
+        If e.Col = 2 And fgBew.Col = 2 Then
             Try
                 ' An empty date cell is neither parsed nor restyled.
                 If Len(fgBew(fgBew.Row, fgBew.Col)) > 0 Then

@@ -47,4 +47,25 @@ Partial Public Class Form1Tests
                    Speichern(f, "Stapler")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Investment_deduction_opened_by_its_type_and_changed_keeps_its_date()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   NeuesAnlagegut(f, "Lagerhalle", "10.05.2024", 60)
+                   f.TabA.SelectedIndex = 5
+                   f.ListBox1.SelectedIndex = 3
+                   f.BewJahr.Text = "2024" : f.BewBetrag_D.Value = 1000
+                   f.Button2.PerformClick()
+                   ' 01.01.2024 lies before the purchase, so the entry is dated 10.05.2024
+                   Assert.Equal(CDate("10.05.2024"), CDate(f.fgBew(1, 2)))
+                   ' a click on its type opens the entry; a new amount, then OK
+                   Klick(f.fgBew, 1)
+                   f.BewBetrag_D.Value = 1200
+                   f.Button2.PerformClick()
+                   Assert.Equal(CDate("10.05.2024"), CDate(f.fgBew(1, 2)))
+                   Assert.Equal(1200.0, CDbl(f.fgBew(1, 3)))
+                   Speichern(f, "Lagerhalle")
+               End Sub)
+    End Sub
 End Class
