@@ -546,8 +546,7 @@ Public Class Form1Tests
                    Dim file = Ui.Deleted(Path.Combine(AppData, "Datumsrechner_ALLEVIO.pdf"))
                    Call New FlexPdfCreator(g, "", "", False).Save(0)
                    ' one page per block, each with the fixed column: columns 1-2, then 3-4
-                   Dim widths = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value)
-                   Assert.Equal({"300", "300"}, widths.ToArray())
+                   Assert.Equal({300, 300}, Ui.PdfImageWidths(file))
                End Sub)
     End Sub
 

@@ -154,8 +154,7 @@ Public Class Form1Tests
                    ' the caption column (220 px) closes the first block, the value column (120 px) is the second
                    f.fg.Cols(1).UserData = "*"
                    Call New FlexPdfCreator(f.fg, "", "", False).Save(0)
-                   Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
-                   Assert.Equal({120, 220}, breiten.OrderBy(Function(b) b).ToArray())
+                   Assert.Equal({120, 220}, Ui.PdfImageWidths(file).OrderBy(Function(b) b).ToArray())
                End Sub)
     End Sub
 

@@ -175,10 +175,9 @@ Public Class Form1Tests
                    f.fgE.Cols(1).UserData = "*"
                    Call New FlexPdfCreator(f.fgE, "", "", False).Save(0)
                    Dim breite = Function(c As Integer) f.fgE.Cols(c).WidthDisplay
-                   Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
                    ' the grid has no fixed column: the first block is columns 0 and 1, the second columns 2 to the last
                    ' (rows marked by an earlier export cut each block into pages of the same width)
-                   Assert.Equal({breite(0) + breite(1), Enumerable.Range(2, f.fgE.Cols.Count - 2).Sum(breite)}, breiten.Distinct().ToArray())
+                   Assert.Equal({breite(0) + breite(1), Enumerable.Range(2, f.fgE.Cols.Count - 2).Sum(breite)}, Ui.PdfImageWidths(file).Distinct().ToArray())
                End Sub)
     End Sub
 

@@ -381,9 +381,8 @@ Public Class BarwertRechnerTests
                    f.fgEff.Cols(2).UserData = "*"
                    Call New FlexPdfCreator(f.fgEff, "").Save(1)
                    Dim breite = Function(c As Integer) f.fgEff.Cols(c).WidthDisplay
-                   Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
                    ' the fixed column 0 heads both blocks: columns 1 and 2, then columns 3 to the last
-                   Assert.Equal({breite(0) + breite(1) + breite(2), breite(0) + Enumerable.Range(3, f.fgEff.Cols.Count - 3).Sum(breite)}, breiten.ToArray())
+                   Assert.Equal({breite(0) + breite(1) + breite(2), breite(0) + Enumerable.Range(3, f.fgEff.Cols.Count - 3).Sum(breite)}, Ui.PdfImageWidths(file))
                End Sub)
     End Sub
 

@@ -110,9 +110,8 @@ Public Class Form1Tests
                                     g.Cols(k).UserData = "*"
                                     Call New FlexPdfCreator(g, 0, 8, "", "", False).Save(0)
                                     Dim breite = Function(a As Integer, z As Integer) Enumerable.Range(a, z - a + 1).Sum(Function(c) g.Cols(c).WidthDisplay)
-                                    Dim breiten = Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(pdf), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value))
                                     ' the fixed columns head both blocks: the first column after them, then the rest
-                                    Assert.Equal({breite(0, k), breite(0, k - 1) + breite(k + 1, g.Cols.Count - 1)}, breiten.ToArray())
+                                    Assert.Equal({breite(0, k), breite(0, k - 1) + breite(k + 1, g.Cols.Count - 1)}, Ui.PdfImageWidths(pdf))
                                 End Sub)
                End Sub)
     End Sub

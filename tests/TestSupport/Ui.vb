@@ -221,6 +221,11 @@ Public NotInheritable Class Ui
         Return back
     End Function
 
+    ''' <summary>The pixel width of each image in a PDF a job wrote, in the order they stand in the file.</summary>
+    Public Shared Function PdfImageWidths(file As String) As Integer()
+        Return Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(file), "/Width (\d+)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) CInt(m.Groups(1).Value)).ToArray()
+    End Function
+
     Public Shared Function DefaultInstance(Of T As Form)() As T
         Dim asm = GetType(T).Assembly
         Dim myProject = asm.GetTypes().First(Function(x) x.Name = "MyProject" AndAlso x.Namespace IsNot Nothing AndAlso x.Namespace.EndsWith("My"))
