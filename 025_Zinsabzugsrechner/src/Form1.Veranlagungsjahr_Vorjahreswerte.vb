@@ -14,8 +14,7 @@ Partial Public Class Form1
 
     Private Sub combo3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo3.SelectedIndexChanged
         Try
-            ' Pulls combo2_Aktuell back to the selected index, since the year loop leaves it
-            ' one higher.
+            ' Pulls combo2_Aktuell back to the selected index if it stands above it.
             If combo2_Aktuell > Combo2.SelectedIndex Then combo2_Aktuell = Combo2.SelectedIndex 'Fehler vermeiden, wenn gleichzeitig combo2SelectedIndex und combo3.Selected Index geändert wird
 
             z = combo2_Aktuell 'Z aktuell in Abhängigkeit von Combo2.Selectedindex ändern
@@ -123,10 +122,11 @@ Partial Public Class Form1
 
             ' The loop reuses combo2_Aktuell as its counter, so the year change runs once for
             ' every index from 0 up to the selection, in order. After the loop the counter
-            ' stands one past Combo2.SelectedIndex.
+            ' stands one past Combo2.SelectedIndex, so it is set back to the selected year.
             For combo2_Aktuell = 0 To Combo2.SelectedIndex
                 combo2_indexwechsel()
             Next
+            combo2_Aktuell = Combo2.SelectedIndex
             'Eigenschaften des Formulars und Dateneinträge ändern
             Groupbox_Notizen.Text = "Notizen für " & Combo2.Text 'Groupboxbeschriftung "Notizen für Geschäftsjahr x" erstellen
             fg1.Focus()

@@ -96,6 +96,28 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Trade_tax_add_back_of_2007_takes_half_of_the_long_term_interest_and_2008_none()
+        Ui.Run(Sub()
+                   Dim f = Start("2007")
+                   Beispiel(f)
+                   Tippe(f, 65, 11, "8000")
+                   ' 80,8 % of the long-term interest 8.000 less the 5.000 on fixed assets = 2.424
+                   Gleich(2424, N(f, 78, 10)) : Gleich(7424, N(f, 79, 10)) : Gleich(3712, N(f, 80, 10))
+                   f.Combo2.Text = "2008"
+                   Gleich(0, N(f, 80, 10))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Partner_count_switch_in_2001_keeps_the_DM_reduction_amount()
+        Ui.Run(Sub()
+                   Dim f = Start("2001", 3)
+                   f.combo1.SelectedIndex = 1
+                   Gleich(4000, N(f, 51, 10))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Cell_rules_lock_cells_and_filter_keys()
         Ui.Run(Sub()
                    Dim f = Start()
