@@ -46,6 +46,7 @@ Partial Public Class Rente_Anfangskapital
                 End If
 
             Next
+            datok = True
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
         End Try

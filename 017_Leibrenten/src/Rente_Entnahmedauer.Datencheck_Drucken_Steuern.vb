@@ -414,6 +414,7 @@ Partial Public Class Rente_Entnahmedauer
                     datok = False : Exit Sub
                 End If
             Next i
+            datok = True
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

@@ -451,8 +451,7 @@ Partial Public Class Rente_Rate
     Private Sub fgV_Zeilenscheck()
         Try
 
-            ' datok is never set back to True in this method, so it stays False after the row
-            ' check.
+            ' datok becomes True only when every row has passed the check.
             datok = False
 
             For i = 1 To fgV.Rows.Count - 1
@@ -499,6 +498,7 @@ Partial Public Class Rente_Rate
                 End If
 
             Next
+            datok = True
 
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message
