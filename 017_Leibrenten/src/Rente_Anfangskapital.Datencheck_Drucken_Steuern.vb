@@ -305,6 +305,7 @@ Partial Public Class Rente_Anfangskapital
                 rng = fgV.GetCellRange(fgV.Row, 1, fgV.Row, fgV.Cols.Count - 1)
                 rng.Style = fgV.Styles("white")
                 sortiergrid(fgV, 1)
+                datenänderung = True
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

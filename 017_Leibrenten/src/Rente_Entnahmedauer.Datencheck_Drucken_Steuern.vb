@@ -293,6 +293,7 @@ Partial Public Class Rente_Entnahmedauer
                 Dim field As C1.Win.C1FlexGrid.CellRange = fgV.GetCellRange(fgV.Row, 1, fgV.Row, fgV.Cols.Count - 1)
                 field.Style = fgV.Styles("white")
                 sortiergrid(fgV, 1)
+                datenänderung = True
             End If
         Catch ex As Exception
             TTs.Text = "Fehler: " & ex.Message

@@ -349,6 +349,7 @@ Partial Public Class Rente_Rate
                 rng.Style = fgV.Styles("white")
                 ' The grid is re-sorted on column 1 after the row is cleared.
                 sortiergrid(fgV, 1)
+                datenänderung = True
             End If
 
         Catch ex As Exception

@@ -185,4 +185,20 @@ Public Class RenteAnfangskapitalFileTests
                    Assert.Equal(1792.91, CDbl(f.ANKap.Value), 2)
                End Sub)
     End Sub
+
+    ' A tax row of an opened case removed with Delete is a change: leaving asks to save first.
+    <Fact>
+    Public Sub Delete_in_the_tax_grid_of_an_opened_case_counts_as_a_change()
+        Ui.Run(Sub()
+                   Dim f = Berechnet()
+                   Datei_öffnen(f.ÖffnenToolStripMenuItem, Speichern_unter(f.SpeichernUnterToolStripMenuItem1, "steuer.ZRA"))
+                   f.fgV.Select(1, 2)
+                   Ui.Press(f.fgV, Keys.Delete)
+                   Assert.Equal("", CStr(f.fgV(1, 1)))
+                   Ui.Reset()
+                   Ui.Answer = DialogResult.No
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
+               End Sub)
+    End Sub
 End Class
