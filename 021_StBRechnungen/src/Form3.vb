@@ -69,10 +69,11 @@ Public Class form3
     ''' - 1, columns 1 to Cols.Count - 1), then client, ordinance index, Check1, B1 text and notes.
     ''' With the 31 x 16 grid set up in Load, that is 30 x 15 = 450 cell records, and the form
     ''' fields are records 451 to 455. öffnen reads the records back by the same numbers, so any
-    ''' change to the grid size or to this order must be made in both methods.
+    ''' change to the grid size, to this order or to the record length of 1024 bytes (a text of
+    ''' about 1000 characters, such as the notes) must be made in both methods.
     ''' </summary>
     Private Sub speicherkern()
-        FileOpen(1, SaveFileDialog1.FileName, OpenMode.Random)
+        FileOpen(1, SaveFileDialog1.FileName, OpenMode.Random, , , 1024)
         z = 0
         For i = 1 To fgRe.Rows.Count - 1
             For j = 1 To fgRe.Cols.Count - 1
@@ -146,7 +147,9 @@ Public Class form3
                 dateiname = OpenFileDialog1.FileName
                 Me.Text = "Steuerberatergebührenrechner" & Programmname & "     " & dateiname
                 TTS.Text = dateiname
-                FileOpen(1, OpenFileDialog1.FileName, OpenMode.Random)
+                ' A file saved with the former 128-byte records is at most 455 x 128 bytes long and
+                ' is read with that length.
+                FileOpen(1, OpenFileDialog1.FileName, OpenMode.Random, , , IIf(FileLen(OpenFileDialog1.FileName) > 455 * 128, 1024, 128))
                 z = 0
                 For i = 1 To fgRe.Rows.Count - 1
                     For j = 1 To fgRe.Cols.Count - 1

@@ -306,6 +306,44 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub Invoice_with_notes_longer_than_128_characters_is_saved_and_opened_and_a_128_byte_file_still_opens()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim dir = Path.Combine(Path.GetTempPath(), "StBRechnungen.Tests")
+                   Directory.CreateDirectory(dir)
+                   Dim file = Path.Combine(dir, "Notizen.SRe")
+                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim notiz = String.Join(" ", Enumerable.Repeat("Zahlbar innerhalb von 14 Tagen ohne Abzug.", 6))
+                   f.QE.Text = notiz
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   Assert.Empty(Ui.Messages)
+                   f.NeuToolStripMenuItem.PerformClick()
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal(notiz, f.QE.Text)
+                   ' an invoice written with 128-byte records, 450 cells and then the form fields, opens as before
+                   Dim alt = Path.Combine(dir, "Alt.SRe")
+                   If IO.File.Exists(alt) Then IO.File.Delete(alt)
+                   FileOpen(9, alt, OpenMode.Random, , , 128)
+                   For z = 1 To 450
+                       FilePutObject(9, "", z)
+                   Next
+                   FilePutObject(9, "Alt GmbH", 451)
+                   FilePutObject(9, 0, 452)
+                   FilePutObject(9, False, 453)
+                   FilePutObject(9, "0", 454)
+                   FilePutObject(9, "Zahlbar sofort", 455)
+                   FileClose(9)
+                   Ui.Files.Enqueue(alt)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("Alt GmbH", f.Mandant.Text)
+                   Assert.Equal("Zahlbar sofort", f.QE.Text)
+                   Assert.Equal(alt, f.TTS.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Close_keeps_the_invoice_open_while_the_save_fails_and_ends_once_it_succeeds()
         Ui.Run(Sub()
                    Dim f = Start()
