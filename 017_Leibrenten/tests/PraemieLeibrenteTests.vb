@@ -196,4 +196,20 @@ Public Class PraemieLeibrenteTests
                    Öffnen_speichert_erst(f.SpeichernUnterToolStripMenuItem1, f.ÖffnenToolStripMenuItem, f.Namen, "fall.L4R")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Dynamisation_with_a_step_limit_needs_a_step()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   ' no minimum term ticked: the limit of 0 steps is still refused
+                   f.check4.Checked = True
+                   f.Anzahl.Value = 12
+                   f.check7.Checked = True
+                   f.DynAnz.Value = 0
+                   f.Berechnen.PerformClick()
+                   Assert.StartsWith("Sie haben Dynamisierung gewählt. Die Anzahl der Dynamisierungsstufen", f.TTs.Text)
+                   Assert.Equal(Drawing.Color.FromArgb(255, 160, 122), f.DynAnz.BackColor)
+                   Assert.False(f.Ergbox2.Visible)
+               End Sub)
+    End Sub
 End Class
