@@ -670,6 +670,8 @@ Public Class Sterbetafel_Anlegen
     Private Sub Form1_formclosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         schließen()
+        ' Cancel, or a save that failed, leaves the status text set: the dialog stays open.
+        If Len(TTs.Text) > 0 Then e.Cancel = True
 
     End Sub
 

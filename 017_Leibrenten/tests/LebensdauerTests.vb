@@ -217,4 +217,21 @@ Public Class SterbetafelTests
         Next
         Return -1
     End Function
+
+    <Fact>
+    Public Sub Cancel_on_closing_after_a_refused_save_keeps_the_dialog_open()
+        Ui.Run(Sub() Dialog(Sub(d)
+                                d.ToolStripButtonNeu.PerformClick()
+                                d.fgSt(2, 1) = 99000
+                                d.ToolStripButtonSpeichern.PerformClick()
+                                Assert.Equal("Sie müssen einen Namen für die Sterbetafel eingeben.", d.TTs.Text)
+                                ' closed as by the window's X, the save prompt answered Cancel
+                                Ui.Answer = DialogResult.Cancel
+                                d.Close()
+                                Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Last())
+                                Assert.True(d.Visible)
+                                Assert.Equal(99000.0, CDbl(d.fgSt(2, 1)))
+                                Ui.Answer = DialogResult.No
+                            End Sub))
+    End Sub
 End Class
