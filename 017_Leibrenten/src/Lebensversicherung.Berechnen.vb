@@ -290,7 +290,7 @@ Partial Public Class Lebensversicherung
         Select Case combo2.SelectedIndex
             Case 0
                 abst = 1
-                Kuda = "31.12."
+                Kuda = "31.01."
             Case 1
                 abst = 3
                 Kuda = "31.03."

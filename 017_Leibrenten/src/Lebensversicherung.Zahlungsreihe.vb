@@ -131,8 +131,8 @@ Partial Public Class Lebensversicherung
             Ankertag = Hidat1.Day
 
             ' Steps from the anchor date in abst-month intervals until Stichtag is reached, for at
-            ' most abst steps.
-            For i = 1 To abst
+            ' most abst steps (11 for monthly steps).
+            For i = 1 To Math.Max(abst, 12 \ abst - 1)
                 If Hidat1 >= Stichtag.Value Then
                     Exit For
                 End If

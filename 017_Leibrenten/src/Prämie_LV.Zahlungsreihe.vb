@@ -120,7 +120,7 @@ Partial Public Class Prämie_LV
             Hidat1 = Trim(Kuda & Year(CDate(Stichtag.Value)))
             Dim Ankertag As Integer = Hidat1.Day
 
-            For i = 1 To abst
+            For i = 1 To Math.Max(abst, 12 \ abst - 1)
                 If Hidat1 >= Stichtag.Value Then Exit For
                 Hidat1 = DateAdd("m", abst, Hidat1)
             Next

@@ -200,7 +200,7 @@ Partial Public Class Prämie_Todesfallversicherung
         Select Case combo2.SelectedIndex
             Case 0
                 abst = 1
-                Kuda = "31.12."
+                Kuda = "31.01."
             Case 1
                 abst = 3
                 Kuda = "31.03."

@@ -128,7 +128,7 @@ Partial Public Class Prämie_Todesfallversicherung
             ' the first payment date.
             Hidat1 = Trim(Kuda & Year(Stichtag.Value))
             Dim Ankertag As Integer = Hidat1.Day
-            For i = 1 To abst
+            For i = 1 To Math.Max(abst, 12 \ abst - 1)
                 If Hidat1 >= Stichtag.Value Then Exit For
                 Hidat1 = DateAdd("m", abst, Hidat1)
             Next i

@@ -165,11 +165,11 @@ Partial Public Class Todesfallversicherung
     End Sub
 
     Private Sub combo2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles combo2.SelectedIndexChanged
-        ' Index 0 and index 3 both close on 31.12. An index of −1 leaves abst and Kuda unchanged.
+        ' Kuda is the first period end of the year. An index of −1 leaves abst and Kuda unchanged.
         Select Case combo2.SelectedIndex
             Case 0
                 abst = 1
-                Kuda = "31.12."
+                Kuda = "31.01."
             Case 1
                 abst = 3
                 Kuda = "31.03."

@@ -138,10 +138,10 @@ Partial Class Todesfallversicherung
             Hidat1 = Trim(Kuda & Year(CDate(Stichtag.Value)))
             Dim Ankertag As Integer = Hidat1.Day
             'Schleife zur Bestimmung des ersten Hilfszahlungsdatums ab Stichtag
-            For i = 1 To abst
-                ' This runs at most abst times, stepping from the Kuda date in the Stichtag year
-                ' until it reaches Stichtag. The step back afterwards makes the first step in the
-                ' main loop land on or after Stichtag.
+            For i = 1 To Math.Max(abst, 12 \ abst - 1)
+                ' This runs at most abst times (11 for monthly steps), stepping from the Kuda date
+                ' in the Stichtag year until it reaches Stichtag. The step back afterwards makes the
+                ' first step in the main loop land on or after Stichtag.
                 If Hidat1 >= Stichtag.Value Then Exit For
                 Hidat1 = DateAdd("m", abst, Hidat1)
             Next i

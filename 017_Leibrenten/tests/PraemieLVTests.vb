@@ -207,4 +207,19 @@ Public Class PraemieLVRuleTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Monthly_payments_start_at_the_first_month_end_after_the_valuation_date()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.Stichtag.Value = #3/31/2025#
+                   f.Datum1.Value = #3/31/2025#
+                   f.P_Datum1.Value = #3/31/2025#
+                   f.combo2.SelectedIndex = 0   ' zum Monatsende nach Tod
+                   f.Berechnen.PerformClick()
+                   ' a death in April is paid on 30.04., the next month end on 31.05.
+                   Dim r = Enumerable.Range(1, f.Matrix.Rows.Count - 1).First(Function(i) CDbl(f.Matrix(i, 14)) > 0)
+                   Assert.Equal(#4/30/2025#, CDate(f.Matrix(r, 1)))
+                   Assert.Equal(#5/31/2025#, CDate(f.Matrix(r + 1, 1)))
+               End Sub)
+    End Sub
 End Class

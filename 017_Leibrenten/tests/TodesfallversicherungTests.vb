@@ -218,4 +218,20 @@ Public Class TodesfallversicherungTests
                    Assert.Equal("74.400,00", f.L_Barwert.Text)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Monthly_payments_start_at_the_first_month_end_after_the_valuation_date()
+        Ui.Run(Sub()
+                   Dim f = Start("Barwert einer Todesfall-/Risikoversicherung")
+                   f.Stichtag.Value = #3/31/2016#
+                   f.combo2.SelectedIndex = 0   ' zum Monatsende nach Tod
+                   f.Berechnen.PerformClick()
+                   Dim zeilen = Enumerable.Range(1, f.Matrix.Rows.Count - 1)
+                   Assert.All(zeilen, Sub(i) Assert.True(CDate(f.Matrix(i, 1)) >= #3/31/2016#))
+                   ' a death in April is paid on 30.04.2016, the next month end on 31.05.2016
+                   Dim r = zeilen.First(Function(i) CDbl(f.Matrix(i, 14)) > 0)
+                   Assert.Equal(#4/30/2016#, CDate(f.Matrix(r, 1)))
+                   Assert.Equal(#5/31/2016#, CDate(f.Matrix(r + 1, 1)))
+               End Sub)
+    End Sub
 End Class
