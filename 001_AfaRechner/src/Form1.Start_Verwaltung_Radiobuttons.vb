@@ -355,7 +355,7 @@ Partial Public Class Form1
         GebäudeAfa.ShowDialog()
         ' The previous selection is restored by index after reloading. If nothing was selected, -1
         ' simply clears the selection. If the list got shorter or the load fails, the Catch falls
-        ' back to the first entry.
+        ' back to the first entry, or to no selection when the list is empty.
         Dim WertRet As Integer = Combo5.SelectedIndex
         Combo5.Items.Clear()
 
@@ -371,7 +371,11 @@ Partial Public Class Form1
             Next
             Combo5.SelectedIndex = WertRet
         Catch
-            Combo5.SelectedIndex = 0
+            Try
+                Combo5.SelectedIndex = 0
+            Catch
+                Combo5.SelectedIndex = -1
+            End Try
         End Try
     End Sub
 

@@ -232,6 +232,25 @@ Partial Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Building_afa_dialog_closed_while_its_file_is_missing_leaves_the_list_empty()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim inhalt = File.ReadAllBytes(GebAfa_Speicherort)
+                   File.Delete(GebAfa_Speicherort)
+                   Try
+                       AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
+                       f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+                       Assert.Empty(f.Combo5.Items)
+                   Finally
+                       File.WriteAllBytes(GebAfa_Speicherort, inhalt)
+                   End Try
+                   AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
+                   f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+                   Assert.NotEmpty(f.Combo5.Items)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Options_save_the_tooltip_setting()
         Ui.Run(Sub()
                    Dim f = Start()
