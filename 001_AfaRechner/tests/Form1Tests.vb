@@ -251,6 +251,28 @@ Partial Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Asset_clicked_while_the_building_afa_list_is_empty_is_loaded()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   NeuesAnlagegut(f, "Kopierer", "10.01.2024", 48)
+                   Dim r = Speichern(f, "Kopierer")
+                   Dim inhalt = File.ReadAllBytes(GebAfa_Speicherort)
+                   File.Delete(GebAfa_Speicherort)
+                   Try
+                       AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
+                       f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+                       f.ToolStripButtonNeu.PerformClick()
+                       Klick(f.fg, r)
+                       Assert.Equal("Kopierer", f.WG_Name.Text)
+                   Finally
+                       File.WriteAllBytes(GebAfa_Speicherort, inhalt)
+                   End Try
+                   AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
+                   f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Options_save_the_tooltip_setting()
         Ui.Run(Sub()
                    Dim f = Start()
