@@ -123,7 +123,7 @@ Partial Public Class BarwertRechner
             'Zahlungsreihe für GuV erstellen
             fgB_Tmp.Rows.Count = fgTmp5.Rows.Count
             fgGuV.Cols.Count = 25 * 10   'für maximale Nutzungsdauer von 25 Jahren
-            fgGuV.Rows.Count = fgB.Rows.Count
+            fgGuV.Rows.Count = fgB.Rows.Count + 6   'je Position eine Zeile, dazu Ergebnis und fünf Steuerzeilen
             fgGuV.Item(0, 1) = "GuV-Position"
             z = 1
             ' This writes one header per calendar year from the first to the last payment date.

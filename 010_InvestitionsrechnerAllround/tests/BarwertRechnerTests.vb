@@ -155,6 +155,21 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
+    Public Sub Taxes_for_nine_Vorgaenge_give_all_tax_rows()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   f.rb1.Checked = True
+                   For r = 1 To 9
+                       Line(f, r, "01.01.2021", "Posten " & r, 100, "Einmalig", 1, 100)
+                   Next
+                   Calc(f, 2)
+                   Assert.Equal(900.0, GuV(f, "Ergebnis vor Steuern", 2))
+                   ' GewSt 900 × 3,5 % × 400 % = 126, KSt 15 % + 5,5 % Soli = 142,425
+                   Assert.Equal(268.42, GuV(f, "Mehrsteuern Investition", 2))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Present_value_after_taxes_books_the_extra_taxes_on_31_december()
         Ui.Run(Sub()
                    Dim f = Start()
