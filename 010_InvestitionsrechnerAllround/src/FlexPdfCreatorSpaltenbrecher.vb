@@ -30,7 +30,7 @@ Public Class FlexPdfCreatorSpaltenbrecher
                 ' Rows start at 1, so row 0 is never in an image.
                 _images.Add(flex.CreateImage(1, r0, flex.Rows.Count - 1, c0))
                 ' r0 becomes the first column of the next block.
-                r0 = r0 + Spalten
+                r0 = c + 1
                 Width = 0
             End If
         Next

@@ -385,6 +385,21 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
+    Public Sub Pdf_of_the_tax_table_over_eight_years_shows_each_year_once()
+        Ui.Run(Sub()
+                   Dim f = Start()
+                   Dim file = Path.Combine(AppData, "Investitionsrechner.pdf")
+                   Line(f, 1, "01.01.2021", "Miete", 8000, "12 Monate", 8, 100)
+                   Calc(f, 2)
+                   Headline("")
+                   f.PDF_Export.PerformClick()
+                   Dim breite = Function(von As Integer, bis As Integer) Enumerable.Range(von, bis - von + 1).Sum(Function(c) f.fgGuV.Cols(c).WidthDisplay)
+                   ' the position column heads both pages: 2021 to 2025 (columns 2 to 6), then 2026 to 2028
+                   Assert.Equal({breite(0, 6), breite(0, 1) + breite(7, 9)}, Ui.PdfImageWidths(file))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Pdf_of_a_grid_cut_at_a_marked_column_shows_each_column_block_once()
         Ui.Run(Sub()
                    Dim f = Start()
