@@ -155,13 +155,21 @@ Public Class BarwertRechnerTests
     End Sub
 
     <Fact>
-    Public Sub Taxes_for_nine_Vorgaenge_give_all_tax_rows()
+    Public Sub Taxes_for_nine_Vorgaenge_of_an_opened_file_give_all_tax_rows()
         Ui.Run(Sub()
                    Dim f = Start()
+                   Dim file = Ui.TestFile("neun.BWR")
                    f.rb1.Checked = True
-                   For r = 1 To 9
-                       Line(f, r, "01.01.2021", "Posten " & r, 100, "Einmalig", 1, 100)
-                   Next
+                   Line(f, 1, "01.01.2021", "Posten 1", 100, "Einmalig", 1, 100)
+                   Ui.Files.Enqueue(file)
+                   f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                   ' the trial takes four typed lines; a file, as the full version writes it, holds nine
+                   Dim z = IO.File.ReadAllLines(file, Text.Encoding.Default)
+                   For r = 2 To 9 : z(r) = z(1).Replace("Posten 1", "Posten " & r) : Next
+                   IO.File.WriteAllLines(file, z, Text.Encoding.Default)
+                   Ui.Files.Enqueue(file)
+                   f.ÖffnenToolStripMenuItem.PerformClick()
+                   Assert.Equal("Posten 9", f.fgB(9, 2))
                    Calc(f, 2)
                    Assert.Equal(900.0, GuV(f, "Ergebnis vor Steuern", 2))
                    ' GewSt 900 × 3,5 % × 400 % = 126, KSt 15 % + 5,5 % Soli = 142,425
