@@ -141,6 +141,18 @@ Module Common
         Assert.StartsWith("Nicht gespeicherte Daten", Ui.Messages.Single())
     End Sub
 
+    ''' <summary>
+    ''' With payments "zum Monatsende nach Tod" and a valuation date of 31.03. of jahr, a death in
+    ''' April is paid on 30.04., the next month end on 31.05.
+    ''' </summary>
+    Sub Monatsenden_nach_Tod(combo2 As ComboBox, berechnen As ToolStripItem, matrix As C1.Win.C1FlexGrid.C1FlexGrid, jahr As Integer)
+        combo2.SelectedIndex = 0
+        berechnen.PerformClick()
+        Dim r = Enumerable.Range(1, matrix.Rows.Count - 1).First(Function(i) CDbl(matrix(i, 14)) > 0)
+        Assert.Equal(New Date(jahr, 4, 30), CDate(matrix(r, 1)))
+        Assert.Equal(New Date(jahr, 5, 31), CDate(matrix(r + 1, 1)))
+    End Sub
+
     ''' <summary>A copy of the saved case under another calculator's ending is refused.</summary>
     Sub Fremdtyp_abgelehnt(menü As ToolStripItem, tts As ToolStripItem, datei As String, name As String, Optional meldung As String = "Kein zulässiger Dateityp.")
         Dim anderer = Ui.TestFile(name)

@@ -148,12 +148,7 @@ Public Class LebensversicherungTests
                    Dim f = Start()
                    f.Stichtag.Value = #3/31/2020#
                    f.Datum1.Value = #3/31/2020#
-                   f.combo2.SelectedIndex = 0   ' zum Monatsende nach Tod
-                   f.Berechnen.PerformClick()
-                   ' a death in April is paid on 30.04., the next month end on 31.05.
-                   Dim r = Enumerable.Range(1, f.Matrix.Rows.Count - 1).First(Function(i) CDbl(f.Matrix(i, 14)) > 0)
-                   Assert.Equal(#4/30/2020#, CDate(f.Matrix(r, 1)))
-                   Assert.Equal(#5/31/2020#, CDate(f.Matrix(r + 1, 1)))
+                   Monatsenden_nach_Tod(f.combo2, f.Berechnen, f.Matrix, 2020)
                End Sub)
     End Sub
 End Class

@@ -224,14 +224,8 @@ Public Class TodesfallversicherungTests
         Ui.Run(Sub()
                    Dim f = Start("Barwert einer Todesfall-/Risikoversicherung")
                    f.Stichtag.Value = #3/31/2016#
-                   f.combo2.SelectedIndex = 0   ' zum Monatsende nach Tod
-                   f.Berechnen.PerformClick()
-                   Dim zeilen = Enumerable.Range(1, f.Matrix.Rows.Count - 1)
-                   Assert.All(zeilen, Sub(i) Assert.True(CDate(f.Matrix(i, 1)) >= #3/31/2016#))
-                   ' a death in April is paid on 30.04.2016, the next month end on 31.05.2016
-                   Dim r = zeilen.First(Function(i) CDbl(f.Matrix(i, 14)) > 0)
-                   Assert.Equal(#4/30/2016#, CDate(f.Matrix(r, 1)))
-                   Assert.Equal(#5/31/2016#, CDate(f.Matrix(r + 1, 1)))
+                   Monatsenden_nach_Tod(f.combo2, f.Berechnen, f.Matrix, 2016)
+                   Assert.All(Enumerable.Range(1, f.Matrix.Rows.Count - 1), Sub(i) Assert.True(CDate(f.Matrix(i, 1)) >= #3/31/2016#))
                End Sub)
     End Sub
 End Class
