@@ -231,21 +231,29 @@ Partial Public Class Form1Tests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Runs schritt after the Gebäude-Afa dialog was closed while the building-afa file was gone, then
+    ''' puts the file back and closes the dialog once more.
+    ''' </summary>
+    Private Shared Sub Ohne_Gebäudeafadatei(f As Form1, schritt As Action)
+        Dim inhalt = File.ReadAllBytes(GebAfa_Speicherort)
+        File.Delete(GebAfa_Speicherort)
+        Try
+            AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
+            f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+            schritt()
+        Finally
+            File.WriteAllBytes(GebAfa_Speicherort, inhalt)
+        End Try
+        AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
+        f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+    End Sub
+
     <Fact>
     Public Sub Building_afa_dialog_closed_while_its_file_is_missing_leaves_the_list_empty()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim inhalt = File.ReadAllBytes(GebAfa_Speicherort)
-                   File.Delete(GebAfa_Speicherort)
-                   Try
-                       AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
-                       f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
-                       Assert.Empty(f.Combo5.Items)
-                   Finally
-                       File.WriteAllBytes(GebAfa_Speicherort, inhalt)
-                   End Try
-                   AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
-                   f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+                   Ohne_Gebäudeafadatei(f, Sub() Assert.Empty(f.Combo5.Items))
                    Assert.NotEmpty(f.Combo5.Items)
                End Sub)
     End Sub
@@ -256,19 +264,11 @@ Partial Public Class Form1Tests
                    Dim f = Start()
                    NeuesAnlagegut(f, "Kopierer", "10.01.2024", 48)
                    Dim r = Speichern(f, "Kopierer")
-                   Dim inhalt = File.ReadAllBytes(GebAfa_Speicherort)
-                   File.Delete(GebAfa_Speicherort)
-                   Try
-                       AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
-                       f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
-                       f.ToolStripButtonNeu.PerformClick()
-                       Klick(f.fg, r)
-                       Assert.Equal("Kopierer", f.WG_Name.Text)
-                   Finally
-                       File.WriteAllBytes(GebAfa_Speicherort, inhalt)
-                   End Try
-                   AmDialog(Of GebäudeAfa)(Sub(d) d.Close())
-                   f.VerwaltungToolStripMenuItem.PerformClick() : Fertig()
+                   Ohne_Gebäudeafadatei(f, Sub()
+                                               f.ToolStripButtonNeu.PerformClick()
+                                               Klick(f.fg, r)
+                                               Assert.Equal("Kopierer", f.WG_Name.Text)
+                                           End Sub)
                End Sub)
     End Sub
 
