@@ -309,10 +309,7 @@ Public Class Form3Tests
     Public Sub Invoice_with_notes_longer_than_128_characters_is_saved_and_opened_and_a_128_byte_file_still_opens()
         Ui.Run(Sub()
                    Dim f = Start()
-                   Dim dir = Path.Combine(Path.GetTempPath(), "StBRechnungen.Tests")
-                   Directory.CreateDirectory(dir)
-                   Dim file = Path.Combine(dir, "Notizen.SRe")
-                   If IO.File.Exists(file) Then IO.File.Delete(file)
+                   Dim file = Ui.TestFile("Notizen.SRe")
                    Dim notiz = String.Join(" ", Enumerable.Repeat("Zahlbar innerhalb von 14 Tagen ohne Abzug.", 6))
                    f.QE.Text = notiz
                    Ui.Files.Enqueue(file)
@@ -323,8 +320,7 @@ Public Class Form3Tests
                    f.ÖffnenToolStripMenuItem.PerformClick()
                    Assert.Equal(notiz, f.QE.Text)
                    ' an invoice written with 128-byte records, 450 cells and then the form fields, opens as before
-                   Dim alt = Path.Combine(dir, "Alt.SRe")
-                   If IO.File.Exists(alt) Then IO.File.Delete(alt)
+                   Dim alt = Ui.TestFile("Alt.SRe")
                    FileOpen(9, alt, OpenMode.Random, , , 128)
                    For z = 1 To 450
                        FilePutObject(9, "", z)
